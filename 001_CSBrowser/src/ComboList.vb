@@ -1,0 +1,24 @@
+Imports System.Runtime.InteropServices
+
+Class ComboList
+    Inherits ComboBox
+    Private Info As COMBOBOXINFO
+    Public Sub New()
+        ' GetComboBoxInfo needs cbSize set to the structure size before it fills the rest.
+        Info.cbSize = Marshal.SizeOf(Info)
+        ' Reading Handle creates the native window, so the list handle is read once here.
+        GetComboBoxInfo(Handle, Info)
+    End Sub
+    Public Shadows Sub Show()
+        ShowWindow(Info.hwndList, ShowWindowCommands.Normal)
+        Focus()
+    End Sub
+    Public Shadows Sub Hide()
+        ShowWindow(Info.hwndList, ShowWindowCommands.Hide)
+    End Sub
+    Protected Overrides ReadOnly Property CreateParams As CreateParams
+        Get
+            Return MyBase.CreateParams
+        End Get
+    End Property
+End Class

@@ -1,0 +1,54 @@
+Imports System.Threading
+Imports System.Windows.Threading
+
+''' <summary>
+''' Wait keeps the calling thread pumping messages in a nested dispatcher loop until Continue is
+''' called or the timeout passes.
+''' </summary>
+Public Class WaitEvent
+	Private Frame As New DispatcherFrame
+	Private Timer As New System.Threading.Timer(AddressOf Tick)
+	Private Complete As Boolean = False
+
+	Private _TimeOut As Integer
+
+	Public Sub New()
+		TimeOut = 5000
+	End Sub
+
+	Public Property TimeOut As Integer
+		Get
+			Return _TimeOut
+		End Get
+		Set(Value As Integer)
+			_TimeOut = Value
+		End Set
+	End Property
+
+	Public Sub [Continue]()
+		Complete = True
+		Frame.Continue = False
+	End Sub
+
+	Private Sub Tick(state As Object)
+		Complete = False
+		Frame.Continue = False
+	End Sub
+
+	Function Wait() As Boolean
+		' TimeOut is in milliseconds and the timer fires once. A value of -1 waits without limit.
+		Timer.Change(TimeOut, -1)
+		' This overrides any earlier Continue, so a Continue made before Wait ends only at the
+		' timeout and returns False.
+		Frame.Continue = True
+		Dispatcher.PushFrame(Frame)
+		Timer.Change(-1, -1)
+		Return Complete
+	End Function
+
+	Public ReadOnly Property IsWaiting As Boolean
+		Get
+			Return Frame.Continue
+		End Get
+	End Property
+End Class

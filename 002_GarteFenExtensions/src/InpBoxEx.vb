@@ -1,0 +1,15 @@
+''' <summary>
+''' Dialog behind ExtInpBox.ShowInput, which returns True only when DialogResult is OK.
+''' </summary>
+Friend Class InpBoxEx
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+End Class

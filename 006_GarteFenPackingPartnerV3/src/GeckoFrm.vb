@@ -1,0 +1,221 @@
+Imports CSBrowser
+Imports Gecko
+Imports Gecko.PropertyBag
+Imports Gecko.WebIDL
+
+Imports System.IO
+
+Partial Public Class GeckoFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NetJSBtn As ToolStripButton
+    Friend WithEvents NetHTMLBtn As ToolStripButton
+    Friend WithEvents NetAjaxBtn As ToolStripButton
+    Friend WithEvents btLogClear As ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents NetImage As ImageList
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents ReloadBtn As ToolStripButton
+    Friend WithEvents DevTabs As FlatTabControl.FlatTabControl
+    Friend WithEvents mnTickUncollected As ToolStripMenuItem
+    Friend WithEvents mnTickCancelled As ToolStripMenuItem
+    Friend WithEvents mnTickFailed As ToolStripMenuItem
+    Friend WithEvents mnTickQueued As ToolStripMenuItem
+    Friend WithEvents mnTickCollected As ToolStripMenuItem
+    Friend WithEvents mnTickPrinted As ToolStripMenuItem
+    Friend WithEvents mnTickShipped As ToolStripMenuItem
+    Friend WithEvents mnTickUpdated As ToolStripMenuItem
+    Friend WithEvents CSSBtn As ToolStripButton
+    Friend WithEvents FXWeb As FXBrowser
+    Friend WithEvents BtnKeys As ToolStripDropDownButton
+    Friend WithEvents MenDevTools As ToolStripMenuItem
+    Friend WithEvents UploadInvoiceMenu As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents NetworkBtn As ToolStripButton
+    Friend WithEvents CSWeb As CSBrowser.DOMView
+
+    Friend AutoAction As AutoActionCls
+    Private Collect As CollectCls
+    Private ActiveChannel As FXChannel, ActiveElement As GeckoHtmlElement
+    Private NetNodes As List(Of TreeNode)
+    Private WithEvents Observer As HttpObsCls
+    Private WithEvents AutoSuggest As AutoSuggestCls
+
+    Friend ReadOnly Property Url() As Uri
+        Get
+            If FXActive Then Return FXWeb.Url _
+            Else Return CSWeb.Url
+        End Get
+    End Property
+    Friend ReadOnly Property Title() As String
+        Get
+            If FXActive Then Return FXWeb.DocumentTitle _
+            Else Return CSWeb.DocumentTitle
+        End Get
+    End Property
+
+    Friend ReadOnly Property DocumentTitle() As String
+        Get
+            ' The suffix marks which engine renders the page; Title gives the bare title.
+            If FXActive Then Return $"{FXWeb.DocumentTitle} ~ F" _
+            Else Return $"{CSWeb.DocumentTitle} ~ C"
+        End Get
+    End Property
+
+    Friend ReadOnly Property StatusText() As Object
+        Get
+            Dim Text As String = ""
+            If FXActive Then Text = FXWeb.StatusText _
+            Else Text = CSWeb.StatusText
+            ' VB compares Nothing as "", so a Nothing or empty status both come back as "" and
+            ' callers never get Nothing.
+            If Text > "" Then Return Text _
+            Else Return ""
+        End Get
+    End Property
+
+    Private Function ActiveIsTextElement() As Boolean
+        Dim ActEl As GeckoHtmlElement = Document.ActiveElement
+        ' AndAlso binds tighter than OrElse, so a textarea always counts and an input counts only
+        ' by its type; an empty type value also matches, since every string contains "".
+        Return ActEl.TagName.ToLower = "textarea" OrElse ActEl.TagName.ToLower = "input" AndAlso
+            "emailtexttelsearchurlpassword".Contains(ActEl.GetAttribute("type").ToLower)
+    End Function
+
+    Private Function ActiveUrl() As String
+        If FXActive Then Return DOMAnchor(FXWeb.Document.ActiveElement).Href _
+        Else Return CSWeb.document.activeElement.property("href")
+    End Function
+
+    Private Sub AddressChanged(ByVal Url As String)
+        UrlTxt.Text = Url
+        ' Only the window shown in the shared tab bar writes its address there, so background
+        ' windows leave it alone.
+        If PublicMod.BrowseTab.ActiveFrm Is Me Then _
+        PublicMod.BrowseTab.UrlTxt.Text = Url
+    End Sub
+
+    Private Sub AmendBtn_Click(sender As Object, e As EventArgs) Handles AmendBtn.Click
+        AutoFailBar.Hide()
+        ' The qualified name reaches the namespace-level AutoAction, not this form's field of the
+        ' same name; the field then rechecks the login.
+        GarteFen.PackingPartnerV3.AutoAction.AmendAutoLogin(AutoFailBar.Tag)
+        AutoAction.CheckAutoLogin()
+    End Sub
+
+    Private Sub AutoSaveYes_Click(sender As Object, e As EventArgs) Handles AutoSaveYes.Click
+        AutoAction.SaveAutoFill()
+    End Sub
+
+    Private Sub AutoSuggest_AutoListNeeded(ByVal Name As String, ByVal Word As String, ByVal EndDot As Boolean, ByRef List As List(Of String)) Handles AutoSuggest.AutoListNeeded
+        If Word > "" Or EndDot Then
+            GetObjectNames(Name, Word, List)
+        Else
+            GetPropertyNames("window", Name, List)
+        End If
+        List.Sort()
+    End Sub
+
+    Private Sub Back_Click(sender As Object, e As EventArgs) Handles BackBtn.Click, BackMenu.Click
+        GoBack()
+    End Sub
+
+    Private Sub BackBtn_EnabledChanged(sender As Object, e As EventArgs) Handles BackBtn.EnabledChanged
+        ' Follows the active engine's history, not the button's own new state.
+        PublicMod.BrowseTab.BackBtn.Enabled = CanGoBack()
+    End Sub
+
+    Private Sub BGGetFavIcon()
+        Dim Loc As String = UrlTxt.Text
+        If FXActive Then
+            ' The first link whose rel contains "icon" wins, which includes "shortcut icon" and
+            ' "apple-touch-icon".
+            Dim Lnk As GeckoHtmlElement = FXWeb.Document?.XPath("//link[contains(@rel,'icon')]")
+            If Lnk IsNot Nothing Then _
+            Loc = New Uri(FXWeb.Url, Lnk.GetAttribute("href")).ToString
+        Else
+            Dim Lnk As CSElement = CSWeb.document?.queryXPath("//link[contains(@rel,'icon')]")
+            ' The DOM href property is already resolved to an absolute address.
+            If Lnk IsNot Nothing Then Loc = Lnk.property("href")
+        End If
+        ' The page and element reads above happen on the UI thread; only the blocking download and
+        ' image decode run on the task's thread.
+        Call New Task(Sub()
+                          With PublicMod.createObject("WinHttp.WinHttpRequest.5.1")
+                              .Open("GET", Loc, False)
+                              .Send()
+                              Using Img As MemoryStream = New MemoryStream(.ResponseBody)
+                                  ReturnFavicon(Image.FromStream(Img))
+                              End Using
+                          End With
+                      End Sub).Start()
+    End Sub
+
+    Private Sub btLogClear_Click(sender As Object, e As EventArgs) Handles btLogClear.Click
+        ' Re-filtering after the clear empties the shown tree too.
+        NetNodes.Clear() : FilterNodes()
+    End Sub
+
+    Private Sub CancelBtn_Click(sender As Object, e As EventArgs) Handles CancelBtn.Click
+        AutoLoginBar.Hide()
+    End Sub
+
+    Friend Function CanCheck() As Boolean
+        ' With no active channel the comparison is against Nothing and gives False.
+        Return ActiveChannel?.Name = "Amazon English"
+    End Function
+    Friend Function CanCollect() As Boolean
+        Return ValidFeature(Collect.Channel)
+    End Function
+    Friend Function CanDespatch() As Boolean
+        Return CanCollect() And Collect.Despatch
+    End Function
+
+    Private Function CanGoBack() As Boolean
+        If FXActive Then Return FXWeb.CanGoBack _
+        Else Return CSWeb.CanGoBack
+    End Function
+    Private Function CanGoForward() As Boolean
+        If FXActive Then Return FXWeb.CanGoForward _
+        Else Return CSWeb.CanGoForward
+    End Function
+    Friend Function CanInvoice() As Boolean
+        ' Depends on the "Amazon Invoice" feature, whatever the active channel.
+        Return ValidFeature("Amazon Invoice") And Collect.Invoice
+    End Function
+    Private Function CanNavigate() As Boolean
+        Try
+            If FXActive Then
+                Return FXWeb.Document.ActiveElement.TagName = "A"
+            Else
+                Return CSWeb.document.activeElement.tagName = "A"
+            End If
+        Catch
+            'no active element.
+            Return False
+        End Try
+    End Function
+    Friend Function CanQueue() As Boolean
+        ' Queuing needs no order id yet, NoQueue off, collecting allowed and the Queuing feature
+        ' valid.
+        Return (Not (Collect.NoQueue) And Collect.OrderId = "") AndAlso (CanCollect() And ValidFeature("Queuing"))
+    End Function
+    Friend Function CanSelect() As Boolean
+        Return CanCollect() And Collect.OrderId = ""
+    End Function
+    Private Sub ChangeActiveElement(ByVal Elem As GeckoHtmlElement)
+        If Elem IsNot Nothing Then
+            ShowElementBorder(Elem)
+            ActiveElement = Elem
+            ' Makes the picked element reachable as $0 in later evaluated script.
+            Evaluate(ActiveElement, "$0=this")
+            ShowActiveHtml()
+            ' Checked is inverted on every pick, not set to a fixed state.
+            HoverBtn.Checked = Not HoverBtn.Checked
+        End If
+    End Sub
+    Friend Sub CheckActivePage()
+        ' Checkboxes are walked only when the page matches a channel.
+        If GetActiveChannel() Then WalkCheckBoxes()
+    End Sub
+End Class

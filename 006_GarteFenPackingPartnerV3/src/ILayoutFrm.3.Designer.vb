@@ -1,0 +1,51 @@
+Partial Class ILayoutFrm
+    Inherits PackingPartnerV3.HForm
+
+    Friend WithEvents mnRecord As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnInvoice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnItems As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnOther As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btToBack As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btToFront As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmToBack As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmToFront As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmEditHTML As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btEdit As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnEditHTML As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnUndo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnRedo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmUndo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmRedo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btFrame As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnNewImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewText As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewHeader As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmEditReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnEditReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDelivery As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmFrame As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmText As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmField As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDelivery As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmCustomer As System.Windows.Forms.ToolStripMenuItem
+End Class

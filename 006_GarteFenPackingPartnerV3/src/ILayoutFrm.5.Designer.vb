@@ -1,0 +1,51 @@
+Partial Class ILayoutFrm
+    Inherits HForm
+
+    Friend WithEvents mnWide As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As ToolStripSeparator
+    Friend WithEvents mnShowText As ToolStripMenuItem
+    Friend WithEvents mnMustExist As ToolStripMenuItem
+    Friend WithEvents mnPerLabel As ToolStripMenuItem
+    Friend WithEvents mnLists As ToolStripMenuItem
+    Friend WithEvents cmLists As ToolStripMenuItem
+    Friend WithEvents dmRotate As ToolStripMenuItem
+    Friend WithEvents txRotate As ToolStripTextBox
+    Friend WithEvents cmRotate As ToolStripMenuItem
+    Friend WithEvents txRotateCM As ToolStripTextBox
+    Friend WithEvents mnAfterFirst As ToolStripMenuItem
+    Friend WithEvents cmAfterFirst As ToolStripMenuItem
+    Friend WithEvents mnOnlyFirst As ToolStripMenuItem
+    Friend WithEvents cmOnlyFirst As ToolStripMenuItem
+    Friend WithEvents mnMustPrint As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator23 As ToolStripSeparator
+    Friend WithEvents cmMustExist As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator24 As ToolStripSeparator
+    Friend WithEvents cmAfterLast As ToolStripMenuItem
+    Friend WithEvents mn90 As ToolStripMenuItem
+    Friend WithEvents mn180 As ToolStripMenuItem
+    Friend WithEvents mn270 As ToolStripMenuItem
+    Friend WithEvents mn0 As ToolStripMenuItem
+    Friend WithEvents tsView As ToolStrip
+    Friend WithEvents btZoom As ToolStripDropDownButton
+    Friend WithEvents mnZoom150 As ToolStripMenuItem
+    Friend WithEvents mnZoom125 As ToolStripMenuItem
+    Friend WithEvents mnZoom100 As ToolStripMenuItem
+    Friend WithEvents mnZoom75 As ToolStripMenuItem
+    Friend WithEvents mnZoom50 As ToolStripMenuItem
+    Friend WithEvents mnZoomFit As ToolStripMenuItem
+    Friend WithEvents txZoom As ToolStripTextBox
+    Friend WithEvents lbSize As Label
+    Friend WithEvents btFont As ToolStripDropDownButton
+    Friend WithEvents mnFont As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents mnBold As ToolStripMenuItem
+    Friend WithEvents mnItalic As ToolStripMenuItem
+    Friend WithEvents mnUline As ToolStripMenuItem
+    Friend WithEvents mnCaps As ToolStripMenuItem
+    Friend WithEvents Label1 As Label
+    Friend WithEvents chShowAfterFirst As CheckBox
+    Friend WithEvents chShowAfterLast As CheckBox
+    Friend WithEvents chShowOnlyFirst As CheckBox
+    Friend WithEvents chShowMain As CheckBox
+    Friend WithEvents tHint As HintPage
+End Class

@@ -1,0 +1,51 @@
+Partial Class ILayoutFrm
+    Inherits HForm
+
+    Friend WithEvents cmRecord As ToolStripMenuItem
+    Friend WithEvents cmInvoice As ToolStripMenuItem
+    Friend WithEvents cmItems As ToolStripMenuItem
+    Friend WithEvents cmOther As ToolStripMenuItem
+    Public WithEvents tStrip As ToolStrip
+    Friend WithEvents btBarcode As ToolStripDropDownButton
+    Friend WithEvents Invoices As ToolStripMenuItem
+    Friend WithEvents mnNewInv As ToolStripMenuItem
+    Friend WithEvents mnNewInvVAT As ToolStripMenuItem
+    Friend WithEvents mnNewInvImage As ToolStripMenuItem
+    Friend WithEvents mnNewInvImageTax As ToolStripMenuItem
+    Friend WithEvents DelNotes As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents mnNewDel As ToolStripMenuItem
+    Friend WithEvents mnNewDelImages As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As ToolStripSeparator
+    Friend WithEvents cmEditCN22 As ToolStripMenuItem
+    Friend WithEvents mnEditCN22 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents cmInv As ToolStripMenuItem
+    Friend WithEvents cmInvVAT As ToolStripMenuItem
+    Friend WithEvents cmInvImageVAT As ToolStripMenuItem
+    Friend WithEvents cmInvImage As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents cmDel As ToolStripMenuItem
+    Friend WithEvents cmDelImages As ToolStripMenuItem
+    Friend WithEvents cmCN22 As ToolStripMenuItem
+    Friend WithEvents mnNewCN22 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator19 As ToolStripSeparator
+    Friend WithEvents mnCarrier As ToolStripMenuItem
+    Friend WithEvents cmCarrier As ToolStripMenuItem
+    Friend WithEvents btFormat As ToolStripDropDownButton
+    Friend WithEvents mnAutoFit As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As ToolStripSeparator
+    Friend WithEvents cmFormat As ToolStripMenuItem
+    Friend WithEvents cmAutoFit As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As ToolStripSeparator
+    Friend WithEvents cmPerLabel As ToolStripMenuItem
+    Friend WithEvents cmMustPrint As ToolStripMenuItem
+    Friend WithEvents mnBarcodeNone As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator21 As ToolStripSeparator
+    Friend WithEvents mnCode39 As ToolStripMenuItem
+    Friend WithEvents mnCode128 As ToolStripMenuItem
+    Friend WithEvents mnCodeQR As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As ToolStripSeparator
+    Friend WithEvents mnNarrow As ToolStripMenuItem
+End Class

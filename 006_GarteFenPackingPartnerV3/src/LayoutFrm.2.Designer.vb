@@ -1,0 +1,56 @@
+Partial Class LayoutFrm
+    Inherits TabForm
+
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents lbLeft As ToolStripLabel
+    Friend WithEvents lbTop As ToolStripLabel
+    Friend WithEvents lbWidth As ToolStripLabel
+    Friend WithEvents lbHeight As ToolStripLabel
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents mContext As ContextMenuStrip
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents btBorder As ToolStripDropDownButton
+    Friend WithEvents mnBdrStyle As ToolStripMenuItem
+    Friend WithEvents mnBdrNone As ToolStripMenuItem
+    Friend WithEvents mnBdrWidth As ToolStripMenuItem
+    Friend WithEvents msBdrHalf As ToolStripMenuItem
+    Friend WithEvents msBdr1mm As ToolStripMenuItem
+    Friend WithEvents msBdr2mm As ToolStripMenuItem
+    Friend WithEvents msBdr3mm As ToolStripMenuItem
+    Friend WithEvents msBdr4mm As ToolStripMenuItem
+    Friend WithEvents msBdr5mm As ToolStripMenuItem
+    Friend WithEvents mnBdrAll As ToolStripMenuItem
+    Friend WithEvents mnBdrLeft As ToolStripMenuItem
+    Friend WithEvents msBdrRight As ToolStripMenuItem
+    Friend WithEvents msBdrTop As ToolStripMenuItem
+    Friend WithEvents msBdrBottom As ToolStripMenuItem
+    Friend WithEvents msBdr1px As ToolStripMenuItem
+    Friend WithEvents btField As ToolStripDropDownButton
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents mnCustomer As ToolStripMenuItem
+    Friend WithEvents mnRecord As ToolStripMenuItem
+    Friend WithEvents mnInvoice As ToolStripMenuItem
+    Friend WithEvents mnItems As ToolStripMenuItem
+    Friend WithEvents mnOther As ToolStripMenuItem
+    Friend WithEvents cmCut As ToolStripMenuItem
+    Friend WithEvents cmCopy As ToolStripMenuItem
+    Friend WithEvents cmPaste As ToolStripMenuItem
+    Friend WithEvents cmDelete As ToolStripMenuItem
+    Friend WithEvents cmSep2 As ToolStripSeparator
+    Friend WithEvents cmToBack As ToolStripMenuItem
+    Friend WithEvents cmToFront As ToolStripMenuItem
+    Friend WithEvents cmSep4 As ToolStripSeparator
+    Friend WithEvents cmEditHTML As ToolStripMenuItem
+    Friend WithEvents btEdit As ToolStripDropDownButton
+    Friend WithEvents mnCut As ToolStripMenuItem
+    Friend WithEvents mnCopy As ToolStripMenuItem
+    Friend WithEvents mnPaste As ToolStripMenuItem
+    Friend WithEvents mnDelete As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents mnEditHTML As ToolStripMenuItem
+    Friend WithEvents mnUndo As ToolStripMenuItem
+    Friend WithEvents mnRedo As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
+    Friend WithEvents cmUndo As ToolStripMenuItem
+    Friend WithEvents cmRedo As ToolStripMenuItem
+End Class

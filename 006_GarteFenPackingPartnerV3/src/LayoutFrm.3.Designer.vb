@@ -1,0 +1,56 @@
+Partial Class LayoutFrm
+    Inherits TabForm
+
+    Friend WithEvents cmSep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btFrame As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnNewImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewText As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewHeader As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmEditReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnEditReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnDelivery As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmFrame As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmText As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmReplace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmField As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDelivery As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmCustomer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmRecord As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmInvoice As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmItems As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmOther As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btBarcode As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents Invoices As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewInv As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewInvVAT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewInvImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewInvImageTax As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DelNotes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnNewDel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewDelImages As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmInv As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmInvVAT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmInvImageVAT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmInvImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDelImages As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmCN22 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnNewCN22 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnCarrier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmCarrier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btFormat As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnAutoFit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+End Class

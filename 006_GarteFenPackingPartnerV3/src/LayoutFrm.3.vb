@@ -1,0 +1,4 @@
+Partial Public Class LayoutFrm
+    Inherits TabForm
+
+End Class

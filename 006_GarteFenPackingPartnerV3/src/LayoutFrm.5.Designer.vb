@@ -1,0 +1,56 @@
+Partial Class LayoutFrm
+  Inherits GarteFen.PackingPartnerV3.TabForm
+
+  Friend WithEvents ToolStripLabel13 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents TxLabelHeight As GarteFen.PackingPartnerV3.TSInputBox
+  Friend WithEvents ToolStripLabel5 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents TxCountAcross As GarteFen.PackingPartnerV3.TSInputBox
+  Friend WithEvents ToolStripLabel6 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents TxCountDown As GarteFen.PackingPartnerV3.TSInputBox
+  Friend WithEvents ToolStripLabel14 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents ToolStripLabel15 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents TxGapAcross As GarteFen.PackingPartnerV3.TSInputBox
+  Friend WithEvents ToolStripLabel16 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents TxGapDown As GarteFen.PackingPartnerV3.TSInputBox
+  Friend WithEvents ToolStripLabel8 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents btZoom As System.Windows.Forms.ToolStripDropDownButton
+  Friend WithEvents mnZoom150 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnZoom125 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnZoom100 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnZoom75 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnZoom50 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnZoomFit As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ChShowMain As GarteFen.Extensions.TSCheckbox
+  Friend WithEvents ChShowOnlyFirst As GarteFen.Extensions.TSCheckbox
+  Friend WithEvents ChShowAfterFirst As GarteFen.Extensions.TSCheckbox
+  Friend WithEvents ChShowAfterLast As GarteFen.Extensions.TSCheckbox
+  Friend WithEvents ToolStripLabel10 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents CbPageSize As GarteFen.Extensions.TSDropMenu
+  Friend WithEvents txRotate As GarteFen.PackingPartnerV3.TSInputBox
+  Friend WithEvents txZoom As GarteFen.PackingPartnerV3.TSInputBox
+  Friend WithEvents cmReplaceImage As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents btTable As System.Windows.Forms.ToolStripDropDownButton
+  Friend WithEvents mnInsColumn As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnRemColumn As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+  Friend WithEvents mnHdrColour As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+  Friend WithEvents mnShowRows As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnSubTotal As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnCarriage As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnDiscount As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnCharges As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents mnTax As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents cmTable As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents cmHdrColour As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripSeparator29 As System.Windows.Forms.ToolStripSeparator
+  Friend WithEvents cmInsColumn As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents cmRemColumn As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripSeparator30 As System.Windows.Forms.ToolStripSeparator
+  Friend WithEvents cmShowRows As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripMenuItem
+End Class

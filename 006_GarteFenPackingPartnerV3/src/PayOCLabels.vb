@@ -1,0 +1,69 @@
+Imports DOMView2
+
+Module PayOCLabels
+    ''' <summary>
+    ''' This holds the "sub" or "top" mode until a payment call overwrites it with the server reply.
+    ''' </summary>
+    Private Response As String = ""
+    Friend Values As String
+    Friend Current As String
+
+    Private WithEvents Ren As AccountDlg
+    Private Sub Ren_CreatePayment() Handles Ren.CreatePayment
+        ' The form shown in NavigationCompleted decides whether this is a subscription or a
+        ' one-off top-up.
+        If DVHTMLElement(Ren.WebDoc.getElementById("sub_form")).style.display = "" Then
+            ' The selected option's code attribute identifies the product to charge.
+            Dim Code As String = DVSelect(Ren.WebDoc.getElementById("sub_qty")).selectedOptions.First.getAttribute("code")
+            If AccountAPI.CreateSubscription("dc_labels", Code, Response) Then
+                Ren.Navigate(JsonValue(Response, "auth_url"))
+            Else
+                Ren.WebDoc.getElementById("pay_error").innerText = $"Error: {Response}"
+            End If
+        Else
+            Dim Code As String = DVSelect(Ren.WebDoc.getElementById("top_qty")).selectedOptions.First.getAttribute("code")
+            If AccountAPI.CreateSinglePayment(Code, Response) Then
+                Ren.Navigate(JsonValue(Response, "auth_url"))
+            Else
+                Ren.WebDoc.getElementById("pay_error").innerText = $"Error: {Response}"
+            End If
+        End If
+    End Sub
+
+    Private Sub Ren_NavigationCompleted(ByVal Sender As DOMView) Handles Ren.NavigationCompleted
+        If Ren.WebDoc.title = "On Demand Carrier Label Subscription" Then
+            Ren.WebDoc.getElementById("current").innerHTML = Current
+            Select Case Response
+                Case "sub"
+                    Ren.WebDoc.querySelector("#sub_form").style.display = ""
+                Case "top"
+                    Ren.WebDoc.querySelector("#top_form").style.display = ""
+                    ' The script in Values runs before listTopups builds the top-up choices.
+                    Ren.WebView.ExecuteAsync($"{Values};listTopups()")
+            End Select
+        End If
+    End Sub
+
+    Private Sub Ren_UserSignedIn() Handles Ren.UserSignedIn
+        ' The sign-in step must finish before the payment page loads.
+        Ren.Navigate("oclabels.html")
+    End Sub
+
+    Public Function Subscribe() As Boolean
+        Response = "sub"
+        Ren = New AccountDlg
+        Ren.Navigate("login.html")
+        ' Only DialogResult.OK counts as paid, and CheckUsageCount relies on this to recheck
+        ' credits.
+        Subscribe = Ren.ShowDialog = DialogResult.OK
+        Ren.Dispose()
+    End Function
+    Public Function TopUp() As Boolean
+        Response = "top"
+        Ren = New AccountDlg
+        Ren.Navigate("login.html")
+        TopUp = Ren.ShowDialog = DialogResult.OK
+        Ren.Dispose()
+    End Function
+
+End Module

@@ -1,0 +1,30 @@
+Public Class StatusStripEx
+   Inherits StatusStrip
+
+   Protected Overrides Sub WndProc(ByRef m As Message)
+      MyBase.WndProc(m)
+      ' For WM_MOUSEACTIVATE, 2 (activate and eat) is swapped for 1 (activate), so a click on an
+      ' inactive window still reaches the items.
+      If m.Msg = &H21 And m.Result = New IntPtr(2) Then
+         m.Result = New IntPtr(1)
+      End If
+   End Sub
+End Class
+
+Friend Class TabButton
+   Inherits ToolStripButton
+
+   Friend Tab As TabForm
+End Class
+
+Public Class ToolStripEx
+   Inherits ToolStrip
+
+   Protected Overrides Sub WndProc(ByRef m As Message)
+      MyBase.WndProc(m)
+      ' Same as in StatusStripEx.
+      If m.Msg = &H21 And m.Result = New IntPtr(2) Then
+         m.Result = New IntPtr(1)
+      End If
+   End Sub
+End Class

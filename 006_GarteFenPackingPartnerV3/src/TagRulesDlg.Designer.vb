@@ -1,0 +1,596 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class TagRulesDlg
+    Inherits HelpForm
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(TagRulesDlg))
+        Me.cmClip = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.cmCut = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmCopy = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmPaste = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SStrip = New GarteFen.PackingPartnerV3.StatusStripEx()
+        Me.LblMessage = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.LblCaption = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.BtnSave = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.BtnCancel = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.tStrip = New GarteFen.PackingPartnerV3.ToolStripEx()
+        Me.FilterBox = New GarteFen.PackingPartnerV3.TSInputBox(Me.components)
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.AboveBtn = New System.Windows.Forms.ToolStripButton()
+        Me.BelowBtn = New System.Windows.Forms.ToolStripButton()
+        Me.DuplicateBtn = New System.Windows.Forms.ToolStripButton()
+        Me.RemoveBtn = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.UpBtn = New System.Windows.Forms.ToolStripButton()
+        Me.DownBtn = New System.Windows.Forms.ToolStripButton()
+        Me.RuleList = New GarteFen.PackingPartnerV3.HTMLList()
+        Me.opDetails = New GarteFen.Extensions.PanelEx()
+        Me.PnlTags = New System.Windows.Forms.Panel()
+        Me.tTags = New GarteFen.PackingPartnerV3.ToolStripEx()
+        Me.btEdit = New System.Windows.Forms.Button()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.cbMode = New System.Windows.Forms.ComboBox()
+        Me.txText2 = New System.Windows.Forms.TextBox()
+        Me.txText1 = New System.Windows.Forms.TextBox()
+        Me.cbField2 = New System.Windows.Forms.ComboBox()
+        Me.cbField1 = New System.Windows.Forms.ComboBox()
+        Me.cbTest2 = New System.Windows.Forms.ComboBox()
+        Me.cbTest1 = New System.Windows.Forms.ComboBox()
+        Me.opCompare = New GarteFen.Extensions.PanelEx()
+        Me.cmClip.SuspendLayout()
+        Me.SStrip.SuspendLayout()
+        Me.tStrip.SuspendLayout()
+        Me.opDetails.SuspendLayout()
+        Me.PnlTags.SuspendLayout()
+        Me.opCompare.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'cmClip
+        '
+        Me.cmClip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cmCut, Me.cmCopy, Me.cmPaste})
+        Me.cmClip.Name = "cmClip"
+        Me.cmClip.Size = New System.Drawing.Size(105, 70)
+        '
+        'cmCut
+        '
+        Me.cmCut.Image = CType(resources.GetObject("cmCut.Image"), System.Drawing.Image)
+        Me.cmCut.Name = "cmCut"
+        Me.cmCut.Size = New System.Drawing.Size(104, 22)
+        Me.cmCut.Text = "Cut"
+        '
+        'cmCopy
+        '
+        Me.cmCopy.Image = CType(resources.GetObject("cmCopy.Image"), System.Drawing.Image)
+        Me.cmCopy.Name = "cmCopy"
+        Me.cmCopy.Size = New System.Drawing.Size(104, 22)
+        Me.cmCopy.Text = "Copy"
+        '
+        'cmPaste
+        '
+        Me.cmPaste.Image = CType(resources.GetObject("cmPaste.Image"), System.Drawing.Image)
+        Me.cmPaste.Name = "cmPaste"
+        Me.cmPaste.Size = New System.Drawing.Size(104, 22)
+        Me.cmPaste.Text = "Paste"
+        '
+        'SStrip
+        '
+        Me.SStrip.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.SStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LblMessage, Me.LblCaption, Me.BtnSave, Me.BtnCancel})
+        Me.SStrip.Location = New System.Drawing.Point(0, 433)
+        Me.SStrip.Name = "SStrip"
+        Me.SStrip.RenderMode = System.Windows.Forms.ToolStripRenderMode.ManagerRenderMode
+        Me.SStrip.Size = New System.Drawing.Size(744, 48)
+        Me.SStrip.SizingGrip = False
+        Me.SStrip.TabIndex = 64
+        '
+        'LblMessage
+        '
+        Me.LblMessage.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.LblMessage.Margin = New System.Windows.Forms.Padding(30, 3, 0, 2)
+        Me.LblMessage.Name = "LblMessage"
+        Me.LblMessage.Size = New System.Drawing.Size(568, 43)
+        Me.LblMessage.Spring = True
+        '
+        'LblCaption
+        '
+        Me.LblCaption.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.LblCaption.Name = "LblCaption"
+        Me.LblCaption.Size = New System.Drawing.Size(0, 43)
+        '
+        'BtnSave
+        '
+        Me.BtnSave.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.BtnSave.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.BtnSave.Image = CType(resources.GetObject("BtnSave.Image"), System.Drawing.Image)
+        Me.BtnSave.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.BtnSave.Margin = New System.Windows.Forms.Padding(2, 10, 2, 10)
+        Me.BtnSave.Name = "BtnSave"
+        Me.BtnSave.Padding = New System.Windows.Forms.Padding(10, 4, 10, 4)
+        Me.BtnSave.ShowDropDownArrow = False
+        Me.BtnSave.Size = New System.Drawing.Size(56, 28)
+        Me.BtnSave.Text = "Save"
+        '
+        'BtnCancel
+        '
+        Me.BtnCancel.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.BtnCancel.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.BtnCancel.Image = CType(resources.GetObject("BtnCancel.Image"), System.Drawing.Image)
+        Me.BtnCancel.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.BtnCancel.Margin = New System.Windows.Forms.Padding(2, 10, 2, 10)
+        Me.BtnCancel.Name = "BtnCancel"
+        Me.BtnCancel.Padding = New System.Windows.Forms.Padding(10, 4, 10, 4)
+        Me.BtnCancel.ShowDropDownArrow = False
+        Me.BtnCancel.Size = New System.Drawing.Size(67, 28)
+        Me.BtnCancel.Text = "Cancel"
+        '
+        'tStrip
+        '
+        Me.tStrip.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.tStrip.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.tStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FilterBox, Me.ToolStripSeparator1, Me.AboveBtn, Me.BelowBtn, Me.DuplicateBtn, Me.RemoveBtn, Me.ToolStripSeparator2, Me.UpBtn, Me.DownBtn})
+        Me.tStrip.Location = New System.Drawing.Point(0, 0)
+        Me.tStrip.Name = "tStrip"
+        Me.tStrip.Padding = New System.Windows.Forms.Padding(4)
+        Me.tStrip.Size = New System.Drawing.Size(744, 34)
+        Me.tStrip.TabIndex = 69
+        Me.tStrip.Text = "ToolStrip1"
+        '
+        'FilterBox
+        '
+        Me.FilterBox.AcceptsReturn = True
+        Me.FilterBox.AcceptsTab = True
+        Me.FilterBox.AutoSize = False
+        Me.FilterBox.BackColor = System.Drawing.Color.White
+        Me.FilterBox.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.FilterBox.ClearVisible = True
+        Me.FilterBox.Delay = 700
+        Me.FilterBox.Font = New System.Drawing.Font("Segoe UI", 9.0!)
+        Me.FilterBox.ForeColor = System.Drawing.Color.FromArgb(CType(CType(32, Byte), Integer), CType(CType(32, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.FilterBox.MinWidth = 150
+        Me.FilterBox.Name = "FilterBox"
+        Me.FilterBox.Padding = New System.Windows.Forms.Padding(4)
+        Me.FilterBox.Prompt = "Filter rules"
+        Me.FilterBox.SelectOnFocus = True
+        Me.FilterBox.Size = New System.Drawing.Size(150, 26)
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 26)
+        '
+        'AboveBtn
+        '
+        Me.AboveBtn.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.AboveBtn.Enabled = False
+        Me.AboveBtn.Image = CType(resources.GetObject("AboveBtn.Image"), System.Drawing.Image)
+        Me.AboveBtn.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.AboveBtn.Name = "AboveBtn"
+        Me.AboveBtn.Size = New System.Drawing.Size(69, 23)
+        Me.AboveBtn.Text = "Add above"
+        Me.AboveBtn.ToolTipText = "Add new rule above"
+        '
+        'BelowBtn
+        '
+        Me.BelowBtn.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.BelowBtn.Enabled = False
+        Me.BelowBtn.Image = CType(resources.GetObject("BelowBtn.Image"), System.Drawing.Image)
+        Me.BelowBtn.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.BelowBtn.Name = "BelowBtn"
+        Me.BelowBtn.Size = New System.Drawing.Size(69, 23)
+        Me.BelowBtn.Text = "Add below"
+        Me.BelowBtn.ToolTipText = "Add new rule below"
+        '
+        'DuplicateBtn
+        '
+        Me.DuplicateBtn.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.DuplicateBtn.Enabled = False
+        Me.DuplicateBtn.Image = CType(resources.GetObject("DuplicateBtn.Image"), System.Drawing.Image)
+        Me.DuplicateBtn.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.DuplicateBtn.Name = "DuplicateBtn"
+        Me.DuplicateBtn.Size = New System.Drawing.Size(62, 23)
+        Me.DuplicateBtn.Text = "Duplicate"
+        Me.DuplicateBtn.ToolTipText = "Duplicate selected rule"
+        '
+        'RemoveBtn
+        '
+        Me.RemoveBtn.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.RemoveBtn.Enabled = False
+        Me.RemoveBtn.Image = CType(resources.GetObject("RemoveBtn.Image"), System.Drawing.Image)
+        Me.RemoveBtn.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.RemoveBtn.Name = "RemoveBtn"
+        Me.RemoveBtn.Size = New System.Drawing.Size(54, 23)
+        Me.RemoveBtn.Text = "Remove"
+        Me.RemoveBtn.ToolTipText = "Remove selected rule"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 26)
+        '
+        'UpBtn
+        '
+        Me.UpBtn.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.UpBtn.Enabled = False
+        Me.UpBtn.Image = CType(resources.GetObject("UpBtn.Image"), System.Drawing.Image)
+        Me.UpBtn.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.UpBtn.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.UpBtn.Name = "UpBtn"
+        Me.UpBtn.Size = New System.Drawing.Size(23, 23)
+        Me.UpBtn.Text = "Move up"
+        '
+        'DownBtn
+        '
+        Me.DownBtn.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.DownBtn.Enabled = False
+        Me.DownBtn.Image = CType(resources.GetObject("DownBtn.Image"), System.Drawing.Image)
+        Me.DownBtn.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.DownBtn.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.DownBtn.Name = "DownBtn"
+        Me.DownBtn.Size = New System.Drawing.Size(23, 23)
+        Me.DownBtn.Text = "Move down"
+        '
+        'RuleList
+        '
+        Me.RuleList.CheckBoxes = False
+        Me.RuleList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RuleList.Highlight = True
+        Me.RuleList.Location = New System.Drawing.Point(0, 34)
+        Me.RuleList.Name = "RuleList"
+        Me.RuleList.SelectedIndex = -1
+        Me.RuleList.Size = New System.Drawing.Size(744, 319)
+        Me.RuleList.Styles = Nothing
+        Me.RuleList.TabIndex = 70
+        '
+        'opDetails
+        '
+        Me.opDetails.AccessibleRole = System.Windows.Forms.AccessibleRole.Pane
+        Me.opDetails.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.opDetails.AutoValidate = System.Windows.Forms.AutoValidate.Disable
+        Me.opDetails.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.opDetails.Caption = "Apply Tag"
+        Me.opDetails.CaptionLeft = True
+        Me.opDetails.CausesValidation = False
+        Me.opDetails.Controls.Add(Me.PnlTags)
+        Me.opDetails.Divider = True
+        Me.opDetails.Divider3D = False
+        Me.opDetails.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.opDetails.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.opDetails.HelpText = "Help"
+        Me.opDetails.Image = Nothing
+        Me.opDetails.Location = New System.Drawing.Point(0, 353)
+        Me.opDetails.Margin = New System.Windows.Forms.Padding(4, 12, 4, 4)
+        Me.opDetails.Name = "opDetails"
+        Me.opDetails.Padding = New System.Windows.Forms.Padding(0, 28, 104, 0)
+        Me.opDetails.ShowHelp = False
+        Me.opDetails.Size = New System.Drawing.Size(744, 80)
+        Me.opDetails.TabIndex = 76
+        '
+        'PnlTags
+        '
+        Me.PnlTags.AccessibleRole = System.Windows.Forms.AccessibleRole.Pane
+        Me.PnlTags.AutoScroll = True
+        Me.PnlTags.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.PnlTags.CausesValidation = False
+        Me.PnlTags.Controls.Add(Me.tTags)
+        Me.PnlTags.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.PnlTags.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.PnlTags.Location = New System.Drawing.Point(0, 30)
+        Me.PnlTags.Margin = New System.Windows.Forms.Padding(4, 12, 4, 4)
+        Me.PnlTags.MinimumSize = New System.Drawing.Size(0, 36)
+        Me.PnlTags.Name = "PnlTags"
+        Me.PnlTags.Padding = New System.Windows.Forms.Padding(0, 0, 12, 0)
+        Me.PnlTags.Size = New System.Drawing.Size(640, 50)
+        Me.PnlTags.TabIndex = 78
+        '
+        'tTags
+        '
+        Me.tTags.CanOverflow = False
+        Me.tTags.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.tTags.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Flow
+        Me.tTags.Location = New System.Drawing.Point(0, 0)
+        Me.tTags.MinimumSize = New System.Drawing.Size(0, 32)
+        Me.tTags.Name = "tTags"
+        Me.tTags.Padding = New System.Windows.Forms.Padding(4)
+        Me.tTags.Size = New System.Drawing.Size(628, 32)
+        Me.tTags.TabIndex = 0
+        Me.tTags.Text = "Filters"
+        '
+        'btEdit
+        '
+        Me.btEdit.AutoSize = True
+        Me.btEdit.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.btEdit.FlatAppearance.BorderColor = System.Drawing.Color.Gainsboro
+        Me.btEdit.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btEdit.ForeColor = System.Drawing.Color.FromArgb(CType(CType(32, Byte), Integer), CType(CType(32, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.btEdit.Location = New System.Drawing.Point(652, 391)
+        Me.btEdit.Name = "btEdit"
+        Me.btEdit.Size = New System.Drawing.Size(80, 30)
+        Me.btEdit.TabIndex = 77
+        Me.btEdit.Text = "Edit Tags"
+        Me.btEdit.UseVisualStyleBackColor = False
+        '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(435, 60)
+        Me.Label8.Margin = New System.Windows.Forms.Padding(0, 0, 5, 0)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(70, 26)
+        Me.Label8.TabIndex = 65
+        Me.Label8.Text = "Value 2"
+        Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(435, 30)
+        Me.Label3.Margin = New System.Windows.Forms.Padding(0, 0, 5, 0)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(70, 26)
+        Me.Label3.TabIndex = 59
+        Me.Label3.Text = "Value 1"
+        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(204, 62)
+        Me.Label6.Margin = New System.Windows.Forms.Padding(0, 0, 5, 0)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(70, 26)
+        Me.Label6.TabIndex = 64
+        Me.Label6.Text = "Test 2"
+        Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label9.Location = New System.Drawing.Point(669, 24)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(39, 16)
+        Me.Label9.TabIndex = 68
+        Me.Label9.Text = "Mode"
+        Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(-19, 32)
+        Me.Label1.Margin = New System.Windows.Forms.Padding(0, 0, 5, 0)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(70, 23)
+        Me.Label1.TabIndex = 56
+        Me.Label1.Text = "Field 1"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(-19, 62)
+        Me.Label5.Margin = New System.Windows.Forms.Padding(0, 0, 5, 0)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(70, 26)
+        Me.Label5.TabIndex = 62
+        Me.Label5.Text = "Field 2"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(204, 30)
+        Me.Label2.Margin = New System.Windows.Forms.Padding(0, 0, 5, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(70, 26)
+        Me.Label2.TabIndex = 58
+        Me.Label2.Text = "Test 1"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'cbMode
+        '
+        Me.cbMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbMode.DropDownWidth = 36
+        Me.cbMode.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cbMode.FormattingEnabled = True
+        Me.cbMode.Items.AddRange(New Object() {"NONE", "AND", "OR"})
+        Me.cbMode.Location = New System.Drawing.Point(672, 44)
+        Me.cbMode.Name = "cbMode"
+        Me.cbMode.Size = New System.Drawing.Size(60, 24)
+        Me.cbMode.TabIndex = 3
+        '
+        'txText2
+        '
+        Me.txText2.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.txText2.Location = New System.Drawing.Point(513, 65)
+        Me.txText2.Name = "txText2"
+        Me.txText2.Size = New System.Drawing.Size(150, 16)
+        Me.txText2.TabIndex = 6
+        '
+        'txText1
+        '
+        Me.txText1.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.txText1.Location = New System.Drawing.Point(513, 32)
+        Me.txText1.Name = "txText1"
+        Me.txText1.Size = New System.Drawing.Size(150, 16)
+        Me.txText1.TabIndex = 2
+        '
+        'cbField2
+        '
+        Me.cbField2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbField2.DropDownWidth = 120
+        Me.cbField2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cbField2.FormattingEnabled = True
+        Me.cbField2.Location = New System.Drawing.Point(59, 62)
+        Me.cbField2.Name = "cbField2"
+        Me.cbField2.Size = New System.Drawing.Size(150, 24)
+        Me.cbField2.Sorted = True
+        Me.cbField2.TabIndex = 4
+        '
+        'cbField1
+        '
+        Me.cbField1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbField1.DropDownWidth = 120
+        Me.cbField1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cbField1.FormattingEnabled = True
+        Me.cbField1.Location = New System.Drawing.Point(59, 29)
+        Me.cbField1.Name = "cbField1"
+        Me.cbField1.Size = New System.Drawing.Size(150, 24)
+        Me.cbField1.Sorted = True
+        Me.cbField1.TabIndex = 0
+        '
+        'cbTest2
+        '
+        Me.cbTest2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbTest2.DropDownWidth = 120
+        Me.cbTest2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cbTest2.FormattingEnabled = True
+        Me.cbTest2.Location = New System.Drawing.Point(282, 62)
+        Me.cbTest2.Name = "cbTest2"
+        Me.cbTest2.Size = New System.Drawing.Size(150, 24)
+        Me.cbTest2.TabIndex = 5
+        '
+        'cbTest1
+        '
+        Me.cbTest1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbTest1.DropDownWidth = 120
+        Me.cbTest1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cbTest1.FormattingEnabled = True
+        Me.cbTest1.Location = New System.Drawing.Point(282, 29)
+        Me.cbTest1.Name = "cbTest1"
+        Me.cbTest1.Size = New System.Drawing.Size(150, 24)
+        Me.cbTest1.TabIndex = 1
+        '
+        'opCompare
+        '
+        Me.opCompare.AccessibleRole = System.Windows.Forms.AccessibleRole.Pane
+        Me.opCompare.AutoSize = True
+        Me.opCompare.AutoValidate = System.Windows.Forms.AutoValidate.Disable
+        Me.opCompare.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.opCompare.Caption = "Rule"
+        Me.opCompare.CaptionLeft = True
+        Me.opCompare.CausesValidation = False
+        Me.opCompare.Controls.Add(Me.cbTest1)
+        Me.opCompare.Controls.Add(Me.cbTest2)
+        Me.opCompare.Controls.Add(Me.cbField1)
+        Me.opCompare.Controls.Add(Me.cbField2)
+        Me.opCompare.Controls.Add(Me.txText1)
+        Me.opCompare.Controls.Add(Me.txText2)
+        Me.opCompare.Controls.Add(Me.cbMode)
+        Me.opCompare.Controls.Add(Me.Label2)
+        Me.opCompare.Controls.Add(Me.Label5)
+        Me.opCompare.Controls.Add(Me.Label1)
+        Me.opCompare.Controls.Add(Me.Label9)
+        Me.opCompare.Controls.Add(Me.Label6)
+        Me.opCompare.Controls.Add(Me.Label3)
+        Me.opCompare.Controls.Add(Me.Label8)
+        Me.opCompare.Divider = False
+        Me.opCompare.Divider3D = False
+        Me.opCompare.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.opCompare.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.opCompare.HelpText = "Help"
+        Me.opCompare.Image = Nothing
+        Me.opCompare.Location = New System.Drawing.Point(0, 260)
+        Me.opCompare.Margin = New System.Windows.Forms.Padding(4, 12, 4, 4)
+        Me.opCompare.Name = "opCompare"
+        Me.opCompare.Padding = New System.Windows.Forms.Padding(4, 24, 4, 4)
+        Me.opCompare.ShowHelp = False
+        Me.opCompare.Size = New System.Drawing.Size(744, 93)
+        Me.opCompare.TabIndex = 1
+        '
+        'TagRulesDlg
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.AutoSize = True
+        Me.ClientSize = New System.Drawing.Size(744, 481)
+        Me.Controls.Add(Me.opCompare)
+        Me.Controls.Add(Me.RuleList)
+        Me.Controls.Add(Me.btEdit)
+        Me.Controls.Add(Me.tStrip)
+        Me.Controls.Add(Me.opDetails)
+        Me.Controls.Add(Me.SStrip)
+        Me.ForeColor = System.Drawing.Color.FromArgb(CType(CType(32, Byte), Integer), CType(CType(32, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.MinimumSize = New System.Drawing.Size(600, 0)
+        Me.Name = "TagRulesDlg"
+        Me.ShowIcon = False
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Tagging Rules"
+        Me.cmClip.ResumeLayout(False)
+        Me.SStrip.ResumeLayout(False)
+        Me.SStrip.PerformLayout()
+        Me.tStrip.ResumeLayout(False)
+        Me.tStrip.PerformLayout()
+        Me.opDetails.ResumeLayout(False)
+        Me.opDetails.PerformLayout()
+        Me.PnlTags.ResumeLayout(False)
+        Me.PnlTags.PerformLayout()
+        Me.opCompare.ResumeLayout(False)
+        Me.opCompare.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents cmClip As ContextMenuStrip
+    Friend WithEvents cmCut As ToolStripMenuItem
+    Friend WithEvents cmCopy As ToolStripMenuItem
+    Friend WithEvents cmPaste As ToolStripMenuItem
+    Friend WithEvents SStrip As StatusStrip
+    Friend WithEvents LblMessage As ToolStripStatusLabel
+    Friend WithEvents LblCaption As ToolStripStatusLabel
+    Friend WithEvents BtnSave As ToolStripDropDownButton
+    Friend WithEvents BtnCancel As ToolStripDropDownButton
+    Friend WithEvents tStrip As ToolStrip
+    Friend WithEvents FilterBox As TSInputBox
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents AboveBtn As ToolStripButton
+    Friend WithEvents BelowBtn As ToolStripButton
+    Friend WithEvents DuplicateBtn As ToolStripButton
+    Friend WithEvents RemoveBtn As ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents UpBtn As ToolStripButton
+    Friend WithEvents DownBtn As ToolStripButton
+    Friend WithEvents RuleList As HTMLList
+    Friend WithEvents opDetails As GarteFen.Extensions.PanelEx
+    Friend WithEvents PnlTags As Panel
+    Friend WithEvents tTags As ToolStrip
+    Friend WithEvents btEdit As Button
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents cbMode As ComboBox
+    Friend WithEvents txText2 As TextBox
+    Friend WithEvents txText1 As TextBox
+    Friend WithEvents cbField2 As ComboBox
+    Friend WithEvents cbField1 As ComboBox
+    Friend WithEvents cbTest2 As ComboBox
+    Friend WithEvents cbTest1 As ComboBox
+    Friend WithEvents opCompare As GarteFen.Extensions.PanelEx
+End Class

@@ -1,0 +1,70 @@
+Imports System.Data.SqlClient
+Imports System.Diagnostics
+Imports System.Runtime.CompilerServices
+Imports System.Windows.Forms
+Imports System.Windows.Threading
+
+Public Class WaitingCls
+    Public Property TimeOut As Decimal = 5
+    Private CountDown As Integer
+    Private Frame As New DispatcherFrame With {.Continue = False}
+    Private Watch As New Stopwatch
+    Private WithEvents Timer As New Timer
+
+    Public Sub Delay(Seconds As Decimal)
+        Watch.Stop()
+        If Watch.Elapsed.TotalSeconds < Seconds Then
+            Pause(Seconds - Watch.Elapsed.TotalSeconds)
+        End If
+    End Sub
+
+    Public Sub EndWaitEvent(Failed As Boolean)
+        Frame.Continue = False
+        If Failed Then CountDown = 0
+    End Sub
+
+    Public Function Pause(Seconds As Decimal) As Boolean
+        CountDown = TimeOut * 1000
+        Timer.Interval = Seconds * 1000
+        Timer.Enabled = True
+        Frame.Continue = True
+        Dispatcher.PushFrame(Frame)
+        Timer.Enabled = False
+        Return CountDown > 0
+    End Function
+
+    Public Sub Proceed()
+        Frame.Continue = False
+    End Sub
+    Public Sub Reset()
+        Watch.Restart() : TimeOut = 5
+    End Sub
+    Public Sub StartWaitEvent(TimeOut As Decimal)
+        Timer.Interval = TimeOut * 1000 : CountDown = Timer.Interval : Frame.Continue = True
+    End Sub
+
+    Private Sub Timer_Tick() Handles Timer.Tick
+        CountDown -= Timer.Interval : Frame.Continue = False
+    End Sub
+
+    Public Function WaitEvent() As Boolean
+        Timer.Enabled = True : Dispatcher.PushFrame(Frame) : Timer.Enabled = False : Return CountDown > 0
+    End Function
+
+    Public Sub WaitFinish(TimeOut As Decimal)
+        Timer.Interval = TimeOut * 1000 : Timer.Enabled = True : Dispatcher.PushFrame(Frame) : Timer.Enabled = False
+    End Sub
+    Public Sub WaitHere()
+        Frame.Continue = True : Dispatcher.PushFrame(Frame)
+    End Sub
+
+    Public Property Waiting As Boolean
+        Get
+            Return Frame.Continue
+        End Get
+        Set(Value As Boolean)
+            Frame.Continue = Value
+        End Set
+    End Property
+
+End Class 'WaitingCls
