@@ -39,7 +39,7 @@ Partial Class AutoFillEditDlg
         Me.btShowPass = New System.Windows.Forms.Button()
         Me.tsFilter = New System.Windows.Forms.ToolStrip()
         Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel()
-        Me.txFilter = New CSBrowser.TSTextBox(Me.components)
+        Me.txFilter = New GarteFen.Extensions.TSTextBox(Me.components)
         Dim ColumnHeader1 As System.Windows.Forms.ColumnHeader = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.TableLayoutPanel1.SuspendLayout
         Me.CMenu.SuspendLayout
@@ -254,7 +254,7 @@ End Sub
     Friend WithEvents llPass As System.Windows.Forms.ColumnHeader
     Friend WithEvents tsFilter As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
-    Friend WithEvents txFilter As CSBrowser.TSTextBox
+    Friend WithEvents txFilter As GarteFen.Extensions.TSTextBox
     Friend WithEvents CMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents CMDomain As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CMUser As System.Windows.Forms.ToolStripMenuItem

@@ -10,7 +10,7 @@ Public Class CSDOMEventTarget
 
     Public Event DOMEventAsync(Type As String, e As CSEvent)
 
-    Public Sub AddEventHandler(Type As String, Capture As Boolean)
+    Public Overloads Sub AddEventHandler(Type As String, Capture As Boolean)
         AddEventTarget(Type, Capture)
     End Sub
 

@@ -48,7 +48,7 @@ Public Class CSImageData
 
     Public ReadOnly Property height As Integer
         Get
-            Return get_Dec("height")
+            Return Dec("height")
         End Get
     End Property
 
@@ -58,13 +58,13 @@ Public Class CSImageData
 
     Public ReadOnly Property width As Integer
         Get
-            Return get_Dec("width")
+            Return Dec("width")
         End Get
     End Property
 
     Public ReadOnly Property colorSpace As String
         Get
-            Return get_Txt("colorSpace")
+            Return Txt("colorSpace")
         End Get
     End Property
 End Class
@@ -84,7 +84,7 @@ Public Class CSPath2D
     ''' boolean.
     ''' </summary>
     Public Sub arc(x As Decimal, y As Decimal, radius As Decimal, startAngle As Decimal, endAngle As Decimal, Optional counterclockwise As Boolean = False)
-        Exec($".arc({x},{y},{radius},{startAngle},{endAngle},{counterclockwise.ToJS})")
+        Exec($".arc({x},{y},{radius},{startAngle},{endAngle},{ToJS(counterclockwise)})")
     End Sub
 
     Public Sub arcTo(x1 As Decimal, y1 As Decimal, x2 As Decimal, y2 As Decimal, radius As Decimal)
@@ -103,7 +103,7 @@ Public Class CSPath2D
     ''' The rotation and both angles are in radians.
     ''' </summary>
     Public Sub ellipse(x As Decimal, y As Decimal, radiusX As Decimal, radiusY As Decimal, rotation As Decimal, startAngle As Decimal, endAngle As Decimal, Optional counterclockwise As Boolean = False)
-        Exec($".ellipse({x},{y},{radiusX},{radiusY},{rotation},{startAngle},{endAngle},{counterclockwise.ToJS})")
+        Exec($".ellipse({x},{y},{radiusX},{radiusY},{rotation},{startAngle},{endAngle},{ToJS(counterclockwise)})")
     End Sub
 
     Public Sub lineTo(x As Decimal, y As Decimal)
@@ -138,7 +138,7 @@ Public Class CSTextMetrics
 
     Public ReadOnly Property width As Decimal
         Get
-            Return get_Dec("width")
+            Return Dec("width")
         End Get
     End Property
 
@@ -148,13 +148,13 @@ Public Class CSTextMetrics
     ''' </summary>
     Public ReadOnly Property actualBoundingBoxLeft As Decimal
         Get
-            Return get_Dec("actualBoundingBoxLeft")
+            Return Dec("actualBoundingBoxLeft")
         End Get
     End Property
 
     Public ReadOnly Property actualBoundingBoxRight As Decimal
         Get
-            Return get_Dec("actualBoundingBoxRight")
+            Return Dec("actualBoundingBoxRight")
         End Get
     End Property
 
@@ -163,37 +163,37 @@ Public Class CSTextMetrics
     ''' </summary>
     Public ReadOnly Property fontBoundingBoxAscent As Decimal
         Get
-            Return get_Dec("fontBoundingBoxAscent")
+            Return Dec("fontBoundingBoxAscent")
         End Get
     End Property
 
     Public ReadOnly Property fontBoundingBoxDescent As Decimal
         Get
-            Return get_Dec("fontBoundingBoxDescent")
+            Return Dec("fontBoundingBoxDescent")
         End Get
     End Property
 
     Public ReadOnly Property actualBoundingBoxAscent As Decimal
         Get
-            Return get_Dec("actualBoundingBoxAscent")
+            Return Dec("actualBoundingBoxAscent")
         End Get
     End Property
 
     Public ReadOnly Property actualBoundingBoxDescent As Decimal
         Get
-            Return get_Dec("actualBoundingBoxDescent")
+            Return Dec("actualBoundingBoxDescent")
         End Get
     End Property
 
     Public ReadOnly Property emHeightAscent As Decimal
         Get
-            Return get_Dec("emHeightAscent")
+            Return Dec("emHeightAscent")
         End Get
     End Property
 
     Public ReadOnly Property emHeightDescent As Decimal
         Get
-            Return get_Dec("emHeightDescent")
+            Return Dec("emHeightDescent")
         End Get
     End Property
 
@@ -203,19 +203,19 @@ Public Class CSTextMetrics
     ''' </summary>
     Public ReadOnly Property hangingBaseline As Decimal
         Get
-            Return get_Dec("hangingBaseline")
+            Return Dec("hangingBaseline")
         End Get
     End Property
 
     Public ReadOnly Property alphabeticBaseline As Decimal
         Get
-            Return get_Dec("alphabeticBaseline")
+            Return Dec("alphabeticBaseline")
         End Get
     End Property
 
     Public ReadOnly Property ideographicBaseline As Decimal
         Get
-            Return get_Dec("ideographicBaseline")
+            Return Dec("ideographicBaseline")
         End Get
     End Property
 

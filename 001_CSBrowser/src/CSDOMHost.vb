@@ -178,6 +178,7 @@ Private Function NewElement(TagName As String, RefId As ULong) As CSHTMLElement
 			AddClean(RefId)
 			Return Nothing
 		Case "A" : Return New CSAnchor(DOMBase, RefId)
+		Case "BUTTON" : Return New CSButton(DOMBase, RefId)
 		Case "CANVAS" : Return New CSCanvas(DOMBase, CStr(RefId))
 		Case "DIALOG" : Return New CSDialog(DOMBase, RefId)
 		Case "IFRAME" : Return New CSIFrame(DOMBase, RefId)
@@ -194,7 +195,7 @@ Private Function NewElement(TagName As String, RefId As ULong) As CSHTMLElement
 	End Select
 End Function
 Public Function NewAttribute(JRef As String, Index As Integer) As CSAttribute
-	Return New CSAttribute(DOMBase, Ref, JRef, Index)
+	Return New CSAttribute(DOMBase, Ref).GetDOMRef(JRef, Index)
 End Function
 
 Public Function NewCellList(Script As String) As CSCellList

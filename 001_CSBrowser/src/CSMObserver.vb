@@ -115,7 +115,7 @@ Public Class CSMutationObserver
 	''' </summary>
 	Sub New(Browser As DOMBase, Callback As MutationObserverCallBack)
 		MyBase.New(Browser)
-		Dim sRef = $"{JSRef}_list"
+		Dim sRef = $"{JRef}_list"
 		Browser.DOMHost.AddMutationObserver(sRef, Callback)
 
 		' Each batch overwrites DOM.Ref[sRef] with the new records array before the host is told

@@ -113,6 +113,7 @@ Public Class CSNavStrip
     Private WithEvents ConMenu As ContextMenuStrip
     Private WithEvents Web As DOMView
     Public Sub New()
+        MyBase.New()
         Me.RefBtn = New ToolStripButton
         Me.FwdBtn = New ToolStripButton
         Me.BackBtn = New ToolStripButton

@@ -39,7 +39,7 @@ Public Class CSTabStrip
     Private _TabCornerRadius As Integer = 2
 
     ' Image Variables
-    Private DividerPen As Pen
+    Private DividerPen As New Pen(_TabBorderColor)
     Private BorderBrush As Brush
     Private TabsWidth As Integer
 
@@ -261,7 +261,7 @@ Public Class CSTabStrip
     Private Sub TabStrip_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim Y As Integer = Me.Height - 1
         ' Draws the bottom border only left of the tabs and right of TabsWidth, which leaves the
-        ' line open under the tabs. DividerPen is only set by TabBorderColor.
+        ' line open under the tabs. DividerPen has the colour of TabBorderColor.
         e.Graphics.DrawLine(DividerPen, 0, Y, Me.Padding.Left + 1, Y)
         e.Graphics.DrawLine(DividerPen, TabsWidth, Y, Me.Width, Y)
     End Sub

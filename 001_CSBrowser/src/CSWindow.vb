@@ -39,7 +39,7 @@ Public Class CSWindow
       Return _frames.Values.ToArray
     End Get
   End Property
-  Default Public ReadOnly Property [getComputedStyle](Element As CSHTMLElement) As CSStyle
+  Public ReadOnly Property [getComputedStyle](Element As CSHTMLElement) As CSStyle
     Get
       Return Element.ComputedStyle
     End Get

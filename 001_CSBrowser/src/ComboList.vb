@@ -10,11 +10,11 @@ Class ComboList
         GetComboBoxInfo(Handle, Info)
     End Sub
     Public Shadows Sub Show()
-        ShowWindow(Info.hwndList, ShowWindowCommands.Normal)
+        ShowWindow(Info.hwndList, SW_.Normal)
         Focus()
     End Sub
     Public Shadows Sub Hide()
-        ShowWindow(Info.hwndList, ShowWindowCommands.Hide)
+        ShowWindow(Info.hwndList, SW_.Hide)
     End Sub
     Protected Overrides ReadOnly Property CreateParams As CreateParams
         Get

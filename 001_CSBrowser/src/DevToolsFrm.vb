@@ -15,7 +15,7 @@ Friend Class DevToolsFrm
 
     Public Sub New()
         InitializeComponent()
-        Dim loc = get_Registry("DevTools", "Location")
+        Dim loc = Registry("DevTools", "Location")
         ' Only a non-empty saved value is applied. StartPosition is Manual, so Bounds takes
         ' effect.
         If loc > "" Then Me.Bounds = FromJson(Of Rectangle)(loc)
@@ -23,10 +23,10 @@ Friend Class DevToolsFrm
 
     Public Sub SaveFormPos()
         If Me.WindowState = FormWindowState.Normal Then
-            set_Registry("DevTools", "Location", ToJson(Me.Bounds))
+            Registry("DevTools", "Location") = ToJson(Me.Bounds)
         Else
             ' When maximized or minimized, the normal bounds are stored instead.
-            set_Registry("DevTools", "Location", ToJson(Me.RestoreBounds))
+            Registry("DevTools", "Location") = ToJson(Me.RestoreBounds)
         End If
     End Sub
 

@@ -227,7 +227,14 @@ Module Locals
         Return r
     End Function
     Public Function BorderRegion(Size As Size) As Region
-        Return Region.FromHrgn(CreateRoundRectRgn(0, 0, Size.Width, Size.Height, 6, 6))
+        ' The rectangle with corners rounded by 6 x 6 ellipses, as a path.
+        Dim w As Integer = Size.Width, h As Integer = Size.Height, d As Integer = 6, r As New GraphicsPath
+        r.AddArc(0, 0, d, d, 180, 90)
+        r.AddArc(w - d, 0, d, d, 270, 90)
+        r.AddArc(w - d, h - d, d, d, 0, 90)
+        r.AddArc(0, h - d, d, d, 90, 90)
+        r.CloseFigure()
+        Return New Region(r)
     End Function
     Public Sub CheckFaviconExists(File As String, Url As String)
         If Not System.IO.File.Exists(File) Then
@@ -520,8 +527,9 @@ Module Locals
         h = Size.Height - 1
         d = Radius
         r.AddLine(0, h, 0, d)
-        r.AddArc(0, 0, d, d, 180, 90)
-        r.AddArc(w - d, 0, d, d, 270, 90)
+        ' A radius of 0 gives square corners: GDI+ refuses an arc of no size.
+        If d > 0 Then r.AddArc(0, 0, d, d, 180, 90)
+        If d > 0 Then r.AddArc(w - d, 0, d, d, 270, 90)
         r.AddLine(w, d, w, h)
         Return r
     End Function
@@ -543,7 +551,11 @@ Module Locals
         ' This will free the handle used by the Image
         Dim h As IntPtr = Image.GetHicon
         ToIcon = Icon.FromHandle(h).Clone
-        DestroyIcon(h)
+        Try
+            DestroyIcon(h)
+        Catch ex As TypeLoadException
+            ' DestroyIcon is missing where there is no user32 (Mono).
+        End Try
     End Function
     Public Function ToIcon(Image As Image) As Icon
         Return ToIcon(CType(Image, Bitmap))

@@ -1,8 +1,9 @@
 Imports System.Windows.Forms
 Public Class PopupFrm
     Private Sub DomView_Disposed(sender As Object, e As EventArgs) Handles DomView.Disposed
-        ' The popup disposes itself together with its browser.
-        MyBase.Dispose()
+        ' The popup disposes itself together with its browser, unless it is what disposes the
+        ' browser.
+        If Not (Disposing Or IsDisposed) Then MyBase.Dispose()
     End Sub
     Private Sub DomView_FaviconChanged() Handles DomView.FaviconChanged
         Me.Icon = DomView.FavIcon

@@ -67,13 +67,14 @@ Partial Public Module Utilities
             ' default icon.
             If Options.Incognito = False Then
                 If Options.CachePath = "" Then
-                    CSettings.CachePath = $"{ProfileFolder}\DOMView\Cache"
+                    CSettings.CachePath = Path.Combine(ProfileFolder, "DOMView", "Cache")
                 Else
                     ' The trailing backslash is trimmed, so "D:\Cache\" and "D:\Cache" both give
                     ' "D:\Cache\DOMView\".
                     CSettings.CachePath = Options.CachePath.TrimEnd("\"c)
                 End If
-                CacheFolder = $"{CSettings.CachePath}\DOMView\"
+                ' Built with the system's separator: GDI+ opens the icon files by this path itself.
+                CacheFolder = Path.Combine(CSettings.CachePath, "DOMView") & Path.DirectorySeparatorChar
                 Directory.CreateDirectory(CacheFolder)
             End If
 

@@ -2,8 +2,8 @@ Imports System.Threading
 Imports System.Windows.Threading
 
 ''' <summary>
-''' Wait keeps the calling thread pumping messages in a nested dispatcher loop until Continue is
-''' called or the timeout passes.
+''' Wait keeps the calling thread handling window messages until Continue is called or the timeout
+''' passes.
 ''' </summary>
 Public Class WaitEvent
 	Private Frame As New DispatcherFrame
@@ -41,7 +41,10 @@ Public Class WaitEvent
 		' This overrides any earlier Continue, so a Continue made before Wait ends only at the
 		' timeout and returns False.
 		Frame.Continue = True
-		Dispatcher.PushFrame(Frame)
+		Do While Frame.Continue
+			Application.DoEvents()
+			Thread.Sleep(1)
+		Loop
 		Timer.Change(-1, -1)
 		Return Complete
 	End Function

@@ -34,7 +34,7 @@ End Sub
 
 Private Sub ComboBox_SizeChanged(sender As Object, e As EventArgs) Handles ComboBox.SizeChanged
     ' Height is pinned to 26 on every resize. The border path is rebuilt from Width - 2 and this
-    ' height, so Path only exists after the first size change.
+    ' height; New builds the first one.
     Height = 26
     Dim Rect As New Rectangle(0, 0, Width - 2, Height)
     Path = BorderPath(Rect)
@@ -56,6 +56,8 @@ Public Sub New()
     ComboBox = DirectCast(Control, ComboBoxEx)
     ComboBox.FlatStyle = FlatStyle.Flat
     ComboBox.Font = Font
+    ' Builds the border path, which Paint needs even when the size never changes (Mono).
+    ComboBox_SizeChanged(ComboBox, EventArgs.Empty)
 End Sub
 
 Private Sub TSComboBox_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint

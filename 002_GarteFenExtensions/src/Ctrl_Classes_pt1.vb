@@ -295,6 +295,18 @@ Public Class FlowTable
 				RemoveHandler CType(e.Control, RadioButton).CheckedChanged, AddressOf CheckChanged
 		End Select
 	End Sub
+
+	''' <summary>
+	''' The control at a cell, found from the cell each control was laid out in. Mono's
+	''' TableLayoutPanel finds only controls given a cell of their own, not the ones that flowed in.
+	''' </summary>
+	Public Shadows Function GetControlFromPosition(Column As Integer, Row As Integer) As Control
+		For Each Ctl As Control In Controls
+			Dim Cell As TableLayoutPanelCellPosition = GetPositionFromControl(Ctl)
+			If Cell.Column = Column And Cell.Row = Row Then Return Ctl
+		Next
+		Return Nothing
+	End Function
 End Class
 
 Public Class WeightBox

@@ -13,6 +13,9 @@ Public Class ExtMsgBox
         Exclamation = 3
         Hand = 4
         Question = 5
+        [Default] = Beep
+        Information = Asterisk
+        [Error] = Hand
     End Enum
     <Flags()> Enum MsgButtons
         OKOnly = 0
@@ -28,6 +31,7 @@ Public Class ExtMsgBox
         Cancel2 = 1 << 12
         Cancel3 = 1 << 13
         Cancel4 = 1 << 14
+        OK = OKOnly
     End Enum
     Enum MsgIcons
         [Default] = 0
@@ -37,6 +41,8 @@ Public Class ExtMsgBox
         Question = 4
         Shield = 5
         Warning = 6
+        None = [Default]
+        Information = Asterisk
     End Enum
     Enum MsgResult
         None = 0
@@ -44,6 +50,14 @@ Public Class ExtMsgBox
         Button2 = 2
         Button3 = 3
         Button4 = 4
+        Yes = Button1
+        No = Button2
+        Cancel = Button3
+        OK = Button1
+        Retry = Button1
+        btYes = Button1
+        Second = Button2
+        Custom2 = Button2
     End Enum
 
     Event LinkClicked(Url As String)
@@ -209,7 +223,9 @@ Public Class ExtMsgBox
                     SystemSounds.Exclamation.Play()
                 End If
 
-                .TopLevel = True
+                ' Setting TopLevel on a form that already is one shows it under Mono, and ShowDialog
+                ' then refuses a visible form.
+                If Not .TopLevel Then .TopLevel = True
 
                 Dim cur = Cursor.Current
                 Cursor.Current = Cursors.Default

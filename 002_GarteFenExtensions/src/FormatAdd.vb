@@ -34,12 +34,22 @@ Public Class FormatAdd
         German
         Italian
         Spanish
+        ''' <summary>Names 006's callers use for the columns above.</summary>
+        Name = English
+        FullName = English
+        NameOnly = English
+        Standard = English
+        EN = English
+        ISO3 = Alpha3
     End Enum
 
     Enum IsoTypeEnum
         Numeric
         Alpha3
         Alpha2
+        ''' <summary>Names 006's callers use for the two-letter code.</summary>
+        ISO2 = Alpha2
+        ISOSymbol = Alpha2
     End Enum
 
     Const NUM As String = "0123456789+"

@@ -8,9 +8,11 @@ Public Module General
     ''' <summary>
     ''' These are held As Object, so every draw call that takes them is late bound.
     ''' </summary>
-    Private ShadowLine As Object = New Pen(Color.Gainsboro)
+    Friend ShadowLine As Object = New Pen(Color.Gainsboro)
     Private WindowFill As Object = New SolidBrush(Color.White)
-    Private DisableFill As Object = New SolidBrush(Color.FromKnownColor(KnownColor.ButtonFace))
+    Friend DisableFill As Object = New SolidBrush(Color.FromKnownColor(KnownColor.ButtonFace))
+    Friend DisablePen As Object = New Pen(Color.FromKnownColor(KnownColor.ButtonFace))
+    Friend DisableColor As Color = Color.FromKnownColor(KnownColor.ButtonFace)
 #End Region
 
 #Region "Grafik"
@@ -167,6 +169,7 @@ Public Module General
     End Enum
     Friend Enum MESSAGES
         WM_HEDITCTL = &H380 + 5
+        EM_SETMARGINS = &HD3
         EM_GETFIRSTVISIBLELINE = &HCE
         EM_SETEVENTMASK = WM_USER + 69
         WM_NCACTIVATE = &H86
@@ -181,8 +184,8 @@ Public Module General
         SB_LINEDOWN = 1
     End Enum
 
-    Friend Declare Auto Function SendMessage Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal Msg As MESSAGES, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
-    Friend Declare Auto Function RTScroll Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As SCROLLPOS, ByVal wParam As IntPtr, ByRef Pos As Point) As IntPtr
+    Private Declare Auto Function NativeSendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As MESSAGES, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
+    Private Declare Auto Function NativeRTScroll Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As SCROLLPOS, ByVal wParam As IntPtr, ByRef Pos As Point) As IntPtr
     Friend Declare Auto Function GetScrollPos Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal nBar As SCROLLBAR_ENUM) As Integer
     Friend Declare Auto Function SetScrollPos Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal nBar As SCROLLBAR_ENUM, ByVal nPos As Integer, ByVal bRedraw As Boolean) As Integer
     Friend Declare Auto Function UpdateWindow Lib "user32.dll" (ByVal hWnd As IntPtr)

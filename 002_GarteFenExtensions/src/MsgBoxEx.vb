@@ -4,18 +4,22 @@ Friend Class MsgBoxEx
     ''' Retry.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Answered = True
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Answered = True
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Answered = True
         Me.DialogResult = Windows.Forms.DialogResult.Abort
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Answered = True
         Me.DialogResult = Windows.Forms.DialogResult.Retry
     End Sub
 
@@ -46,6 +50,12 @@ Friend Class MsgBoxEx
     Private Sub MsgBoxEx_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' A user close (close box or Alt+F4) reports Ignore, so callers can tell it apart from the
         ' four button answers.
-        If e.CloseReason = CloseReason.UserClosing Then Me.DialogResult = Windows.Forms.DialogResult.Ignore
+        If e.CloseReason = CloseReason.UserClosing And Not Answered Then Me.DialogResult = Windows.Forms.DialogResult.Ignore
     End Sub
+
+    ''' <summary>
+    ''' Set by the four answer buttons before they answer: Mono reports the close that the answer
+    ''' makes as a user close too.
+    ''' </summary>
+    Private Answered As Boolean
 End Class

@@ -4,7 +4,9 @@ Public Class SHAuto
 
     Private AutoWord As String
 
-    Public Sub AddAuto(ByVal List() As String, ByVal Word As String)
+    Public Property MinusEndsAuto As Boolean = True
+
+    Public Sub AddAuto(ByVal List() As String, Optional ByVal Word As String = "")
         ' A Nothing Word compares like "", so AutoWord becomes "".
         If Word > "" Then
             AutoWord = Word.ToLower
@@ -66,7 +68,7 @@ Public Class SHAuto
                     InsertAutoText(False)
                     Exit Sub
                 Case Keys.OemMinus 'Insert on everything except it has to be typed for insert, so we ignore underscore.
-                    If e.Shift = False Then    'Insert
+                    If e.Shift = False And MinusEndsAuto Then    'Insert
                         InsertAutoText(False)
                     End If
                     Exit Sub

@@ -629,7 +629,7 @@ Partial Public Class SHEditor
         rText.SelectedRtf = RTEnd(rtfText)
 
     End Sub
-    Private Sub ColourVB(Text As String, CurPos As Integer)
+    Private Sub ColourVB(Text As String, Optional CurPos As Integer = -1)
         On Error Resume Next
         Dim Pos, WordEnd As Integer
         Dim cr As Char

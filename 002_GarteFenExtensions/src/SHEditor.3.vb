@@ -21,7 +21,6 @@ Partial Class SHEditor
     ' ParamTips
 
     ' History
-    Private HisIndex As Integer
 
 #End Region
 
@@ -354,7 +353,7 @@ Partial Class SHEditor
         SetRedraw(True)
     End Sub
 
-    Public Sub HighlightLine(ByVal Line As Integer, ByVal Clear As Boolean)
+    Public Sub HighlightLine(ByVal Line As Integer, Optional ByVal Clear As Boolean = False)
         On Error Resume Next
         SetRedraw(False)
         With rText

@@ -81,6 +81,12 @@ Partial Public Class SHEditor
 		Javascript = 4
 		Export = 5
 		Import = 6
+		' Names the program's editors use: VB and shLangHtml are the languages above; SQL and
+		' shIniFile text is shown without colours.
+		VB = VBNET
+		shLangHtml = HTML
+		SQL = 7
+		shIniFile = 8
 	End Enum
 
 	''' <summary>

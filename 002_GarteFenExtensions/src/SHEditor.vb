@@ -371,8 +371,6 @@ Partial Public Class SHEditor
     Dim Changed As Boolean
     Dim Pasting As Boolean
     Dim Test As Boolean
-    Property ViewOnly As Boolean
-    Property Language As shLanguage
     Public FindText As String = ""
     Public CompileOnLoad As Boolean = True
     Dim _CanBreak As Boolean = True

@@ -3,6 +3,7 @@ Public Class SHToolTip
         None = 0
         Hover = 1
         Param = 2
+        Markers = 3
     End Enum
     Public Property TipType As TipTypeEnum
     Private LastHtml As String

@@ -105,5 +105,14 @@ Public Class TSTextBox
         RaiseEvent TypingStopped
     End Sub
 
+    Public Property ClearVisible As Boolean
+        Get
+            Return LblClear.Visible
+        End Get
+        Set(value As Boolean)
+            LblClear.Visible = value
+        End Set
+    End Property
+
     Event TypingStopped()
 End Class

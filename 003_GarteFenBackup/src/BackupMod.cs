@@ -18,6 +18,8 @@ static partial class BackupMod
 	[STAThread]
 	static internal void Main()
 	{
+		// This process has its own settings, so it reads settings.ini for the backup folder.
+		GarteFen.PackingPartnerV3.PublicMod.Ini.LoadSettings();
 		Folder = GarteFen.PackingPartnerV3.ExtensionMod.PathEnd(GarteFen.PackingPartnerV3.ExportMod.UserFolder("Backup", "Packing Partner V3 Backup"), "");
 		// Ordinal compare above zero means any non-empty folder; an empty result skips the whole
 		// backup.

@@ -23,7 +23,7 @@ Partial Class AboutDlg
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AboutDlg))
-        Me.sStrip = New GarteFen.Win32.StatusStripEx()
+        Me.sStrip = New GarteFen.PackingPartnerV3.StatusStripEx()
         Me.LblCopyright = New System.Windows.Forms.ToolStripStatusLabel()
         Me.BtnClose = New System.Windows.Forms.ToolStripDropDownButton()
         Me.lbVersion = New System.Windows.Forms.Label()

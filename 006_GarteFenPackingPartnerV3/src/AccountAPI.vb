@@ -61,7 +61,7 @@ Module AccountAPI
         Head = Data.Substring(I, J - I)
         If Head > "" Then
             Data = Data.Substring(J + 8, Data.Length - J - 9)
-            Return SecurityMod.MD5Bytes(Text.Encoding.UTF8.GetBytes(Data)).ToLower = JsonValue(Head, "data_md5")
+            Return SecurityMod.MD5Bytes(System.Text.Encoding.UTF8.GetBytes(Data)).ToLower = JsonValue(Head, "data_md5")
         End If
         LoggingMod.WriteFail(Data)
     End Function

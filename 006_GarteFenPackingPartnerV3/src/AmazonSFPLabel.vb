@@ -7,7 +7,7 @@ Module AmazonSFPLabel
     On Error GoTo L0
 
     ' get the tokens
-    If AmazonGetTokens(Rec.SellerID) Then
+    If AmazonGetSellerToken(Rec.SellerID, "A1F83G8C2ARO7P") Then
       Throttle.Reset()
 
       Dim JsonData As New JSONBuilder
@@ -46,7 +46,7 @@ Module AmazonSFPLabel
       JsonData.AddPair("City", APISender.City)
       JsonData.AddPair("StateOrProvinceCode", APISender.County)
       JsonData.AddPair("PostalCode", APISender.PostCode)
-      JsonData.AddPair("CountryCode", APISender.ISO)
+      JsonData.AddPair("CountryCode", APISender.ISOCountry)
       JsonData.AddPair("Phone", APISender.Phone)
       JsonData.CloseBrace()
 

@@ -89,7 +89,7 @@ Public Class AmendRecordsDlg
                         ' value replaces Rec.
                         Rec = AmendFunc.Invoke(Nothing, {Rec})
                         If ChkApply.Checked AndAlso AddLookupToInvoice(Rec.Invoice) Then
-                            AddMetrics(Rec)
+                            AddCarrierMetrics(Rec)
                             ApplyVAT(Rec)
                         End If
                         If StepMode Then
@@ -149,12 +149,12 @@ Public Class AmendRecordsDlg
 
     Private Sub SHEdit_EventListNeeded(Name As String, Word As String, Method As String, ByRef List As List(Of String)) Handles ShEdit.EventListNeeded
         List.Clear()
-        Dim Type As Type = AutoList.FindGlobalType(Name, Method)
+        Dim Type As Type = AutoList.FindKnownType(Name, Method)
         AutoList.ListTypeEvents(Type, Word, List)
     End Sub
 
     Private Sub SHEdit_MethodNeeded(Name As String, Method As String, ByRef Info As List(Of MemberInfo)) Handles ShEdit.MethodNeeded
-        AutoList.GetMemberList(Name, Method, Info)
+        AutoList.GetMethodList(Name, Method, Info)
     End Sub
 
     Private Sub SHEdit_TypeListNeeded(Name As String, Word As String, Method As String, EndDot As Boolean, ByRef List As List(Of String)) Handles ShEdit.TypeListNeeded

@@ -94,6 +94,7 @@ Public Module ArchiveMod
 
     End Function
 
+    <System.Runtime.CompilerServices.Extension>
     Friend Function IsInDate(ByVal FromDate As Date, ByVal ToDate As Date, Rec As RecordStruct, UseCollect As Boolean) As Boolean
 
         If UseCollect = True Then
@@ -430,7 +431,7 @@ Catch_Error:
             For Each Rec As RecordStruct In Records
                 If IsInDate(FromDate, ToDate, Rec, UseCollect) Then
                     ' "*" matches everything without calling Like.
-                    If Find = "*" OrElse [Like](Rec.ToSearch, Find) Then
+                    If Find = "*" OrElse CompareMod.Like(Rec.ToSearch, Find) Then
                         Index += 1
                         Rec.Index = Index
                         Yield Rec

@@ -89,10 +89,10 @@ Friend Class AutofillDlg
         Dim Mask As String = LikeText(TxtFilter.Text)
         Working.Clear()
         For Each Item In AutoFills
-            If [Like](Item.ToSearch, Mask) Then Working.Add(Item.Index)
+            If CompareMod.Like(Item.ToSearch, Mask) Then Working.Add(Item.Index)
         Next
         ' The table is given the last row number, so an empty filter result passes -1.
-        TblView.Display(Working.Count - 1)
+        TblView.Display(Working.Count - 1, 0, -1)
     End Sub
 
     Private Sub SaveAutoList()
@@ -101,7 +101,7 @@ Friend Class AutofillDlg
         For Each Login In AutoFills
             AutoFillList.Add(Login.Autofill)
         Next
-        SaveAutoFillList()
+        DOMViewMod.SaveAutoFillList()
     End Sub
 
     Private Sub TblView_CheckClicked(ByVal Index As Integer, ByVal Column As Integer, ByVal [Checked] As Boolean) Handles TblView.CheckClicked
@@ -132,9 +132,9 @@ Friend Class AutofillDlg
         Value = $"<tr id={Item.Index} style='background:{RowColor(Index)}'><td class=ctr><input type=checkbox {If(Item.Checked, "checked", "")}></td>" &
                 $"<td>{System.Net.WebUtility.HtmlEncode(Item.Autofill.Domain)}</td><td><input type=text value='{System.Net.WebUtility.HtmlEncode(Item.Autofill.UserValue)}'></td><td>"
         If BtnReveal.Checked Then
-            Value &= $"<input type=text value='{System.Net.WebUtility.HtmlEncode(Decrypt(Item.Autofill.PassValue))}'></td></tr>"
+            Value &= $"<input type=text value='{System.Net.WebUtility.HtmlEncode(DOMViewMod.Decrypt(Item.Autofill.PassValue))}'></td></tr>"
         Else
-            Value &= $"<input type=password value='{System.Net.WebUtility.HtmlEncode(Decrypt(Item.Autofill.PassValue))}'></td></tr>"
+            Value &= $"<input type=password value='{System.Net.WebUtility.HtmlEncode(DOMViewMod.Decrypt(Item.Autofill.PassValue))}'></td></tr>"
         End If
         Item = Nothing
     End Sub
@@ -150,7 +150,7 @@ Friend Class AutofillDlg
             Case 3
                 ' Passwords stay encrypted in the list and are decrypted only for display and the
                 ' checksum.
-                Item.Autofill.PassValue = Encrypt(Text)
+                Item.Autofill.PassValue = DOMViewMod.Encrypt(Text)
             Case Else
                 Exit Sub
         End Select
@@ -182,7 +182,7 @@ Friend Class AutofillDlg
         Public ReadOnly Property ToSearch As String
             Get
                 With Autofill
-                    Return $"{.Domain}|{.UserValue}|{Decrypt(.PassValue)}"
+                    Return $"{.Domain}|{.UserValue}|{DOMViewMod.Decrypt(.PassValue)}"
                 End With
             End Get
         End Property

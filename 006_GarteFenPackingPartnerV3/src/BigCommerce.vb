@@ -222,7 +222,7 @@ DoneError:
                 ' Cells are found relative to the row's checkbox. The fourth following cell holds
                 ' the order id and the third holds the date, read as day/month/year.
                 .Record.SaleID = E.QueryXPath("../following::td[4]").textContent
-                .Record.SaleURL = Domain(D.uri) + "/manage/orders/" + .Record.SaleID + "/edit"
+                .Record.SaleURL = ExtensionMod.Domain(D.uri) + "/manage/orders/" + .Record.SaleID + "/edit"
                 .Record.SaleDate = E.QueryXPath("../following::td[3]").innerText.ToDate("en-GB")
             End With
         Next 'Ele

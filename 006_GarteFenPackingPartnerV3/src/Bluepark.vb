@@ -156,7 +156,7 @@ DoneError:
         Dim I As Integer
         ' The date cell sits two positions after the index that ColIndex returns for the
         ' "Submitted" header.
-        Dim DateCol As Integer = ColIndex(DVTable(Web.document.QueryXPath("//table[@id='object']")), "Submitted") + 2
+        Dim DateCol As Integer = DOMViewMod.ColIndex(DVTable(Web.document.QueryXPath("//table[@id='object']")), "Submitted") + 2
         For Each Ele As DVHTMLElement In Web.document.QueryXPathAll("//input[@onclick='processSelected()']")
             I = Sales.Items.Extend(1)
             With Sales.Items(I)
@@ -203,7 +203,7 @@ DoneError:
         ' not Completed after a save was already clicked (state Loaded), the update failed.
         ' Otherwise the form is filled and saved, and the state becomes Loaded so the next pass
         ' checks the result.
-        If SelectedItem(Cntrl).text = "Completed" Then
+        If Cntrl.SelectedItem.text = "Completed" Then
             Sender.NavState = DVManual.StateEnum.Confirmed
         ElseIf Sender.NavState = DVManual.StateEnum.Loaded Then
             Sender.NavState = DVManual.StateEnum.Failed

@@ -85,7 +85,7 @@ ErrorHandler:
                     ' Each page is named Luid plus a three-digit page number, e.g. Luid_001. Label
                     ' ends as the last page name, or as an error text if a page fails.
                     Label = String.Format("{0}_{1:000}", Luid, i)
-                    Dim Img As Bitmap = GetImage(PDFObject, i, Nothing)
+                    Dim Img As Bitmap = PDFImageMod.GetImage(PDFObject, i, Nothing)
                     If Not SaveCarrierImage(Img, Label, TrackId) Then
                         Label = String.Format("Label Error: Failed to save image {0} from PDF", i)
                         Return False

@@ -12,7 +12,7 @@ Public Class BrowseFrm : Inherits TabForm
     End Property
 
     Private Sub ActiveWeb_AutoListChanged(AutoItem As DOMView2.Globals.AutoFillItem, ChangeType As DOMView2.Globals.AutoFillChangedType) Handles ActiveWeb.AutoListChanged
-        SaveAutoFillList()
+        DOMViewMod.SaveAutoFillList()
     End Sub
 
     Private Sub ActiveWeb_ContentUpdated(sender As DOMView2.DOMView) Handles ActiveWeb.ContentUpdated
@@ -87,12 +87,12 @@ Public Class BrowseFrm : Inherits TabForm
     End Sub
 
     Private Sub AddRecentPage(Url As String, Title As String)
-        Dim PageUrl = Domain(Url)
+        Dim PageUrl = ExtensionMod.Domain(Url)
 
         ' An entry for the same Domain is updated in place and keeps its position and icon, so
         ' each Domain appears at most once.
         For Each Item As ToolStripMenuItem In MenRecentPages.DropDownItems
-            If Domain(Item.Tag.ToString) = PageUrl Then
+            If ExtensionMod.Domain(Item.Tag.ToString) = PageUrl Then
                 Item.Tag = Url
                 Item.Text = MaxText(Title, 250)
                 Item.ToolTipText = Title
@@ -134,9 +134,9 @@ Public Class BrowseFrm : Inherits TabForm
         If TypeOf e.Control Is DOMView2.DOMView Then
             With CType(e.Control, DOMView2.DOMView)
                 AddHandler .NavigationStarting, AddressOf ScriptEvents.Browser_NavigationStarting
-                AddHandler .NavigationCompleted, AddressOf ScriptEvents.Browser_NavigationCompleted
-                AddHandler .DOMContentLoaded, AddressOf ScriptEvents.Browser_ContentLoaded
-                AddHandler .ContentUpdated, AddressOf ScriptEvents.Browser_ContentUpdated
+                AddHandler .NavigationCompleted, AddressOf Web_NavigationCompleted
+                AddHandler .DOMContentLoaded, AddressOf Web_DOMContentLoaded
+                AddHandler .ContentUpdated, AddressOf Web_ContentUpdated
             End With
         End If
     End Sub
@@ -145,11 +145,25 @@ Public Class BrowseFrm : Inherits TabForm
         If TypeOf e.Control Is DOMView2.DOMView Then
             With CType(e.Control, DOMView2.DOMView)
                 RemoveHandler .NavigationStarting, AddressOf ScriptEvents.Browser_NavigationStarting
-                RemoveHandler .NavigationCompleted, AddressOf ScriptEvents.Browser_NavigationCompleted
-                RemoveHandler .DOMContentLoaded, AddressOf ScriptEvents.Browser_ContentLoaded
-                RemoveHandler .ContentUpdated, AddressOf ScriptEvents.Browser_ContentUpdated
+                RemoveHandler .NavigationCompleted, AddressOf Web_NavigationCompleted
+                RemoveHandler .DOMContentLoaded, AddressOf Web_DOMContentLoaded
+                RemoveHandler .ContentUpdated, AddressOf Web_ContentUpdated
             End With
         End If
+    End Sub
+
+    ' The script's browser events take a sender and an argument; these DOMView events give only
+    ' the sender.
+    Private Sub Web_NavigationCompleted(Sender As DOMView2.DOMView)
+        ScriptEvents.Browser_NavigationCompleted(Sender, Nothing)
+    End Sub
+
+    Private Sub Web_DOMContentLoaded(Sender As DOMView2.DOMView)
+        ScriptEvents.Browser_ContentLoaded(Sender, Nothing)
+    End Sub
+
+    Private Sub Web_ContentUpdated(Sender As DOMView2.DOMView)
+        ScriptEvents.Browser_ContentUpdated(Sender, Nothing)
     End Sub
 
     Private Sub CEFTabFrm_Enter(sender As Object, e As EventArgs) Handles Me.Enter
@@ -167,7 +181,7 @@ Public Class BrowseFrm : Inherits TabForm
         SplashState = "Loading browser..."
         BGLoadTrail()
         InitToolstrip()
-        LoadAutoFill()
+        DOMViewMod.LoadAutoFill()
         LoadChannels()
         ' ListBookmarks reads Bookmarks, so this must come first.
         LoadBookmarks()
@@ -287,7 +301,7 @@ Public Class BrowseFrm : Inherits TabForm
         ' Opening the startup pages replaces every open tab.
         If TabBar.TabItems.Count Then TabBar.CloseAllTabs()
         Dim ActiveTab = Ini.Int(Section, "Index", 0)
-        For Each Tab In Ini.SectionValues(Section)
+        For Each Tab As IniCls.ValueStruct In Ini.SectionValues(Section)
             ' Keys not starting with "Tab", such as "Index", are skipped.
             If Tab.Name.StartsWith("Tab") Then
                 ' ActiveTab counts down once per Tab entry, and the entry reached at zero opens

@@ -56,3 +56,41 @@ Public Class DespatcherCls
     Public Update As DespatchMod.UpdateStruct
 
 End Class 'DespatcherCls
+
+''' <summary>
+''' The collecter of the older Gecko channels (FXChannel): the sale being read from the Gecko page
+''' and the further pages it needs.
+''' </summary>
+Public Class FXCollecterCls
+    Inherits FXManual
+
+    Public Cache As CacheDataCls
+    Public Record As RecordMod.RecordStruct
+    Public Records() As RecordMod.RecordStruct
+    Public QueueItem As CollectMod.CollectQueueStruct
+    Private Queue As New Queue(Of CollectMod.CollectQueueStruct)
+
+    Public Function IsQueueItem() As Boolean
+        If Queue.Count Then
+            QueueItem = Queue.Dequeue
+            Return True
+        End If
+    End Function
+
+    Public Sub QueueUrl(Url As String, NavState As StateEnum, Optional Index As Integer = -1)
+        Dim Item As CollectMod.CollectQueueStruct
+        Item.Url = Url
+        Item.NavState = CType(NavState, DVManual.StateEnum)
+        Item.Index = Index
+        Queue.Enqueue(Item)
+    End Sub
+
+End Class 'FXCollecterCls
+
+''' <summary>The despatcher of the older Gecko channels (FXChannel).</summary>
+Public Class FXDespatcherCls
+    Inherits FXManual
+
+    Public Update As DespatchMod.UpdateStruct
+
+End Class 'FXDespatcherCls

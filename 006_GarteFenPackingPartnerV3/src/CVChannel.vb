@@ -4,6 +4,8 @@
 ''' </summary>
 Public Interface CVChannel
 
+    ReadOnly Property Name As String
+
     Function GetChannel(Collect As CollectCls, Web As CVBrowser) As Boolean
     ''' <summary>
     ''' Check defaults to False when the caller leaves it out.

@@ -82,7 +82,7 @@ Module CaribouAPILabel
             Using PDF As New MemoryStream(Convert.FromBase64String(Data))
                 Using PDFObject As New PDFLibNet.PDFWrapper
                     LoadStream(PDFObject, PDF, 200)
-                    Return (SaveCarrierImage(GetImage(PDFObject, 1, Nothing), Name, TrackId))
+                    Return (SaveCarrierImage(PDFImageMod.GetImage(PDFObject, 1, Nothing), Name, TrackId))
                 End Using
             End Using
         Catch ex As Exception

@@ -133,7 +133,7 @@ Public Class CarrierCtl
     Private Sub ListDCCarriersOptions()
         On Error Resume Next
         ClearExportLists()
-        Dim Labels() As String = DemandLabel.CourierLabels(txAccount.Text)
+        Dim Labels() As String = DemandLabel.CourierOptionLabels(txAccount.Text)
         SetLabelNames("Carrier", "Service", Labels(0), Labels(1), Labels(2))
         Labels = CarrierAPI.ServiceNames(txAccount.Text)
         txService.Items.AddRange(Labels)

@@ -297,7 +297,7 @@ Class ChannelAdvisor : Implements DVChannel
             ' Only an error-free lookup is cached, so a failed one runs again the next time the
             ' SKU is seen.
             If Err.Description = "" Then
-                Sender.Cache.SetData(Item.SKU, {Item.Variation, Item.Code, Item.Height, Item.Width, Item.Depth, Item.Image})
+                Sender.Cache.SetData(Item.SKU, Item.Variation, Item.Code, Item.Height, Item.Width, Item.Depth, Item.Image)
             End If
         End If
     End Sub
@@ -383,7 +383,7 @@ Class ChannelAdvisor : Implements DVChannel
                         .Total = .Cost * .Quantity
                         ' VATRate is a fraction, e.g. 0.2 becomes 20.
                         .TaxRate = Math.Round(Line.VATRate, 2) * 100
-                        .Weight = Line.UnitWeight
+                        .Weight = Line.UnitWeight.Value
                         .GiftMessage = Line.GiftMessage
                         .GiftOption = Line.GiftWrapLevel
 

@@ -80,7 +80,7 @@ Friend Class ClickDropWeb
 		End If
 
 		' Returns 0 when there was nothing to export or the file write failed.
-		If Count Then If ExportCarrierFile(CE, C, PublicMod.Ini.Item("Click & Drop", "UTF8", True)) Then Return Count
+		If Count Then If ExportCarrierFile(CE, C, PublicMod.Ini("Click & Drop", "UTF8", True)) Then Return Count
 	End Function
 
 	Public Function Filename() As String Implements CarrierMod.ICarrier.Filename

@@ -26,7 +26,7 @@ Module ClicknDropAPI
                                 ' name. A failed page leaves a message, but later pages still run
                                 ' and can replace it.
                                 Record.Carrier.Document = $"{Record.MatchID}_cn_{i:000}"
-                                If Not SaveCarrierDoc(GetImage(PDFObject, i, PageSize), Record.Carrier.Document) Then
+                                If Not SaveCarrierDoc(PDFImageMod.GetImage(PDFObject, i, PageSize), Record.Carrier.Document) Then
                                     Record.Carrier.Document = $"Failed to save document {i} from PDF"
                                 End If
                             Next
@@ -325,7 +325,7 @@ ErrorHandler:
                     Dim PageCount As Integer = PDFObject.PageCount
                     For i As Integer = 1 To PageCount
                         Label = $"{Luid}_{i:000}"
-                        If Not SaveCarrierImage(GetImage(PDFObject, i, Nothing), Label, TrackId) Then
+                        If Not SaveCarrierImage(PDFImageMod.GetImage(PDFObject, i, Nothing), Label, TrackId) Then
                             Label = $"Failed to save image {i} from PDF"
                             Return False
                         End If

@@ -77,7 +77,7 @@ Public Module ClicknDropLabel
         ' If splitting fails, the error is ignored and whatever lines were produced are returned.
         On Error Resume Next
 
-        Dim Lines As String() = Fmt.CarrierLines(Address, False)
+        Dim Lines As String() = Fmt.CarrierLines(Address)
         If Lines(3) = "" Then
             If Lines(2) = "" _
                 Or Lines(2) Like "#* *" _

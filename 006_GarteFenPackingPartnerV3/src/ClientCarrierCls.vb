@@ -49,7 +49,8 @@ Friend Class ClientCarrierCls
 
     Private Property Carrier As RecordMod.CarrierStruct
         Get
-            With New RecordMod.CarrierStruct
+            Dim Value As New RecordMod.CarrierStruct
+            With Value
                 ' The box shows "RoyalMail", but the export is "Royal Mail" with no account. Any
                 ' other carrier name is exported as "Other Carrier" with that name as the account.
                 If CarrierBox.Text = "RoyalMail" Then

@@ -33,7 +33,7 @@ Public Class CollectErrorDlg
     Private Showing As Integer                              'Number of entries being shown
     Private Checked As Integer                              'Number of entries checked
     Private WithEvents High As New HighlightCls
-    Private WithEvents HTDoc As HtmlDocument
+    Private WithEvents HTDoc As System.Windows.Forms.HtmlDocument
 #End Region
 #Region " High Events "
     Private Sub High_CheckChanged(ByVal Count As Integer) Handles High.CheckChanged
@@ -344,7 +344,7 @@ Public Class CollectErrorDlg
             End If
         Next
         ' Index ends as the last kept position, or -1 when nothing is kept.
-        Resize(Records, Index, False)
+        ExtensionMod.Resize(Records, Index, False)
         ShowErrorView()
     End Sub
 
@@ -389,7 +389,7 @@ Public Class CollectErrorDlg
                 Records(Index) = Record
             End If
         Next
-        Resize(Records, Index, False)
+        ExtensionMod.Resize(Records, Index, False)
         ShowErrorView()
     End Sub
 #End Region

@@ -19,12 +19,15 @@ Public Module CollectMod
     ''' <summary>Fields to be collected for Driver screen scraping into RecordStruct</summary>
     Public Structure SaleStruct
         Public Record As RecordStruct
-        ''' <summary>Main sale element found by Driver from URL</summary>
-        Public Element As DVHTMLElement
+        ''' <summary>
+        ''' Main sale element found by Driver from URL: a DOMView2 element, or on the older screens a
+        ''' CSBrowser or Gecko one.
+        ''' </summary>
+        Public Element As Object
         ''' <summary>Selector of the element that encloses the sale</summary>
         Public Selector As String
         ''' <summary>Delegate pointing to routine to extract data from sale</summary>
-        Public Custom As Func(Of DVHTMLElement, CollectMod.TickEnum, Boolean)
+        Public Custom As Func(Of Object, CollectMod.TickEnum, Boolean)
         ''' <summary>Selector used to find the closest enclosing element</summary>
         Public ReadOnly Property Closest As String
             Get

@@ -644,8 +644,33 @@ L_Error:
         Return ""
     End Function
 
+    ''' <summary>
+    ''' An eBay shipping service code ("UK_RoyalMailSecondClassStandard"), which eBay sales give as
+    ''' or beside their shipping method, moves to the carrier's service; the method keeps the rest.
+    ''' </summary>
+    Friend Sub MoveEbayShipCode(ByRef Record As RecordStruct)
+        Dim Code = System.Text.RegularExpressions.Regex.Match(If(Record.ShipMethod, ""), "\(?\b([A-Z]{2,3}_[A-Za-z0-9]+)\)?")
+        If Not Code.Success Then Exit Sub
+        Record.Carrier.Service = Code.Groups(1).Value
+        Dim Rest = Record.ShipMethod.Remove(Code.Index, Code.Length).Trim(" "c, "-"c, ":"c)
+        Record.ShipMethod = If(Rest > "", Rest, Code.Groups(1).Value)
+    End Sub
+
+    ''' <summary>
+    ''' An item listed as a lot ("Lot of 6", "Pack of 3", "10 pcs") counts the lot's pieces: its
+    ''' quantity is multiplied by the lot size its title gives.
+    ''' </summary>
+    Friend Sub AmendLots(ByRef Item As ItemStruct)
+        Dim Lot = System.Text.RegularExpressions.Regex.Match(If(Item.Title, ""), "\b(?:lot|pack|set|bundle) of (\d+)\b|\b(\d+) ?(?:pack|pcs|pieces)\b",
+                                                      System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        If Not Lot.Success Then Exit Sub
+        Dim Size = CInt(If(Lot.Groups(1).Success, Lot.Groups(1).Value, Lot.Groups(2).Value))
+        If Size > 1 Then Item.Quantity *= Size
+    End Sub
+
     ''' <summary>Extracts product codes from collected fields according to the channel's mapping</summary>
-    Friend Sub MapItems(ByRef Item As ItemStruct, Channel As String, Field1 As String, Field2 As String, Field3 As String)
+    <Runtime.CompilerServices.Extension>
+    Friend Sub MapItems(ByRef Item As ItemStruct, Channel As String, Field1 As String, Optional Field2 As String = "", Optional Field3 As String = "")
         Dim MapSKU As String
         Dim MapCode As String
         Dim MapLocation As String

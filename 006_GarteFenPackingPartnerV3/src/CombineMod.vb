@@ -36,7 +36,7 @@ Module CombineMod
         ' Open states all add the same value, so they match each other. Printed, shipped and
         ' complete records must also share the matching date.
         Select Case Record.Status.TrailState
-            Case TrailStateEnum.Created, TrailStateEnum.Inspected, TrailStateEnum.Picked, TrailStateEnum.Priority, TrailStateEnum.Packed
+            Case TrailStateEnum.Ready, TrailStateEnum.Queued, TrailStateEnum.Collected
                 S &= True
             Case TrailStateEnum.Printed
                 S &= Record.Status.PrintDate
@@ -195,7 +195,7 @@ ErrorHandler:
             ' first added, which puts all of group k at position k or later.
             Combine = Records(Group.Value.First)
             If Group.Value.Count > 1 Then
-                For Match = 0 To Group.Value.Count - 1
+                For Match As Integer = 0 To Group.Value.Count - 1
                     Dim Match2 As RecordStruct = Records(Group.Value(Match))
                     AddToStored(Match2.Cloned, Combined)
                     If Match > 0 Then CombineRecord(Combine, Match2)

@@ -290,7 +290,7 @@ L0:
     End Get
   End Property
 
-  Friend Function DateTime(Value As Date) As String
+  Private Function DateTime(Value As Date) As String
     Return Value.ToMediumDate & " " & Value.ToShortTimeString
   End Function
 
@@ -320,7 +320,7 @@ L0:
     ' An empty filter array accepts every text.
     If Filter.Length Then
       For Each F As String In Filter
-        If [Like](Text, F) Then Return True
+        If CompareMod.Like(Text, F) Then Return True
       Next F
     Else
       Return True
@@ -329,7 +329,7 @@ L0:
 
   Friend Function FilterText(Text As String, Filters As List(Of RecViewMod.FilterStruct)) As Boolean
     FilterText = True
-    For Each Filter In Filters
+    For Each Filter As RecViewMod.FilterStruct In Filters
       Select Case Filter.Type
         Case "&"c
           FilterText = FilterText And Text.ToLower.Contains(Filter.Find)
@@ -410,7 +410,7 @@ L0:
     ' Keeps the first three letters left after replacement, so "GB£ 12.50" gives "GBP". Input with
     ' no letters falls back to "$".
     For Each ch As Char In Value
-      If [Like](ch, "[A-Z]") Then
+      If CompareMod.Like(ch, "[A-Z]") Then
         ISO4217 &= ch
         If ISO4217.Length = 3 Then Exit For
       End If
@@ -452,14 +452,14 @@ L0:
 
   Friend Function ItemSplit(Find As String, SplitAt As String, Items() As String) As String
     For Each Line As String In Items
-      If [Like](Line, Find) Then Return Trim(Split(Line, SplitAt, 2)(1))
+      If CompareMod.Like(Line, Find) Then Return Trim(Split(Line, SplitAt, 2)(1))
     Next Line
     Return ""
   End Function
 
   Friend Function ItemText(Find As String, Items() As String) As String
     For Each Line As String In Items
-      If [Like](Line, Find) Then Return Line
+      If CompareMod.Like(Line, Find) Then Return Line
     Next Line
     Return ""
   End Function
@@ -472,6 +472,7 @@ L0:
     Return Text.Substring(0, I)
   End Function
 
+  <System.Runtime.CompilerServices.Extension>
   Friend Function LikeText(Text As String) As String
     ' # and ? are wrapped in brackets because Like treats them as digit and single-character
     ' wildcards. Empty text gives "*", which matches everything.
@@ -480,7 +481,7 @@ L0:
 
   Public Function LineFromList(Find As String, List() As String) As String
     For Each Line As String In List
-      If [Like](Line, Find) Then Return Line
+      If CompareMod.Like(Line, Find) Then Return Line
     Next Line
     Return ""
   End Function
@@ -569,6 +570,7 @@ L0:
     Return If(Text > "", Text, "")
   End Function
 
+  <System.Runtime.CompilerServices.Extension>
   Friend Function MultiRep(Text As String, FindRep As String) As String
     Dim FindStr As String = ""
     Dim ChgAll() As String = FindRep.Split("|".ToArray)
@@ -611,11 +613,11 @@ L0:
     ' The digits after the last separator decide its meaning: three after a comma means thousands,
     ' two after a comma means a decimal comma, and two after a dot means a decimal dot. So "1,234"
     ' gives 1234, "1.234,56" gives 1234.56, and "1,234.56" gives 1234.56.
-    If [Like](Value, "*,###") Then
+    If CompareMod.Like(Value, "*,###") Then
       Return Val(Value.Replace(",", ""))
-    ElseIf [Like](Value, "*,##") Then
+    ElseIf CompareMod.Like(Value, "*,##") Then
       Return Val(Value.Replace(".", "").Replace(",", "."))
-    ElseIf [Like](Value, "*.##") Then
+    ElseIf CompareMod.Like(Value, "*.##") Then
       Return Val(Value.Replace(",", ""))
     Else
       Return Val(Value)
@@ -794,6 +796,15 @@ L0:
     Header.ResumeLayout()
   End Sub
 
+  ''' <summary>
+  ''' Gives a dialog the main window's position and size.
+  ''' </summary>
+  <System.Runtime.CompilerServices.Extension>
+  Friend Sub SizeToMain(Frm As Form)
+    Frm.StartPosition = FormStartPosition.Manual
+    Frm.Bounds = MainFrm.Bounds
+  End Sub
+
   Public ReadOnly Property SpecialDirectories As Global.Microsoft.VisualBasic.MyServices.SpecialDirectoriesProxy
     Get
       Return My.Computer.FileSystem.SpecialDirectories
@@ -829,6 +840,7 @@ L0:
     End Set
   End Property
 
+  <System.Runtime.CompilerServices.Extension>
   Friend Function StartDate(Value As String) As Date
     ' Matching ignores case. Unknown text falls back to the first archive date.
     Select Case Value

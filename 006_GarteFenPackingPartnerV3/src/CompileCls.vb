@@ -177,6 +177,18 @@ Class CompileCls
     End Using
   End Function
 
+  ''' <summary>
+  ''' Compiles Source on its own into a new assembly in memory. A compile error throws with the
+  ''' text of the last error, as Eval reports it.
+  ''' </summary>
+  Friend Function CompileAssembly(Source As String) As Assembly
+    Using CodeCls As CodeDomProvider = CodeDomProvider.CreateProvider("VisualBasic")
+      Dim Res As CompilerResults = CodeCls.CompileAssemblyFromSource(CompilerParameters(), {Source})
+      If Res.Errors.HasErrors Then Throw New Exception(Res.Errors(Res.Errors.Count - 1).ErrorText)
+      Return Res.CompiledAssembly
+    End Using
+  End Function
+
   Friend Sub CompileAsync(CallBack As EventHandler)
 
     CallAfter = CallBack
@@ -473,7 +485,7 @@ Class CompileCls
       Next
     End If
     For Each Setting In PublicMod.Ini.SectionValues("ScriptAssets")
-      NewCode.Add($"Public ReadOnly {Setting.Name} As String = ScriptAssets.GetSetting(""{Setting.Value}"")")
+      NewCode.Add($"Public ReadOnly {Setting.Name} As String = ScriptAssets.GetSetting(""{Setting.Name}"")")
     Next
     NamedAssets = NewCode.JoinLines
   End Function

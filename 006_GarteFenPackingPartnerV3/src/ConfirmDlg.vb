@@ -57,7 +57,7 @@ Public Class ConfirmDlg
 
         ' This runs backwards because deleteRow shifts the indices of every later row.
         For I = MSRows.rows.length - 1 To 0 Step -1
-            If Selected(Child(MSRows, I)) Then MSRows.deleteRow(I)
+            If MSHTMLMod.Selected(Child(MSRows, I)) Then MSRows.deleteRow(I)
         Next
 
         ShowCaption()
@@ -279,7 +279,7 @@ Public Class ConfirmDlg
 
         For Each Row As HTMLTableRow In MSRows.rows
 
-            If Selected(Row) Then Callback(Records(CInt(Row.id)), Row)
+            If MSHTMLMod.Selected(Row) Then Callback(Records(CInt(Row.id)), Row)
 
         Next
 
@@ -372,7 +372,7 @@ Public Class ConfirmDlg
             Rcd = Records(K)
             ' This uses And, not AndAlso, so the callback runs for every row, including unselected
             ' ones, and may change Rcd before it is stored in either array.
-            If Selected(Row) And CallConfirm(Callback, Rcd, Row) Then
+            If MSHTMLMod.Selected(Row) And CallConfirm(Callback, Rcd, Row) Then
                 I += 1
                 Rcd.Index = I
                 Records(I) = Rcd
@@ -409,7 +409,7 @@ ErrorHandler:
 
 		For Each Row As HTMLTableRow In MSRows.rows
 
-			If Selected(Row) Then
+			If MSHTMLMod.Selected(Row) Then
 				I += 1
 
 				' Reads Updates by row id after earlier slots were overwritten. This only works
@@ -441,7 +441,7 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 
 		For Each Row As HTMLTableRow In MSRows.rows
-			If Selected(Row) Then List.Add(Row.id)
+			If MSHTMLMod.Selected(Row) Then List.Add(Row.id)
 		Next
 
 		Exit Sub
@@ -491,7 +491,7 @@ ErrorHandler:
                 Track.Count -= InsertTracking(Inf.MatchID, Inf.TrackID)
             Next
 
-        ElseIf [Like](Track.Text, Ini.Str("Tracking", "Match", "")) Then
+        ElseIf CompareMod.Like(Track.Text, Ini.Str("Tracking", "Match", "")) Then
             Track.Name = Ini.Str("Tracking", "Name", "")
             Track.Count = ImportUserFile()
 
@@ -504,6 +504,17 @@ ErrorHandler:
         Msg.Show(Plural("{0} tracking number{1} imported from " & Track.Name, Track.Count, "s"), "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
 
     End Sub
+
+    ''' <summary>The first line of a tracking file, which tells its format; "" when it has none.</summary>
+    Private Function ReadHeader(File As String) As String
+        Try
+            Using Reader As New IO.StreamReader(File)
+                Return If(Reader.ReadLine(), "")
+            End Using
+        Catch
+            Return ""
+        End Try
+    End Function
 
     Private Function ImportUserFile() As Integer
         Dim RefCol As Integer = Ini.Int("Tracking", "SaleID", 0)
@@ -596,7 +607,7 @@ ErrorHandler:
 
         Me.FindRecords()
 
-        High.HighlightRow(CType(Row.DomElement, HTMLTableRow), True)
+        High.HighlightRow(CType(Row, HTMLTableRow), True)
 
     End Sub
 

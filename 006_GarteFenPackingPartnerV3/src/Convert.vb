@@ -3,6 +3,27 @@ Imports GarteFen.PackingPartnerV3.RecordMod
 Module Convert
 
     Friend ConvertEnabled As Boolean = False
+
+    ' This module's name hides System.Convert, so the System.Convert members the program calls
+    ' as Convert.X are passed on from here.
+    Friend Function FromBase64String(Text As String) As Byte()
+        Return System.Convert.FromBase64String(Text)
+    End Function
+    Friend Function ToBase64String(Bytes As Byte()) As String
+        Return System.Convert.ToBase64String(Bytes)
+    End Function
+    Friend Function ToChar(Value As Object) As Char
+        Return System.Convert.ToChar(Value)
+    End Function
+    Friend Function ToDouble(Value As Object) As Double
+        Return System.Convert.ToDouble(Value)
+    End Function
+    Friend Function ToInt32(Value As Object) As Integer
+        Return System.Convert.ToInt32(Value)
+    End Function
+    Friend Function ToString(Value As Object) As String
+        Return System.Convert.ToString(Value)
+    End Function
     Private TxClient As MSTranslate.LanguageServiceClient
     Private ClientKey As String
     Private TxAppID As String = Nothing

@@ -211,7 +211,7 @@ Public Module CredentialMod
                 End If
             Next
             If Not Exist Then
-                Ini.InsertEnum(Cred)
+                Ini.AddCredential(Cred)
                 Count += 1
             End If
             ' Reset for each imported item.

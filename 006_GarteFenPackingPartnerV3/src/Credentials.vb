@@ -12,7 +12,7 @@ Public Module Credentials
 	Private Sub AddToSharedCreds(Sect As IniCls.SectionStruct)
 
 		' Separate all shared credentials into their channel parts
-		For Each Name In SectionNames(Sect.Name)
+		For Each Name As String In SectionNames(Sect.Name)
 
 			Dim [Shared] As New IniCls.SectionStruct
 			Dim Part = "" : [Shared].Name = Name
@@ -179,7 +179,7 @@ Public Module Credentials
 	Function SectionName(Channel As String, Account As String) As String
 
 		' Return first ordinal matching credential section name with the specified values
-		For Each Name In SectionNames(Channel)
+		For Each Name As String In SectionNames(Channel)
 			If Ini.Str(Name, "Account", "None") = Account Then Return Name
 		Next
 

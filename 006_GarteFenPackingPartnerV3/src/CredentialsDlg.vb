@@ -649,7 +649,7 @@ Friend Class CredentialsDlg
 
         Cursor.Current = Cursors.WaitCursor
         For Each Section In Credentials.CredentialList
-            For Each Name In Credentials.SectionNames(Section.Name)
+            For Each Name As String In Credentials.SectionNames(Section.Name)
                 Settings &= Name & "=" & Section.Title & vbCrLf & Section.Items
                 Count += 1
             Next Name

@@ -43,6 +43,16 @@ Module DOMViewMod
         If FileExists(CSAutoPath) Then ReadJson(Of List(Of DOMView2.Globals.AutoFillItem))(CSAutoPath, DOMView2.Globals.AutoFillList)
     End Sub
 
+    ''' <summary>
+    ''' The document of the page's frame, where a channel shows its orders inside one; the page's
+    ''' own document when it has no frame.
+    ''' </summary>
+    Friend Function FrameDoc(Web As DOMView2.DOMView) As DOMView2.DVDocument
+        Dim Frame = Web.Document.querySelector("iframe")
+        Dim Doc = If(Frame Is Nothing, Nothing, Frame.contentDocument)
+        Return If(Doc, Web.Document)
+    End Function
+
     Friend Sub SaveAutoFillList()
         WriteJSON(CSAutoPath, DOMView2.Globals.AutoFillList)
     End Sub

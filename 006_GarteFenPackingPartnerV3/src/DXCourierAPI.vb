@@ -144,7 +144,7 @@ ErrorHandler:
           LoadStream(Wrapper, PdfStream, 200)
           ' Only page 1 is kept. Any exception, such as bad base64 or an empty reply, falls
           ' through and returns False.
-          Return SaveCarrierImage(GetImage(Wrapper, 1, Nothing), Label, TrackId)
+          Return SaveCarrierImage(PDFImageMod.GetImage(Wrapper, 1, Nothing), Label, TrackId)
         End Using
       End Using
     Catch ex As Exception

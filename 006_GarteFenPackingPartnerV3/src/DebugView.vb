@@ -56,6 +56,30 @@ Module DebugView
         Dim Items As List(Of EvalItemStruct)
     End Structure
 
+    ''' <summary>
+    ''' True while the debug view is on; DebugViewDlg turns it off as it closes.
+    ''' </summary>
+    Friend ShowDebug As Boolean
+    ''' <summary>
+    ''' The step lines of the running script at the last break.
+    ''' </summary>
+    Friend Jumps As Integer()
+
+    Friend Sub ToggleDebugView()
+        ShowDebug = Not ShowDebug
+    End Sub
+
+    ''' <summary>
+    ''' The names and values in scope at a break; EvalCode compiles with them.
+    ''' </summary>
+    Friend Sub UpdateVariables(ByVal Vars As EvalDataStruct)
+        EvalData = Vars
+    End Sub
+
+    Friend Sub UpdateJumps(ByVal Points As Integer())
+        Jumps = Points
+    End Sub
+
     Public Sub ShowWatchViewer(ByVal Name As String)
         Dim Obj = EvalCode($"?{Name}")
         ShowObjectViewer(Obj, Name)

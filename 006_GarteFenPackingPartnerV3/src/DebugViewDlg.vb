@@ -73,10 +73,10 @@ Friend Class DebugViewDlg
 
         ReqView.Text = Query
         If FXWeb Is Nothing Then
-            ResView(ScintillaNET.Lexer.XML) = Result
+            ResView.Text(ScintillaNET.Lexer.XML) = Result
             ViewBtn.Enabled = False
         Else
-            ResView(ScintillaNET.Lexer.XML) = GeckoMod.Source(FXWeb.Document)
+            ResView.Text(ScintillaNET.Lexer.XML) = GeckoMod.Source(FXWeb.Document)
             ViewBtn.Enabled = True
 
             WebView = FXWeb

@@ -13,6 +13,13 @@ Public Module DemandLabel
         Self
     End Enum
 
+    ''' <summary>The turn, in degrees, that the "Rotate" shipper setting gives carrier label images.</summary>
+    Public Enum VerticalAlignment As Integer
+        [Default] = 0
+        Horizontal = 90
+        Vertical = 270
+    End Enum
+
     Public Structure DemandStruct
         Public RoyalMail As LabelCountStruct
         Public Carriers As LabelCountStruct
@@ -506,7 +513,7 @@ Public Module DemandLabel
             '------------------------------------------------------------
             ' Check each section 
             '------------------------------------------------------------
-            For Each SectionName In Credentials.SectionNames(Section)
+            For Each SectionName As String In Credentials.SectionNames(Section)
                 If Ini.Str(SectionName, "Account", "") = APIAccount Then
                     ' If no section matches, Section keeps the bare prefix, and the result depends
                     ' on whether a section with that exact name exists.

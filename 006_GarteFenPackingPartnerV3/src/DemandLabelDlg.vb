@@ -224,7 +224,7 @@ Friend Class DemandLabelDlg
             End If
         Next
         ' If no row is checked, Q stays at -1.
-        Resize(Records, Q)
+        ExtensionMod.Resize(Records, Q)
         Exit Sub
 halt: WriteError()
         Resume Next
@@ -311,7 +311,7 @@ halt: WriteError()
                 Records(Q) = Record
             End If
         Next
-        Resize(Records, Q)
+        ExtensionMod.Resize(Records, Q)
         BGSaveStoredMetrics()
 
         'Only deduct labels for 2D RM and API labels

@@ -34,7 +34,7 @@ Friend Class DespatchDlg
         Using Despatcher As New DespatcherCls
             Call SetDespatch(Despatcher)
 
-            For Each Update In Despatch.Updates
+            For Each Update As DespatchMod.UpdateStruct In Despatch.Updates
                 ' A result set elsewhere, such as Ignore on logout, stops the loop here and skips
                 ' DespatchEnd.
                 If DialogResult.None <> DialogResult Then
@@ -257,7 +257,7 @@ EarlyExit:
     Private Sub StartChannelUpdate()
         Channel.UpdateStart(Despatch)
 
-        For Each Update In Despatch.Updates
+        For Each Update As DespatchMod.UpdateStruct In Despatch.Updates
             ' Nothing compares equal to "" here, so only a non-empty ChangeTo is copied to each
             ' update.
             If Despatch.ChangeTo > "" Then Despatch.Updates(Update.Index).ChangeTo = Despatch.ChangeTo

@@ -53,13 +53,13 @@ Public Module DespatchMod
   ''' otherwise express records are left to Records_CanDespatch.
   ''' </summary>
   Private Function CanDespatch(Record As RecordStruct) As Boolean
-    If Record.Status.Flags.IsSet(RecordFlagEnum.Order) Then
+    If Record.Flags.IsSet(RecordFlagEnum.Order) Then
       Return False
     Else
       If Express Then
         Return True
       Else
-        If Record.Status.Flags.IsSet(RecordFlagEnum.Express) Then
+        If Record.Flags.IsSet(RecordFlagEnum.Express) Then
           Return Records_CanDespatch(Record)
         Else
           Return True

@@ -203,7 +203,7 @@ Class EKM : Implements CVChannel
       ' CollectRecord and UpdateRecord build their URLs from these two roots, so this method
       ' must succeed before either runs.
       ImgRoot = String.Format("https://files.ekmcdn.com/{0}/images/", Username)
-      APIRoot = String.Format("{0}/ekmps/shops/customers/AjaxHandler.asmx/", Domain(Web.Url))
+      APIRoot = String.Format("{0}/ekmps/shops/customers/AjaxHandler.asmx/", ExtensionMod.Domain(Web.Url))
       Return True
 
     End If

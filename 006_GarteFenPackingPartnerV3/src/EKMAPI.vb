@@ -35,7 +35,7 @@ Friend Class EKMAPI
   ''' </summary>
   Private Function CheckCredentials(SellerId As String) As Boolean
     Dim section As String = ""
-    For Each Sect In SectionNames("EKMAPI")
+    For Each Sect In Credentials.SectionNames("EKMAPI")
       If Ini.Str(Sect, "Account") = SellerId Then
         section = Sect
         Exit For

@@ -171,7 +171,7 @@ Warn:
 			If Account = "" Or Account = "BASIC-BUNDLE" Then
 				Dim Root As String = Web.Execute("accountUsername")
 				ImgRoot = $"https://files.ekmcdn.com/{Root}/images/"
-				APIRoot = $"{Domain(Web.Url)}/ekmps/shops/customers/AjaxHandler.asmx/"
+				APIRoot = $"{ExtensionMod.Domain(Web.Url)}/ekmps/shops/customers/AjaxHandler.asmx/"
 				Collect.Channel = ENGLISH
 				Return True
 			End If

@@ -53,7 +53,7 @@ Class EKMStandard
         On Error GoTo ErrorHandler
         ' If the same order is still on screen, wait on the timer instead of reading it again.
         If IsNewOrder(Sender.document) Then
-            Sender.NavState = StateEnum.Record
+            Sender.NavState = DVManual.StateEnum.Record
 
             With Sender.Record
                 ' The header reads "#" plus the order number, so the leading '#' is dropped.
@@ -110,7 +110,7 @@ Class EKMStandard
                 End With
             End With
         Else
-            Sender.NavState = StateEnum.Timer
+            Sender.NavState = DVManual.StateEnum.Timer
         End If
         Exit Sub
 ' Resume Next logs the failing statement and carries on. A missing element leaves that field unset
@@ -246,7 +246,7 @@ ErrorHandler:
 
             Select Case OrderStatus
                 Case ChangeTo
-                    Sender.NavState = StateEnum.Confirmed
+                    Sender.NavState = DVManual.StateEnum.Confirmed
                 Case Else
 
                     DirectCast(Sender.document.querySelector("#ddOrderStatus button"), DVElement).click()
@@ -274,12 +274,12 @@ ErrorHandler:
 
             End Select
         Else
-            Sender.NavState = StateEnum.Timer
+            Sender.NavState = DVManual.StateEnum.Timer
         End If
         Exit Sub
 ErrorHandler:
         ' Failed is set first. Resume Next then continues with the next statement.
-        Sender.NavState = StateEnum.Failed
+        Sender.NavState = DVManual.StateEnum.Failed
         WriteError()
         Resume Next
     End Sub

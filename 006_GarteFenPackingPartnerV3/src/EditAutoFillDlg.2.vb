@@ -110,7 +110,7 @@ Public Class EditAutoFillDlg
 
 
     Private Function Word(Auto As AutoAction.AutoFillStruct) As String
-        Return Decrypt(Auto.Pass.Value)
+        Return SecurityMod.Decrypt(Auto.Pass.Value)
     End Function
 
 End Class

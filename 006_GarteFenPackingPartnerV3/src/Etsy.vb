@@ -1,4 +1,4 @@
-Imports GarteFen.CSBrowser
+Imports CSBrowser
 ''' <summary>
 ''' Etsy channel. ShopId and Token are empty until GetSellerID runs, and both collect and update
 ''' build their requests from them.
@@ -15,7 +15,7 @@ Friend Class Etsy
   Private ShopId As String
   Private Token As String
 
-  Public ReadOnly Property Name As String
+  Public ReadOnly Property Name As String Implements CVChannel.Name
     Get
       Return ENGLISH
     End Get
@@ -105,7 +105,7 @@ Friend Class Etsy
                 Dim wVal As String = wVar.Item("value").ToString
                 ' Matches both "Personalisation" and "Personalization". Each match overwrites
                 ' Custom, so only the last one is kept.
-                If [Like](wProp, "Personali?ation") Then
+                If CompareMod.Like(wProp, "Personali?ation") Then
                   .Custom = "{" & JsonPair(wProp, wVal)
                   .Custom &= JsonPair("channel", "etsy", False) & "}"
                 Else
@@ -123,8 +123,8 @@ Friend Class Etsy
               End If
               .GiftOption = .GiftOption.TrimEnd
               .GiftMessage = wLast.Item("gift_message")
-              MapItems(.Items(wInd), ENGLISH, wTran.Item("product").Item("product_identifier"))
             End With
+            MapItems(.Items(wInd), ENGLISH, wTran.Item("product").Item("product_identifier"))
           Next
         End With
         ' Checked in this order and the first match wins, so a GST order is never tagged IOSS or

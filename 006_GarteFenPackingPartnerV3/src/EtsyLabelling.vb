@@ -38,7 +38,7 @@ Module AmazonAPILabel
         Label.AddPair("City", APISender.City)
         Label.AddPair("StateOrProvinceCode", APISender.County)
         Label.AddPair("PostalCode", APISender.PostCode)
-        Label.AddPair("CountryCode", APISender.ISO)
+        Label.AddPair("CountryCode", APISender.ISOCountry)
         Label.AddPair("Phone", APISender.Phone)
         Label.CloseBrace()
         With Rec.Carrier
@@ -88,7 +88,7 @@ Module AmazonAPILabel
         Label.CloseBrace()
         Label.CloseBrace()
 
-        Dim Response As String = AmazonRequest(LabelPath, Label.ToString)
+        Dim Response As String = AmazonAPIRequest(LabelPath, Label.ToString)
         ' A created shipment carries TrackingId. The eligibility query returns ShippingServiceList
         ' instead, which is only shown in the viewer, and no label is saved.
         If Response.Contains("TrackingId") Then
@@ -129,7 +129,7 @@ Module AmazonAPILabel
         Try
             Using Stream As New IO.MemoryStream(Convert.FromBase64String(Data))
                 Using Temp As New IO.Compression.GZipStream(Stream, IO.Compression.CompressionMode.Decompress)
-                    Return SaveCarrierImage(Image.FromStream(Temp), Name, APISender.Rotate)
+                    Return SaveCarrierImage(Image.FromStream(Temp), Name, APISender.Orient)
                 End Using
             End Using
         Catch ex As Exception
@@ -139,7 +139,7 @@ Module AmazonAPILabel
     End Function
     Sub StartAmazonLabels(SellerId As String)
 
-        AmazonGetToken(SellerId, False)
+        AmazonGetSellerToken(SellerId, "A1F83G8C2ARO7P")
 
     End Sub
 End Module

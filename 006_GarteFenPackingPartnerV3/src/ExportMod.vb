@@ -18,7 +18,7 @@ Public Module ExportMod
     ''' </summary>
     Public Const CQ = """,""", SQ = """"
 
-    Friend Function AbacusEnabled() As Boolean
+    Private Function AbacusEnabled() As Boolean
         ' Returns False when the key is absent.
         Return Ini("Abacus", "Enabled", False)
     End Function

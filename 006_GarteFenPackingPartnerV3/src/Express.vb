@@ -250,6 +250,7 @@ Module Formatting
 		WB.Document.Body.FirstChild.InnerText = Text
 		Return WB.Document.Body.FirstChild.InnerHtml
 	End Function
+	<System.Runtime.CompilerServices.Extension>
 	Public Function ParseHTML(Html As String) As mshtml.IHTMLElement
 		ParseHTML = WB.Document.CreateElement("parser").DomElement
 		ParseHTML.innerHTML = Html

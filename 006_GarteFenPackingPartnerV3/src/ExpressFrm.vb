@@ -931,7 +931,7 @@ NoEnabled:
     End Function
 
     Friend Sub ExportExpress()
-        Using Dlg As New SaveFileDialog
+        Using Dlg As New System.Windows.Forms.SaveFileDialog
             With Dlg
                 .InitialDirectory = SpecialDirectories.Desktop
                 .DefaultExt = "ppx.xml"
@@ -946,8 +946,8 @@ NoEnabled:
         End Using
     End Sub
 
-    Private Sub ExpressFrm_AppChanged(ByVal Type As PublicMod.NotifyChangeEnum) Handles Me.AppChanged
-        If Type = PublicMod.NotifyChangeEnum.Features Then EnableExpress()
+    Private Sub ExpressFrm_AppChanged(ByVal Type As NotifyChangeEnum) Handles Me.AppChanged
+        If Type = NotifyChangeEnum.Features Then EnableExpress()
     End Sub
 
     ''' <summary>
@@ -1294,7 +1294,7 @@ Err:
         Dim Res As String = ""
         Dim Head As String = ""
 
-        ExtensionMod.Clear(WaitCounts)
+        Clear(WaitCounts)
         If GetExpress(JsonReq("get_sales_counts"), Head, Res) Then
             Dim Index As Integer = 0
             Dim Json As Object = (FromJson(Res)("accounts"))

@@ -36,6 +36,7 @@ Public Class ExtMsgBox
         Cancel2 = 4096
         Cancel3 = 8196
         Cancel4 = 16384
+        OK = OKOnly
     End Enum
 
     Enum MsgIcons
@@ -46,6 +47,8 @@ Public Class ExtMsgBox
         Question
         Shield
         Warning
+        None = [Default]
+        Information = Asterisk
     End Enum
 
     Public Enum MsgBeeps
@@ -54,6 +57,9 @@ Public Class ExtMsgBox
         Exclamation = &H3
         Hand = &H4
         Question = &H5
+        [Default] = Beep
+        Information = Asterisk
+        [Error] = Hand
     End Enum
 
     Enum MsgResult
@@ -62,6 +68,14 @@ Public Class ExtMsgBox
         Button2
         Button3
         Button4
+        Yes = Button1
+        No = Button2
+        Cancel = Button3
+        OK = Button1
+        Retry = Button1
+        btYes = Button1
+        Second = Button2
+        Custom2 = Button2
     End Enum
 
     Function Show(Caption As String, Optional Title As String = "", Optional Labels As String = "", Optional Buttons As MsgButtons = MsgButtons.OKOnly, Optional Icon As MsgIcons = MsgIcons.Default, Optional beep As MsgBeeps = MsgBeeps.Asterisk, Optional AutoAction As String = "", Optional Details As String = "") As MsgResult

@@ -47,7 +47,7 @@ Class Firepages
             ' Any page whose oID differs from the expected sale is treated as logged out, and
             ' nothing is read.
             If .SaleID <> Sender.Url.Query.UrlValue("oID") Then
-                Sender.NavState = StateEnum.LoggedOut
+                Sender.NavState = DVManual.StateEnum.LoggedOut
                 Exit Sub
             End If
 
@@ -124,7 +124,7 @@ ErrorHandler:
 
     Public Sub CollectStart(ByVal Collect As CollectCls) Implements DVChannel.CollectStart
         UseTaxRate = Ini(ENCOLLECT, "UseTaxRate", False)
-        Collect.Type = TypeEnum.HTTP
+        Collect.Type = DVManual.TypeEnum.HTTP
     End Sub
 
     Public Sub DownloadCustom(ByVal Cust As CustomStruct) Implements DVChannel.DownloadCustom
@@ -208,18 +208,18 @@ ErrorHandler:
         Dim Status As DVSelect = DVSelect(Sender.document.QueryXPath("//select[@name='status']"))
         ' These checks come before submitting because the page reloads after the form is sent. The
         ' result message is read on that next pass.
-        If SelectedItem(Status).text = Sender.Update.ChangeTo Then
-            Sender.NavState = StateEnum.Confirmed
+        If Status.SelectedItem.text = Sender.Update.ChangeTo Then
+            Sender.NavState = DVManual.StateEnum.Confirmed
             Exit Sub
         End If
 
         If DirectCast(Sender.document.body, DVElement).innerText.Contains("The order was not updated") Then
-            Sender.NavState = StateEnum.Failed
+            Sender.NavState = DVManual.StateEnum.Failed
             Exit Sub
         End If
 
         If DirectCast(Sender.document.body, DVElement).innerText.Contains("Order has been successfully updated") Then
-            Sender.NavState = StateEnum.Confirmed
+            Sender.NavState = DVManual.StateEnum.Confirmed
             Exit Sub
         End If
 
@@ -247,7 +247,7 @@ ErrorHandler:
         ' Customer notification defaults to on, and the target status to "Despatched".
         Notify = Ini(ENUPDATE, "NotifyCustomer", True)
         Despatch.ChangeTo = Ini.Str(ENUPDATE, "UpdateStatus", "Despatched")
-        Despatch.Type = TypeEnum.HTTP
+        Despatch.Type = DVManual.TypeEnum.HTTP
     End Sub
 
     Public Sub CollectNavigate(ByVal Sender As CollecterCls) Implements DVChannel.CollectNavigate

@@ -103,7 +103,7 @@ Module GLSAPILabel
       ' Exporter tax IDs go only to GB and US. EU destinations send them empty and put the
       ' destination VAT number in the importer fields instead.
       If IntType <> IntISO.None Then
-        .AddTag("etaxid", APICustoms.VAT)
+        .AddTag("etaxid", APICustoms.VATNo)
         .AddTag("eeori", APICustoms.EORI)
         .AddTag("ebn", APICustoms.IntlVAT(Rec.Delivery.ISO2))
       Else
@@ -328,7 +328,7 @@ Module GLSAPILabel
 
     If LoadBase64(PDFJS, Data) Then
       ' Only page 1 is rendered, cropped to Rect.
-      Dim Bmp As Bitmap = GetImage(PDFJS, 1, Rect)
+      Dim Bmp As Bitmap = PDFImageMod.GetImage(PDFJS, 1, Rect)
       Return SaveCarrierImage(Bmp, Name, "")
     Else
       Return False

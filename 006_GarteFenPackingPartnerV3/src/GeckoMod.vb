@@ -116,6 +116,13 @@ Public Module GeckoMod
             Return CreateXPath(Parent, $"/{Element.TagName.ToLower}{Start}")
         End If
     End Function
+    ''' <summary>
+    ''' The CefSharp view beside a Gecko browser in the same GeckoFrm; Nothing when the browser has
+    ''' no such form.
+    ''' </summary>
+    Friend Function GetCSWeb(Web As FXBrowser) As CSBrowser.DOMView
+        Return TryCast(Web?.FindForm, GeckoFrm)?.CSWeb
+    End Function
     Public Function Inner(Element As GeckoElement, Index As Integer) As GeckoElement
         ' Index is zero-based. XPath positions start at 1 and count all descendants in document
         ' order, not just children.

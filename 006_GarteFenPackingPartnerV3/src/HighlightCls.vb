@@ -71,7 +71,7 @@ Friend Class HighlightCls
             ' Walks up to the enclosing element named "selrow". If there is none, Nothing is
             ' returned.
             Do
-                If Name(Element) = "selrow" Then Exit Do
+                If MSHTMLMod.Name(Element) = "selrow" Then Exit Do
                 Element = Element.parentElement
             Loop Until Element Is Nothing
 

@@ -89,9 +89,9 @@ L0:
   Public Function GetDespatchDate(SendDate As Date) As String
     ' set the date as it currently is
     If SendDate.Date = Now.Date Then
-      Return ToISO8106(Now)
+      Return ToISO8601(Now)
     Else
-      Return ToISO8106(SendDate)
+      Return ToISO8601(SendDate)
     End If
   End Function
 
@@ -101,7 +101,7 @@ L0:
         Using PDF As New PDFWrapper()
           LoadStream(PDF, MemStream, 200)
           ' Only page 1 of each PDF becomes the label image.
-          Return SaveCarrierImage(GetImage(PDF, 1, Nothing), Name)
+          Return SaveCarrierImage(PDFImageMod.GetImage(PDF, 1, Nothing), Name)
         End Using
       End Using
     Catch ex As Exception

@@ -139,7 +139,7 @@ ErrorHandler:
       Using PdfStream As New System.IO.MemoryStream(System.Convert.FromBase64String(Data))
         Using Wrapper As New PDFWrapper
           LoadStream(Wrapper, PdfStream, 200)
-          Return SaveCarrierImage(GetImage(Wrapper, 1, Nothing), Name, Trackid)
+          Return SaveCarrierImage(PDFImageMod.GetImage(Wrapper, 1, Nothing), Name, Trackid)
         End Using
       End Using
     Catch ex As Exception

@@ -272,6 +272,14 @@ Public Class IClientFrm
     End Sub
 
     ''' <summary>
+    ''' The station works from the program's settings file; when it holds nothing readable the
+    ''' settings are corrupted and the station does not start.
+    ''' </summary>
+    Private Function IsCorrupted() As Boolean
+        Return ReadLines(Ini.RegFile).Length = 0
+    End Function
+
+    ''' <summary>
     ''' When the mode buttons are hidden, the form always works in label mode.
     ''' </summary>
     Public ReadOnly Property LabelMode As Boolean

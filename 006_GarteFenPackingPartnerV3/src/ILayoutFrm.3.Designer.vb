@@ -1,5 +1,5 @@
 Partial Class ILayoutFrm
-    Inherits PackingPartnerV3.HForm
+    Inherits HForm
 
     Friend WithEvents mnRecord As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnInvoice As System.Windows.Forms.ToolStripMenuItem

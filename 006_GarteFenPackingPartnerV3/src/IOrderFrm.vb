@@ -99,7 +99,7 @@ Public Class IOrderFrm
         On Error Resume Next
         ' The dialog edits a one-item copy. The result only replaces the stored record when
         ' TrailState comes back as 0, and Index is reset so the slot rule holds.
-        Dim Records As RecordMod.RecordStruct() = ToArray(OrderRecs(Index))
+        Dim Records As RecordMod.RecordStruct() = RecordMod.ToArray(OrderRecs(Index))
         If ShowErrorDialog(Records, True, True) = DialogResult.OK Then
             If Records(0).Status.TrailState = 0 Then
                 OrderRecs(Index) = Records(0)
@@ -189,7 +189,7 @@ Public Class IOrderFrm
         ' With a selection, only selected records are sent; otherwise the whole working set is
         ' sent.
         If rView.Selected Then
-            Chosen = Selected(OrderRecs, False)
+            Chosen = RecordMod.Selected(OrderRecs, False)
         Else
             Chosen = Cloned(rView.Working)
         End If

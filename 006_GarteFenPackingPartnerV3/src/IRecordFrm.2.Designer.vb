@@ -1,5 +1,5 @@
 Partial Class IRecordFrm
-    Inherits GarteFen.PackingPartnerV3.HForm
+    Inherits HForm
 
     Public WithEvents tStrip As ToolStrip
     Public WithEvents btSort As ToolStripDropDownButton

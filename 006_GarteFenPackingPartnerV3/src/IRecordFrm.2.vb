@@ -9,7 +9,7 @@ Partial Public Class IRecordFrm
 
   Private WaitWork As New WorkingCls()
 
-  Private Filters As New List(Of FilterStruct)
+  Private Filters As New List(Of RecordViewMod.FilterStruct)
   ''' <summary>
   ''' Start as empty arrays, not Nothing, so Length and For Each work before any records load.
   ''' </summary>

@@ -1,5 +1,5 @@
 Partial Class IRecordFrm
-    Inherits GarteFen.PackingPartnerV3.HForm
+    Inherits HForm
 
     Public WithEvents btPrint As System.Windows.Forms.ToolStripDropDownButton
     Public WithEvents mnPicking As System.Windows.Forms.ToolStripMenuItem

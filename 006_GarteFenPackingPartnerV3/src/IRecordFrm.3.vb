@@ -498,7 +498,7 @@ Partial Public Class IRecordFrm
             ' The carrier and method spans are found within the clicked link's row, so each row is
             ' edited on its own.
             Dim tr As IHTMLElement = MSHTMLMod.Parent(MSElement(Doc.ActiveElement), "tr")
-            Using dlg As New CarrierNameDlg
+            Using dlg As New CarrierSettingsDlg
                 dlg.Ctl.cbCarrier.Text = Query(tr, "span[id='carrier']").innerText
                 dlg.Ctl.txMethod.Text = Query(tr, "span[id='method']").innerText
                 If dlg.ShowDialog = DialogResult.OK Then

@@ -401,7 +401,7 @@ Partial Public Class IRecordFrm
       On Error Resume Next
       txFilter.Text = ""
       Prg.Caption = "Adding new records..."
-      If Clear Then Call ExtensionMod.Clear(Of RecordStruct)(CurrData.Records)
+      If Clear Then CurrData.Records.Clear()
       Call ChangeViewMode(ViewModeEnum.Collected)
       Call SaveArchiveRecords()
       Call SaveCurrentRecords()

@@ -6,7 +6,7 @@ Imports ExcelDataReader
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class IRecordFrm
-    Inherits GarteFen.PackingPartnerV3.HForm
+    Inherits HForm
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer

@@ -62,7 +62,7 @@ Partial Class IScriptFrm
     End Sub
 
     Private Sub btClear_Click(sender As Object, e As EventArgs) Handles btClear.Click
-        DebugEdit(Lexer.Null) = ""
+        DebugEdit.Text(Lexer.Null) = ""
     End Sub
 
     Private Sub btComment_Click(sender As Object, e As EventArgs) Handles btComment.Click
@@ -180,7 +180,7 @@ Partial Class IScriptFrm
     End Sub
 
     Private Sub btLogClear_Click(sender As Object, e As EventArgs) Handles btLogClear.Click
-        LogEdit(Lexer.Null) = ""
+        LogEdit.Text(Lexer.Null) = ""
     End Sub
 
     Private Sub btLogWrap_Click(sender As Object, e As EventArgs) Handles btLogWrap.Click
@@ -196,7 +196,7 @@ Partial Class IScriptFrm
     End Sub
 
     Private Sub BtnFormatDash_Click(sender As Object, e As EventArgs) Handles BtnFormatDash.Click
-        SciEdit.FormatText()
+        SciEdit.FormatDocument()
     End Sub
 
     Private Sub BtnWrapDash_CheckedChanged(sender As Object, e As EventArgs) Handles BtnWrapDash.CheckedChanged
@@ -310,7 +310,7 @@ Partial Class IScriptFrm
     ''' "Nothing", strings are returned unchanged, and other values go through FormatInfo.
     ''' </summary>
     Private Function Calculate(Code As String) As String
-        Dim Obj = EvalCode(Code, EvData.Names, EvData.Objects)
+        Dim Obj = Compiler.Eval(Code, EvData.Names, EvData.Objects)
 
         If Obj Is Nothing Then
             Return "Nothing"
@@ -556,14 +556,14 @@ Partial Class IScriptFrm
     End Sub
 
     Private Sub InspectCode(Text As String)
-        InspectObject(EvalCode(Text, EvData.Names, EvData.Objects))
+        InspectObject(Compiler.Eval(Text, EvData.Names, EvData.Objects))
     End Sub
 
     Friend Sub InspectObject(Obj As Object)
         If TypeOf (Obj) Is String Then
             ShowMarkupViewer(CStr(Obj), "Object View", Lexer.Null)
         Else
-            ShowObjectViewer(Obj)
+            ShowObjectViewer(Obj, "")
         End If
     End Sub
 

@@ -26,7 +26,7 @@ Partial Friend Class IScriptFrm
     ' "_" in Name picks the submenu, so "File_Read" goes under "File". A new submenu starts
     ' whenever the prefix differs from the line before, so lines sharing a prefix must be next to
     ' each other.
-    For Each Str In Split(My.Resources.ScriptMethods, vbCrLf)
+    For Each Str As String In Split(My.Resources.ScriptMethods, vbCrLf)
 
       Result = Str.Split("=")
       MeText = Split(Result(0), "_")(0)
@@ -48,7 +48,7 @@ Partial Friend Class IScriptFrm
 
   Private Sub LoadDashHtml()
 
-    SciEdit.Lang(Lexer.Html) = ReadText($"{ResourceFolder}dashboardpro.html")
+    SciEdit.Text(Lexer.Html) = ReadText($"{ResourceFolder}dashboardpro.html")
 
   End Sub
 
@@ -78,7 +78,7 @@ Partial Friend Class IScriptFrm
       ' belong to the outgoing library.
       SaveLibBreaks()
 
-      LibEdit(False) = ReadText(Path)
+      LibEdit.SourceCode(False) = ReadText(Path)
       LibPath = Path
       LoadLibBreaks()
     End If
@@ -96,7 +96,7 @@ Partial Friend Class IScriptFrm
     ListImages()
 
     'Process the script data
-    MainEdit(False) = Script.Code
+    MainEdit.SourceCode(False) = Script.Code
     MainEdit.Edit.Breaks = Script.Breaks
     LoadWatchItems()
     EnableWatchButtons()
@@ -213,7 +213,7 @@ Partial Friend Class IScriptFrm
 
     List.Clear()
 
-    Dim Type As Type = AutoList.FindGlobalType(Name, Method)
+    Dim Type As Type = AutoList.FindParentType(Name, Method)
 
     AutoList.ListTypeEvents(Type, Word, List)
 
@@ -227,12 +227,12 @@ Partial Friend Class IScriptFrm
     Dim TestB As String = $"* {Word} as *"
     Dim LineNo As Integer = 1
 
-    For Each Str In Compiler.Lines
+    For Each Str As String In Compiler.Lines
       Str = Str.ToLower
 
       If Str Like TestA OrElse Str Like TestB Then
-        Dim Template As CompileCls.CodeDataStruct = Compiler.GetCodeSource(LineNo)
-        GotoSourceLine(Template.Name, Template.Line)
+        Dim Template As CompileCls.CodeMapStruct = Compiler.MapSource(LineNo)
+        GotoSourceLine(Template.FileName, Template.LocalLine)
         Return
       End If
 
@@ -245,7 +245,7 @@ Partial Friend Class IScriptFrm
 
     Dim Type As Type = Nothing
 
-    AutoList.GetMemberInfo(Name, Method, Type)
+    Type = AutoList.FindParentType(Name, Method)
 
     ' While held at a breakpoint, the hover shows the live value of the expression. Otherwise it
     ' shows type help, or nothing for an unknown name.
@@ -319,7 +319,7 @@ Partial Friend Class IScriptFrm
 
   Private Sub MainEdit_MethodNeeded(Name As String, Method As String, ByRef Info As List(Of System.Reflection.MemberInfo)) Handles MainEdit.MethodNeeded, LibEdit.MethodNeeded
 
-    AutoList.GetMemberList(Name, Method, Info)
+    AutoList.GetMethodList(Name, Method, Info)
 
   End Sub
 
@@ -345,7 +345,7 @@ Partial Friend Class IScriptFrm
 
   Private Sub MarkupBtn_Click(sender As Object, e As EventArgs) Handles MarkupBtn.Click
 
-    DebugView.ShowMarkupViewer(DebugEdit.Lang(Lexer.Null), "Markup View", Lexer.Null)
+    DebugView.ShowMarkupViewer(DebugEdit.Text(Lexer.Null), "Markup View", Lexer.Null)
 
   End Sub
 
@@ -490,9 +490,9 @@ Partial Friend Class IScriptFrm
 
     ' An explicit path is used for backups, and the current library file is used otherwise.
     If Path > "" Then
-      WriteText(Path, LibEdit(True))
+      WriteText(Path, LibEdit.SourceCode(True))
     Else
-      If LibPath > "" Then WriteText(LibPath, LibEdit(True))
+      If LibPath > "" Then WriteText(LibPath, LibEdit.SourceCode(True))
     End If
 
   End Sub
@@ -508,7 +508,7 @@ Partial Friend Class IScriptFrm
     Next
 
     Script.Watches = Watches.ToArray
-    Script.Code = MainEdit(True)
+    Script.Code = MainEdit.SourceCode(True)
     Script.Breaks = MainEdit.Edit.Breaks
 
     WriteScript(Path, Script)
@@ -543,7 +543,7 @@ Partial Friend Class IScriptFrm
 
     btLive.Checked = Ini("Script", "TestMode", False)
 
-    LogEdit.Lang(Lexer.Properties) = ""
+    LogEdit.Text(Lexer.Properties) = ""
 
     LoadFormPos(Me, True)
     LoadScript()
@@ -633,7 +633,7 @@ Partial Friend Class IScriptFrm
 
     ' Or here is bitwise on the two counts, and the result is nonzero when either editor has a
     ' breakpoint. For example, 2 Or 0 = 2 gives True, and 0 Or 0 gives False.
-    Compiler.StepMode = (MainEdit.Edit.Breaks.Count Or LibEdit.Edit.Breaks.Count) <> 0
+    StepMode = If((MainEdit.Edit.Breaks.Count Or LibEdit.Edit.Breaks.Count) <> 0, StepModeEnum.Stepping, StepModeEnum.Running)
 
   End Sub
 
@@ -679,7 +679,7 @@ Partial Friend Class IScriptFrm
         MarkupView.btAccept.Visible = True
         MarkupView.Text = $"Diff: Now vs {IO.Path.GetFileNameWithoutExtension(Path)}"
 
-        DebugView.BuildDiffView(MarkupView.View, MainEdit.Edit.Text, Script.Code, Lexer.Vb)
+        ScintillaMod.BuildDiffView(MarkupView.View, MainEdit.Edit.Text, Script.Code, Lexer.Vb)
 
         Cursor.Current = Cursors.Default
 
@@ -799,7 +799,7 @@ Partial Friend Class IScriptFrm
 
     For Each Item As ListViewItem In lvWatch.Items
 
-      BeginInvoke(Sub() CalculateItem(Item))
+      BeginInvoke(Sub() CalcWatch(Item))
 
     Next
 
@@ -933,7 +933,7 @@ Partial Friend Class IScriptFrm
     ' The errors tab is brought forward only when there is something to show.
     If Compiler.Errors.Count <> 0 Then
 
-      For Each Err In Compiler.Errors
+      For Each Err As CompilerError In Compiler.Errors
         With Err
           Item = lvErrors.Items.Add(.ErrorText)
           Item.SubItems.Add(.ErrorNumber)
@@ -966,7 +966,7 @@ Partial Friend Class IScriptFrm
   Private Sub UpdateObjectTree(Text As String)
 
     Cursor.Current = Cursors.WaitCursor
-    ObjTree.AddObject(EvalCode(Text, EvData.Names, EvData.Objects))
+    ObjTree.AddObject(Compiler.Eval(Text, EvData.Names, EvData.Objects))
     Cursor.Current = Cursors.Default
 
   End Sub

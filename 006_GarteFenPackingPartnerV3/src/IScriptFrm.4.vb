@@ -59,7 +59,7 @@ Partial Friend Class IScriptFrm
                 Items = New List(Of EvalItem)
 
                 Dim No = 0
-                For Each Name In Names.Split(","c)
+                For Each Name As String In Names.Split(","c)
                     Items.Add(New EvalItem(Name, Objects(No)))
                     No += 1
                 Next

@@ -59,4 +59,6 @@ Partial Friend Class IScriptFrm
     ''' thread. That loop returns only once the frame's Continue property is set to False.
     ''' </summary>
     Dim Frame As System.Windows.Threading.DispatcherFrame
+    Dim CanBreak As Boolean
+    Dim Stepping As Boolean
 End Class

@@ -184,7 +184,7 @@ ErrorHandler:
           ' Label with an error text and returns False, and an exception also returns False.
           For n As Integer = 1 To Wrapper.PageCount
             Label = $"{Luid}_{n:000}"
-            If Not SaveCarrierImage(GetImage(Wrapper, n, Nothing), Label, TrackId) Then
+            If Not SaveCarrierImage(PDFImageMod.GetImage(Wrapper, n, Nothing), Label, TrackId) Then
               Label = $"Failed to save image {n} from PDF"
               Return False
             End If

@@ -495,7 +495,7 @@ L0:
         Return GetValue(GetSection(Section), Name).Value IsNot Nothing
     End Function
 
-    Private Sub Write(Section As String, Name As String, Value As String)
+    Public Sub Write(Section As String, Name As String, Value As String)
         Dim S = GetSection(Section)
         If S.Name Is Nothing Then
             ' A new section is appended at the end, so its Index is the last slot until the next

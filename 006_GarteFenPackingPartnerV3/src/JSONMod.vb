@@ -12,6 +12,7 @@ Public Module JSONMod
 		End Get
 	End Property
 	Dim _Serializer As JavaScriptSerializer
+	<System.Runtime.CompilerServices.Extension>
 	Public Function FromJson(Of T)(Json As String) As T
 		Try
 			Return Serializer.Deserialize(Of T)(Json)
@@ -19,6 +20,7 @@ Public Module JSONMod
 			Return Nothing
 		End Try
 	End Function
+	<System.Runtime.CompilerServices.Extension>
 	Public Function FromJson(Json As String) As Dictionary(Of String, Object)
 		Try
 			Return Serializer.Deserialize(Of Dictionary(Of String, Object))(Json)
@@ -26,6 +28,7 @@ Public Module JSONMod
 			Return Nothing
 		End Try
 	End Function
+	<System.Runtime.CompilerServices.Extension>
 	Public Function WriteJSON(Path As String, Data As Object) As Boolean
 		Try
 			Serializer.MaxJsonLength = Integer.MaxValue
@@ -39,6 +42,7 @@ Public Module JSONMod
 			Return False
 		End Try
 	End Function
+	<System.Runtime.CompilerServices.Extension>
 	Public Function ReadJson(Of T)(File As String, ByRef Data As Object) As Boolean
 		Try
 			Dim Text = ReadText(File)
@@ -108,6 +112,7 @@ Public Module JSONMod
 	''' A text search, not a parse. It finds the first "Name": at any depth and returns "" when the
 	''' name is absent.
 	''' </summary>
+	<System.Runtime.CompilerServices.Extension>
 	Public Function JsonValue(Json As String, Name As String) As String
 		Dim Pos = Json.IndexOf("""" & Name & """:")
 		If Pos < 0 Then Return ""

@@ -93,7 +93,7 @@ Class LabelExtractCls
             Pdg.Maximum = PO.Count
             ' The Nth collected order line is paired with the image of page N.
             For N = 1 To PO.Count
-                Dim Img = GetImage(PDF, N, Nothing)
+                Dim Img = PDFImageMod.GetImage(PDF, N, Nothing)
                 ' Each probe reads a small area to tell the layout variants apart, and the first
                 ' hit decides where the tracking number is read. If none hit, TrackID stays empty
                 ' from the last clear.
@@ -274,7 +274,7 @@ Class LabelExtractCls
         PE.CropRect = New Rectangle(109, 145, 871, 871)
         Pdg.Caption = "Extracting " & PDF.PageCount & " DPD shipping labels..."
         For N = 1 To PDF.PageCount
-            Dim Img = GetImage(PDF, N, PE.CropRect)
+            Dim Img = PDFImageMod.GetImage(PDF, N, PE.CropRect)
             PE.TrackID = OCR.GetText(Img, New Rectangle(182, 808, 490, 30))
             PE.RecordID = OCR.GetText(Img, New Rectangle(130, 285, 110, 20))
             MatchPNG(Img)
@@ -554,9 +554,9 @@ Class LabelExtractCls
     End Function
     Private Sub MatchPDF(PDF As PDFLibNet.PDFWrapper, Page As Integer)
         If IsExtraLabel() Then
-            AddExtraLabel(GetImage(PDF, Page, PE.CropRect))
+            AddExtraLabel(PDFImageMod.GetImage(PDF, Page, PE.CropRect))
         ElseIf MatchLabel() Then
-            AddFirstLabel(GetImage(PDF, Page, PE.CropRect))
+            AddFirstLabel(PDFImageMod.GetImage(PDF, Page, PE.CropRect))
         Else
             ' An unmatched page resets OutIndex so a following customs or extra page is not
             ' attached to an older order.

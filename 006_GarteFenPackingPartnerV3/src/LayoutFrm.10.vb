@@ -3,25 +3,6 @@ Imports mshtml
 Partial Public Class LayoutFrm
     Inherits TabForm
 
-    Private Enum BorderStyleEnum
-        BdrNone = 0
-        BdrAll = 2 ^ 0
-        BdrLeft = 2 ^ 1
-        BdrRight = 2 ^ 2
-        BdrTop = 2 ^ 3
-        BdrBottom = 2 ^ 4
-    End Enum
-
-    Private Enum BorderWidthEnum
-        Bdr1px = 1
-        BdrHalf = 2
-        Bdr1mm = 3
-        Bdr2mm = 4
-        Bdr3mm = 5
-        Bdr4mm = 6
-        Bdr5mm = 7
-    End Enum
-
     Private Enum FieldAlignEnum
         None = 0
         Left = 1

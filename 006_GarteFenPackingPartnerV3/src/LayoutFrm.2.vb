@@ -7,7 +7,6 @@ Imports System.ComponentModel
 Imports System.Windows
 Imports System.Windows.Forms
 
-<Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class LayoutFrm : Inherits TabForm
 
 #Region "Fields"

@@ -458,13 +458,6 @@ Partial Public Class LayoutFrm : Inherits TabForm
 
   '' Field Properties
   ' Text Alignment
-  Public Enum FieldAlignEnum
-    Left
-    Centre
-    Right
-    Justify
-  End Enum
-
   Private Property FieldAlign() As FieldAlignEnum
     Get
       Dim S As String = ""
@@ -472,8 +465,8 @@ Partial Public Class LayoutFrm : Inherits TabForm
       If S Is Nothing Then
         Return FieldAlignEnum.Left
       Else
-        ' Any other value, such as "start", makes Switch return Nothing, which converts to Left.
-        Return Switch(S = "left", FieldAlignEnum.Left,
+        ' Any other value, such as "start", makes Switch return Nothing, which converts to None.
+        Return Interaction.Switch(S = "left", FieldAlignEnum.Left,
                       S = "center", FieldAlignEnum.Centre,
                       S = "right", FieldAlignEnum.Right,
                       S = "justify", FieldAlignEnum.Justify)
@@ -514,7 +507,7 @@ Partial Public Class LayoutFrm : Inherits TabForm
   ' Colour.
   Private Property FieldColour() As Color
     Get
-      Return CStr(GetCurrentStyle.color).FromRGB
+      Return CStr(GetCurrentStyle.color).FromHtml
     End Get
     Set(ByVal Value As Color)
       SetCurrentStyle(FieldStyleEnum.Colour, Value.ToHtml)

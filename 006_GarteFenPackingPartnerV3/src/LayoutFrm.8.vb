@@ -96,7 +96,7 @@ Partial Public Class LayoutFrm
       If RecordTab.ActiveRecord.SaleID = "" Then
         .Printer.Records = DummyRecords(MSDoc.getElementsByName("repeat").length - 1)
       Else
-        .Printer.Records = ToArray(RecordTab.ActiveRecord)
+        .Printer.Records = RecordMod.ToArray(RecordTab.ActiveRecord)
       End If
       .Printer.Settings = Settings
       ' The selected and reverse options are disabled while printing from the designer.

@@ -161,6 +161,9 @@ Partial Public Class LayoutFrm
     Private DragDiv As mshtml.IHTMLElement
     Private DragBar As mshtml.IHTMLElement
 
+    'the frame that ActiveFrame last tinted, so the tint can be cleared when another becomes active.
+    Private hv As mshtml.IHTMLElement
+
     'the spot where the item gets dropped will begin with a selection, which we store here to avoid losing it as we drag.
     Private Range As mshtml.IHTMLControlRange
 

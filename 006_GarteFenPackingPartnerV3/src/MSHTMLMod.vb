@@ -10,6 +10,7 @@ Public Module MSHTMLMod
 
 #Region " Extention Functions "
 
+	<System.Runtime.CompilerServices.Extension()>
 	Public Iterator Function ChildElements(Elm As IHTMLElement) As IEnumerable(Of IHTMLElement)
 
 		For Each Item As IHTMLElement In Elm.children
@@ -651,6 +652,19 @@ Public Module MSHTMLMod
 		Next
 
 		Return Code & "</select>"
+	End Function
+
+	''' <summary>
+	''' A value of a record row with Title as its tooltip: one value as a line, the values of a
+	''' combined record ("||"-joined) as a drop-down to pick from. No value gives "".
+	''' </summary>
+	Friend Function ToSelect(Text As String, Title As String) As String
+		Dim Values = Split(If(Text, ""), "||").Where(Function(V) V > "").Select(Function(V) System.Net.WebUtility.HtmlEncode(V)).ToArray
+		Select Case Values.Length
+			Case 0 : Return ""
+			Case 1 : Return $"<div title='{Title}'>{Values(0)}</div>"
+			Case Else : Return $"<select title='{Title}'>{String.Concat(Values.Select(Function(V) $"<option>{V}</option>"))}</select>"
+		End Select
 	End Function
 
 

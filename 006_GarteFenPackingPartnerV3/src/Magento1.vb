@@ -41,7 +41,7 @@ Friend Class Magento1
   Friend Sub [CollectEnd](Collect As CollectCls) Implements [FXChannel].[CollectEnd]
   End Sub
 
-  Friend Sub [CollectRecord](Sender As CollecterCls) Implements [FXChannel].[CollectRecord]
+  Friend Sub [CollectRecord](Sender As FXCollecterCls) Implements [FXChannel].[CollectRecord]
     ' Any state other than Record is taken as a product page read for an item image.
     If Sender.NavState = FXManual.StateEnum.Record Then
       GetRecord(Sender)
@@ -66,7 +66,7 @@ Friend Class Magento1
   ''' url="..." in the reply is queued so GetItemImage can read and cache the image. Without a
   ''' SearchUrl, nothing is queued and the thumbnail stays.
   ''' </summary>
-  Private Sub GetCacheImage(Sender As CollecterCls, Index As Integer, SKU As String, ByRef Image As String)
+  Private Sub GetCacheImage(Sender As FXCollecterCls, Index As Integer, SKU As String, ByRef Image As String)
     Dim Data() As String = {}
 
     If Sender.Cache.GetData(SKU, Data) Then
@@ -111,7 +111,7 @@ Friend Class Magento1
   ''' "T:" and "M:" lines are stored as phone and mobile with the prefix kept, and "F:" lines are
   ''' dropped. All other lines are address lines, and the first one is the name.
   ''' </summary>
-  Friend Sub [GetContact](Sender As CollecterCls, ByRef Contact As ContactStruct, Name As String)
+  Friend Sub [GetContact](Sender As FXCollecterCls, ByRef Contact As ContactStruct, Name As String)
     Dim Lines() As String = SplitLines(InnerText(XPath(Sender.Document, $"//h4[text()='{Name}']/../following::address")))
     For Each Line In Lines
       If Line.StartsWith("T:") Then
@@ -125,7 +125,7 @@ Friend Class Magento1
     Contact.Name = Contact.AddLines.First
   End Sub
 
-  Private Function GetField(Sender As CollecterCls, Name As String) As String
+  Private Function GetField(Sender As FXCollecterCls, Name As String) As String
     Return InnerText(XPath(Sender.Document, $"//label[text()='{Name}']/../following::td"))
   End Function
 
@@ -133,7 +133,7 @@ Friend Class Magento1
   ''' With no gallery div, the state moves to Timer and the item is left alone. A found image is
   ''' cached under the item's SKU so later orders skip the search.
   ''' </summary>
-  Private Sub GetItemImage(Sender As CollecterCls)
+  Private Sub GetItemImage(Sender As FXCollecterCls)
     With Sender
       Dim ImgDiv As GeckoHtmlElement = XPath(.Document, "//tr[@id='media_gallery_content-image-1']/td/div")
       If ImgDiv Is Nothing Then
@@ -146,7 +146,7 @@ Friend Class Magento1
         With .Record.Invoice.Items(.QueueItem.Index)
           ' The path between the first pair of single quotes in onmouseover is appended to the
           ' shop's media catalog folder.
-          .Image = $"{Domain(Sender.Url)}/media/catalog/product{Path}"
+          .Image = $"{ExtensionMod.Domain(Sender.Url)}/media/catalog/product{Path}"
           Sender.Cache.SetData(.SKU, {.Image})
         End With
       End If
@@ -157,7 +157,7 @@ Friend Class Magento1
     Collect.LastPage = XPath(Web.Document, "//img[@alt='Go to Next page']") Is Nothing
   End Sub
 
-  Private Sub GetRecord(Sender As CollecterCls)
+  Private Sub GetRecord(Sender As FXCollecterCls)
     On Error Resume Next
 
     With Sender.Record
@@ -228,7 +228,7 @@ Friend Class Magento1
           ' Without a discount row these lines fail, and the discount fields stay unset.
           Node = XPath(Node, "//td[contains(text(),'Discount')]")
           .DiscountName = Node.TextContent.Mid("(", ")")
-          .Discount = XPath(Node, "following::td/span").TextContent.ToCur().Negate()
+          .Discount = -XPath(Node, "following::td/span").TextContent.ToCur()
         End With
       End If
     End With
@@ -264,7 +264,7 @@ Friend Class Magento1
     Collect.SellerId = Web.Url.ToString.HostName
   End Sub
 
-  Private Function IsShippingAddress(Sender As CollecterCls) As Boolean
+  Private Function IsShippingAddress(Sender As FXCollecterCls) As Boolean
     Return Not XPath(Sender.Document, "//h4[text()='Shipping Address']") Is Nothing
   End Function
 
@@ -276,7 +276,7 @@ Friend Class Magento1
     XPath(Web.Document, "//img[@alt='Go to Next page']").Click()
   End Sub
 
-  Friend ReadOnly Property [Name]() As String
+  Friend ReadOnly Property [Name]() As String Implements [FXChannel].Name
     Get
       Return [ENGLISH]
     End Get
@@ -286,7 +286,7 @@ Friend Class Magento1
   ''' "Flat Rate - Fixed (Standard)" gives "Standard": the part after " - ", narrowed to its
   ''' parentheses if present. Text without " - " fails here, and GetRecord leaves ShipMethod unset.
   ''' </summary>
-  Private Function ShipMethod(Sender As CollecterCls) As String
+  Private Function ShipMethod(Sender As FXCollecterCls) As String
     Dim Parts As String() = XPath(Sender.Document, "//h4[@class='icon-head head-shipping-method']/../following-sibling::fieldset/strong").
                                    TextContent.SplitStr(" - ")
     ShipMethod = Parts(1)
@@ -305,7 +305,7 @@ Friend Class Magento1
   ''' An order view clicks Ship or Deliver, or confirms at once if neither button exists. The
   ''' shipment form is filled and submitted, and any other page fails.
   ''' </summary>
-  Friend Sub [UpdateRecord](Sender As DespatcherCls) Implements [FXChannel].[UpdateRecord]
+  Friend Sub [UpdateRecord](Sender As FXDespatcherCls) Implements [FXChannel].[UpdateRecord]
     On Error Resume Next
 
     '// Requires relevant language checks

@@ -194,7 +194,7 @@ Err:
   End Sub
 
   Function GetChannel(ByVal Collect As CollectCls, ByVal Web As DVBrowser) As Boolean Implements DVChannel.GetChannel
-    If [Like](Web.DocumentTitle, "*Orders*Magento Admin*") Then
+    If CompareMod.Like(Web.DocumentTitle, "*Orders*Magento Admin*") Then
       If Web.Url.ToString.Contains("/order/") Then
         If Web.Url.ToString().Contains("order_id") Then
           Collect.SaleId = Mid(Web.Url.ToString(), "_id/", "/")
@@ -202,7 +202,7 @@ Err:
         Collect.Channel = ENGLISH
         ' Every API call is built on Server, and CheckCredentials refuses to run until it is set
         ' here.
-        Server = Domain(Web.Url)
+        Server = ExtensionMod.Domain(Web.Url)
         Return True
       Else
 
@@ -303,8 +303,8 @@ Err:
     Dim Table As DVTable = DOMView2.Globals.DVTable(Web.document.QueryXPath("//table[@class='data-grid data-grid-draggable']"))
     If Table IsNot Nothing Then
       ' One is added because XPath td[] positions count from 1.
-      Dim ColAct As Integer = ColIndex(Table, "Action") + 1
-      Dim ColDate As Integer = ColIndex(Table, "Purchase Date") + 1
+      Dim ColAct As Integer = DOMViewMod.ColIndex(Table, "Action") + 1
+      Dim ColDate As Integer = DOMViewMod.ColIndex(Table, "Purchase Date") + 1
       For Each CheckL As DVHTMLElement In Table.QueryXPathAll("//td[@class='data-grid-checkbox-cell']")
         Dim Idx As Integer = Sales.Items.Extend(1)
         With Sales.Items(Idx)

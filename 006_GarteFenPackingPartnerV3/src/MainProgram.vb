@@ -12,6 +12,9 @@ Module MainProgram
   Friend AppClosing As Boolean
 
   Private Mutex As Mutex
+  Private Activator As Net.Sockets.TcpListener
+  ' Loopback port held by a running copy, one for each mode: Main 51901, Client 51902.
+  Private Const ActivatePort As Integer = 51900
 #End Region
 
 #Region "Main routines"
@@ -20,6 +23,7 @@ Module MainProgram
     None
     Main
     Client
+    External
   End Enum
 
   ''' <summary>
@@ -38,16 +42,54 @@ Module MainProgram
         Mutex = New System.Threading.Mutex(True, "Packing Station", NewInstance)
     End Select
 
+    ' Mono keeps a named mutex inside its own process, so each mode also holds a loopback port
+    ' that a second copy cannot take.
+    If NewInstance Then
+      Activator = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, ActivatePort + ProgramMode)
+      Try
+        Activator.Start()
+        Activator.BeginAcceptTcpClient(AddressOf ActivateRequested, Nothing)
+      Catch ex As Net.Sockets.SocketException
+        NewInstance = False
+      End Try
+    End If
+
     If NewInstance = False Then
-      ' ProgramMode is passed as wParam, so the running copy can tell which mode is being asked to
-      ' come forward.
-      PostMessage(HWND_BROADCAST, PP_ACTIVATE, ProgramMode, 0&)
+      ' The PP_ACTIVATE broadcast of user32 reaches no window under Mono: the running copy of this
+      ' mode is asked through its port, and hands PP_ACTIVATE (wParam ProgramMode) to its windows.
+      Try
+        Using Client As New Net.Sockets.TcpClient
+          Client.Connect(Net.IPAddress.Loopback, ActivatePort + ProgramMode)
+        End Using
+      Catch ex As Net.Sockets.SocketException
+      End Try
       Return False
     End If
 
     Return True
 
   End Function
+
+  ''' <summary>
+  ''' A second copy asked this one to come forward: PP_ACTIVATE goes to each top-level HelpForm, as
+  ''' the broadcast delivers it, and HelpForm.WndProc brings the window forward.
+  ''' </summary>
+  Private Sub ActivateRequested(Result As IAsyncResult)
+    Try
+      Activator.EndAcceptTcpClient(Result).Close()
+      Activator.BeginAcceptTcpClient(AddressOf ActivateRequested, Nothing)
+    Catch ex As ObjectDisposedException
+      Exit Sub
+    End Try
+    If MainWindow Is Nothing OrElse Not MainWindow.IsHandleCreated Then Exit Sub
+    MainWindow.BeginInvoke(
+      Sub()
+        Dim WndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        For Each Window As HelpForm In Application.OpenForms.OfType(Of HelpForm).Where(Function(F) F.TopLevel).ToArray
+          WndProc.Invoke(Window, {Message.Create(Window.Handle, PP_ACTIVATE, New IntPtr(ProgramMode), IntPtr.Zero)})
+        Next
+      End Sub)
+  End Sub
 
   Friend MainWindow As Form
   Public Sub CreateMainForm()

@@ -111,7 +111,7 @@ Handler:
 
     Fldrs.Add(AppFolder)
 
-    For Each Fldr As String In Directory.GetDirectories(AppFolder, "*", SearchOption.AllDirectories)
+    For Each Fldr As String In Directory.GetDirectories(AppFolder, "*", System.IO.SearchOption.AllDirectories)
       If CanExport(Fldr) Then
         Fldrs.Add(Fldr)
       End If

@@ -7,7 +7,7 @@ Module MyHermesAPILabel
 
   Friend Function CreateMyHermesLabel(ByRef Rec As RecordStruct) As Boolean
     On Error Resume Next
-    Dim L() As String = Fmt.Carrierlines(Rec.Delivery.Address, True)
+    Dim L() As String = Fmt.Carrierlines(Rec.Delivery.Address)
     Dim Post As New JSONBuilder
 
     Post.OpenArray("parcels")
@@ -100,7 +100,7 @@ Module MyHermesAPILabel
       Using MS As New System.IO.MemoryStream(Convert.FromBase64String(Data))
         Using PDF As New PDFWrapper
           LoadStream(PDF, MS)
-          Return SaveCarrierImage(GetImage(PDF, 1), Name, DemandLabel.APISender.Rotate)
+          Return SaveCarrierImage(PDFImageMod.GetImage(PDF, 1), Name, DemandLabel.APISender.Orient)
         End Using
       End Using
     Catch Ex As Exception

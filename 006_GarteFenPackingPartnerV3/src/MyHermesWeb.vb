@@ -56,7 +56,7 @@ Friend Class MyHermesWeb
 			If rec.Carrier.Export = "MyHermes" Then
 				If CE.SaveAll OrElse rec.Carrier.Saved = False Then
 					' Address parts 1 to 5 are written. Element 0 is not.
-					Address = Fmt.CarrierLines(rec.Delivery.Address, False)
+					Address = Fmt.CarrierLines(rec.Delivery.Address)
 					C.AppendFormat("""{0}"",""{1}"",""{2}"",""{3}"",""{4}"",""{5}"",""{6}""," _
 						& "", Address(1), Address(2), Address(3), Address(4), Address(5), rec.Delivery.FirstName, rec.Delivery.LastName)
 					C.AppendFormat("""{0}"",""{1}"",""{2}"",""{3}""," _

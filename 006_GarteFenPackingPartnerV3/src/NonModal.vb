@@ -5,7 +5,7 @@ Module NonModal
   Private CredDlg As New CredentialsDlg
 
   Friend Sub CredentialsChanged()
-    LoadSharedCreds()
+    Credentials.LoadSharedCreds()
 
     If OptDlg.Visible Then
       OptDlg.LoadClientCredentials()
@@ -21,6 +21,7 @@ Module NonModal
     End With
   End Sub
 
+  <System.Runtime.CompilerServices.Extension>
   Friend Function ShowCentre(ByVal Dlg As CommonDialog) As DialogResult
     If Form.ActiveForm Is Nothing Then
       Return Dlg.ShowDialog()

@@ -46,13 +46,13 @@ Friend Class OSCommerce : Implements FXChannel
 #End Region
 #Region " Collect "
 
-    Private Function CellValue(Sender As CollecterCls, Text As String) As String
+    Private Function CellValue(Sender As FXCollecterCls, Text As String) As String
 
         Return InnerText(XPath(Sender.Document, String.Format("//b[text()='{0}']/../following::td", Text)))
 
     End Function
 
-    Friend Sub CollectRecord(Sender As CollecterCls) Implements FXChannel.CollectRecord
+    Friend Sub CollectRecord(Sender As FXCollecterCls) Implements FXChannel.CollectRecord
 
         ' A failed lookup only skips that statement and leaves the field as it was. The rest
         ' of the record is still collected.
@@ -263,7 +263,7 @@ Friend Class OSCommerce : Implements FXChannel
 #End Region
 #Region " General "
 
-    Friend ReadOnly Property Name As String
+    Friend ReadOnly Property Name As String Implements FXChannel.Name
 
         Get
 
@@ -285,7 +285,7 @@ Friend Class OSCommerce : Implements FXChannel
 #End Region
 #Region " Update "
 
-    Friend Sub UpdateRecord(Sender As DespatcherCls) Implements FXChannel.UpdateRecord
+    Friend Sub UpdateRecord(Sender As FXDespatcherCls) Implements FXChannel.UpdateRecord
 
         On Error Resume Next
 
@@ -388,7 +388,7 @@ Friend Class OSCommerce2 : Implements FXChannel
 #End Region
 #Region " Collect "
 
-    Private Function Payment(Sender As CollecterCls) As String
+    Private Function Payment(Sender As FXCollecterCls) As String
 
         Dim pay = InnerText(XPath(Sender.Document, "//legend[text()='Payment Method:']/following::p"))
 
@@ -417,7 +417,7 @@ Friend Class OSCommerce2 : Implements FXChannel
 
     End Function
 
-    Friend Sub CollectRecord(Sender As CollecterCls) Implements FXChannel.CollectRecord
+    Friend Sub CollectRecord(Sender As FXCollecterCls) Implements FXChannel.CollectRecord
 
         On Error Resume Next
 
@@ -630,7 +630,7 @@ Friend Class OSCommerce2 : Implements FXChannel
 #End Region
 #Region " General "
 
-    Friend ReadOnly Property Name As String
+    Friend ReadOnly Property Name As String Implements FXChannel.Name
 
         Get
 
@@ -652,7 +652,7 @@ Friend Class OSCommerce2 : Implements FXChannel
 #End Region
 #Region " Update "
 
-    Friend Sub UpdateRecord(Sender As DespatcherCls) Implements FXChannel.UpdateRecord
+    Friend Sub UpdateRecord(Sender As FXDespatcherCls) Implements FXChannel.UpdateRecord
 
         On Error Resume Next
 

@@ -41,7 +41,7 @@ Friend Class OpenCart1
   Friend Sub [CollectEnd](Collect As CollectCls) Implements [FXChannel].[CollectEnd]
   End Sub
 
-  Friend Sub [CollectRecord](Sender As CollecterCls) Implements [FXChannel].[CollectRecord]
+  Friend Sub [CollectRecord](Sender As FXCollecterCls) Implements [FXChannel].[CollectRecord]
     ' Record reads the order page and GetItems reads a product page queued by GetRecord. Other
     ' states are ignored.
     Select Case Sender.NavState
@@ -75,7 +75,7 @@ Friend Class OpenCart1
   ''' Prefix picks the tab, so "payment" reads div tab-payment. Under On Error Resume Next a missing
   ''' label skips only its own line and leaves that slot unset.
   ''' </summary>
-  Private Function GetContact(Sender As CollecterCls, Prefix As String) As ContactStruct
+  Private Function GetContact(Sender As FXCollecterCls, Prefix As String) As ContactStruct
     '// Requires relevant language checks
     Dim [Address](7) As String
 
@@ -103,7 +103,7 @@ Friend Class OpenCart1
     Collect.LastPage = XPath(Web.Document, "//a[text()='>']") Is Nothing
   End Sub
 
-  Private Sub GetProduct(Sender As CollecterCls)
+  Private Sub GetProduct(Sender As FXCollecterCls)
     On Error Resume Next
 
     With Sender.Record.Invoice
@@ -122,7 +122,7 @@ Friend Class OpenCart1
     End With
   End Sub
 
-  Private Sub GetRecord(Sender As CollecterCls)
+  Private Sub GetRecord(Sender As FXCollecterCls)
     On Error Resume Next
 
     With Sender.Record
@@ -219,7 +219,7 @@ Friend Class OpenCart1
     XPath(Web.Document, "//a[text()='>']").Click()
   End Sub
 
-  Friend ReadOnly Property [Name]() As String
+  Friend ReadOnly Property [Name]() As String Implements [FXChannel].Name
     Get
       Return [ENGLISH]
     End Get
@@ -246,7 +246,7 @@ Friend Class OpenCart1
   ''' Timer. Later Timer passes confirm once a success div appears. An order already in the target
   ''' status is confirmed without resubmitting, and a missing status list means Failed.
   ''' </summary>
-  Friend Sub [UpdateRecord](Sender As DespatcherCls) Implements [FXChannel].[UpdateRecord]
+  Friend Sub [UpdateRecord](Sender As FXDespatcherCls) Implements [FXChannel].[UpdateRecord]
     If Sender.NavState = FXManual.StateEnum.Timer Then
       If XPath(Sender.Document, "//div[@class='success']") IsNot Nothing Then
         Sender.NavState = FXManual.StateEnum.Confirmed
@@ -285,8 +285,8 @@ Friend Class OpenCart1
     Despatch.ChangeTo = Ini.Str(ENUPDATE, "UpdateStatus", "Shipped")
     Dim Token As String = ""
     For Each Upd In Despatch.Updates
-      Token = UrlToken(Upd.UpdateUrl)
-      Despatch.Updates(Upd.Index).UpdateUrl = Upd.UpdateUrl.Replace(Token, UserToken)
+      Token = UrlToken(Upd.SaleUrl)
+      Despatch.Updates(Upd.Index).SaleUrl = Upd.SaleUrl.Replace(Token, UserToken)
     Next
   End Sub
 

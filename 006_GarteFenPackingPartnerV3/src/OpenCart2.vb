@@ -22,7 +22,7 @@ Friend Class OpenCart2
     ''' cell needs at least three lines. Index picks the column: 1 is the payment address, 2 is the
     ''' delivery address.
     ''' </summary>
-    Private Function Address(Sender As CollecterCls, Index As Integer) As String
+    Private Function Address(Sender As FXCollecterCls, Index As Integer) As String
         Dim Lines = GeckoMod.InnerText(GeckoMod.XPath(Sender.Document, $"//td[text()='Payment Address']/../../../tbody/tr/td[{Index}]")).SplitLines
         With Lines
             Dim LineN = UBound(Lines), Line = Lines(LineN - 2), LineP As Integer = Line.Length
@@ -46,7 +46,7 @@ Friend Class OpenCart2
     Friend Sub CollectEnd(Collect As CollectCls) Implements FXChannel.CollectEnd
     End Sub
 
-    Friend Sub CollectRecord(Sender As CollecterCls) Implements FXChannel.CollectRecord
+    Friend Sub CollectRecord(Sender As FXCollecterCls) Implements FXChannel.CollectRecord
         ' Order pages are visited in Record state. Any other state is a product page queued by
         ' GetRecord.
         If Sender.NavState = FXManual.StateEnum.Record Then
@@ -84,7 +84,7 @@ Friend Class OpenCart2
         Collect.LastPage = GeckoMod.XPath(Web.Document, "//a[text()='>']") Is Nothing
     End Sub
 
-    Private Sub GetProduct(Sender As CollecterCls)
+    Private Sub GetProduct(Sender As FXCollecterCls)
         ' A missing field leaves that value unset, and the rest is still read.
         On Error Resume Next
         Dim ItemN As Integer = Sender.QueueItem.Index, SkuN, ModelN, LocateN As String
@@ -123,7 +123,7 @@ Friend Class OpenCart2
         End With
     End Sub
 
-    Private Sub GetRecord(Sender As CollecterCls)
+    Private Sub GetRecord(Sender As FXCollecterCls)
         On Error Resume Next
         With Sender.Record
             ' A page whose order_id differs from the record is not the requested order. It is
@@ -234,13 +234,13 @@ Friend Class OpenCart2
         GeckoMod.XPath(Web.Document, "//a[text()='>']").Click()
     End Sub
 
-    Friend ReadOnly Property Name As String
+    Friend ReadOnly Property Name As String Implements FXChannel.Name
         Get
             Return ENGLISH
         End Get
     End Property
 
-    Private Function RowValue(Sender As CollecterCls, Name As String) As String
+    Private Function RowValue(Sender As FXCollecterCls, Name As String) As String
         Return GeckoMod.XPath(Sender.Document, $"//button[@title='{Name}']/../../td[2]").TextContent.Trim
     End Function
 
@@ -250,7 +250,7 @@ Friend Class OpenCart2
     Friend Sub UpdateEnd(Despatch As DespatchCls) Implements FXChannel.UpdateEnd
     End Sub
 
-    Friend Sub UpdateRecord(Sender As DespatcherCls) Implements FXChannel.UpdateRecord
+    Friend Sub UpdateRecord(Sender As FXDespatcherCls) Implements FXChannel.UpdateRecord
         On Error Resume Next
         ' Second pass after the history button is clicked. With neither alert present, the state
         ' stays Timer and the page is checked again.
@@ -286,7 +286,7 @@ Friend Class OpenCart2
         ' Stored update URLs carry an older session token, so it is replaced with the one taken in
         ' GetChannel.
         Dim token = "" : For Each item In Despatch.Updates
-            token = UrlToken(item.UpdateUrl) : Despatch.Updates(item.Index).UpdateUrl = item.UpdateUrl.Replace(token, UserToken)
+            token = UrlToken(item.SaleUrl) : Despatch.Updates(item.Index).SaleUrl = item.SaleUrl.Replace(token, UserToken)
         Next
     End Sub
 

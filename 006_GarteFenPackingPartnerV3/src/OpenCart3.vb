@@ -124,7 +124,7 @@ Friend Class OpenCart3 : Implements DVChannel
                 .Weight = DVInput(Sender.document.QueryXPath("//input[@name='weight']")).value.ToDec(3)
                 ' Weight is held in kilograms. For example, 2 Pound becomes 0.907184, and any
                 ' other unit is left unchanged.
-                Select Case SelectedItem(DVSelect(Sender.document.QueryXPath("//select[@name='weight_class_id']"))).text
+                Select Case DVSelect(Sender.document.QueryXPath("//select[@name='weight_class_id']")).SelectedItem.text
                     Case "Gram" : .Weight /= 1000
                     Case "Pound" : .Weight *= 0.453592
                     Case "Ounce" : .Weight *= 0.0283495
@@ -133,7 +133,7 @@ Friend Class OpenCart3 : Implements DVChannel
                 .Width = DVInput(Sender.document.QueryXPath("//input[@name='width']")).value.ToDec(3)
                 .Depth = DVInput(Sender.document.QueryXPath("//input[@name='length']")).value.ToDec(3)
                 ' Dimensions are held in millimetres. For example, 12 Inch becomes 304.8.
-                Select Case SelectedItem(DVSelect(Sender.document.QueryXPath("//select[@name='length_class_id']"))).text
+                Select Case DVSelect(Sender.document.QueryXPath("//select[@name='length_class_id']")).SelectedItem.text
                     Case "Centimeter" : .Height *= 10 : .Width *= 10 : .Depth *= 10
                     Case "Inch" : .Height *= 25.4 : .Width *= 25.4 : .Depth *= 25.4
                 End Select
@@ -321,7 +321,7 @@ Local_Error:
         End If
         ' Already at the target status, so nothing is posted and no duplicate history entry is
         ' added.
-        If SelectedItem(Sta).text = Sender.Update.ChangeTo Then
+        If Sta.SelectedItem.text = Sender.Update.ChangeTo Then
             Sender.NavState = DVManual.StateEnum.Confirmed : Exit Sub
         End If
         SelectByText(Sta, Sender.Update.ChangeTo)

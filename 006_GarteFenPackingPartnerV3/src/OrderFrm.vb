@@ -308,7 +308,7 @@ Public Class OrderFrm
 
         On Error Resume Next
 
-        recs = ToArray(OrderRecs(Index))
+        recs = RecordMod.ToArray(OrderRecs(Index))
 
         If ShowErrorDialog(recs, "Manual order issues") = DialogResult.OK Then
             ' The fix is kept only if the record came back Ready. Index is reset so it matches the
@@ -630,7 +630,7 @@ Public Class OrderFrm
         Dim Err As Boolean
 
         If rView.Selected Then
-            recs = Selected(OrderRecs, False)
+            recs = RecordMod.Selected(OrderRecs, False)
         Else
             recs = RecordMod.Cloned(rView.Working)
         End If

@@ -290,7 +290,7 @@ Public Class OrderTab
 
         ' Works on a one-element copy. The copy is written back only if the dialog leaves it
         ' Ready, otherwise the stored order is unchanged.
-        Dim Recs() = ToArray(OrderRecs(Index))
+        Dim Recs = RecordMod.ToArray(OrderRecs(Index))
         If ShowErrorDialog(Recs, "Manual order issues") = DialogResult.OK Then
             If Recs(0).Status.TrailState = TrailStateEnum.Ready Then
                 OrderRecs(Index) = Recs(0)
@@ -586,7 +586,7 @@ Public Class OrderTab
         ' Ticked orders take priority. Without a tick, the records currently in the working view
         ' are transferred.
         If rView.Selected Then
-            Recs = Selected(OrderRecs, False)
+            Recs = RecordMod.Selected(OrderRecs, False)
         Else
             Recs = Cloned(rView.Working)
         End If

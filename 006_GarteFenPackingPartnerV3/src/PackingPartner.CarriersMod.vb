@@ -1,6 +1,6 @@
 Imports System.Text
 
-Public Module CarriersMod
+Partial Public Module CarrierMod
 
     Private CarrierNames() As String = My.Resources.Carrier_Names.SplitLines
     Private CarrierExports() As String = My.Resources.Carrier_Export.SplitLines
@@ -152,7 +152,7 @@ Public Module CarriersMod
 
                         Dim Nam = If(Add(0).Contains(" "), Add(0), "To " & Add(0))
                         Dim Wgt = .Weight / Rec.Invoice.ItemCount
-                        Dim Svc = CarrierMod.ExportCode(Rec.Carrier)
+                        Dim Svc = CarrierAPI.ExportCode(Rec.Carrier)
                         For Each Item In Rec.Invoice.Items
                             If Item.Total >= 0 Then
                                 Data.AppendFormat("{0},{1},{2},{3},{4},{5},{6},{7},{8}", Nam, Add(1), Add(2), Add(3), Add(4), Add(5), CnDExc(Add(5), Add(6)), ShipPhone(Rec.Delivery), Rec.Delivery.Email)
@@ -685,6 +685,7 @@ Public Module CarriersMod
         End If
     End Function
 
+    <Runtime.CompilerServices.Extension>
     Public Function ShipNote(Notes As String, Optional SafePlace As String = "") As String
 
         'If General Note set then Return.
@@ -694,6 +695,7 @@ Public Module CarriersMod
 
     End Function
 
+    <Runtime.CompilerServices.Extension>
     Public Function ShipPhone(Delivery As ContactStruct, Optional Required As Boolean = False) As String
 
         'Is it the Delivery Mobile?
@@ -754,7 +756,7 @@ Public Module CarriersMod
         TNTDate &= Chr(CE.SendDate.Year - 1945)
     End Function
 
-    Structure PDFExtractStruct
+    Private Structure PDFExtractStruct
         Dim CropRect As Rectangle
         Dim Rotate As RotateFlipType
         Dim Image As Image

@@ -158,7 +158,7 @@ ErrorHandler:
 
                     Label = $"{Luid}_{Idx:000}"
 
-                    If Not SaveCarrierImage(GetImage(Pdf, Idx), Label, TrackId) Then
+                    If Not SaveCarrierImage(PDFImageMod.GetImage(Pdf, Idx), Label, TrackId) Then
                         Label = $"Failed to save image {Idx} from PDF"
                         Return False
                     End If

@@ -523,7 +523,7 @@ ErrorHandler:
 
         Loop
 
-        If Convert.ToBoolean(Rec.Invoice.IOSSValue) Then
+        If System.Convert.ToBoolean(Rec.Invoice.IOSSValue) Then
             ItemRow = Query(ItemTable, "#tax")
             If Not ItemRow Is Nothing Then
                 FirstChild(ItemRow).innerText = $"IOSS Tax {Rec.Invoice.IOSSType}"

@@ -22,7 +22,7 @@ Friend Class RecViewCtl
   Friend Inverted As Boolean
   Friend Checked As Boolean
 
-  Private Filters As New List(Of FilterStruct)
+  Private Filters As New List(Of RecViewMod.FilterStruct)
 
   Private MSDoc As HTMLDocument
   Private MSBase As HTMLTable
@@ -168,7 +168,7 @@ Friend Class RecViewCtl
     If Checked Then
       Return CBool(Rec.Selected Xor Inverted)
     Else
-      Return CBool(FilterRecord(Rec, Filters) Xor Inverted)
+      Return CBool(RecViewMod.FilterRecord(Rec, Filters) Xor Inverted)
     End If
   End Function
 
@@ -408,7 +408,7 @@ Friend Class RecViewCtl
   End Sub
 
   Private Sub txFilter_TypingStopped() Handles txFilter.TypingStopped
-    CreateFilters(txFilter.Text, Filters)
+    RecViewMod.CreateFilters(txFilter.Text, Filters)
     ShowRecords()
     RaiseEvent FilterChanged()
   End Sub

@@ -167,7 +167,7 @@ Module RecViewMod
 
     Dim Marks() As String = {}
 
-    For Each Filter In Filters
+    For Each Filter As FilterStruct In Filters
       ' Add filter to highlight text
       Marks.Add(Filter.Find)
     Next

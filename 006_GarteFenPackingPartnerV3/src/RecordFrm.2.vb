@@ -210,7 +210,7 @@ Partial Public Class RecordFrm
 
         If StartAction() = False Then Exit Sub
 
-        For Each Item In CarrierPresets
+        For Each Item In CarrierPresetMod.CarrierPresets
             ' Every preset with this name is applied in turn, so a duplicate name applies more
             ' than once.
             If Item.Name = Name Then QueryAmendCarrier(Records, Item.Carrier, True)
@@ -224,7 +224,7 @@ Partial Public Class RecordFrm
 
         For Each Rec In GetRecords(CurrData.Records, RecordMod.ViewModeEnum.Packing, "")
 
-            If Rec.Status.TrailState < RecordMod.StatusEnum.Dispatched Then
+            If Rec.Status.TrailState < TrailMod.TrailStateEnum.Shipped Then
 
                 AddConversion(Rec.Invoice)
                 ' Index is reset to the record's position in the new list, so later code that
@@ -417,7 +417,7 @@ Partial Public Class RecordFrm
             btSort.DropDownItems.RemoveAt(3)
         End While
 
-        For Each Name In ScriptEvents.Records_AddSortMenu(SortNames.ToList)
+        For Each Name As String In ScriptEvents.Records_AddSortMenu(SortNames.ToList)
             With btSort.DropDownItems.Add(Name)
                 .ImageScaling = ToolStripItemImageScaling.None
 
@@ -536,7 +536,7 @@ Partial Public Class RecordFrm
                 ' This runs on the background worker thread, so the status update and the message
                 ' are marshalled to the UI thread with Invoke.
                 Invoke(Sub()
-                           UpdateAllStatus(Recs)
+                           UpdateAllStatus(Recs, False)
                            ShowUserMessage($"{Now.ToShortTimeString}: Packing status updated")
                        End Sub)
                 Return True
@@ -710,7 +710,7 @@ Partial Public Class RecordFrm
         If CheckSelected() Then
             AddRecordNote(SelectedRecords)
         Else
-            AddRecordNote(ToArray(ActiveRecord))
+            AddRecordNote(RecordMod.ToArray(ActiveRecord))
         End If
     End Sub
 

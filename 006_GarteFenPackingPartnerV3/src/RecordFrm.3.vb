@@ -155,7 +155,7 @@ Partial Public Class RecordFrm
             ' The carrier and method spans are looked up within the clicked link's table row.
             ' Edits therefore apply to that row only.
             Dim Parent As mshtml.IHTMLElement = MSHTMLMod.Parent(MSElement(Doc.ActiveElement), "tr")
-            Using Dlg As New CarrierNameDlg
+            Using Dlg As New CarrierSettingsDlg
                 With Dlg.Ctl
                     .cbCarrier.Text = Query(Parent, "span[id='carrier']").innerText
                     .txMethod.Text = Query(Parent, "span[id='method']").innerText
@@ -277,7 +277,7 @@ Partial Public Class RecordFrm
                                 End With
                             Next
                             If Dlg.chOpt2.Checked Then
-                                QueuePackingRecords(Records)
+                                ClientSharing.QueuePackingRecords(Records)
                             End If
                             UpdateAllStatus(Records, True, True)
                         End If
@@ -315,7 +315,7 @@ Partial Public Class RecordFrm
                         UpdateAllStatus(Records, True, True)
                         ScriptEvents.Records_AfterMarkPrinted(Records)
                         If .chOpt2.Checked Then
-                            QueuePackingRecords(Records)
+                            ClientSharing.QueuePackingRecords(Records)
                             EnablePackingCheck(True)
                         End If
                         ' Returns True only when the dialog is confirmed. Cancel refocuses the
@@ -431,7 +431,7 @@ Partial Public Class RecordFrm
                     .Caption = $"Send {Records.Count} records to apps"
                     If .ShowDialog(Me) = DialogResult.OK Then
                         .GetConfirmed(Records, , AddressOf EnumClient)
-                        QueuePackingRecords(Records)
+                        ClientSharing.QueuePackingRecords(Records)
                         UpdateAllStatus(Records, True, True)
                         EnablePackingCheck(True)
                     End If
@@ -472,7 +472,7 @@ Partial Public Class RecordFrm
             UpdateCarrierFromExport(Records)
             ScriptEvents.Records_BeforeMarkShipped(Records)
             With Dlg
-                ConfirmLists.GetShippingList(Records, , , Scan, .InnerHtml)
+                ConfirmLists.GetShippingList(Records, "", False, Scan, .InnerHtml)
                 If Scan Then
                     .Text = "Scan Records"
                     .Caption = "Mark {0} records"
@@ -599,7 +599,8 @@ Partial Public Class RecordFrm
         AddToStored(ActiveRecord, Stored)
         WriteStored(Stored)
         BGWriteSyncSplits(NewRecords)
-        With ActiveRecord
+        Dim Original As RecordStruct = ActiveRecord
+        With Original
             .Status.Despatch = "Split Despatch"
             .Status.Parcels = lstUpdate.ToArray
             UpdateDespatchStatus(.ToArray)

@@ -671,7 +671,7 @@ Private Sub HoldActiveRecord()
 
   [Set](Record.Status.TrailFlags, TrailFlagsEnum.Holding)
 
-  UpdateAllStatus(ToArray(Record), True, True)
+  UpdateAllStatus(RecordMod.ToArray(Record), True, True)
 
   FinishAction()
   '========
@@ -793,7 +793,7 @@ Public Sub ImportTrackIds(Track As InsertTrackingCls)
 
   'Apply tracking number to matched record
 
-  For Each Info In Track.Info
+  For Each Info As InsertTrackingCls.InfoStruct In Track.Info
 
   For Each Rec In CustRecords
 

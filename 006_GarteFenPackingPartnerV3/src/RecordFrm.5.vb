@@ -414,7 +414,7 @@ L0:     WriteError("")
             ConfirmSendEmails(SelectedRecords)
         Else
             ' With nothing selected, only the active record is emailed.
-            ConfirmSendEmails(ToArray(ActiveRecord))
+            ConfirmSendEmails(RecordMod.ToArray(ActiveRecord))
         End If
     End Sub
 
@@ -443,7 +443,7 @@ L0:     WriteError("")
         mnTradeBox.Visible = Tradebox.TradeboxEnabled
         mnTradeBox.Enabled = Searching
         If Searching Then
-            mnTradeBox.Text = ViewCount & " for TradeBox"
+            mnTradeBox.Text = ViewCount(ViewMode) & " for TradeBox"
         Else
             mnTradeBox.Text = "For TradeBox"
         End If

@@ -50,21 +50,21 @@ Partial Public Class RecordFrm
 
     Friend Sub QueryApplyLookup()
         If Msg.Show("Apply any changes in the lookup to all unprinted records?", "", "",
-                    MsgButtons.YesNo, MsgBeeps:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
+                    MsgButtons.YesNo, beep:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
             ApplyLookupToCurrent()
         End If
     End Sub
 
     Friend Sub QueryApplyShipping()
         If Msg.Show("Reapply shipping rules to unprinted records?", "", "",
-                    MsgButtons.YesNo, MsgBeeps:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
+                    MsgButtons.YesNo, beep:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
             ReapplyShippingRules()
         End If
     End Sub
 
     Friend Sub QueryApplyTranslation()
         If Msg.Show("Reapply translation to all unprinted records?", "", "",
-                    MsgButtons.YesNo, MsgBeeps:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
+                    MsgButtons.YesNo, beep:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
             ApplyConversion()
         End If
     End Sub
@@ -83,7 +83,7 @@ Partial Public Class RecordFrm
                 Case "Always"
                     AutoChangeView()
                 Case "Ask"
-                    If Msg.Show(String.Format("There are no {0} records, change to next view with records?", ViewName), "", "", MsgButtons.YesNo, MsgBeeps:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
+                    If Msg.Show(String.Format("There are no {0} records, change to next view with records?", ViewName), "", "", MsgButtons.YesNo, beep:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
                         'change view to next with records
                         AutoChangeView()
                     End If
@@ -92,7 +92,7 @@ Partial Public Class RecordFrm
     End Sub
 
     Private Sub QueryClearRecordTags(ByVal Records() As RecordStruct)
-        If Msg.Show("Clear selected record tags?", "", "", MsgButtons.YesNo, MsgBeeps:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
+        If Msg.Show("Clear selected record tags?", "", "", MsgButtons.YesNo, beep:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
             ClearRecordTags(Records)
         End If
     End Sub
@@ -115,7 +115,7 @@ Partial Public Class RecordFrm
                 FinishAction()
             End If
         Else
-            Msg.Show("There are no records that require labels", "", "", MsgButtons.OKOnly, MsgBeeps:=MsgBeeps.Asterisk)
+            Msg.Show("There are no records that require labels", "", "", MsgButtons.OKOnly, beep:=MsgBeeps.Asterisk)
             Return False
         End If
     End Function
@@ -129,11 +129,11 @@ Partial Public Class RecordFrm
                     cdlg.DocumentClick = AddressOf AmendCarrierClick
                     ShowShippingDate(cdlg)
                     If cdlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                        cdlg.GetConfirmed(Records, Nothing, AddressOf ii)
+                        cdlg.GetConfirmed(Records, Nothing, AddressOf EnumCarrier)
                         ExportCarrier(Records, cdlg.BoxDate.SelectedIndex)
                     End If
                 Else
-                    Msg.Show("There are no selected records ready to export for a carrier", "", "", MsgButtons.OKOnly, MsgBeeps:=MsgBeeps.Asterisk)
+                    Msg.Show("There are no selected records ready to export for a carrier", "", "", MsgButtons.OKOnly, beep:=MsgBeeps.Asterisk)
                 End If
             End Using
             FinishAction()
@@ -144,7 +144,7 @@ Partial Public Class RecordFrm
         If Not Tracking Then
             ' The user is asked only when tracking is off. The result is saved every time, so a
             ' True passed in is stored too.
-            Tracking = Msg.Show("Include tracking details with auto despatch?", "", "", MsgButtons.YesNo, MsgBeeps:=MsgBeeps.Asterisk) = MsgResult.Button1
+            Tracking = Msg.Show("Include tracking details with auto despatch?", "", "", MsgButtons.YesNo, beep:=MsgBeeps.Asterisk) = MsgResult.Button1
         End If
         Ini("Express", "Tracking", False) = Tracking
         Return Tracking
@@ -152,7 +152,7 @@ Partial Public Class RecordFrm
 
     Private Sub QueryReloadRecords()
         If Msg.Show("Reload current view from local file?", "", "",
-                    MsgButtons.YesNo, MsgBeeps:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
+                    MsgButtons.YesNo, beep:=MsgBeeps.Asterisk) = MsgResult.Button1 Then
             If StartAction() Then
                 ReloadRecords()
                 Me.wbView.Document.Focus()
@@ -166,7 +166,7 @@ Partial Public Class RecordFrm
         ' results.
         If ArchData.Records.Count Then
             'there are already search results
-            Select Case Msg.Show("Clear existing search?", "", "", MsgButtons.YesNoCancel, MsgBeeps:=MsgBeeps.Asterisk)
+            Select Case Msg.Show("Clear existing search?", "", "", MsgButtons.YesNoCancel, beep:=MsgBeeps.Asterisk)
                 Case MsgResult.Button1
                     SearchArchive(True)
 
@@ -307,9 +307,9 @@ Partial Public Class RecordFrm
             CurrData.Records.RemoveByIndex(combIndex.ToArray, Nothing)
 
             'update status
-            UpdateDespatchStatus(ToArray(retRec))
+            UpdateDespatchStatus(RecordMod.ToArray(retRec))
         Else
-            Msg.Show("Could not find original records to recombine", "", "", MsgButtons.OKOnly, MsgBeeps:=MsgBeeps.Asterisk)
+            Msg.Show("Could not find original records to recombine", "", "", MsgButtons.OKOnly, beep:=MsgBeeps.Asterisk)
         End If
     End Sub
 
@@ -446,7 +446,7 @@ Partial Public Class RecordFrm
             Select Case Msg.Show(String.Format("You are removing {0} split despatch{1}\nRemove other parts of the split record?",
                                                splitList.Count, Plural(splitList.Count, "es")), "Remove split records", "",
                                  MsgButtons.YesNo,
-                                 MsgBeeps:=MsgBeeps.Asterisk)
+                                 beep:=MsgBeeps.Asterisk)
                 Case MsgResult.Button1
                     'remove records by luid only
                     CurrData.Records.RemoveByLuid(luidList.ToArray)

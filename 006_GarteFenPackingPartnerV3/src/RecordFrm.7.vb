@@ -271,7 +271,7 @@ L0:
             Prg.Start("Searching records...")
             Cancel.Start()
             ' Without Clear, the existing archive records are passed to the search as they are.
-            If Clear Then ExtensionMod.Clear(ArchData.Records)
+            If Clear Then ArchData.Records.Clear()
             FindText = txSearch.Text.Trim()
             If RecordSearch.SearchRecords(DateMen.FromDate, DateMen.ToDate, FindText, True, DateMen.UseCollect, ArchData.Records) Then
                 Prg.Caption = "Loading search..."
@@ -290,7 +290,7 @@ L0:
         Get
             ' In search mode the selection comes from all archive records, not only those passing
             ' the filter.
-            If ViewMode = ViewModeEnum.Search Then Return Selected(ArchData.Records, False)
+            If ViewMode = ViewModeEnum.Search Then Return RecordMod.Selected(ArchData.Records, False)
             Return GetRecords(FilterRecs, TrailStateEnum.Selected, True)
         End Get
     End Property

@@ -26,7 +26,7 @@ Module RecordMerging
     Friend Function ExcludedList(Rec As RecordStruct) As String
         ExcludedList = ""
         If Rec.IsSplit Or Rec.IsCombined Then ExcludedList &= $"<div style='color:forestgreen;font-weight:bold'>{Rec.Status.Despatch}</div>"
-        If Rec.Status.Flags.IsSet(RecordFlagEnum.Amended) Then ExcludedList &= "<div style='color:firebrick;font-weight:bold'>Contact Amended</div>"
+        If Rec.Flags.IsSet(RecordFlagEnum.Amended) Then ExcludedList &= "<div style='color:firebrick;font-weight:bold'>Contact Amended</div>"
         ' Only trail states ordered after Complete count as a reason.
         If Rec.Status.TrailState > TrailStateEnum.Complete Then ExcludedList &= $"<div style='color:{Rec.Status.TrailColor};font-weight:bold'>{Rec.Status.Title}</div>"
     End Function

@@ -60,7 +60,7 @@ Friend Class RecordView
             Return Status.TrailState = TrailMod.TrailStateEnum.Failed
          Case RecordMod.ViewModeEnum.Processing
             ' Printed through Shipping counts as processing unless an update is pending.
-            Return Status.TrailState >= TrailMod.TrailStateEnum.Printed And Status.TrailState <= TrailMod.TrailStateEnum.Shipping And NotSet(Status.TrailFlags, TrailMod.TrailFlagsEnum.Updating)
+            Return Status.TrailState >= TrailMod.TrailStateEnum.Printed And Status.TrailState <= TrailMod.TrailStateEnum.Shipped And NotSet(Status.TrailFlags, TrailMod.TrailFlagsEnum.Updating)
          Case RecordMod.ViewModeEnum.Holding
             Return Status.TrailState = TrailMod.TrailStateEnum.Ready And IsSet(Status.TrailFlags, TrailMod.TrailFlagsEnum.Holding)
          Case RecordMod.ViewModeEnum.Updating

@@ -30,7 +30,7 @@ Module RecordViewMod
 
             FiltTmp.Type = ""
             FiltTmp.Find = ""
-            For Each Chr In RVal
+            For Each Chr As Char In RVal
                 ' A backslash makes the next character literal, so "\&" searches for "&"; a
                 ' trailing backslash is dropped.
                 If WasBS Then

@@ -84,14 +84,14 @@ Module Recover
 	End Sub
 
 	''' <summary>
-	''' Falls through to False for records still at Added or earlier outside Express mode. Express
-	''' keeps only flagged records not yet Processing.
+	''' Falls through to False for records not yet collected outside Express mode. Express keeps
+	''' only flagged records not yet collected.
 	''' </summary>
 	Private Function CanRecover(Record As RecordStruct) As Boolean
 
 		If Mode = RecoveryMode.Express Then
-			Return Record.Flags.IsSet(RecordFlagEnum.Express) And Record.Status.TrailState < TrailStateEnum.Processing
-		ElseIf Record.Status.TrailState > TrailStateEnum.Added Then
+			Return Record.Flags.IsSet(RecordFlagEnum.Express) And Record.Status.TrailState < TrailStateEnum.Collected
+		ElseIf Record.Status.TrailState >= TrailStateEnum.Collected Then
 			Return CanKeepShipped(Record, KeepDate)
 		End If
 	End Function

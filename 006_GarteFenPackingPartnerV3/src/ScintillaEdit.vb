@@ -309,9 +309,9 @@ Friend Class ScintillaEdit
     ''' </summary>
     Public Sub New()
         EolMode = Eol.Lf
-        Styles(Style.Default).ForeColor = Color.FromArgb(16, 16, 32)
-        Styles(Style.BraceLight).BackColor = Color.DarkMagenta
-        Styles(Style.BraceBad).BackColor = Color.Red
+        Styles(ScintillaNET.Style.Default).ForeColor = Color.FromArgb(16, 16, 32)
+        Styles(ScintillaNET.Style.BraceLight).BackColor = Color.DarkMagenta
+        Styles(ScintillaNET.Style.BraceBad).BackColor = Color.Red
         DirectMessage(2012, Nothing, Nothing)
         CreateIndicators()
         ' VBIndentLines multiplies levels by TabWidth, so 2 columns per level. HTML indenting uses
@@ -383,8 +383,8 @@ Friend Class ScintillaEdit
     End Sub
 
     Private Sub ScintillaEdit_FontChanged(sender As Object, e As EventArgs) Handles MyBase.FontChanged
-        Styles(Style.Default).Font = Font.Name
-        Styles(Style.Default).Size = CInt(Font.Size)
+        Styles(ScintillaNET.Style.Default).Font = Font.Name
+        Styles(ScintillaNET.Style.Default).Size = CInt(Font.Size)
         SetLexerStyle()
     End Sub
 
@@ -724,7 +724,7 @@ Friend Class ScintillaEdit
         ' real line change is recorded.
         If Not Me.HisMoving Then
             Me.HisIndex += 1
-            Resize(Me.HisCache, Me.HisIndex, False)
+            ExtensionMod.Resize(Me.HisCache, Me.HisIndex, False)
             With Me.HisCache(Me.HisIndex)
                 .Pos = Me.CurrentPosition
                 .Top = Me.FirstVisibleLine
@@ -916,7 +916,7 @@ Friend Class ScintillaEdit
         ' is off.
         Me.Margins(0).Width = -CInt(Me.ShowNumbers) * 40
         Me.Margins(1).Width = -CInt(Me.ShowMargin) * 16
-        With Me.Styles(Style.LineNumber)
+        With Me.Styles(ScintillaNET.Style.LineNumber)
             .ForeColor = Color.DodgerBlue
         End With
         With Me.Markers(9)
@@ -1724,7 +1724,7 @@ Friend Class ScintillaEdit
         Me.UndoIndex += 1
         ' A file is written for each slot. Slot numbers match file names, so reusing a slot
         ' overwrites its file.
-        Resize(Me.UndoBuffer, Me.UndoIndex, False)
+        ExtensionMod.Resize(Me.UndoBuffer, Me.UndoIndex, False)
         With Me.UndoBuffer(Me.UndoIndex)
             .Index = Me.UndoIndex
             .Hash = Me.HashCode
@@ -2122,7 +2122,7 @@ Friend Class ScintillaEdit
                 End If
             Next
             If Unique.Count Then
-                Me.HoverTip.SetTipText(Join(Unique.ToArray, "</br>"), SHToolTip.TipTypeEnum.Params)
+                Me.HoverTip.SetTipText(Join(Unique.ToArray, "</br>"), SHToolTip.TipTypeEnum.Param)
                 Return True
             Else
             End If
@@ -2656,7 +2656,7 @@ Friend Class ScintillaEdit
     End Sub
 
     Private Sub UpdateVBParamInfo()
-        If Me.HoverTip.TipType = SHToolTip.TipTypeEnum.Params Then
+        If Me.HoverTip.TipType = SHToolTip.TipTypeEnum.Param Then
             GetSelectionInfo()
             ShowVBParamInfo()
         End If
@@ -2811,6 +2811,10 @@ Friend Class ScintillaEdit
         End If
         RaiseEvent EvaluateNeeded(Line, Ctrl)
     End Sub
+
+    Private Function Limit(Text As String) As Integer
+        Return Text.Length - 1
+    End Function
 
     Private Sub VBFormatLine(Index As Integer)
         GetVBScope(Index)

@@ -53,6 +53,7 @@ Module ScintillaMod
 		Return Line.MarkerGet And (1 << Marker)
 	End Function
 
+	<Runtime.CompilerServices.Extension>
 	Public Function Indent(Line As Line) As Integer
 
 		' "/" divides as a float and rounds to even when converted, so 3 gives 2 and 5 gives 2.

@@ -133,7 +133,7 @@ Class ScriptAutoCls
         Return Info
     End Select
   End Function
-  Private Function FindKnownType(Name As String, Scope As String) As Type
+  Friend Function FindKnownType(Name As String, Scope As String) As Type
     ' Only the first segment is looked up, so "items(0).Count" searches for "items".
     Dim VarName = Name.Split(".").First.Split("(").First
     For Each Local In Locals
@@ -225,7 +225,7 @@ Class ScriptAutoCls
   Public Sub GetMemberCase(ByRef Name As String, Scope As String)
     If Not Initialized Then Return
     Dim Parts = Name.Split(".")
-    For Each Loc In Locals
+    For Each Loc As LocalStruct In Locals
       If Loc.VarName.Equals(Parts.First, StringComparison.OrdinalIgnoreCase) Then
         ResolveMemberCase(Loc.Type, Loc.VarName, Parts, Name) : Return
       End If
@@ -334,7 +334,7 @@ Class ScriptAutoCls
       Next
     Next
   End Sub
-  Private Sub ListTypeEvents(Type As Type, Word As String, List As List(Of String))
+  Friend Sub ListTypeEvents(Type As Type, Word As String, List As List(Of String))
     For Each Item In Type.GetEvents
       If Item.Name.Contains(Word, True) Then AddListEntry(Item.Name, List)
     Next

@@ -44,11 +44,11 @@ Partial Friend Class ScriptFrm
         SciActive.CommentLines()
     End Sub
 
-    Private Sub btCopy_Click(sender As Object, e As EventArgs) Handles btCopy.Click
+    Private Sub btCopy_Click(sender As Object, e As EventArgs) Handles btCopy.Click, btCopyHT.Click
         SciActive.Copy()
     End Sub
 
-    Private Sub btCut_Click(sender As Object, e As EventArgs) Handles btCut.Click
+    Private Sub btCut_Click(sender As Object, e As EventArgs) Handles btCut.Click, btCutHT.Click
         SciActive.Cut()
     End Sub
 
@@ -69,6 +69,10 @@ Partial Friend Class ScriptFrm
                 Ini.Dec("Script", "FontSize") = CDec(aDlg.Font.Size)
             End If
         End Using
+    End Sub
+
+    Private Sub btHelpHT_Click(sender As Object, e As EventArgs) Handles btHelpHT.Click
+        ShowHelp()
     End Sub
 
     Private Sub btHistory_Click(sender As Object, e As EventArgs) Handles btHistory.Click, BtHistoryHT.Click
@@ -133,6 +137,10 @@ Partial Friend Class ScriptFrm
         SciActive.FormatDocument()
     End Sub
 
+    Private Sub BtnWrapHT_CheckedChanged(sender As Object, e As EventArgs) Handles BtnWrapHT.CheckedChanged
+        SciDash.WordWrap = BtnWrapHT.Checked
+    End Sub
+
     Private Sub BtnInspect_Click(sender As Object, e As EventArgs) Handles BtnInspect.Click
         DebugView.ShowObjectViewer(Nothing, "")
     End Sub
@@ -189,7 +197,7 @@ Partial Friend Class ScriptFrm
         StopActiveScript()
     End Sub
 
-    Private Sub btPaste_Click(sender As Object, e As EventArgs) Handles btPaste.Click
+    Private Sub btPaste_Click(sender As Object, e As EventArgs) Handles btPaste.Click, btPasteHT.Click
         SciActive.Paste()
     End Sub
 
@@ -197,7 +205,7 @@ Partial Friend Class ScriptFrm
         SetPauseMode()
     End Sub
 
-    Private Sub btRedo_Click(sender As Object, e As EventArgs) Handles btRedo.Click
+    Private Sub btRedo_Click(sender As Object, e As EventArgs) Handles btRedo.Click, btRedoHT.Click
         SciActive.Redo()
     End Sub
 
@@ -217,7 +225,7 @@ Partial Friend Class ScriptFrm
         SciActive.UncommentLines()
     End Sub
 
-    Private Sub btUndo_Click(sender As Object, e As EventArgs) Handles btUndo.Click
+    Private Sub btUndo_Click(sender As Object, e As EventArgs) Handles btUndo.Click, btUndoHT.Click
         SciActive.Undo()
     End Sub
 

@@ -28,7 +28,7 @@ Partial Class ScriptFrm
 
 #Region "Methods"
 
-	Private Sub CtxConsole_Opening(sender As Object, e As CancelEventArgs) Handles CtxConsole.Opening
+	Private Sub CtxConsole_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles CtxConsole.Opening
 		MenCutConsole.Enabled = SciConsole.SelectedText > ""
 		MenCopyConsole.Enabled = SciConsole.SelectedText > ""
 		MenPasteConsole.Enabled = Clipboard.ContainsText()

@@ -8,8 +8,6 @@ Imports ScintillaNET
 Partial Friend Class ScriptFrm
     Inherits TabForm
 
-    Private Property SciActive As ScintillaEdit
-
     Private Enum ViewEnum
         None = 0
         Script = 1
@@ -366,6 +364,84 @@ Partial Friend Class ScriptFrm
 
     'Debug functions
     '---------------
+
+    Private BrkLine As Integer
+    Private Vars As DebugView.EvalDataStruct
+    Private Jumps As Integer()
+
+    ''' <summary>
+    ''' The editor that holds the source the script stopped in.
+    ''' </summary>
+    Private ReadOnly Property FileCode As ScintillaEdit
+        Get
+            If BreakSource.FileName = "Main script" Then Return SciMain
+            Return SciLib
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Each step command, and a stop, ends the wait at a break by clearing Frame.Continue.
+    ''' </summary>
+    Private ReadOnly Property CanStepNext As Boolean
+        Get
+            Return Not IsOnBreak
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Index counts the tab buttons of TSDebug from 0: errors, console, output.
+    ''' </summary>
+    Private Sub ShowTab(ByVal Index As Integer)
+        SetTab(TSDebug.Items.OfType(Of ToolStripButton).Where(Function(Btn) Btn.TextImageRelation = TextImageRelation.ImageBeforeText)(Index))
+    End Sub
+
+    ''' <summary>
+    ''' The names and values in scope at the break, for evaluating code in the console.
+    ''' </summary>
+    Private Function GetVariableInfo(ByVal Names As String, ByVal Objects() As Object) As DebugView.EvalDataStruct
+        Dim Info As New DebugView.EvalDataStruct
+        Info.AddItems(Names, Objects)
+        Return Info
+    End Function
+
+    ''' <summary>
+    ''' The step lines of the compiled script, the lines a Set Next can go to.
+    ''' </summary>
+    Private Function GetJumpPoints() As Integer()
+        Return Compiler.CodeMap.SelectMany(Function(Code) Code.Lines.SelectMany(Function(Part) Part)).ToArray
+    End Function
+
+    ''' <summary>
+    ''' Keeps the source of the break and gives its line, one-based.
+    ''' </summary>
+    Private Sub MatchBreakLine(ByVal Source As CompileCls.CodeMapStruct, ByRef Line As Integer)
+        BreakSource = Source
+        Line = Source.LocalLine + 1
+    End Sub
+
+    ''' <summary>
+    ''' Shows the editor of the main script or of the library file named.
+    ''' </summary>
+    Private Sub LoadScript(ByVal FileName As String)
+        If FileName = "Main script" Then
+            ShowMainView()
+        Else
+            ShowLibView(LibFolder & FileName)
+        End If
+    End Sub
+
+    Private Sub SelectActiveLine(ByVal Line As Line)
+        FileCode.ShowBreakLine(Line.Index)
+        FileCode.GotoPosition(Line.Position)
+    End Sub
+
+    Private Sub StatusMessage(ByVal Text As String)
+        StatusText = Text
+    End Sub
+
+    Private Sub SetDoubleBuffered(ByVal Ctl As Control)
+        GetType(Control).GetProperty("DoubleBuffered", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Ctl, True)
+    End Sub
 
     Private Sub StepNext()
         ' Each step command sets its mode first and only then ends the paused DispatcherFrame, so

@@ -85,6 +85,24 @@ Public Module ScriptMod
 		ScriptDlg.SciOutput.Clear()
 	End Sub
 
+	''' <summary>
+	''' Empties an array. It is an overload of the script's Clear, because a Clear in another module
+	''' would make every call of either ambiguous.
+	''' </summary>
+	<Runtime.CompilerServices.Extension>
+	Public Sub Clear(Of T)(ByRef Values As T())
+		Values = New T() {}
+	End Sub
+
+	''' <summary>
+	''' Holds the frame at a break: ScriptFrm.IsOnBreak reads Continue, and each step command clears
+	''' it.
+	''' </summary>
+	<Runtime.CompilerServices.Extension>
+	Friend Sub Synchronizing(Frame As System.Windows.Threading.DispatcherFrame)
+		Frame.Continue = True
+	End Sub
+
 	Friend Function DashboardHtml() As String
 		If Not FileExists(DashPath) Then
 			' The default page is copied only once, so later edits to DashPath are kept.
@@ -232,12 +250,12 @@ Public Module ScriptMod
 		' Accessor, constructor, operator and event names are left out. CanAddMethod still keeps
 		' Equals, GetType and ToString.
 		Const Exclude As String = "^.ctor|^set_|^get_|^add_|^remove|^op_|^value_|^Equals|^GetHashCode|^GetType|^ToString|^Value"
-		Return Not Text.RegularExpressions.Regex.IsMatch(Name, Exclude)
+		Return Not System.Text.RegularExpressions.Regex.IsMatch(Name, Exclude)
 	End Function
 
 	Friend Function CanAddMethod(ByVal Name As String) As Boolean
 		Const Exclude As String = "^.ctor|^set_|^get_|^add_|^remove|^op_|^value_|^GetHashCode"
-		Return Not Text.RegularExpressions.Regex.IsMatch(Name, Exclude)
+		Return Not System.Text.RegularExpressions.Regex.IsMatch(Name, Exclude)
 	End Function
 
 	Private Function LoadScript() As Boolean

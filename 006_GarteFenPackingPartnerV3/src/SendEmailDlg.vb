@@ -50,7 +50,7 @@ Friend Class SendEmailDlg : Inherits HelpForm
         For Each row As HTMLTableRow In MSRows.rows
             id = row.id
 
-            If Selected(row) Then
+            If MSHTMLMod.Selected(row) Then
                 i += 1
                 Dim rec As RecordStruct = Records(id)
                 rec.Index = i

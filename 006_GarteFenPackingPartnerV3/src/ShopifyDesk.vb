@@ -43,7 +43,7 @@ Class ShopifyDesk
             Else
                 Url = ""
             End If
-            Pause(0.5)
+            Wait.Pause(0.5)
         Loop Until Url = ""
         Status = $"Processed {Total} orders on {Now}"
         Exit Sub

@@ -251,7 +251,7 @@ Friend Class SplitParcelDlg
                           Invoiced.fKgs("0.000"))
 
         html.Append("<tr class=head><td colspan=4>Split Parcels:</td></tr>")
-        For Each Split In SplitList
+        For Each Split As SplitStruct In SplitList
             html.AppendFormat("<tr name=selrow><td colspan=3 style='font-weight:bold;color:forestgreen'>Parcel: {0}</td><td><table Class=items>", Split.Index + 1)
             Invoiced = 0
             For Each itm In Split.Invoice.Items

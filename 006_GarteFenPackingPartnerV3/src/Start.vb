@@ -94,7 +94,7 @@ Module External
 
   Public Function StartExternal(Type As String) As Boolean
 
-    My.Application.ProgramLoaded = My.MyApplication.ProgramEnum.External
+    ProgramMode = ProgramEnum.External
 
     Dim Data As ExternalStruct = ReadSerial(SendFile)
     If Data.Site IsNot Nothing Then

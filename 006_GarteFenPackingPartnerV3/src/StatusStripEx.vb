@@ -20,6 +20,10 @@ End Class
 Public Class ToolStripEx
    Inherits ToolStrip
 
+   Public Sub New()
+      MyBase.New()
+   End Sub
+
    Protected Overrides Sub WndProc(ByRef m As Message)
       MyBase.WndProc(m)
       ' Same as in StatusStripEx.

@@ -183,7 +183,7 @@ Module StoredMetrics
     If Msg.Show("Create stored metrics from last three months archive?\nOnly do this if your parcel metrics are correct", "", "", ExtMsgBox.MsgButtons.YesNo, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
       StoreData.Clear()
       For Each Record In ArchiveRecords(Today.AddMonths(-3), Today.AddDays(1), "", False)
-        If Record.Status.TrailState >= RecordMod.TrailStateEnum.Packed Then KeepStoredMetrics(Record)
+        If Record.Status.TrailState >= TrailMod.TrailStateEnum.Printed Then KeepStoredMetrics(Record)
       Next
       BGSaveStoredMetrics()
       Msg.Show($"{StoreData.Count} order metrics extracted", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
@@ -208,7 +208,7 @@ Module StoredMetrics
   End Sub
 
   Public Sub SaveStoredToShared()
-    Dim FName As String = $"{PCMachine}_metrics.store"
+    Dim FName As String = $"{ClientSharing.PCMachine}_metrics.store"
     Dim FFull As String = ClientApps.ClientSharedPath & FName
 
     If Gbl.UseStored Then

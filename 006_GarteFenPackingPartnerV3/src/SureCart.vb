@@ -75,7 +75,7 @@ Friend Class SureCart
     ''' </summary>
     Private Function CheckCredentials(SellerId As String) As Boolean
 
-        Dim Section = SectionName("SureCartAPI", SellerId)
+        Dim Section = Credentials.SectionName("SureCartAPI", SellerId)
 
         If Section > "" Then
 

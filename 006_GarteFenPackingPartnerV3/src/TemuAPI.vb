@@ -47,7 +47,7 @@ Friend Class TemuAPI : Implements DVChannel
     End Function
 
     Private Function CheckCredentials(SellerId As String) As Boolean
-        Dim Section As String = SectionName(NameOf(TemuAPI), SellerId)
+        Dim Section As String = Credentials.SectionName(NameOf(TemuAPI), SellerId)
         If Section > "" Then
             Return CheckCredentials(Section, True)
         Else

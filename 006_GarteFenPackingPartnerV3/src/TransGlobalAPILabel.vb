@@ -235,7 +235,7 @@ Module TransGlobalAPILabel
 
                 LoadStream(Pdf, Ms, 200)
 
-                Return ImagesMod.SaveCarrierImage(GetImage(Pdf, 1), Name, TrackId)
+                Return ImagesMod.SaveCarrierImage(PDFImageMod.GetImage(Pdf, 1), Name, TrackId)
 
             End Using
 

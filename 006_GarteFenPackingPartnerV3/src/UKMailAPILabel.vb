@@ -191,7 +191,7 @@ Module UKMailAPILabel
 
             Using TheClient = New UKMail_Authentication.UKMAuthenticationServiceClient
                 Dim TheWebRequest As LoginWebRequest = New LoginWebRequest()
-                Dim TheWebResponse As LoginWebResponse
+                Dim TheWebResponse As UKMLoginResponse
 
                 TheWebRequest.Username = User
                 TheWebRequest.Password = Pass

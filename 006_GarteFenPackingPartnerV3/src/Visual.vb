@@ -156,13 +156,18 @@ Public Module Visual
 		Return RoundRgn(0, 0, Width, Height)
 	End Function
 	Friend Function RoundRgn(x As Integer, y As Integer, Width As Integer, Height As Integer) As Region
-		' CreateRoundRectRgn takes right and bottom coordinates, not a size. The overloads pass a
+		' The rectangle is given by right and bottom coordinates, not a size. The overloads pass a
 		' zero origin, so the two agree. With a nonzero x or y, Width and Height act as the right
 		' and bottom edges.
-		Dim Handle As IntPtr = CreateRoundRectRgn(x, y, Width, Height, 5, 5)
-		RoundRgn = Region.FromHrgn(Handle)
-		' Region.FromHrgn keeps its own copy, so the GDI handle is freed here rather than leaked.
-		DeleteObject(Handle)
+		' gdi32 is not there under Mono, so the same rounded rectangle (5-pixel corners) is built
+		' from a path.
+		Dim GP As New GraphicsPath
+		GP.AddArc(x, y, 5, 5, 180, 90)
+		GP.AddArc(Width - 5, y, 5, 5, 270, 90)
+		GP.AddArc(Width - 5, Height - 5, 5, 5, 0, 90)
+		GP.AddArc(x, Height - 5, 5, 5, 90, 90)
+		GP.CloseFigure()
+		RoundRgn = New Region(GP)
 	End Function
 
 	''' <summary>

@@ -28,7 +28,7 @@ Public Class WaitingCls
         Timer.Interval = Seconds * 1000
         Timer.Enabled = True
         Frame.Continue = True
-        Dispatcher.PushFrame(Frame)
+        PushFrame()
         Timer.Enabled = False
         Return CountDown > 0
     End Function
@@ -48,14 +48,25 @@ Public Class WaitingCls
     End Sub
 
     Public Function WaitEvent() As Boolean
-        Timer.Enabled = True : Dispatcher.PushFrame(Frame) : Timer.Enabled = False : Return CountDown > 0
+        Timer.Enabled = True : PushFrame() : Timer.Enabled = False : Return CountDown > 0
     End Function
 
     Public Sub WaitFinish(TimeOut As Decimal)
-        Timer.Interval = TimeOut * 1000 : Timer.Enabled = True : Dispatcher.PushFrame(Frame) : Timer.Enabled = False
+        Timer.Interval = TimeOut * 1000 : Timer.Enabled = True : PushFrame() : Timer.Enabled = False
     End Sub
     Public Sub WaitHere()
-        Frame.Continue = True : Dispatcher.PushFrame(Frame)
+        Frame.Continue = True : PushFrame()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the program's messages (timer ticks, events) until Frame.Continue turns False.
+    ''' Dispatcher.PushFrame would not run WinForms messages under Mono, so the wait never ended.
+    ''' </summary>
+    Private Sub PushFrame()
+        Do While Frame.Continue
+            Application.DoEvents()
+            System.Threading.Thread.Sleep(1)
+        Loop
     End Sub
 
     Public Property Waiting As Boolean

@@ -13,7 +13,7 @@ Public Class WalmartAPI
   Private Headers() As String
   Private Web As DOMView
 
-  Public ReadOnly Property Name As String
+  Public ReadOnly Property Name As String Implements FXChannel.Name
     Get
       Return ENGLISH
     End Get
@@ -68,7 +68,7 @@ Public Class WalmartAPI
 
   End Sub
 
-  Public Sub CollectRecord(Sender As CollecterCls) _
+  Public Sub CollectRecord(Sender As FXCollecterCls) _
                            Implements FXChannel.CollectRecord
     ' A missing JSON key skips only that statement and leaves the field unset, so a record can
     ' come out partly filled.
@@ -135,7 +135,7 @@ Public Class WalmartAPI
   End Sub
 
   Public Sub CollectStart(Collect As CollectCls) Implements FXChannel.CollectStart
-    Dim RegSect = SectionName(NameOf(WalmartAPI), Collect.SellerId, True)
+    Dim RegSect = Credentials.SectionName(NameOf(WalmartAPI), Collect.SellerId)
     ' Each run requests a new token. If that fails, the run is aborted rather than continuing
     ' without headers.
     If CheckCredentials(RegSect, True) Then
@@ -175,7 +175,7 @@ Public Class WalmartAPI
       Return True
     End If
   End Function
-  Private Function GetImage(Sender As CollecterCls, SKU As String) As String
+  Private Function GetImage(Sender As FXCollecterCls, SKU As String) As String
     Dim output As String() = {}
     ' Only non-empty URLs are cached, so a SKU without an image is queried again each time.
     If Sender.Cache.GetData(SKU, output) Then
@@ -246,7 +246,7 @@ Public Class WalmartAPI
 
   End Sub
 
-  Public Sub UpdateRecord(Sender As DespatcherCls) _
+  Public Sub UpdateRecord(Sender As FXDespatcherCls) _
                           Implements FXChannel.UpdateRecord
     On Error Resume Next
     Dim API As New JSONBuilder
@@ -308,7 +308,7 @@ Public Class WalmartAPI
 
   Public Sub UpdateStart(Despatch As DespatchCls) _
                          Implements FXChannel.UpdateStart
-    Dim RegSect = SectionName(NameOf(WalmartAPI), Despatch.SellerId, True)
+    Dim RegSect = Credentials.SectionName(NameOf(WalmartAPI), Despatch.SellerId)
     If CheckCredentials(RegSect, True) Then
       Despatch.Headers = Headers
       Despatch.Type = FXManual.TypeEnum.API

@@ -6,7 +6,7 @@ Friend Class WayfairAPI
     Const ENUPDATE As String = "Wayfair English Update"
     Private Web As CSBrowser.DOMView
 
-    Public ReadOnly Property Name As String
+    Public ReadOnly Property Name As String Implements FXChannel.Name
         Get
             Return ENGLISH
         End Get
@@ -35,7 +35,7 @@ Friend Class WayfairAPI
 
     End Sub
 
-    Sub CollectRecord(Sender As CollecterCls) Implements FXChannel.CollectRecord
+    Sub CollectRecord(Sender As FXCollecterCls) Implements FXChannel.CollectRecord
         ' Any failing step falls through to the next statement, so a missing field leaves the
         ' record partly filled instead of stopping the collection.
         On Error Resume Next
@@ -105,8 +105,8 @@ Friend Class WayfairAPI
 
     Sub CollectStart(Collect As CollectCls) Implements FXChannel.CollectStart
 
-        Dim Section = SectionName(NameOf(WayfairAPI),
-                                  Collect.SellerId, True)
+        Dim Section = Credentials.SectionName(NameOf(WayfairAPI),
+                                  Collect.SellerId)
 
         ' Only a non-empty section with a working token switches to API collection. Otherwise
         ' collecting is aborted.
@@ -213,7 +213,7 @@ Friend Class WayfairAPI
 
     End Sub
 
-    Sub UpdateRecord(Sender As DespatcherCls) Implements FXChannel.UpdateRecord
+    Sub UpdateRecord(Sender As FXDespatcherCls) Implements FXChannel.UpdateRecord
 
     End Sub
 
@@ -268,7 +268,7 @@ Friend Class WayfairAPI
 
     End Function
 
-    Private Function WayfairImage(Sender As CollecterCls, Id As String) As String
+    Private Function WayfairImage(Sender As FXCollecterCls, Id As String) As String
 
         Dim Json = Sender.GetData($"https://api.ecommerceapi.uk/v1/products/{Id}/images")
         ' The raw JSON array is wrapped in an object so it can be parsed. The first image URL

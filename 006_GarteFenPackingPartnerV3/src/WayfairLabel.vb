@@ -57,7 +57,7 @@ Module WayfairLabel
 
                     Label = $"{Luid}_{Idx:000}"
 
-                    If Not SaveCarrierImage(GetImage(Pdf, Idx, LabelRect), Label, TrackId) Then
+                    If Not SaveCarrierImage(PDFImageMod.GetImage(Pdf, Idx, LabelRect), Label, TrackId) Then
                         Label = $"Failed to save image {Idx} from PDF"
                         Return False
                     End If

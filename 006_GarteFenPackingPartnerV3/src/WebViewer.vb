@@ -13,21 +13,21 @@ Partial Friend Class WebViewer
     Handles cmClipboard.ItemClicked
     Select Case e.ClickedItem.Name
       Case "cmCopy"
-        ExecCommand(Me, "copy")
+        MSHTMLMod.ExecCommand(Me, "copy")
 
       Case "cmCut"
-        ExecCommand(Me, "cut")
+        MSHTMLMod.ExecCommand(Me, "cut")
 
       Case "cmPaste"
-        ExecCommand(Me, "paste")
+        MSHTMLMod.ExecCommand(Me, "paste")
 
       Case "cmAll"
-        ExecCommand(Me, "selectAll")
+        MSHTMLMod.ExecCommand(Me, "selectAll")
 
       Case "cmDelete"
         ' Selecting everything first makes Clear empty the whole field, not just the selection.
-        ExecCommand(Me, "selectAll")
-        ExecCommand(Me, "delete")
+        MSHTMLMod.ExecCommand(Me, "selectAll")
+        MSHTMLMod.ExecCommand(Me, "delete")
     End Select
   End Sub
 
@@ -60,7 +60,7 @@ Partial Friend Class WebViewer
     ' Focus that arrives without a preceding mouse-down selects the whole field. Focusing then
     ' makes the next mouse-up select it again.
     If Not MouseDown Then
-      ExecCommand(Me, "selectAll")
+      MSHTMLMod.ExecCommand(Me, "selectAll")
       Focusing = True
     End If
     MouseDown = False
@@ -76,7 +76,7 @@ Partial Friend Class WebViewer
   Private Sub HTInput_MouseUp(sender As Object, e As HtmlElementEventArgs) _
     Handles HTInput.MouseUp
     If Focusing Then
-      ExecCommand(Me, "selectAll")
+      MSHTMLMod.ExecCommand(Me, "selectAll")
       Focusing = False
     End If
   End Sub
@@ -96,21 +96,21 @@ Partial Friend Class WebViewer
     Handles Me.PreviewKeyDown
     ' The keys are handled here because WebBrowserShortcutsEnabled is false.
     If e.KeyCode = Keys.Delete Then
-      ExecCommand(Me, "delete")
+      MSHTMLMod.ExecCommand(Me, "delete")
 
     ElseIf e.Control Then
       Select Case e.KeyCode
         Case Keys.A
-          ExecCommand(Me, "selectAll")
+          MSHTMLMod.ExecCommand(Me, "selectAll")
 
         Case Keys.C
-          ExecCommand(Me, "copy")
+          MSHTMLMod.ExecCommand(Me, "copy")
 
         Case Keys.X
-          ExecCommand(Me, "cut")
+          MSHTMLMod.ExecCommand(Me, "cut")
 
         Case Keys.V
-          ExecCommand(Me, "paste")
+          MSHTMLMod.ExecCommand(Me, "paste")
       End Select
     End If
   End Sub

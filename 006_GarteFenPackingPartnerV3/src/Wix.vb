@@ -104,7 +104,7 @@ Class Wix : Implements DVChannel
                         .Image = Item("image")("url")
                         ' Each option adds "Name: Selection, ", using only the text before " - "
                         ' in the option name.
-                        For Each [Option] In Item("catalogReference")("options")("options")
+                        For Each [Option] As Object In Item("catalogReference")("options")("options")
                             .Variation &= $"{SplitStr([Option]("option").ToString, " - ").First}: {[Option]("selection")}, "
                         Next
                         .Variation = .Variation.TrimList

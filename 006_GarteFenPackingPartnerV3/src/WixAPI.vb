@@ -14,7 +14,7 @@ Friend Class WixAPI
     Dim Expires As Date
     Dim Web As DOMView
 
-    Friend ReadOnly Property Name As String
+    Friend ReadOnly Property Name As String Implements FXChannel.Name
         Get
             Return ENGLISH
         End Get
@@ -23,7 +23,7 @@ Friend Class WixAPI
     Public Function CheckActiveCredentials(SellerId As String)
         Dim Account As String = ""
         ' The first section whose Account matches the seller wins; later duplicates are ignored.
-        For Each Sect As String In OrdinalSections("WixAPI")
+        For Each Sect As String In Credentials.SectionNames("WixAPI")
             If Ini.Str(Sect, "Account") = SellerId Then
                 Account = Sect
                 Exit For
@@ -41,7 +41,7 @@ Friend Class WixAPI
     ''' Only the Check mode returns True; otherwise the result goes to the user as a message and the
     ''' function returns False.
     ''' </summary>
-    Public Function CheckCredentials(Section As String, Optional Check As Boolean = False) As Boolean
+    Public Function CheckCredentials(Section As String, Optional Check As Boolean = False) As Boolean Implements FXChannel.CheckCredentials
         ' This sets the refresh token that GetWixAccessToken uses later, so CheckActiveCredentials
         ' must run before any record is collected or updated.
         RefreshToken = Ini.Str(Section, "Token")
@@ -68,7 +68,7 @@ Friend Class WixAPI
 
     Friend Sub CollectEnd(Collect As CollectCls) Implements FXChannel.CollectEnd
     End Sub
-    Friend Sub CollectRecord(Sender As CollecterCls) Implements FXChannel.CollectRecord
+    Friend Sub CollectRecord(Sender As FXCollecterCls) Implements FXChannel.CollectRecord
         ' A missing or malformed field only skips its own assignment, so a record can be left
         ' partly filled rather than failing.
         On Error Resume Next
@@ -233,7 +233,7 @@ Friend Class WixAPI
 
     Friend Sub UpdateEnd(Despatch As DespatchCls) Implements FXChannel.UpdateEnd
     End Sub
-    Friend Sub UpdateRecord(Sender As DespatcherCls) Implements FXChannel.UpdateRecord
+    Friend Sub UpdateRecord(Sender As FXDespatcherCls) Implements FXChannel.UpdateRecord
         On Error Resume Next
         Dim valid As Boolean = GetWixAccessToken(Sender)
         If valid Then

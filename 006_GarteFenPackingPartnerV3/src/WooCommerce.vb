@@ -122,7 +122,7 @@ Friend Class WooCommerce : Implements DVChannel
                 If Ti = "SKU:" Then
                     SKU = Vr
                 Else
-                    If Vr > "" Then Variation += Ti & Space & Vr & ", "
+                    If Vr > "" Then Variation += Ti & Space(1) & Vr & ", "
                 End If
             Next
         Else
@@ -130,7 +130,7 @@ Friend Class WooCommerce : Implements DVChannel
             For Each Elm As DVHTMLElement In Parent.queryXPathAll("descendant::table[@class='display_meta']/tbody/tr")
                 Dim Ti As String = CType(Elm.firstElementChild, DVNode).textContent
                 Dim Vr As String = CType(Elm.queryXPath("td/p"), DVNode).textContent
-                If Vr > "" Then Variation += Ti & Space & Vr & ", "
+                If Vr > "" Then Variation += Ti & Space(1) & Vr & ", "
             Next
         End If
         Variation = Variation.TrimList
@@ -259,7 +259,7 @@ Friend Class WooCommerce : Implements DVChannel
                 'Payment Method
                 Dis = Sender.document.queryXPath("//p[@class='woocommerce-order-data__meta order_number']")
                 ' The pay type is the word after "via " in the order meta line.
-                .PayType = CType(Dis, DVElement).innerText.Mid("via ", Space).TrimAll
+                .PayType = CType(Dis, DVElement).innerText.Mid("via ", Space(1)).TrimAll
                 Dis = Dis.queryXPath("a")
                 .PayRef = CType(Dis, DVElement).innerText
                 .PayUrl = DVAnchor(Dis).href

@@ -32,9 +32,12 @@ Public Class WorkingCls
             ' here.
             Timer.Interval = _TimeOut
             Timer.Start()
-            ' This runs a nested message loop until Clear, Working = False or the timer tick sets
-            ' Continue to False.
-            System.Windows.Threading.Dispatcher.PushFrame(Frame)
+            ' This runs the program's messages until Clear, Working = False or the timer tick sets
+            ' Continue to False. Dispatcher.PushFrame would not run WinForms messages under Mono.
+            Do While Frame.Continue
+                System.Windows.Forms.Application.DoEvents()
+                System.Threading.Thread.Sleep(1)
+            Loop
             Timer.Stop()
         Else
             Frame.Continue = True

@@ -292,7 +292,7 @@ Friend Module WorldOptionsAPI
         Using PDF As New PDFWrapper
 
             If LoadStream(PDF, ms, 200) Then
-                Return SaveCarrierImage(GetImage(PDF, 1, CropRect), Label, TrackId)
+                Return SaveCarrierImage(PDFImageMod.GetImage(PDF, 1, CropRect), Label, TrackId)
             Else
                 Return False
             End If

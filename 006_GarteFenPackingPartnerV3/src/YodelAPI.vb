@@ -209,7 +209,7 @@ Module YodelAPI
                     LoadStream(PDF, Client, 200)
                     For page_number = 1 To PDF.PageCount
                         Label = $"{Luid}_{page_number:000}"
-                        If Not SaveCarrierImage(GetImage(PDF, page_number, Nothing), Label, TrackId) Then
+                        If Not SaveCarrierImage(PDFImageMod.GetImage(PDF, page_number, Nothing), Label, TrackId) Then
                             Label = $"Failed to save image {page_number} from PDF"
                             Return False
                         End If

@@ -266,7 +266,7 @@ Friend Class ZenCart
 
 		' The same method runs again after each submit. Reaching the target status or seeing the
 		' success text confirms the update, and the failure text stops it.
-		If SelectedItem(StatusField).text = Sender.Update.ChangeTo Then
+		If StatusField.SelectedItem.text = Sender.Update.ChangeTo Then
 			Sender.NavState = DVManual.StateEnum.Confirmed
 		ElseIf Sender.document.body.innerText.Contains("The order was not updated") Then
 			Sender.NavState = DVManual.StateEnum.Failed

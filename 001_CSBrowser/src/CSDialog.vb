@@ -1,0 +1,9 @@
+''' <summary>Wraps a dialog element; its members are those of every element.</summary>
+Public Class CSDialog
+    Inherits CSHTMLElement
+
+    Public Sub New(Browser As DOMBase, Id As ULong)
+        MyBase.New(Browser, Id)
+    End Sub
+
+End Class

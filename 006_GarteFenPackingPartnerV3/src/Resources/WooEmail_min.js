@@ -1,0 +1,1 @@
+(function(e){var k=parseInt(e.substr(0,2),16),r='';for(var i=2;i<e.length;i+=2)r+=String.fromCharCode(parseInt(e.substr(i,2),16)^k);return r})('{em}')
