@@ -58,6 +58,7 @@ Public Class FlowTable
 	''' Until a colour is set, added controls receive Color.Empty.
 	''' </summary>
 	Private _ButtonColor As Color = Nothing
+	Private _ButtonForeColor As Color = Nothing
 	Private _LabelColor As Color = Nothing
 	Private _CheckColor As Color = Nothing
 	Private _TextColor As Color = Nothing
@@ -82,6 +83,33 @@ Public Class FlowTable
 			' stored colour in ControlAdded.
 			For Each Ctl In Controls
 				If Ctl.GetType.Name = "Button" Then Ctl.BackColor = Value
+			Next
+		End Set
+	End Property
+
+	''' <summary>
+	''' The buttons' back colour (the designer's name for ButtonColor).
+	''' </summary>
+	Public Property ButtonBackColor As Color
+		Get
+			Return ButtonColor
+		End Get
+		Set
+			ButtonColor = Value
+		End Set
+	End Property
+
+	''' <summary>
+	''' The buttons' text colour; until set, buttons take TextColor.
+	''' </summary>
+	Public Property ButtonForeColor As Color
+		Get
+			Return _ButtonForeColor
+		End Get
+		Set
+			_ButtonForeColor = Value
+			For Each Ctl In Controls
+				If Ctl.GetType.Name = "Button" Then Ctl.ForeColor = Value
 			Next
 		End Set
 	End Property
@@ -234,7 +262,7 @@ Public Class FlowTable
 					.AutoSize = True
 					.FlatStyle = FlatStyle.Flat
 					.FlatAppearance.BorderSize = 0
-					.ForeColor = _TextColor
+					.ForeColor = If(_ButtonForeColor.IsEmpty, _TextColor, _ButtonForeColor)
 					.BackColor = _ButtonColor
 				End With
 			Case "CheckBox"

@@ -36,7 +36,7 @@ Module Abacus
         ' each run its own name.
         Dim NewFile As String = "abacus_" & [Now].ToFileTimeUtc & ".xml"
         ' The folder and name are joined directly, so ExportFolder must end with a path separator.
-        Dim XML As XmlTextWriter = New XmlTextWriter(FileMod.ExportFolder & NewFile, Text.Encoding.UTF8)
+        Dim XML As XmlTextWriter = New XmlTextWriter(FileMod.ExportFolder & NewFile, System.Text.Encoding.UTF8)
         XML.WriteStartDocument()
         XML.WriteStartElement("Orders")
         For Each Rec In Records

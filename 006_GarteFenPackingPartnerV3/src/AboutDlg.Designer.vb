@@ -31,7 +31,7 @@ Partial Class AboutDlg
         Me.Label1 = New System.Windows.Forms.Label()
         Me.btRefresh = New System.Windows.Forms.Button()
         Me.btCopy = New System.Windows.Forms.Button()
-        Me.OptLayout = New GarteFen.General.OptionLayout()
+        Me.OptLayout = New GarteFen.PackingPartnerV3.OptionLayout()
         Me.BtnHistory = New System.Windows.Forms.Button()
         Me.LblUpdate = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
@@ -385,7 +385,7 @@ Partial Class AboutDlg
     Friend WithEvents btCopy As Button
     Friend WithEvents sStrip As StatusStripEx
     Friend WithEvents LblCopyright As ToolStripStatusLabel
-    Friend WithEvents OptLayout As General.OptionLayout
+    Friend WithEvents OptLayout As OptionLayout
     Friend WithEvents lbIdent As Label
     Friend WithEvents lbSubscription As Label
     Friend WithEvents lbSerial As Label

@@ -58,7 +58,7 @@ Partial Friend Class AccountCEF
 
     Private Sub CEFView_AutoListChanged(AutoItem As CSBrowser.Structures.AutoFillItem, ChangeType As CSBrowser.Enums.AutoListChangedType) Handles CEFView.AutoListChanged
         ' The autofill list is saved after every change, whatever the change type.
-        SaveAutoFillList()
+        CEFSupport.SaveAutoFillList()
     End Sub
 
     Private Sub CEFView_BeforeNavigate(sender As CSBrowser.DOMBase, e As CSBrowser.Structures.RequestArgs, ByRef Cancel As Boolean) Handles CEFView.BeforeNavigate
@@ -157,7 +157,7 @@ Partial Friend Class AccountCEF
     End Function
 
     Private Sub CEFView_EnabledChanged(sender As Object, e As EventArgs) Handles CEFView.EnabledChanged
-        ShowEnabled(CEFView)
+        CEFMod.ShowEnabled(CEFView)
     End Sub
 
     Private Sub CEFView_NewWindowRequested(Sender As DOMView, ByRef e As Structures.NewWindowRequestedArgs) Handles CEFView.NewWindowRequested

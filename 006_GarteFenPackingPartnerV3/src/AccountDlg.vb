@@ -229,7 +229,7 @@ Friend Class AccountDlg
 
     Private Sub WebView_AutoListChanged(AutoItem As AutoFillItem, ChangeType As AutoFillChangedType) Handles WebView.AutoListChanged
         ' The autofill list is saved on every change.
-        SaveAutoFillList()
+        DOMViewMod.SaveAutoFillList()
     End Sub
 
     Private Sub WebView_DOMEvent(Sender As DVWindow, e As DVAfterEventArgs) Handles WebView.DOMEvent

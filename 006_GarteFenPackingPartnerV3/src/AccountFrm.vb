@@ -186,8 +186,8 @@ Public Class AccountFrm
             If Day = Names.Length Then
                 ' Names and Values must grow together. A channel's index selects its name, its
                 ' total and its colour.
-                Resize(Names, Day, False)
-                Resize(Values, Day, False)
+                ExtensionMod.Resize(Names, Day, False)
+                ExtensionMod.Resize(Values, Day, False)
                 Names(Day) = Rec.Name
                 Values(Day) = CStr(Rec.Invoice.Total)
             End If

@@ -51,7 +51,7 @@ Public Module ArchiveMod
         ' is read.
         If File <> AR.FileName Then
             WriteArchiveRecords()
-            Clear(AR.Records)
+            ExtensionMod.Clear(AR.Records)
             AR.FileName = File
             AR.WeekName = FileRoot(File)
             ReadArchiveRecords()
@@ -254,7 +254,7 @@ Catch_Error:
             Next
             Resize(AR.Records, ix)
         Else
-            Clear(AR.Records)
+            ExtensionMod.Clear(AR.Records)
             ResetIndex(0)
         End If
 

@@ -68,7 +68,7 @@ Partial Friend Class AssetEditDlg
         If DialogResult = DialogResult.OK Then
 
             'Images
-            Clear(Images)
+            ExtensionMod.Clear(Images)
             ' Images and Texts are rebuilt from the lists in displayed (ascending) order, so
             ' removed rows are dropped.
             For Each Itm As ListViewItem In LstImage.Items
@@ -79,7 +79,7 @@ Partial Friend Class AssetEditDlg
             Next
 
             'Text
-            Clear(Texts)
+            ExtensionMod.Clear(Texts)
             For Each Itm As ListViewItem In LstText.Items
 
                 Dim Txt As New TextStruct With {

@@ -26,9 +26,9 @@ Public Class CEFForm
             CefView.ContextMenuStrip = EditMenu
 
             ' Each edit action is enabled only if its flag bit is set in EditState.
-            CutMenu.Enabled = CBool(e.EditState And EditStateFlags.Cut)
-            CopyMenu.Enabled = CBool(e.EditState And EditStateFlags.Copy)
-            PasteMenu.Enabled = CBool(e.EditState And EditStateFlags.Paste)
+            CutMenu.Enabled = CBool(e.EditState And Enums.ContextEditState.CanCut)
+            CopyMenu.Enabled = CBool(e.EditState And Enums.ContextEditState.CanCopy)
+            PasteMenu.Enabled = CBool(e.EditState And Enums.ContextEditState.CanPaste)
 
         Else
 

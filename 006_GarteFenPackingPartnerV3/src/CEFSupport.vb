@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
-Imports GarteFen.PackingPartnerV3.CSBrowser
-Imports GarteFen.PackingPartnerV3.CSBrowser.Structures
-Imports GarteFen.PackingPartnerV3.CSBrowser.Utilities
+Imports CSBrowser
+Imports CSBrowser.Structures
+Imports CSBrowser.Utilities
 
 Module CEFSupport
     Dim CSAutoPath As String = AppFolder & "\autofillcs.json"
@@ -11,7 +11,7 @@ Module CEFSupport
             ' Matches an element whose own text equals Find exactly, then takes its enclosing
             ' cell. No match or any error returns -1.
             Dim TD As CSBrowser.CSElement = Table.queryXPath(String.Format("descendant::*[text()='{0}']", Find)).closest("td,th")
-            Return TD.cellIndex
+            Return CSBrowser.Utilities.CSTableCell(TD).cellIndex
         Catch
             Return -1
         End Try
@@ -50,11 +50,11 @@ Module CEFSupport
         If Browser.Evaluate("pp_div") Is Nothing Then Browser.Evaluate(My.Resources.loader_min)
         If Browser.Enabled Then
             Browser.ExecuteAsync("pp_hide()")
-            Prg.CVDiv = Nothing
+            Prg.CEFDiv = Nothing
         Else
             Browser.ExecuteAsync("pp_show()")
             ' CVDiv holds the spinner only while the overlay shows.
-            Prg.CVDiv = Browser.document.querySelector("#pp_spin_img")
+            Prg.CEFDiv = Browser.document.querySelector("#pp_spin_img")
         End If
     End Sub
 End Module

@@ -15,10 +15,10 @@ Public Class CEFTabFrm
 
   Private Sub ActiveWeb_AutoListChanged(AutoItem As AutoFillItem, ChangeType As AutoListChangedType) _
   Handles ActiveWeb.AutoListChanged
-    SaveAutoFillList()
+    CEFSupport.SaveAutoFillList()
   End Sub
 
-  Private Sub ActiveWeb_BeforeNavigate(sender As DOMBase, Url As String, ByRef Cancel As Boolean) _
+  Private Sub ActiveWeb_BeforeNavigate(sender As DOMBase, e As RequestArgs, ByRef Cancel As Boolean) _
   Handles ActiveWeb.BeforeNavigate
     EnableToolstripItems(False)
   End Sub
@@ -130,11 +130,11 @@ Public Class CEFTabFrm
     AddBookMarkMenu.Enabled = ActiveWeb IsNot Nothing
   End Sub
 
-  Private Sub CEFTabFrm_AppChanged(Type As PublicMod.NotifyChangeEnum) _
+  Private Sub CEFTabFrm_AppChanged(Type As NotifyChangeEnum) _
   Handles Me.AppChanged
     If Type = NotifyChangeEnum.Options Then
       Dim LoginEnabled = Ini("Browser", "Login", False)
-      For Each Tab In TabBar.TabItems
+      For Each Tab As CSTabButton In TabBar.TabItems
         Tab.Browser.AutoLoginEnabled = LoginEnabled
       Next
     End If
@@ -142,12 +142,12 @@ Public Class CEFTabFrm
 
   Private Sub CEFTabs_Load(sender As Object, e As EventArgs) _
   Handles Me.Load
-    SplashText = "Loading browser..."
+    SplashState = "Loading browser..."
     ContMenu.Renderer = Render
     EditMenu.Renderer = Render
     DLBar.Renderer = Render
     InitToolstrip()
-    LoadAutoFill()
+    CEFSupport.LoadAutoFill()
     LoadChannels()
     LoadStartTabs()
     ' Bookmarks must be loaded before ListBookmarks builds the menu from them.
@@ -159,12 +159,12 @@ Public Class CEFTabFrm
 
   Private Sub CollectMen_Click(sender As Object, e As EventArgs) _
   Handles CollectMen.Click
-    ActiveWeb.CollectSales
+    ActiveWeb.StartCollectSales()
   End Sub
 
   Private Sub CollectSalesMenu_Click(sender As Object, e As EventArgs) _
   Handles CollectSalesMenu.Click
-    ActiveWeb.CollectSales()
+    ActiveWeb.StartCollectSales()
   End Sub
 
   Private Sub CopyMenu_Click(sender As Object, e As EventArgs) _
@@ -323,13 +323,13 @@ Public Class CEFTabFrm
       ' read back as extra tabs.
       Ini.DeleteSection(Section)
       Dim Index = 0
-      For Each Tab In TabBar.TabItems
+      For Each Tab As CSTabButton In TabBar.TabItems
         Ini.Str(Section, $"Tab{Index}") = Tab.Browser.Url.ToString
         Index += 1
       Next
       ' LoadStartTabs reads this value back to choose which tab to activate.
       Ini.Item(Section, "Index") = TabBar.ActiveIndex
-      Ini.SaveFile
+      Ini.SaveSettings()
     Catch ex As Exception
       WriteCatch(ex)
     End Try
@@ -381,10 +381,10 @@ Public Class CEFTabFrm
     ' Only the browser showing in the main form's active tab repaints now. The rest are flagged to
     ' repaint later.
     Dim Active As Boolean = PublicMod.MainFrm.ActiveTab Is Me
-    For Each Tab In TabBar.TabItems
+    For Each Tab As CSTabButton In TabBar.TabItems
       TrailChanged(Tab.Browser, Active)
     Next
-    SaveTrail()
+    BGSaveTrail()
   End Sub
 
   Private Sub TrailChanged(Web As CVBrowser, Active As Boolean)
@@ -408,7 +408,7 @@ Public Class CEFTabFrm
   Public WithEvents ActiveWeb As CVBrowser
 
   Private Sub MenSettings_Click(sender As Object, e As EventArgs) Handles MenSettings.Click
-    ShowOptions("tpBrowse")
+    NonModal.ShowSettings("tpBrowse")
   End Sub
 
 End Class

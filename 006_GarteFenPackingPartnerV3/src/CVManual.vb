@@ -119,7 +119,7 @@ Public Class CVManual
     ''' </summary>
     Function GetData(Url As String) As String
         If Type = TypeEnum.Fetch Then
-            Return BrowseTab.ActiveWeb.FetchText(Url, "GET", Headers, "", 5000)
+            Return BrowseTab.ActiveBrowser.FetchText(Url, "GET", Headers, "", 5000)
         End If
         APIReq.Headers = Headers
         Return APIReq.GetData(Url)
@@ -153,7 +153,7 @@ Public Class CVManual
 
     Function PostData(Url As String, Data As String) As String
         If Type = TypeEnum.Fetch Then
-            Return BrowseTab.ActiveWeb.FetchText(Url, "POST", Headers, Data, 5000)
+            Return BrowseTab.ActiveBrowser.FetchText(Url, "POST", Headers, Data, 5000)
         End If
         APIReq.Headers = Headers
         Return APIReq.PostData(Url, Data)
@@ -161,7 +161,7 @@ Public Class CVManual
 
     Function PutData(Url As String, Data As String) As String
         If Type = TypeEnum.Fetch Then
-            Return BrowseTab.ActiveWeb.FetchText(Url, "PUT", Headers, Data, 5000)
+            Return BrowseTab.ActiveBrowser.FetchText(Url, "PUT", Headers, Data, 5000)
         End If
         APIReq.Headers = Headers
         Return APIReq.PutData(Url, Data)
@@ -342,7 +342,7 @@ Public Class CVBrowser
     End Sub
 
     Private Sub CVBrowser_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
-        ShowEnabled(Me)
+        CEFMod.ShowEnabled(Me)
     End Sub
 
     Friend Sub DespatchSales()
@@ -374,7 +374,7 @@ Public Class CVBrowser
         Collect.SaleAlt = ""
         Collect.NoQueue = False
         Collect.Despatch = True
-        For Each ChannelClass In Channels
+        For Each ChannelClass In CSChannels()
             Try
                 Dim Result = ChannelClass.GetChannel(Collect, Me)
                 If Result Then

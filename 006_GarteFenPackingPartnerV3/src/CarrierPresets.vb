@@ -35,7 +35,7 @@ Module CarrierPresetMod
     Public Sub LoadCarrierPresets()
         If FileExists(PresetFile) Then
             Presets = ReadSerial(PresetFile)
-            If Presets Is Nothing Then Clear(Presets)
+            If Presets Is Nothing Then ExtensionMod.Clear(Presets)
         Else
             Presets.Clear()
         End If

@@ -245,7 +245,7 @@ Friend Module ClientApps
             End If
         Next
         If Changed Then
-            Clear(SharedRecs)
+            ExtensionMod.Clear(SharedRecs)
             For Each Info As IO.FileInfo In FolderInfo.GetFiles("*.records")
                 Dim Recs() As RecordStruct = ReadRecords(Info.FullName)
                 Append(SharedRecs, Recs)
@@ -310,7 +310,7 @@ ErrorHandler:
                 Dlg.SetColumns(35, 65)
                 Dlg.AddTitle("Login")
                 Dlg.SetButtonText("Login", "Close", "")
-                Dim User As New GarteFen.Extensions.DropBox(ComboBoxStyle.DropDown)
+                Dim User As New GarteFen.Extensions.DropBox With {.DropDownStyle = ComboBoxStyle.DropDown}
                 User.Sorted = True
                 User.UseSearch = True
                 User.MaxDropDownItems = 10

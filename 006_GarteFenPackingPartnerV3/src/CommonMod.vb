@@ -54,6 +54,20 @@ Public Module CommonMod
     XMLExport
   End Enum
 
+  ''' <summary>
+  ''' Edits the template of a CSV or XML import or export: Import_CSV.txt, Import_XML.txt,
+  ''' Export_CSV.txt or Export_XML.txt in the resource folder.
+  ''' </summary>
+  Friend Sub EditResourceText(Kind As ResourceEditEnum)
+    Dim Name As String = Split("Import_CSV Import_XML Export_CSV Export_XML")(Kind)
+    Dim Path As String = $"{ResourceFolder}{Name}.txt"
+    Using Dlg As New MarkupEditDlg
+      Dlg.Text = $"Edit {Name}.txt"
+      Dlg.SciEdit.Text(ScintillaNET.Lexer.Null) = If(FileExists(Path), ReadText(Path), "")
+      If Dlg.ShowDialog = DialogResult.OK Then WriteText(Path, Dlg.SciEdit.Text(ScintillaNET.Lexer.Null))
+    End Using
+  End Sub
+
   Private S1 As New Stopwatch
   Private T1 As Date
   Private M1 As Long
@@ -69,6 +83,16 @@ Public Module CommonMod
     Dim Folder As String
     Dim Secure As Boolean
   End Structure
+
+  ''' <summary>
+  ''' The registration of this PC (older registration dialog; made when first asked for).
+  ''' </summary>
+  Friend ReadOnly Property Reg As RegisterDlg
+    Get
+      Static Instance As New RegisterDlg
+      Return Instance
+    End Get
+  End Property
 
   Public ReadOnly Property PPVersion As Version
     Get

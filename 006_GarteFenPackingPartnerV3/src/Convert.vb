@@ -138,7 +138,7 @@ Module Convert
     Private Sub GetExchangeRate(ByRef Inv As InvoiceStruct)
 
         If Inv.Exchange Or Inv.Currency = Gbl.SenderCurrency Then Exit Sub
-        For Each Rate In ExRates
+        For Each Rate As ExchangeStruct In ExRates
             If Rate.Name = Inv.Currency Then
                 Inv.Exchange = Rate.Rate
                 Exit Sub

@@ -125,14 +125,10 @@ Friend Class CredentialsDlg
         OrdName = Creds.ActiveID.Split("."c).First
         Res = Ini.Str(OrdName, "Account", "")
         If Res >= "" Then
-            ' Only the part before "_" is matched, so "eBayAPI_2" uses the eBay check.
+            ' Only the part before "_" is matched, so "ShopifyAPI_2" uses the Shopify check.
             Select Case OrdName.Split("_"c).First
                 Case "AmazonMWS" : GetChannel(Of Amazon).CheckCredentials(OrdName, False)
-                Case "BandQAPI" : GetChannel(Of BandQ).CheckCredentials(OrdName, False)
-                Case "CreateNet" : GetChannel(Of CreateNet).CheckCredentials(OrdName, False)
                 Case "BigCommerceAPI" : GetChannel(Of BigCommerce).CheckCredentials(OrdName, False)
-                Case "DebenhamsAPI" : GetChannel(Of Debenhams).CheckCredentials(OrdName, False)
-                Case "eBayAPI" : GetChannel(Of eBay).CheckCredentials(OrdName, False)
                 Case "EKMAPI" : GetChannel(Of EKMAPI).CheckCredentials(OrdName, False)
                 Case "EtsyAPI" : GetChannel(Of EtsyAPI).CheckCredentials(OrdName, False)
                 Case "FruugoAPI" : GetChannel(Of Fruugo).CheckCredentials(OrdName, False)
@@ -141,9 +137,7 @@ Friend Class CredentialsDlg
                 Case "OpenCartAPI" : GetChannel(Of OpenCart3).CheckCredentials(OrdName, False)
                 Case "ShopifyAPI" : GetChannel(Of Shopify).CheckCredentials(OrdName, False)
                 Case "ShopWiredAPI" : GetChannel(Of ShopWired).CheckCredentials(OrdName, False)
-                Case "SuperdrugAPI" : GetChannel(Of Superdrug).CheckCredentials(OrdName, False)
                 Case "SureCartAPI" : GetChannel(Of SureCart).CheckCredentials(OrdName, False)
-                Case "TescoAPI" : GetChannel(Of Tesco).CheckCredentials(OrdName, False)
                 Case "TemuAPI" : GetChannel(Of TemuAPI).CheckCredentials(OrdName, False)
                 Case "TikTokAPI" : GetChannel(Of TikTok).CheckCredentials(OrdName, False)
                 Case "WalmartAPI" : GetChannel(Of Walmart).CheckCredentials(OrdName, False)

@@ -25,7 +25,7 @@ Friend Class EditEmailDlg
 
     Private FilePath As String
     Private Mail As New Email
-    Private Doc As HTMLDocument
+    Private Doc As mshtml.HTMLDocument
     Private Rng As IHTMLTxtRange
     Private Mks As IMarkupServices
     ''' <summary>
@@ -324,7 +324,7 @@ Friend Class EditEmailDlg
     End Sub
 
     Public Sub EditTable(ByVal Create As Boolean)
-        Dim Table As HTMLTable = ParentTable()
+        Dim Table As mshtml.HTMLTable = ParentTable()
         Dim Dlg As New HtmlTableDlg
         If Create Then
             Dlg.nuCols.Value = 2
@@ -688,7 +688,7 @@ Friend Class EditEmailDlg
     ''' <summary>
     ''' A table selected as a control wins. Otherwise the nearest enclosing table is used.
     ''' </summary>
-    Private Function ParentTable() As HTMLTable
+    Private Function ParentTable() As mshtml.HTMLTable
         Dim El As IHTMLElement = ActiveTable()
         If El IsNot Nothing Then
             Return El

@@ -7,7 +7,7 @@ Public Class EmailHistoryDlg
 
     Dim ViewFolder As String
     Dim High As New HighlightCls
-    Private WithEvents HTDoc As HtmlDocument
+    Private WithEvents HTDoc As System.Windows.Forms.HtmlDocument
 
     Private Sub btDelete_Click(sender As Object, e As EventArgs) Handles btDelete.Click
         If Checked = 0 Then

@@ -152,7 +152,7 @@ Module EmailMod
         If FileExists(FileName) Then MailIndex = ReadSerial(FileName)
         ' Keeps MailIndex non-null so later loops and UBound calls work when there is no index
         ' file or it cannot be read.
-        If MailIndex Is Nothing Then Clear(MailIndex)
+        If MailIndex Is Nothing Then ExtensionMod.Clear(MailIndex)
     End Sub
 
     Friend Sub SaveMailIndex()
@@ -329,7 +329,7 @@ Module EmailMod
         ' A script handler can veto the mail. The default result is True.
         If InvokeReturn("Email_BeforeCreate", Rec, Template, True) Then
             If Not Rec.BuyerEmail.IsEmail Then Return False
-            If ExcludeAmazon AndAlso [Like](Rec.Customer.Email, "*@*amazon.*") Then Return False
+            If ExcludeAmazon AndAlso CompareMod.Like(Rec.Customer.Email, "*@*amazon.*") Then Return False
             ' The exclusion list is matched on the exact buyer address, one address per line.
             Return Not ExcludeList.Contains(Rec.BuyerEmail)
         End If

@@ -5,12 +5,12 @@ Imports GarteFen.Extensions
 Public Module ExportMod
 
     Public Structure CredentialTransfer
-        Public Credentials() As SectionStruct
+        Public Credentials() As IniCls.SectionStruct
     End Structure
 
     Public Structure ExpressTransfer
-        Public Express As SectionStruct
-        Public Credentials() As SectionStruct
+        Public Express As IniCls.SectionStruct
+        Public Credentials() As IniCls.SectionStruct
     End Structure
 
     ''' <summary>
@@ -198,7 +198,7 @@ Public Module ExportMod
 
         ' Records are updated before any transfer, so a failed move or upload does not undo the
         ' update.
-        UpdateTrail(Records)
+        BGUpdateTrail(Records)
         FolderSync.BGWriteSyncArchive(Records)
 
 ' Each pass picks up every abacus* file in the export folder, including files left by earlier
@@ -297,7 +297,8 @@ Repeat:
             If Cancel.Check Then Exit Sub
         Next
 
-        CSV = TrimCR(ReplaceCodes(Data))
+        ReplaceCodes(Data)
+        CSV = TrimCR(Data.ToString)
         ExportText(EnsureExtension(File, ".csv"), CSV, True)
     End Sub
 
@@ -559,6 +560,29 @@ Repeat:
         Return Text
     End Function
 
+    ''' <summary>
+    ''' The text resource of that name (an export template).
+    ''' </summary>
+    Private Function ResourceText(Name As String) As String
+        Return My.Resources.ResourceManager.GetString(Name)
+    End Function
+
+    ''' <summary>
+    ''' Hands the line and item to the named script hook; the hook returns the item to merge, or
+    ''' Nothing to keep it.
+    ''' </summary>
+    Private Sub ReplaceScriptItem(Name As String, ByRef Item As RecordMod.ItemStruct, Line As String)
+        Item = InvokeParam(Name, Line, Item)
+    End Sub
+
+    ''' <summary>
+    ''' Hands the line and record to the named script hook; the hook returns the record to merge,
+    ''' or Nothing to keep it.
+    ''' </summary>
+    Private Sub ReplaceScriptRecord(Name As String, ByRef Record As RecordStruct, Line As String)
+        Record = InvokeParam(Name, Line, Record)
+    End Sub
+
     Private Function StockCode(Name As String, Item As RecordMod.ItemStruct) As String
         On Error Resume Next
         ' The ini value picks the field, with SKU as the default. Any other value returns Nothing.
@@ -583,7 +607,7 @@ Repeat:
                     UserFolder = PathEnd(UserFolder)
                 End If
                 Ini.Write(Name, "Folder", UserFolder)
-                Ini.SaveFile()
+                Ini.SaveSettings()
             End If
         End If
         ' This runs even for a stored folder, so a deleted folder is recreated.

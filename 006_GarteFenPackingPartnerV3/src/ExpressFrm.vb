@@ -1294,7 +1294,7 @@ Err:
         Dim Res As String = ""
         Dim Head As String = ""
 
-        Clear(WaitCounts)
+        ExtensionMod.Clear(WaitCounts)
         If GetExpress(JsonReq("get_sales_counts"), Head, Res) Then
             Dim Index As Integer = 0
             Dim Json As Object = (FromJson(Res)("accounts"))
@@ -1436,7 +1436,7 @@ Err:
     ''' Keeps only sales not already known, compacting in place and renumbering Index. The import
     ''' file is emptied afterwards, so dropped duplicates are discarded as well.
     ''' </summary>
-    Private Sub ImportExpress()
+    Friend Sub ImportExpress()
         If CanImportSales() Then
             Dim Recs() As RecordMod.RecordStruct = {}
             ReadRecords(ImportFile, Recs)

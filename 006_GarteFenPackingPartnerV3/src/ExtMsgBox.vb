@@ -1,6 +1,8 @@
 Public Class ExtMsgBox
 
     Public AppTitle As String
+    ''' <summary>The window the boxes open over (the main program's, for the external collect program).</summary>
+    Public Owner As IntPtr
     Public HelpTopic As String
     Public Event HelpClicked(Topic As String)
     Public Renderer As ToolStripProfessionalRenderer
@@ -188,7 +190,7 @@ Public Class ExtMsgBox
             ' afterward.
             Dim backup = Cursor.Current
             Cursor.Current = Cursors.Default
-            result = box.ShowDialog()
+            result = If(Owner = IntPtr.Zero, box.ShowDialog(), box.ShowDialog(NativeWindow.FromHandle(Owner)))
             If AutoAction > "" And box.chAction.Checked Then Ini.Int("AutoAction", AutoAction) = CInt(result)
             Cursor.Current = backup
 

@@ -804,6 +804,14 @@ Public Module ExtensionMod
   End Function
 
   ''' <summary>
+  ''' Empties an array.
+  ''' </summary>
+  <Extension>
+  Public Sub Clear(Of T)(ByRef Values As T())
+    Values = New T() {}
+  End Sub
+
+  ''' <summary>
   ''' Sizes the array to Upper + 1 items, keeping them unless Clear is set.
   ''' </summary>
   <Extension>
@@ -933,6 +941,14 @@ Public Module ExtensionMod
 
 #Region " Tool strips "
   ''' <summary>
+  ''' Unselects every row of the list.
+  ''' </summary>
+  <Extension>
+  Public Sub ClearSelected(List As ListView)
+    List.SelectedItems.Clear()
+  End Sub
+
+  ''' <summary>
   ''' The name of a view menu item, without the count that SetViewMenuCount adds.
   ''' </summary>
   <Extension>
@@ -972,6 +988,15 @@ Public Module ExtensionMod
     If Folder Is Nothing OrElse Folder.Trim = "" Then Return IfEmpty
     Return If(Folder.EndsWith("\") OrElse Folder.EndsWith("/"), Folder, Folder & IO.Path.DirectorySeparatorChar)
   End Function
+
+  ''' <summary>
+  ''' Adds one argument to the command line of the process, quoted, so a path with spaces stays
+  ''' one argument.
+  ''' </summary>
+  <Extension>
+  Public Sub AddArgument(Info As ProcessStartInfo, Argument As String)
+    Info.Arguments = $"{Info.Arguments} ""{Argument}""".TrimStart
+  End Sub
 #End Region
 
 End Module

@@ -129,7 +129,7 @@ Public Module Features
 			Count = FeatureCount()
 			If Count <= Reg.Count Then Return True
 
-			If Msg.Show($"Please reduce your feature count to {Reg.Count}", , , MsgButtons.OKCancel) <> MsgResult.OK Then Exit Do
+			If Msg.Show($"Please reduce your feature count to {Reg.Count}", , "OK|Cancel") <> MsgResult.OK Then Exit Do
 			ShowFeatureDlg()
 		Loop
 
@@ -145,7 +145,7 @@ Public Module Features
 		For Each Feature As FeatureStruct In FeatureList
 			If Not "Conversion Mailsort Codes Pro Shipping".Contains(Feature.Name) Then Ini.Write("Features", Feature.Name, MD5Uni(Feature.Name & Reg.SerialNo))
 		Next
-		Ini.SaveFile()
+		Ini.SaveSettings()
 	End Sub
 
 	Friend Function FeatureCount() As Integer
@@ -178,11 +178,11 @@ Public Module Features
 	End Function
 
 	Friend Sub ImportFeatures(ByVal OldSerial As String)
-		SplashText = "Importing features and settings..."
-		For Each Item As RegValues In Ini.SectionValues("Features")
+		SplashState = "Importing features and settings..."
+		For Each Item As IniCls.ValueStruct In Ini.SectionValues("Features")
 			If Ini.Str("Features", Item.Name) = MD5Uni($"{Item.Name}{OldSerial}") Then Ini.Str("Features", Item.Name) = FeatureHash(Item.Name)
 		Next
-		Ini.SaveFile()
+		Ini.SaveSettings()
 	End Sub
 
 	Friend Sub LoadFeatures()
@@ -225,7 +225,7 @@ Public Module Features
 	End Sub
 
 	Friend Sub RenewAllFeatures()
-		For Each Item As RegValues In Ini.SectionValues("Features")
+		For Each Item As IniCls.ValueStruct In Ini.SectionValues("Features")
 			Ini.Write("Features", Item.Name, FeatureHash(Item.Name))
 		Next
 	End Sub
@@ -239,7 +239,7 @@ Public Module Features
 	End Sub
 
 	Friend Sub ShowFeatureDlg(Optional ByVal Feature As String = "", Optional ByVal ButtonVisible As Boolean = True)
-		DisableSync(False)
+		FolderSync.DisableFolderSync(False)
 		Using dlg As New FeaturesDlg
 			dlg.ShowFeature(Feature)
 		End Using

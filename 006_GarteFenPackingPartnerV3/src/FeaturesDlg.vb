@@ -25,7 +25,7 @@ Public Class FeaturesDlg
 
     Private Sub FeaturesDlg_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Cursor.Current = Cursors.WaitCursor
-        EnableSync()
+        FolderSync.EnableFolderSync()
         EnableMail()
         Cursor.Current = Cursors.Default
     End Sub
@@ -90,7 +90,7 @@ Public Class FeaturesDlg
                 Features.SaveFeature(Row.id, MSInput(Query(Row, "input")).checked)
             End If
         Next
-        Ini.SaveFile()
+        Ini.SaveSettings()
         MainFrm.NotifyAppChange(NotifyChangeEnum.Features)
     End Sub
 

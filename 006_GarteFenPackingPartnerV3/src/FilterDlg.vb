@@ -164,7 +164,7 @@ Public Class FilterDlg
         RuleType(0) = RuleText
       End If
     Else
-      Clear(RuleType)
+      ExtensionMod.Clear(RuleType)
     End If
 
     opCompare.Enabled = (RuleType.Length > 0)

@@ -68,8 +68,8 @@ Public Class FindContactDlg
                     ' Matching is on the displayed address text, so an address found in many
                     ' records is listed once.
                     If lvFound.FindItemWithText(Lines) Is Nothing Then
-                        Resize(Customer, Found, False)
-                        Resize(Delivery, Found, False)
+                        ExtensionMod.Resize(Customer, Found, False)
+                        ExtensionMod.Resize(Delivery, Found, False)
                         ' Customer and Delivery are filled at the same index, so one Tag selects
                         ' both contacts.
                         Customer(Found) = Rec.Customer

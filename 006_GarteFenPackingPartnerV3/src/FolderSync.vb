@@ -89,6 +89,10 @@ Module FolderSync
         Current = 1
         Archive = 2
         Express = 4
+        ''' <summary>
+        ''' Recovery's name for Current: a delete of the synced current records.
+        ''' </summary>
+        Sync = Current
     End Enum
 
     <Serializable>
@@ -536,7 +540,7 @@ Err_:
         End Function
     End Structure
 
-    Private Sub SaveSyncUser()
+    Friend Sub SaveSyncUser()
 
         Dim Name = Ini.Str("Sync", "Name", "")
         Dim Id As String = Ini.Str("System", "Ident", "")

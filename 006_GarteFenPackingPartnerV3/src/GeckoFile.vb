@@ -1,5 +1,5 @@
 Imports GarteFen.Channel
-Imports GarteFen.Extensions.ExtMsgBox
+Imports GarteFen.PackingPartnerV3.ExtMsgBox
 Imports GarteFen.Order.XMLMod
 Imports MessagingToolkit.Barcode
 Imports Microsoft.Win32
@@ -66,7 +66,7 @@ Module GeckoFile
     End If
 
     If e.Url.StartsWith("blob") Then
-      Dim XML As New XMLReqCls(BrowseTab.ActiveWeb)
+      Dim XML As New XMLReqCls(Application.OpenForms.OfType(Of IBrowseFrm).FirstOrDefault()?.ActiveWeb)
       If XML.Create Then
         Dim Data = XML.GetBlob(e.Url.ToString)
         If Data > "" Then
@@ -141,7 +141,7 @@ Module GeckoFile
   Private Sub ShowSaveDialog(e As Gecko.LauncherDialogEvent, Info As ProcessStartInfo)
     On Error Resume Next
 
-    Using dlgSave As New SaveFileDialog
+    Using dlgSave As New System.Windows.Forms.SaveFileDialog
       With dlgSave
         .InitialDirectory = DownloadFolder()
         .Filter = "All files (*.*)|*.*"

@@ -1,9 +1,9 @@
 Imports System.ComponentModel
 Imports GarteFen.CodeMirror6.Net
-Imports GarteFen.CSBrowser
-Imports GarteFen.CSBrowser.Enums
-Imports GarteFen.CSBrowser.Structures
-Imports GarteFen.CSBrowser.Utilities
+Imports CSBrowser
+Imports CSBrowser.Enums
+Imports CSBrowser.Structures
+Imports CSBrowser.Utilities
 Imports GarteFen.Extensions
 Imports DiffPlex.DiffBuilder.Model
 Imports Gecko
@@ -20,7 +20,7 @@ Partial Public Class GeckoFrm
         ' be fetched first.
         If ActiveChannel.Name = "Amazon English" Then
             ActiveChannel.GetSellerID(Collect, FXWeb)
-            AmazonMod.AmazonCheckFeedSubmission(Collect.SellerId)
+            AmazonMod.AmazonCheckFeedSubmission(Collect.SellerId, AmazonMod.MarketplaceId(Url))
         End If
     End Sub
 
@@ -95,7 +95,7 @@ Partial Public Class GeckoFrm
 
         FXWeb.Enabled = False
 
-        DisableSync(True)
+        DisableFolderSync(True)
 
         ' When collecting fails, every record not yet Collected is marked Cancelled. This relies
         ' on the trail states being ordered so that earlier states compare lower.
@@ -119,7 +119,7 @@ Partial Public Class GeckoFrm
                 End If
             Next
             BrowseTab.TrailChanged()
-            EnableSync()
+            EnableFolderSync()
         End If
 
         ' With On Error Resume Next, execution continues past a failing step, so the browser is
@@ -207,7 +207,7 @@ Partial Public Class GeckoFrm
         End If
     End Sub
 
-    Private Sub CSWeb_ConsoleMessage(sender As DOMBase, Message As String) Handles CSWeb.ConsoleMessage
+    Private Sub CSWeb_ConsoleMessage(sender As DOMBase, Message As String)
         LoggingMod.ScriptLog(Message)
     End Sub
 
@@ -215,9 +215,9 @@ Partial Public Class GeckoFrm
     End Sub
     Private Sub CSWeb_ContentStatusChanged(sender As Object, PageStatus As PageContentStatus)
         Select Case PageStatus
-            Case PageContentStatus.Unsecured
+            Case PageContentStatus.Insecure
                 SetSecureState(1)
-            Case PageContentStatus.Secured
+            Case PageContentStatus.Secure
                 SetSecureState(2)
             Case Else
                 SetSecureState(0)
@@ -249,10 +249,10 @@ Partial Public Class GeckoFrm
         ' Handled after the click, so the select-all box already holds its new checked state,
         ' which is then copied to every ppv3_checkbox input.
         If ActiveChannel IsNot Nothing AndAlso
-           e.Type = "click" And e.After AndAlso
+           e.Type = "click" AndAlso
            e.MouseEvent.target IsNot Nothing AndAlso
            e.MouseEvent.target.id = "ppv3_selectAll" Then
-            Dim ChkVal = CSInput(e.MouseEvent.target).checked
+            Dim ChkVal = Utilities.CSInput(e.MouseEvent.target).checked
             For Each Item As CSInput In Sender.document.queryXPathAll("//input[@name='ppv3_checkbox']")
                 Item.checked = ChkVal
             Next
@@ -260,12 +260,12 @@ Partial Public Class GeckoFrm
 
     End Sub
 
-    Private Sub CSWeb_FindRequested(ByRef Cancel As Boolean) Handles CSWeb.FindRequested
+    Private Sub CSWeb_FindRequested(ByRef Cancel As Boolean)
         ShowFindBar()
         Cancel = True
     End Sub
 
-    Private Sub CSWeb_FindUpdated(Count As Integer, Index As Integer) Handles CSWeb.FindUpdated
+    Private Sub CSWeb_FindUpdated(Count As Integer, Index As Integer)
         ' Any nonzero count is true.
         If Count Then
             FindCountLbl.Text = $"{Index} of {Count}"
@@ -282,14 +282,14 @@ Partial Public Class GeckoFrm
         BrowseTab.NavigateTab(Frm, e.Url)
     End Sub
 
-    Private Sub CSWeb_ProgressChanged(Progress As Double) Handles CSWeb.ProgressChanged
+    Private Sub CSWeb_ProgressChanged(Progress As Double)
 
         ' Progress is a fraction. For example, 0.35 is reported as 35, and a finished load reports
         ' 0.
         If Progress = 1 Then
-            MainFrm(Me) = 0
+            MainFrm.ProgressGlobal = 0
         Else
-            MainFrm(Me) = CDec(Progress * 100)
+            MainFrm.ProgressGlobal = Progress
         End If
 
     End Sub
@@ -314,16 +314,16 @@ Partial Public Class GeckoFrm
 
         If CheckSellerId() Then
 
-            DisableSync(True)
+            DisableFolderSync(True)
 
             ' On a successful despatch the page is reloaded, and sync is switched to updates
             ' before it is re-enabled. Sync is re-enabled in both branches.
             If DespatchChannel(Collect.Channel, Collect.SellerId, ActiveChannel) Then
                 ReloadBrowser()
                 SyncMode = SyncModeEnum.Updates
-                EnableSync()
+                EnableFolderSync()
             Else
-                EnableSync()
+                EnableFolderSync()
             End If
 
         End If
@@ -352,10 +352,10 @@ Partial Public Class GeckoFrm
 
         If LaunchCollectRecords() Then
             For Each Rec In Collect.Records
-                AddShipping(Collect.Records(Rec.Index), False)
+                AddShipping(Collect.Records(Rec.Index))
             Next
             If Gbl.Combine Then
-                CombineRecordsForView(Collect.Records)
+                CombineAndIndexRecords(Collect.Records)
             End If
             DirectCollect = True
         End If
@@ -378,7 +378,7 @@ Partial Public Class GeckoFrm
         End If
         ' The collected records and the queue file are discarded whether or not the e-mail was
         ' sent or the dialog was cancelled.
-        Clear(Collect.Records)
+        ExtensionMod.Clear(Collect.Records)
         DeleteFile(Collect.QueueFile)
     End Sub
 
@@ -401,7 +401,7 @@ Partial Public Class GeckoFrm
 
         ' As with e-mail, the records and queue file are discarded after printing whatever the
         ' outcome.
-        Clear(Collect.Records)
+        ExtensionMod.Clear(Collect.Records)
         DeleteFile(Collect.QueueFile)
 
     End Sub
@@ -415,7 +415,7 @@ Partial Public Class GeckoFrm
             Return True
         End If
 
-        Clear(Collect.Records)
+        ExtensionMod.Clear(Collect.Records)
 
         Return QueueTickedSales(True)
 
@@ -423,7 +423,7 @@ Partial Public Class GeckoFrm
 
     Private Sub DisableBtn_Click(sender As Object, e As EventArgs) Handles DisableBtn.Click
         AutoFailBar.Hide()
-        AutoAction.EnableAutoLogin(AutoFailBar.Tag, False)
+        GarteFen.PackingPartnerV3.AutoAction.EnableAutoLogin(AutoFailBar.Tag, False)
     End Sub
 
     Friend ReadOnly Property Document As GeckoDocument
@@ -807,7 +807,7 @@ Partial Public Class GeckoFrm
         If Document.ActiveElement?.TagName = "A" And e.Button = GeckoMouseButton.Middle Then
             BrowseTab.NavigateTab(New GeckoFrm, ActiveUrl())
         ElseIf ActiveChannel IsNot Nothing Then
-            MouseButton(ActiveChannel, Collect, FXWeb, e)
+            ActiveChannel.MouseButton(Collect, FXWeb, e)
         End If
 
         ' Shift-click tick handling runs for every click, including links and channel clicks.

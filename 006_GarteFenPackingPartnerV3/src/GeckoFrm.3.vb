@@ -15,7 +15,7 @@ Partial Public Class GeckoFrm
 
         If ActiveChannel IsNot Nothing Then
             ' Press and release are both passed on so the channel sees both.
-            MouseButton(ActiveChannel, Collect, FXWeb, e)
+            ActiveChannel.MouseButton(Collect, FXWeb, e)
         End If
 
     End Sub
@@ -31,7 +31,7 @@ Partial Public Class GeckoFrm
     Private Sub FXWeb_DomMouseUp(sender As Object, e As Gecko.DomMouseEventArgs) Handles FXWeb.DomMouseUp
 
         If ActiveChannel IsNot Nothing Then
-            MouseButton(ActiveChannel, Collect, FXWeb, e)
+            ActiveChannel.MouseButton(Collect, FXWeb, e)
         End If
 
     End Sub
@@ -130,11 +130,11 @@ Partial Public Class GeckoFrm
     Private Sub FXWeb_ProgressChanged(sender As Object, e As Gecko.GeckoProgressEventArgs) Handles FXWeb.ProgressChanged
 
         If e.MaximumProgress <= 100 Then
-            MainFrm(Me) = Nothing
+            MainFrm.ProgressGlobal = 0
         ElseIf e.MaximumProgress <> 0 Then
             ' A maximum of 100 or less clears the progress; otherwise it is a fraction, e.g.
             ' 250/1000 gives 0.25.
-            MainFrm(Me) = CDec(e.CurrentProgress / e.MaximumProgress)
+            MainFrm.ProgressGlobal = e.CurrentProgress / e.MaximumProgress
         End If
 
     End Sub
@@ -233,7 +233,7 @@ Partial Public Class GeckoFrm
             Next
         Else                                                                'Chrome
             For Each Channel In CSChannels()
-                If Channel.GetChannel(Collect, FXWeb) Then
+                If Channel.GetChannel(Collect, CSWeb) Then
                     ActiveChannel = Channel
                     Return Collect.OrderId = ""
                 End If
@@ -267,7 +267,7 @@ Partial Public Class GeckoFrm
     Private Sub GetFavIcon(Url As String)
 
         Try
-            Dim Favicon As String = DomainIcon(Url)
+            Dim Favicon = ImageToIcon(DOMView2.Globals.GetFavicon(Url, 16))
             ' UpdateIcon runs on the form's thread. Any failure leaves the icon unchanged.
             Invoke(New Action(Sub()
                                   UpdateIcon(Favicon)
@@ -316,7 +316,7 @@ GetLoop:
         If WalkTickBoxes(State) Then
             Return True
         End If
-        If Msg.Show("No sales selected, select all on this page?", "", "", ExtMsgBox.MsgButtons.Yes_No,
+        If Msg.Show("No sales selected, select all on this page?", "", "", ExtMsgBox.MsgButtons.YesNo,
                      ExtMsgBox.MsgIcons.None, ExtMsgBox.MsgBeeps.Information, "", "") = ExtMsgBox.MsgResult.Yes Then
             State = TickActionEnum.SelectAll
             GoTo GetLoop
@@ -675,7 +675,7 @@ GetLoop:
         EnableButtons()
         UrlTxt.bt2.Image = My.Resources.cross
         BrowseTab.UrlTxt.bt2.Image = My.Resources.cross
-        UpdateIcon(My.Resources.internet)
+        UpdateIcon(ImageToIcon(My.Resources.internet))
         If BrowseTab.ActiveFrm Is Me Then
             ButtonsEnabled = False
             BrowseTab.EnableToolbarItems()
@@ -833,7 +833,7 @@ GetLoop:
         ' Errors from the prompt or the delete are ignored.
         On Error Resume Next
 
-        If Msg.Show("Do you also want to delete the queue?", "", "", ExtMsgBox.MsgButtons.Yes_No,
+        If Msg.Show("Do you also want to delete the queue?", "", "", ExtMsgBox.MsgButtons.YesNo,
                      ExtMsgBox.MsgIcons.None, ExtMsgBox.MsgBeeps.Information, "", "") = ExtMsgBox.MsgResult.Yes Then
             DeleteFile(Collect.QueueFile)
         End If

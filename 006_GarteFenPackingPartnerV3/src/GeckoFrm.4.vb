@@ -1,6 +1,6 @@
 Imports Gecko
 Imports Gecko.DOM
-Imports GarteFen.Extensions.ExtMsgBox
+Imports GarteFen.PackingPartnerV3.ExtMsgBox
 
 Partial Public Class GeckoFrm
   Inherits Form
@@ -69,7 +69,7 @@ Partial Public Class GeckoFrm
       If FileExists(Collect.QueueFile) Then
         Collect.Records = ReadRecords(Collect.QueueFile)
       Else
-        Clear(Collect.Records)
+        ExtensionMod.Clear(Collect.Records)
       End If
       Prg.Finish()
       ' Only asks about an existing queue when not queuing; Yes processes the stored records as
@@ -81,7 +81,7 @@ Partial Public Class GeckoFrm
           Case MsgResult.Button1
             Return True
           Case MsgResult.Button2
-            Clear(Collect.Records)
+            ExtensionMod.Clear(Collect.Records)
           Case MsgResult.Button3
             QueryDeleteQueue()
             Return False
@@ -417,7 +417,7 @@ Partial Public Class GeckoFrm
       Cursor.Current = Cursors.WaitCursor
       Enabled = False
       If CheckSellerId() Then
-        Clear(Collect.Records)
+        ExtensionMod.Clear(Collect.Records)
         ' Records are cleared first so only the active order, or else the ticked sales, are
         ' uploaded.
         If GetActiveOrder() OrElse GetTickedSales(TickActionEnum.Queue) Then
@@ -431,7 +431,7 @@ Partial Public Class GeckoFrm
       Cursor.Current = Cursors.Default
     Else
       If Msg.Show("Some invoice details are missing, do you want to add them now?",
-                  "", "", MsgButtons.YesNo, MsgIcons.None, MsgBeeps.Default, "", "") = MsgResult.Button1 Then NonModal.ShowOptions("tpInvoice", "")
+                  "", "", MsgButtons.YesNo, MsgIcons.None, MsgBeeps.Default, "", "") = MsgResult.Button1 Then NonModal.ShowSettings("tpInvoice", "")
     End If
   End Sub
 
@@ -472,7 +472,7 @@ Partial Public Class GeckoFrm
     Cursor.Current = Cursors.WaitCursor
     ' Items from the previous page are cleared so GetSales fills the list only from the current
     ' document.
-    Clear(Sales.Items)
+    ExtensionMod.Clear(Sales.Items)
     Sales.Channel = Collect.Channel
     Sales.TickState = State
     Sales.Document = FXWeb.Document

@@ -34,12 +34,74 @@ Partial Public Class GeckoFrm
     Friend WithEvents NetworkBtn As ToolStripButton
     Friend WithEvents CSWeb As CSBrowser.DOMView
 
-    Friend AutoAction As AutoActionCls
-    Private Collect As CollectCls
+    Friend AutoAction As New AutoActionCls
+    ''' <summary>The tab bar's Sales buttons may be used (the page has loaded).</summary>
+    Friend ButtonsEnabled As Boolean
+    Private components As System.ComponentModel.IContainer
+    ''' <summary>A certificate error's message and address, kept until the error page shows.</summary>
+    Private ErrorMsg As String = "", ErrorUrl As String = ""
+    ''' <summary>Where the page asked its next popup window to open.</summary>
+    Private PopupWindowRect As Rectangle
+    Private Collect As New CollectCls
     Private ActiveChannel As FXChannel, ActiveElement As GeckoHtmlElement
-    Private NetNodes As List(Of TreeNode)
+    Private NetNodes As New List(Of TreeNode)
     Private WithEvents Observer As HttpObsCls
     Private WithEvents AutoSuggest As AutoSuggestCls
+
+    ''' <summary>The form shows its tool and status strips (a popup may open without them).</summary>
+    Friend Toolbar As Boolean = True
+    Private TextEdit As New TextEditCls
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>Holding Shift and Ctrl while collecting opens the debug view.</summary>
+    Private Sub CheckDebugKeys()
+        If DebugView.ShiftCtrl Then DebugView.ToggleDebugView()
+    End Sub
+
+    ''' <summary>Collects the queued sales in this program.</summary>
+    Private Function CollectInternal(Collect As CollectCls, Channel As FXChannel) As Boolean
+        Return CollectRecords(Collect, Channel)
+    End Function
+
+    ''' <summary>Collects the queued sales in the external collect program (External.CallExternal).</summary>
+    Private Function CollectExternal(Collect As CollectCls, Channel As FXChannel) As Boolean
+        Dim Data As New ExternalStruct With {.External = Collect, .Channel = Channel}
+        If External.CallExternal(Data, "collect") Then
+            Collect.Records = CType(Data.External, CollectCls).Records
+            Return Collect.Records.Length <> 0
+        End If
+    End Function
+
+    ''' <summary>Shows the site's certificate: who it is for, who issued it and until when.</summary>
+    Private Sub ShowUrlCertificate(Url As Uri, Cookies As Object)
+        If Url Is Nothing OrElse Url.Scheme <> Uri.UriSchemeHttps Then
+            Msg.Show("This page is not secured by a certificate", "Certificate")
+            Exit Sub
+        End If
+        Try
+            Dim Request = CType(System.Net.WebRequest.Create(Url), System.Net.HttpWebRequest)
+            Request.Method = "HEAD"
+            Request.GetResponse().Close()
+            Dim Cert = New Security.Cryptography.X509Certificates.X509Certificate2(Request.ServicePoint.Certificate)
+            Msg.Show($"Issued to: {Cert.Subject}\nIssued by: {Cert.Issuer}\nValid from {Cert.NotBefore} to {Cert.NotAfter}", "Certificate")
+        Catch ex As Exception
+            Msg.Show($"The certificate could not be read: {ex.Message}", "Certificate")
+        End Try
+    End Sub
+
+    ''' <summary>The browser screen whose tab shows this form (this form's tab bar).</summary>
+    Private ReadOnly Property BrowseTab As IBrowseFrm
+        Get
+            Dim Host As Control = Parent
+            Do Until Host Is Nothing OrElse TypeOf Host Is IBrowseFrm
+                Host = Host.Parent
+            Loop
+            Return Host
+        End Get
+    End Property
 
     Friend ReadOnly Property Url() As Uri
         Get
@@ -91,8 +153,8 @@ Partial Public Class GeckoFrm
         UrlTxt.Text = Url
         ' Only the window shown in the shared tab bar writes its address there, so background
         ' windows leave it alone.
-        If PublicMod.BrowseTab.ActiveFrm Is Me Then _
-        PublicMod.BrowseTab.UrlTxt.Text = Url
+        If BrowseTab.ActiveFrm Is Me Then _
+        BrowseTab.UrlTxt.Text = Url
     End Sub
 
     Private Sub AmendBtn_Click(sender As Object, e As EventArgs) Handles AmendBtn.Click
@@ -122,7 +184,7 @@ Partial Public Class GeckoFrm
 
     Private Sub BackBtn_EnabledChanged(sender As Object, e As EventArgs) Handles BackBtn.EnabledChanged
         ' Follows the active engine's history, not the button's own new state.
-        PublicMod.BrowseTab.BackBtn.Enabled = CanGoBack()
+        BrowseTab.BackBtn.Enabled = CanGoBack()
     End Sub
 
     Private Sub BGGetFavIcon()
@@ -141,14 +203,17 @@ Partial Public Class GeckoFrm
         ' The page and element reads above happen on the UI thread; only the blocking download and
         ' image decode run on the task's thread.
         Call New Task(Sub()
-                          With PublicMod.createObject("WinHttp.WinHttpRequest.5.1")
-                              .Open("GET", Loc, False)
-                              .Send()
-                              Using Img As MemoryStream = New MemoryStream(.ResponseBody)
+                          Using Req As New HTTPReqCls
+                              Using Img As MemoryStream = New MemoryStream(Req.GetBytes(Loc))
                                   ReturnFavicon(Image.FromStream(Img))
                               End Using
-                          End With
+                          End Using
                       End Sub).Start()
+    End Sub
+
+    ''' <summary>Shows the page's icon, from the task that fetched it.</summary>
+    Private Sub ReturnFavicon(Img As Image)
+        Invoke(Sub() UpdateIcon(ImageToIcon(Img)))
     End Sub
 
     Private Sub btLogClear_Click(sender As Object, e As EventArgs) Handles btLogClear.Click

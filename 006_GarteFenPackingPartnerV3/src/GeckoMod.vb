@@ -101,7 +101,7 @@ Public Module GeckoMod
             Return $"/{Element.TagName.ToLower}{Start}"
         End If
         Dim Position As Integer = 0
-        For Each Child In Parent.ChildNodes
+        For Each Child As GeckoNode In Parent.ChildNodes
             ' CInt(True) is -1 in Visual Basic, so subtracting it adds one for every sibling with
             ' the same node name, up to and including Element itself. The result is XPath's
             ' 1-based position: the third div child gives 3.
@@ -220,9 +220,23 @@ Public Module GeckoMod
             End Using
         End If
     End Sub
+    ''' <summary>Whether a node's text starts with Text (the network tree names its nodes so).</summary>
+    <System.Runtime.CompilerServices.Extension>
+    Friend Function ContainsText(Nodes As TreeNodeCollection, Text As String) As Boolean
+        Return FindNode(Nodes, Text) IsNot Nothing
+    End Function
+
+    ''' <summary>The first node whose text starts with Text; Nothing when none does.</summary>
+    <System.Runtime.CompilerServices.Extension>
+    Friend Function FindNode(Nodes As TreeNodeCollection, Text As String) As TreeNode
+        Return Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text.StartsWith(Text))
+    End Function
+
+    <System.Runtime.CompilerServices.Extension>
     Friend Function GeckoFrm(Page As MdiTabControl.TabPage) As GeckoFrm
         Return DirectCast(Page.Form, GeckoFrm)
     End Function
+    <System.Runtime.CompilerServices.Extension>
     Friend Function ClientArea(Tabs As MdiTabControl.TabControl) As Size
         ' For example, tabs 400 high with a tab strip 24 high give a client height of 372.
         Return New Size(Tabs.Width, Tabs.Height - Tabs.TabHeight - 4)
@@ -276,6 +290,7 @@ Public Module GeckoMod
         GeckoPreferences.User("browser.cache.offline.enable") = False
         GeckoPreferences.User("general.warnOnAboutConfig") = False
         PromptFactory.PromptServiceCreator = Function() New GeckoPrompt
+        AddHandler LauncherDialog.Download, AddressOf GeckoFile.FileDownload
     End Sub
     Public Function InnerText(Element As GeckoElement) As String
         If Element Is Nothing Then

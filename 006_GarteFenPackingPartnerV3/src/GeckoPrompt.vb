@@ -53,7 +53,7 @@ Class GeckoPrompt : Inherits PromptService
         For Each aFill In AutoAction.AutoFills
             If mURL = aFill.Action Then
                 authInfo.SetUsernameAttribute(ToNS(aFill.User.Value))
-                authInfo.SetPasswordAttribute(ToNS(Decrypt(aFill.Pass.Value)))
+                authInfo.SetPasswordAttribute(ToNS(SecurityMod.Decrypt(aFill.Pass.Value)))
                 Exit For
             End If
         Next
@@ -67,7 +67,7 @@ Class GeckoPrompt : Inherits PromptService
         authInfo.GetUsernameAttribute(sNS)
         aFill.User.Value = sNS.ToString
         authInfo.GetPasswordAttribute(sNS)
-        aFill.Pass.Value = Encrypt(sNS.ToString)
+        aFill.Pass.Value = SecurityMod.Encrypt(sNS.ToString)
         AutoAction.UpdateOrAddAutoFill(aFill)
         AddBasicAuth(mURL, aFill.User.Value, aFill.Pass.Value)
         Return True

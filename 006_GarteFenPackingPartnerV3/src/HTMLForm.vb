@@ -49,7 +49,7 @@ Public Class HTMLForm
         End Set
     End Property
 
-    Private ReadOnly Property Document() As HtmlDocument
+    Private ReadOnly Property Document() As System.Windows.Forms.HtmlDocument
         Get
             ' The first access to any document-backed member loads the base HTML. Later accesses
             ' reuse it.

@@ -16,7 +16,7 @@ Friend Class HTMLOptions
     ''' such as "Key_1.Fields".
     ''' </summary>
     Private RowRegex As String = $"^{My.Resources.Credential_Regex.Replace(vbCrLf, ")|^").Replace("=", "_\d+\.(")}$)"
-    Private WithEvents HTDoc As HtmlDocument
+    Private WithEvents HTDoc As System.Windows.Forms.HtmlDocument
     Private WithEvents HTInput As HtmlElement
 
     Public Sub New()
@@ -575,7 +575,7 @@ Friend Class HTMLOptions
 
     Public WriteOnly Property Title(Name As String) As String
         Set(Value As String)
-            Inner(MSElement(HTDoc.GetElementById(Name)), 1).innerText = Value
+            MSHTMLMod.Inner(MSElement(HTDoc.GetElementById(Name)), 1).innerText = Value
         End Set
     End Property
 
@@ -667,7 +667,7 @@ Friend Class HTMLOptions
     End Sub
 
     Private Sub Settings_EnabledChanged(sender As Object, e As EventArgs) Handles MyBase.EnabledChanged
-        HTDoc.Enable(Enabled)
+        BrowseMod.Enable(HTDoc, Enabled)
     End Sub
 
     Private Sub Settings_FontChanged(sender As Object, e As EventArgs) Handles MyBase.FontChanged

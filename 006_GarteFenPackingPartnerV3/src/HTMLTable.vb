@@ -122,7 +122,7 @@ Friend Class HTMLTable
 
     Friend ReadOnly Property ColIndex As Integer
         Get
-            Dim Cell As IHTMLElement = Parent(MSActive, "td")
+            Dim Cell As IHTMLElement = MSHTMLMod.Parent(MSActive, "td")
             If Cell IsNot Nothing Then
                 Return MSCell(Cell).cellIndex
             Else
@@ -135,7 +135,7 @@ Friend Class HTMLTable
         ' Rows only change when the caret is on the last line of the cell text; otherwise the
         ' arrow moves within multi-line text.
         If IsAtEndY(False) Then
-            With NextSibling(Parent(MSDoc.activeElement, "tr"), 1)
+            With NextSibling(MSHTMLMod.Parent(MSDoc.activeElement, "tr"), 1)
                 ' If the next row runs below the visible area, one row is scrolled first so it is
                 ' fully shown.
                 If (.offsetTop + .offsetHeight > ScrollHeight) Then
@@ -196,12 +196,12 @@ Friend Class HTMLTable
 
     Private Function CursorUp() As Boolean
         If IsAtEndY(True) Then
-            Dim Previous As IHTMLElement = PrevSibling(Parent(MSDoc.activeElement, "tr"), 1)
+            Dim Previous As IHTMLElement = PrevSibling(MSHTMLMod.Parent(MSDoc.activeElement, "tr"), 1)
             ' Reaching the top rendered row scrolls one row up, which inserts the row that was
             ' missing.
             If Previous Is Nothing Then
                 CursorScroll(Keys.Up)
-                Previous = PrevSibling(Parent(MSDoc.activeElement, "tr"), 1)
+                Previous = PrevSibling(MSHTMLMod.Parent(MSDoc.activeElement, "tr"), 1)
             End If
             If MSDoc.activeElement.tagName = "TEXTAREA" Then
                 Previous.children.item(ColIndex).firstChild.focus()
@@ -351,7 +351,7 @@ Friend Class HTMLTable
             Focus()
         Else
             SelectText(e.EventType)
-            Dim Current As IHTMLElement = Parent(MSActive, "tr")
+            Dim Current As IHTMLElement = MSHTMLMod.Parent(MSActive, "tr")
             If Current IsNot Nothing And View.Height > 100 Then
                 ' Focus reaching a row below the visible area, for example by Tab, scrolls one row
                 ' down.
@@ -530,7 +530,7 @@ Friend Class HTMLTable
 
     Friend ReadOnly Property RowIndex As Integer
         Get
-            Dim Current As IHTMLElement = Parent(MSActive, "tr")
+            Dim Current As IHTMLElement = MSHTMLMod.Parent(MSActive, "tr")
             If Current IsNot Nothing Then
                 ' Only the visible window of rows is in the DOM, so the data index is the position
                 ' in the section plus the top row held in VScroll.Value.

@@ -238,7 +238,7 @@ Public Class HelpForm
             If Path = "" Then Path = Relay.HelpPath
         Loop
 
-        Call ShowHelpView(Path & Topic)
+        Call HelpMod.ShowHelpView(Path & Topic)
 
     End Sub
 
@@ -246,7 +246,7 @@ Public Class HelpForm
 
         For Each HelpForm As HelpForm In Application.OpenForms.OfType(Of HelpForm).Reverse
             If HelpForm.HelpPath > "" Then
-                Call ShowHelpView(HelpForm.HelpPath & Topic)
+                Call HelpMod.ShowHelpView(HelpForm.HelpPath & Topic)
             End If
         Next
 

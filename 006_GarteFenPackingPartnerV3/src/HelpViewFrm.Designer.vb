@@ -46,7 +46,6 @@ Partial Class HelpViewFrm
         Me.CefView.ContextMenuStrip = Me.EditMenu
         Me.CefView.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CefView.DownloadBar = Nothing
-        Me.CefView.Favicon = CType(resources.GetObject("CefView.Favicon"), System.Drawing.Image)
         Me.CefView.FramesEnabled = True
         Me.CefView.ImagesEnabled = True
         Me.CefView.Location = New System.Drawing.Point(0, 0)

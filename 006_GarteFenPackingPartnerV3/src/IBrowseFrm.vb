@@ -98,7 +98,7 @@ Public Class IBrowseFrm
     End Sub
 
 
-    Public Sub AppChanged(Type As NotifyChangeEnum)
+    Friend Sub AppChanged(Type As NotifyChangeEnum)
         If Type = NotifyChangeEnum.Features Then
             EnableToolbarItems()
         End If
@@ -198,7 +198,7 @@ Public Class IBrowseFrm
         Dim Img As Image
 
         Try
-            Img = DomainImage(Item.Name)
+            Img = DOMView2.Globals.GetFavicon(Item.Name, 16)
             ' The image is set through Invoke because menu items must be changed on the UI thread.
             ' Any failure leaves the item without an icon.
             Invoke(Sub() Item.Image = Img)
@@ -268,13 +268,13 @@ Public Class IBrowseFrm
         ' Load errors are ignored. The encrypt and decrypt delegates are set before the list is
         ' read.
         On Error Resume Next
-        Utilities.Decrypter = AddressOf Decrypt
-        Utilities.Encrypter = AddressOf Encrypt
+        Utilities.Decrypter = AddressOf CEFSupport.Decrypt
+        Utilities.Encrypter = AddressOf CEFSupport.Encrypt
         ReadJson(Of List(Of AutoFillItem))(CSAutoPath, Utilities.AutoFillList)
     End Sub
     Private Sub LoadStartup(Optional Section As String = "Startup")
         Dim idx As Integer
-        Dim Item As RegValues
+        Dim Item As IniCls.ValueStruct
 
         RemoveAllTabs()
         idx = Ini.Int(Section, "Index", -1)
@@ -426,7 +426,7 @@ Public Class IBrowseFrm
             ' Stores the selected tab so LoadStartup can select it again after reopening the
             ' pages.
             Ini.Item(Section, "Index") = Tabs.TabPages.SelectedIndex
-            Ini.SaveFile()
+            Ini.SaveSettings()
         Catch ex As Exception
             WriteCatch(ex)
         End Try
@@ -491,7 +491,7 @@ Public Class IBrowseFrm
         ' Each load step still runs if an earlier one fails.
         On Error Resume Next
 
-        SplashText = "Loading browser..."
+        SplashState = "Loading browser..."
         tStrip.Renderer = Render
         CSDLBar.Renderer = Render
         AddUrlTextbox(UrlTxt, tStrip, 5)
@@ -554,7 +554,7 @@ Public Class IBrowseFrm
         For Each Tb As MdiTabControl.TabPage In Tabs.TabPages
             Tb.GeckoFrm.WalkTickBoxes(TickActionEnum.Paint)
         Next
-        SaveTrail()
+        BGSaveTrail()
     End Sub
     Private Sub tStrip_ItemAdded(sender As Object, e As ToolStripItemEventArgs) Handles tStrip.ItemAdded
         UrlTxt.Spring()

@@ -272,11 +272,12 @@ Public Class IClientFrm
     End Sub
 
     ''' <summary>
-    ''' The station works from the program's settings file; when it holds nothing readable the
-    ''' settings are corrupted and the station does not start.
+    ''' The settings are corrupted when settings.ini is there but yields no line, so that
+    ''' Ini.LoadSettings left them unloaded (and they would never be saved). A fresh install has no
+    ''' settings.ini yet: that is not corrupted.
     ''' </summary>
     Private Function IsCorrupted() As Boolean
-        Return ReadLines(Ini.RegFile).Length = 0
+        Return FileExists(Ini.RegFile) AndAlso ReadLines(Ini.RegFile, False).Length = 0
     End Function
 
     ''' <summary>
@@ -480,7 +481,7 @@ Public Class IClientFrm
             .Record.Carrier.SendDate = CarrierMod.SendDate(SendBox.Text)
             .Carriers = PackingEvents.Packing_SetCarrierNames
             ' A missing carrier list is replaced rather than passed on as Nothing.
-            If .Carriers Is Nothing Then Clear(.Carriers)
+            If .Carriers Is Nothing Then ExtensionMod.Clear(.Carriers)
             If .GetDemandCarrier() Then
                 CurrentRecord = .Record
                 CreateCarrierLabel()

@@ -143,7 +143,6 @@ Partial Class IDashFrm
         Me.CefView.ContextMenuStrip = Me.cmDash
         Me.CefView.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CefView.DownloadBar = Nothing
-        Me.CefView.Favicon = CType(resources.GetObject("CefView.Favicon"), System.Drawing.Image)
         Me.CefView.FramesEnabled = True
         Me.CefView.ImagesEnabled = True
         Me.CefView.Location = New System.Drawing.Point(0, 47)

@@ -28,7 +28,7 @@ Public Class IDashFrm
     End Sub
 
     Private Sub BGUser_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BGUser.DoWork
-        BGUser.ReportProgress(1, AccountEdit.AccountSignedIn)
+        BGUser.ReportProgress(1, MngAccount.AccountSignedIn)
         Dim Response As String = InternetMod.DownloadText("http://download.vendor.example/version.txt", False)
         BGUser.ReportProgress(2, ExtensionMod.Mid(Response, "VERSION """, """"))
         BGUser.ReportProgress(3)
@@ -52,10 +52,10 @@ Public Class IDashFrm
                 End If
 
             Case 2 ' Packing Partner
-                SetInputState("pp_ver", e.UserState.ToString = Gbl.PPVersion.ToString)
+                SetInputState("pp_ver", e.UserState.ToString = PPVersion.ToString)
                 SetInputState("pp_btn", False)
                 SetInputState("pp_mng", False)
-                FadeIn("pp_inf", String.Format("{0} version: {1} - latest version: {2}<br>{3}", My.Application.Info.Title, Gbl.PPVersion.ToString, e.UserState.ToString, Reg.Subscription))
+                FadeIn("pp_inf", String.Format("{0} version: {1} - latest version: {2}<br>{3}", My.Application.Info.Title, PPVersion.ToString, e.UserState.ToString, Reg.Subscription))
                 If Reg.Level = "Trial" Then
                     SetInputValue("pp_btn", "Subscribe")
                 Else
@@ -64,14 +64,14 @@ Public Class IDashFrm
 
             Case 3 ' Express
                 SetInputState("ex_btn", False)
-                If ExpressTab.Status = IExpressFrm.StatusEnum.Active Then
+                If ExpressTab.Status.State = MngAccount.StatusEnum.Active Then
                     SetInputValue("ex_btn", "Change")
                     SetInputState("ex_opt", False)
                 Else
                     SetInputValue("ex_btn", "Subscribe")
                     SetInputState("ex_opt", True)
                 End If
-                FadeIn("ex_sub", ExpressTab.StatusText)
+                FadeIn("ex_sub", ExpressTab.Status.HTMLDescription)
 
             Case 4 ' Royal Mail
                 SetInputState("rm_btn", False)
@@ -146,7 +146,7 @@ Public Class IDashFrm
     End Sub
 
     Private Sub CefView_DOMMouseEvent(Browser As CSBrowser.DOMView, ByRef e As CSBrowser.Structures.CSMouseEventArgs) Handles CefView.DOMMouseEvent
-        If (e.Type = "click" And e.After) Then
+        If e.Type = "click" Then
             Dim Update As Boolean
             Select Case CefView.document.activeElement.id
                 Case "update"
@@ -154,9 +154,9 @@ Public Class IDashFrm
 
                 Case "ac_btn"
                     If CSBrowser.Utilities.CSInput(CefView.document.activeElement).value = "Sign In" Then
-                        Update = AccountEdit.ShowAccount(AccountAPI.ModeEnum.Create)
+                        Update = MngAccount.ShowAccountDlg(AccountAPI.ModeEnum.Create)
                     Else
-                        Update = AccountEdit.ShowAccount(AccountAPI.ModeEnum.Update)
+                        Update = MngAccount.ShowAccountDlg(AccountAPI.ModeEnum.Update)
                     End If
                 Case "pp_btn"
                     Update = PayProgram.Subscribe()
@@ -166,7 +166,7 @@ Public Class IDashFrm
 
                 Case "ex_opt"
                     BtnRefresh.Enabled = False
-                    NonModal.ShowOptions("tpExpress", "")
+                    NonModal.ShowSettings("tpExpress", "")
                 Case "ex_btn"
                     Update = PayExpress.Subscribe()
 
@@ -185,10 +185,10 @@ Public Class IDashFrm
                     Update = PayDemand.TopUp()
 
                 Case "cl_btn"
-                    Update = PayClient.Subscribe()
+                    Update = PayPacking.Subscribe()
 
                 Case "cl_man"
-                    Update = MngClient.Manage()
+                    Update = MngDevices.Manage()
 
             End Select
 
@@ -226,7 +226,7 @@ Public Class IDashFrm
     End Sub
 
     Private Sub cmView_Click(sender As Object, e As EventArgs) Handles cmView.Click
-        CefView.ShowDevTools(True)
+        CefView.ShowDevTools()
     End Sub
 
     Private Function DashboardHtml() As String
@@ -322,18 +322,18 @@ Public Class IDashFrm
         Result.CloseBrace()
 
         Result.OpenBrace("current")
-        For Each ToolItem As ToolStripMenuItem In RecordTab.btView.DropDownItems.OfType(Of ToolStripMenuItem)()
-            Result.AddPair(ToolItem.Text, Val(ToolItem.ShortcutKeyDisplayString))
+        For Each ToolItem As ToolStripButton In RecordTab.TsMenu.Items.OfType(Of ToolStripButton)()
+            Result.AddPair(ViewText(ToolItem), ViewCount(ToolItem))
         Next
         Result.CloseBrace()
 
         Result.OpenBrace("express")
-        For Each ToolItem As ToolStripMenuItem In ExpressTab.btView.DropDownItems.OfType(Of ToolStripMenuItem)()
-            Result.AddPair(ToolItem.Text, Val(ToolItem.ShortcutKeyDisplayString))
+        For Each ToolItem As ToolStripButton In ExpressTab.TsMenu.Items.OfType(Of ToolStripButton)()
+            Result.AddPair(ViewText(ToolItem), ViewCount(ToolItem))
         Next
         Result.CloseBrace()
 
-        Return Scripting.Dashboard_AmendJSON(Result.ToString)
+        Return ScriptEvents.Dashboard_AmendJSON(Result.ToString)
     End Function
 
     Private Sub FadeIn(Id As String, Html As String)
@@ -375,14 +375,14 @@ Public Class IDashFrm
         End If
 
         If Labels = "rm_labels" Then
-            DemandLabel.DemandCount.Desktop.Subscribed = (Val(JsonValue(Response, "cancelled")) = 0)
+            DemandLabel.DemandLabels.RoyalMail.Active = (Val(JsonValue(Response, "cancelled")) = 0)
         Else
-            DemandLabel.DemandCount.Carriers.Subscribed = (Val(JsonValue(Response, "cancelled")) = 0)
+            DemandLabel.DemandLabels.Carriers.Active = (Val(JsonValue(Response, "cancelled")) = 0)
         End If
     End Sub
 
-    Private Sub IDashFrm_AppChanged(Type As PublicMod.NotifyChangeEnum) Handles Me.AppChanged
-        If Type And PublicMod.NotifyChangeEnum.Settings Then ShowAccountView()
+    Private Sub IDashFrm_AppChanged(Type As NotifyChangeEnum) Handles Me.AppChanged
+        If Type And NotifyChangeEnum.Settings Then ShowAccountView()
     End Sub
 
     Private Sub IDashFrm_Enter(sender As Object, e As EventArgs) Handles Me.Enter
@@ -394,7 +394,7 @@ Public Class IDashFrm
     End Sub
 
     Private Sub IDashFrm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        SplashText = "Loading dashboard..."
+        SplashState = "Loading dashboard..."
         tStrip.Renderer = Render
         cmDash.Renderer = Render
         ShowAccountView()

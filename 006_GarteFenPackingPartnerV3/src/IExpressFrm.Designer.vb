@@ -25,7 +25,7 @@ Partial Class IExpressFrm
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(IExpressFrm))
         Me.tStrip = New System.Windows.Forms.ToolStrip()
-        Me.txFilter = New GarteFen.Extensions.TSTextBox(Me.components)
+        Me.txFilter = New GarteFen.PackingPartnerV3.TSInputBox(Me.components)
         Me.btFilters = New System.Windows.Forms.ToolStripDropDownButton()
         Me.btInvert = New System.Windows.Forms.ToolStripButton()
         Me.btCheck = New System.Windows.Forms.ToolStripButton()
@@ -604,5 +604,5 @@ Partial Class IExpressFrm
     Public WithEvents btDownload As System.Windows.Forms.ToolStripDropDownButton
     Public WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents btFilters As System.Windows.Forms.ToolStripDropDownButton
-    Friend WithEvents txFilter As GarteFen.Extensions.TSTextBox
+    Friend WithEvents txFilter As GarteFen.PackingPartnerV3.TSInputBox
 End Class

@@ -234,7 +234,7 @@ Public Class IExpressFrm
     Private Sub btFilters_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles btFilters.DropDownItemClicked
 
         If e.ClickedItem.Text = "Define filters" Then
-            EditFilters("express")
+            EditTextFilters("express")
         Else
             rView.txFilter.Focus()
             rView.txFilter.Text = e.ClickedItem.Tag
@@ -244,7 +244,7 @@ Public Class IExpressFrm
 
     Private Sub btFilters_DropDownOpening(sender As Object, e As EventArgs) Handles btFilters.DropDownOpening
 
-        ListFilters(btFilters, "express")
+        ListTextFilters(btFilters, "express")
 
     End Sub
 
@@ -447,7 +447,7 @@ Public Class IExpressFrm
             Dim DataJson As New StringBuilder
             DataJson.Append("""sale_ids"":[")
             For Each Rec In Despatch
-                DataJson.Append($"{{{PIdJson(Rec.Channel)}{JsonPair("a_id", Rec.SellerID)}{JsonPair("s_id", Rec.SaleID, False)}}},")
+                DataJson.Append($"{{{JsonPair("platform_id", Express.GetPlatformID(Rec.Channel))}{JsonPair("a_id", Rec.SellerID)}{JsonPair("s_id", Rec.SaleID, False)}}},")
             Next
             Dim ReqUrl As String = JsonReq("check_despatched", TrimList(DataJson.ToString) & "]")
             If GetExpress(ReqUrl, Account, Data) Then
@@ -654,7 +654,7 @@ Public Class IExpressFrm
                     ExpressRecs(Count) = Rec
                 End If
             Next
-            RemoveFromTrail(TrailRemove)
+            TrailMod.RemoveFromTrail(TrailRemove.ToArray)
             ExpressRecs.Resize(Count)
             SaveExpressRecords()
             Cursor.Current = Cursors.Default
@@ -885,11 +885,11 @@ Public Class IExpressFrm
         FinishAction()
 
     End Sub
-    Private Function ExportArray() As SectionStruct()
+    Private Function ExportArray() As IniCls.SectionStruct()
 
-        Dim Sections As List(Of SectionStruct) = New List(Of SectionStruct)
-        For Each Index In SharedCreds
-            Sections.Add(Ini.Section(Index.Section))
+        Dim Sections As List(Of IniCls.SectionStruct) = New List(Of IniCls.SectionStruct)
+        For Each Index As IniCls.SectionStruct In Credentials.SharedCreds
+            Sections.Add(Ini.Section(Index.Name))
         Next
 
         Return Sections.ToArray
@@ -1015,7 +1015,7 @@ Public Class IExpressFrm
         EnableCollect(False)
         If Convert.StartConversions() Then
             Dim ErrorRec() = ExpressRecs(Index).ToArray
-            If ShowErrorDialog(ErrorRec, True, True) = DialogResult.OK Then
+            If ShowErrorDialog(ErrorRec, "Express record issues") = DialogResult.OK Then
                 If ErrorRec(0).Status.TrailState = TrailMod.TrailStateEnum.Ready Then
                     ExpressRecs(Index) = ErrorRec(0)
                     ExpressRecs(Index).Index = Index
@@ -1050,12 +1050,12 @@ Public Class IExpressFrm
         Dim SellID As String = ""
 
         Dim NewItem() As String = Split(Entry, " - ", 2)
-        For Each sect In SharedCreds
+        For Each sect As IniCls.SectionStruct In Credentials.SharedCreds
             Site = sect.Value("Channel").Split("#")(0)
             SellID = sect.Value("Account")
             If Site = NewItem(0) And SellID = NewItem(1) Then
-                Json &= "{" & PlatformId(Site) & JsonPair("seller_id", SellID)
-                For Each val In sect.Values
+                Json &= "{" & JsonPair("platform_id", Express.GetPlatformID(Site)) & JsonPair("seller_id", SellID)
+                For Each val As IniCls.ValueStruct In sect.Values
                     If val.Name.Contains(".") Then Json &= JsonPair(val.Name.Split(".")(1), val.Value)
                 Next
                 Return True
@@ -1111,9 +1111,9 @@ Public Class IExpressFrm
                                 ByRef [Base] As Long, _
                                 ByVal Json As StringBuilder)
 
-        Rec = Scripting.Express_QueueRecord(Rec)
+        Rec = ScriptMod.InvokeParam("Express_QueueRecord", Rec)
         Json.Append("{")
-        Json.Append(PIdJson(Rec.Channel))
+        Json.Append(JsonPair("platform_id", Express.GetPlatformID(Rec.Channel)))
         Json.Append(JsonPair("a_id", Rec.SellerID))
         Json.Append(JsonPair("s_id", Rec.SaleID))
 
@@ -1150,10 +1150,10 @@ Public Class IExpressFrm
             .Header = "Accept: application/json"
             .Header = "Content-Type: application/x-www-form-urlencoded"
 
-            If AccountAPI.APIUrl.Contains("_test") Then
-                Data = .PostData(AccountAPI.APIUrl, Req)
+            If AccountAPI.APIEndpoint.Contains("_test") Then
+                Data = .PostData(AccountAPI.APIEndpoint, Req)
             Else
-                Data = .PostData(AccountAPI.APIUrl, Ext.EX_Enc(Req))
+                Data = .PostData(AccountAPI.APIEndpoint, Ext.EX_Enc(Req))
             End If
             Return AccountAPI.CheckAPIResponse(Data, Head)
         End With
@@ -1170,8 +1170,8 @@ Public Class IExpressFrm
         Dim Body = FromJson(Data)
         For Each Item In Body("accounts")
             Dim Account As ExpressAccountStruct
-            Account.Site = Item("site")
-            Account.SellerId = Item("seller_id")
+            Account.Channel = Item("site")
+            Account.Account = Item("seller_id")
             Account.Enabled = Item("status") = "enabled"
             Account.Download = Active.Contains(Account.Name)
             ExpressAccounts.Add(Account)
@@ -1234,16 +1234,17 @@ Public Class IExpressFrm
             Item += 1
         Next
         Added.Resize(Count)
-        Added = Scripting.Express_DownloadComplete(Added)
-        BGWriteSyncExpress(Added)
-        BGCreateItemQueues(Added)
+        Added = ScriptEvents.Express_DownloadComplete(Added)
+        FolderSync.WriteSyncExpress(Added)
         ' The append and sort are bracketed by WaitWorking and StopWorking. SetStatus, UpdateLuids
         ' and UpdateRecords use the same pair around their changes to ExpressRecs.
         WaitWorking()
         ExpressRecs.Append(Added)
         SortRecords(ExpressRecs, True)
         StopWorking()
-        If WriteError("") = False Then
+        Dim Failed As Boolean = Err.Number <> 0
+        WriteError("")
+        If Not Failed Then
             LastCollect = Date.Now
             LastCount = List.Length
             Return True
@@ -1266,9 +1267,9 @@ Public Class IExpressFrm
         Dim Limit As Integer = Ini.Int("Express", "Limit", 2500)
         Dim JsonSellers As String = JsonPair("limit", Limit)
         JsonSellers &= """accounts"":["
-        For Each Name In SellerIDs()
+        For Each Name As String In SellerIDs()
             Split = Strings.Split(Name, " - ", 2)
-            JsonSellers &= $"{{{PlatformId(Split(0))}{JsonPair("seller_id", Split(1), False)}}},"
+            JsonSellers &= $"{{{JsonPair("platform_id", Express.GetPlatformID(Split(0)))}{JsonPair("seller_id", Split(1), False)}}},"
             Count += SellerCount(Name)
         Next
         Dim ReqUrl = JsonReq("get_sales", TrimList(JsonSellers) & "]")
@@ -1366,7 +1367,7 @@ Public Class IExpressFrm
         btAction.Enabled = btAuto.Checked
         lbMessage.ToolTipText = StatusText
         lbStatus.Text = StatusText
-        LoadSharedCreds()
+        Credentials.LoadSharedCreds()
 
     End Sub
     Private Function GetTransferList(ByVal Records() As RecordMod.RecordStruct,
@@ -1391,7 +1392,7 @@ Public Class IExpressFrm
                                       "<div title='Store'>{4}</div></td>",
                                       HtmlText(Rec.SaleUrl), HtmlText(Rec.SaleID), HtmlText(Rec.BuyerID),
                                       HtmlText(Rec.ShipMethod), HtmlText(Rec.Store))
-                HtmlList.AppendFormat("<td>{0}</td>", ItemList(Rec.Invoice.Items))
+                HtmlList.AppendFormat("<td>{0}</td>", ItemList(Rec.Invoice.Items, "{Title}"))
                 HtmlList.AppendLine("</tr>")
                 GetTransferList = True
             End If
@@ -1422,7 +1423,7 @@ Public Class IExpressFrm
             HtmlList.AppendFormat("<td><div><span title='Carrier'>{0}</span>, <span title='Method'>{1}</span></div>" &
                                   "<div><span title='Track No'>{2}</span></div></td><td>{3}</td>",
                                   HtmlText(Rec.Carrier.Name), HtmlText(Rec.Carrier.Method), HtmlText(Rec.Carrier.TrackId),
-                                  ItemList(Rec.Invoice.Items))
+                                  ItemList(Rec.Invoice.Items, "{Title}"))
             HtmlList.AppendLine("</tr>")
             GetUploadList = True
         Next
@@ -1485,7 +1486,7 @@ Public Class IExpressFrm
                 Ini.Write("Express", Entry.Name, Entry.Value)
             Next
             MergeCredentials(Express.Credentials)
-            Ini.SaveFile()
+            Ini.SaveSettings()
         End Using
 
     End Sub
@@ -1524,7 +1525,7 @@ Public Class IExpressFrm
         Dim UserName As String = Ini.Str("Express", "Serial", "")
         Dim PassW As String = Ini.Enc("Express", "Key", "")
 
-        Return "{" & JsonPair("version", Gbl.PPVersion.ToString) _
+        Return "{" & JsonPair("version", My.Application.Info.Version.ToString) _
                  & JsonPair("action", Action) _
                  & """data"":{" & JsonPair("username", UserName) _
                                 & JsonPair("password", PassW, False) _
@@ -1556,7 +1557,7 @@ Public Class IExpressFrm
                 If btAuto.Enabled And btAuto.Checked = False Then
                     btAuto.PerformClick()
                 Else
-                    ShowOptions("tpExpress")
+                    NonModal.ShowSettings("tpExpress")
                 End If
         End Select
 
@@ -1577,7 +1578,7 @@ Public Class IExpressFrm
 
     Private Sub lbStatus_Click(sender As Object, e As EventArgs) Handles lbStatus.Click
 
-        ShowOptions("tpExpress")
+        NonModal.ShowSettings("tpExpress")
 
     End Sub
 
@@ -1606,7 +1607,7 @@ Public Class IExpressFrm
                 TransferExpress(0)
         End Select
         e.CloseBar = True
-        e.Remove = True
+        e.RemoveItem = True
 
     End Sub
     Private Sub QueryUploadDespatch(ByVal Records() As RecordMod.RecordStruct)
@@ -1624,7 +1625,7 @@ Public Class IExpressFrm
                     Ini("Express", "Tracking") = Dlg.chOpt1.Checked
                     Dlg.GetConfirmed(Records)
                     If Records.Length Then
-                        Scripting.Express_QueueDespatched(Records)
+                        ScriptEvents.Express_QueueDespatched(Records)
                         QueueDespatchFromExpress(Records, Dlg.chOpt1.Checked)
                         Msg.Show(Plural("{0} sale{1} queued for confirming despatched", Records.Length, "s"))
                     Else
@@ -1690,7 +1691,7 @@ Public Class IExpressFrm
 
         Dim Json As StringBuilder = New StringBuilder
         Dim [Base] As Long = Now.ToFileTime
-        Dim Indexes As Dictionary(Of String, Integer) = RecordMod.GetIndexSet(ExpressRecs)
+        Dim Indexes = RecordMod.LuidIndex(ExpressRecs)
         Dim Count As Integer = 1
 
         For Each Rec In Records
@@ -1779,7 +1780,7 @@ Public Class IExpressFrm
     End Sub
     Friend Function RecoverStart() As Boolean
 
-        If ReadBackupRecords(Express.ExprFile, ExpressRecs) Then
+        If RecordMod.ReadRecords(Express.ExprFile, ExpressRecs) Then
             RecoverIndex = New Dictionary(Of String, Integer)
             Return True
         End If
@@ -1865,7 +1866,7 @@ Public Class IExpressFrm
             If My.Computer.Keyboard.CtrlKeyDown Then
                 ReloadFromServer()
             Else
-                Recover.RecoverExpressRecords()
+                Recover.QueryRecoverExpress()
             End If
         Else
             RecordMod.ReadRecords(Express.ExprFile, ExpressRecs)
@@ -2198,7 +2199,7 @@ Public Class IExpressFrm
             Transfer.Resize(Count - 1)
             Array.Copy(rView.Working, Transfer, Count)
         ElseIf Count = -1 Then
-            Transfer = Selected(ExpressRecs, False)
+            Transfer = RecordMod.Selected(ExpressRecs, False)
         Else
             Transfer = Cloned(rView.Working)
         End If
@@ -2326,7 +2327,7 @@ Public Class IExpressFrm
     ''' <summary>
     ''' Reads the number back from the menu text through Val.
     ''' </summary>
-    Default Private ReadOnly Property ViewCount(ByVal Mode As RecordMod.ViewModeEnum) As Integer
+    Private ReadOnly Property ViewCount(ByVal Mode As RecordMod.ViewModeEnum) As Integer
         Get
             Return Val(ViewNumber(Mode))
         End Get

@@ -13,13 +13,6 @@ Partial Public Class ILayoutFrm
     Private RecentList As New Queue(Of String)
     Private Loader As New WebBrowser
 
-    ''' <summary>
-    ''' Created once per form instance.
-    ''' </summary>
-    Private Property FontDlg As FontDlgEx = New FontDlgEx()
-
-    Private Property EditDlg As MarkupEditDlg = New MarkupEditDlg()
-
     Public Sub New()
         InitializeComponent()
     End Sub

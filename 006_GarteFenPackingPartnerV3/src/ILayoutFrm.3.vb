@@ -9,9 +9,10 @@ Partial Public Class ILayoutFrm
     Private WithEvents Body As HtmlElement
     ''' <summary>
     ''' These dialogs are held WithEvents so their events can reach Handles clauses in this form.
-    ''' Replacing an instance unhooks the handlers from the old one.
+    ''' Replacing an instance unhooks the handlers from the old one. One of each is created per
+    ''' form instance.
     ''' </summary>
-    Private WithEvents FontDlg As GarteFen.Extensions.FontDlgEx
-    Private WithEvents EditDlg As MarkupEditDlg
+    Private WithEvents FontDlg As New GarteFen.Extensions.FontDlgEx
+    Private WithEvents EditDlg As New MarkupEditDlg
 
 End Class

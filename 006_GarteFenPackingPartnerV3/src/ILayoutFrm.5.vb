@@ -134,7 +134,7 @@ Partial Public Class ILayoutFrm
         'Quick fix for issue 52
         Const Tags = "td th tr thead tbody"
 
-        For Each Tag In Tags.Split
+        For Each Tag As String In Tags.Split
             For Each elm As IHTMLElement In ActiveFrame.GetElementsByTagname(Tag)
                 Dim sTest = $"</{Tag}>"
                 If Not elm.outerHTML.ToLower.EndsWith(sTest) Then
@@ -210,7 +210,7 @@ Partial Public Class ILayoutFrm
         ' The index is read before outerHTML is replaced, because Elm no longer refers to the new
         ' markup afterwards. The new frame is found again at the same position in document.all.
         Dim Index = Elm.sourceIndex
-        Elm.outerHTML = EditDlg.SciEdit(ScintillaNET.Lexer.Null)
+        Elm.outerHTML = EditDlg.SciEdit.Text
         SelectFrame(MSDoc.all.Cast(Of Object)()(Index))
     End Sub
 
@@ -222,11 +222,11 @@ Partial Public Class ILayoutFrm
         End If
         EditDlg.Text = "Edit Source HTML"
         EditDlg.BtnApply.Visible = False
-        EditDlg.SciEdit(ScintillaNET.Lexer.Null) = CleanHtml()
+        EditDlg.SciEdit.Text = CleanHtml()
         If EditDlg.ShowDialog = DialogResult.OK Then
             ' The edited markup goes in before the old frame, so it takes the old frame's place in
             ' document order once that frame is removed.
-            Elm.insertAdjacentHTML("beforebegin", EditDlg.SciEdit(ScintillaNET.Lexer.Null))
+            Elm.insertAdjacentHTML("beforebegin", EditDlg.SciEdit.Text)
             RemoveNode(Elm, True)
             SetStateImage(MSDoc.all.Cast(Of Object)()(Elm.sourceIndex))
             SelectFrame(MSDoc.all.Cast(Of Object)()(Elm.sourceIndex))
@@ -405,7 +405,7 @@ Partial Public Class ILayoutFrm
             If Align Is Nothing Then Return FieldAlignEnum.Left
             ' Switch returns Nothing when no alignment matches, and that becomes the enum's zero
             ' value.
-            Return Switch(Align = "left", FieldAlignEnum.Left,
+            Return Interaction.Switch(Align = "left", FieldAlignEnum.Left,
                           Align = "center", FieldAlignEnum.Centre,
                           Align = "right", FieldAlignEnum.Right,
                           Align = "justify", FieldAlignEnum.Justify)

@@ -6,7 +6,7 @@ Partial Public Class ILayoutFrm
     ''' <summary>
     ''' "New" opens a template from the template folder. Errors are suppressed.
     ''' </summary>
-    Private Sub NewMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub NewMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NewMenu.Click
         'New file
         On Error Resume Next
         Using Dialog As New OpenFileDialog
@@ -20,17 +20,17 @@ Partial Public Class ILayoutFrm
         End Using
     End Sub
 
-    Private Sub PrintMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PrintMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintMenu.Click
         'Print the current page
         PreviewDesign(False)
     End Sub
 
-    Private Sub PreviewMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PreviewMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PreviewMenu.Click
         'Print preview the current page
         PreviewDesign(True)
     End Sub
 
-    Private Sub SaveMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SaveMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveMenu.Click
         'Save the layout
         SaveLayout(False, False)
     End Sub
@@ -38,34 +38,34 @@ Partial Public Class ILayoutFrm
     ''' <summary>
     ''' Holding Shift saves as a template.
     ''' </summary>
-    Private Sub SaveAsMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SaveAsMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveAsMenu.Click
         'Save the layout
         SaveLayout(True, My.Computer.Keyboard.ShiftKeyDown)
     End Sub
 
-    Private Sub mnUndo_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnUndo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnUndo.Click
         'Undo
         Undo()
     End Sub
 
-    Private Sub mnUline_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnUline_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnUline.Click
         'Underline
         FieldUline = Not mnUline.Image.Tag
     End Sub
 
-    Private Sub msLeft_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msLeft_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msLeft.Click
         'Left align
         FieldAlign = FieldAlignEnum.Left
         UpdateToolBar()
     End Sub
 
-    Private Sub msRight_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msRight_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msRight.Click
         'Right align
         FieldAlign = FieldAlignEnum.Right
         UpdateToolBar()
     End Sub
 
-    Private Sub msJustify_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msJustify_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msJustify.Click
         'Justify text
         FieldAlign = FieldAlignEnum.Justify
         UpdateToolBar()
@@ -112,42 +112,42 @@ Partial Public Class ILayoutFrm
 
 #Region "Borders"
 
-    Private Sub msBdr1px_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdr1px_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdr1px.Click
         'Hairline
         BorderWidth = BorderWidthEnum.Bdr1px
     End Sub
 
-    Private Sub msBdrHalf_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdrHalf_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdrHalf.Click
         'Half point
         BorderWidth = BorderWidthEnum.BdrHalf
     End Sub
 
-    Private Sub msBdr1mm_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdr1mm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdr1mm.Click
         BorderWidth = BorderWidthEnum.Bdr1mm
     End Sub
 
-    Private Sub msBdr2mm_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdr2mm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdr2mm.Click
         BorderWidth = BorderWidthEnum.Bdr2mm
     End Sub
 
-    Private Sub msBdr3mm_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdr3mm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdr3mm.Click
         BorderWidth = BorderWidthEnum.Bdr3mm
     End Sub
 
-    Private Sub msBdr4mm_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdr4mm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdr4mm.Click
         BorderWidth = BorderWidthEnum.Bdr4mm
     End Sub
 
-    Private Sub msBdr5mm_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdr5mm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdr5mm.Click
         BorderWidth = BorderWidthEnum.Bdr5mm
     End Sub
 
-    Private Sub msBdrNone_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdrNone_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBdrNone.Click
         'No borders
         BorderStyle = BorderStyleEnum.BdrNone
     End Sub
 
-    Private Sub msBdrAll_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdrAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBdrAll.Click
         'All borders
         BorderStyle = BorderStyleEnum.BdrAll
     End Sub
@@ -157,27 +157,27 @@ Partial Public Class ILayoutFrm
     ''' Otherwise the side is added with Or. Clicking a side never removes it; None and All reset
     ''' the sides.
     ''' </summary>
-    Private Sub msBdrLeft_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdrLeft_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnBdrLeft.Click
         'Left border
         BorderStyle = If(BorderStyle = BorderStyleEnum.BdrAll, BorderStyleEnum.BdrNone, BorderStyle) Or BorderStyleEnum.BdrLeft
     End Sub
 
-    Private Sub msBdrRight_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdrRight_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdrRight.Click
         'Right border
         BorderStyle = If(BorderStyle = BorderStyleEnum.BdrAll, BorderStyleEnum.BdrNone, BorderStyle) Or BorderStyleEnum.BdrRight
     End Sub
 
-    Private Sub msBdrTop_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdrTop_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdrTop.Click
         'Top border
         BorderStyle = If(BorderStyle = BorderStyleEnum.BdrAll, BorderStyleEnum.BdrNone, BorderStyle) Or BorderStyleEnum.BdrTop
     End Sub
 
-    Private Sub msBdrBottom_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdrBottom_Click(ByVal sender As Object, ByVal e As EventArgs) Handles msBdrBottom.Click
         'Bottom border
         BorderStyle = If(BorderStyle = BorderStyleEnum.BdrAll, BorderStyleEnum.BdrNone, BorderStyle) Or BorderStyleEnum.BdrBottom
     End Sub
 
-    Private Sub msBdrStyle_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdrStyle_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnBdrStyle.DropDownOpening
         'Set the draw style menu
         On Error Resume Next
         With BorderStyle
@@ -204,7 +204,7 @@ Partial Public Class ILayoutFrm
         End With
     End Sub
 
-    Private Sub msBdrWidth_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub msBdrWidth_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles mnBdrWidth.DropDownOpening
         'Set border width menu
         On Error Resume Next
 
@@ -261,16 +261,16 @@ Partial Public Class ILayoutFrm
         End Set
     End Property
 
-    Private Sub Record_DropDownItemClicked(ByVal sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub Record_DropDownItemClicked(ByVal sender As Object, e As ToolStripItemClickedEventArgs) Handles mnRecord.DropDownItemClicked, cmRecord.DropDownItemClicked
         'Insert a record field
         SetText(e.ClickedItem.Text)
     End Sub
 
-    Private Sub Other_DropDownItemClicked(ByVal sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub Other_DropDownItemClicked(ByVal sender As Object, e As ToolStripItemClickedEventArgs) Handles mnOther.DropDownItemClicked, cmOther.DropDownItemClicked
         SetText(e.ClickedItem.Text)
     End Sub
 
-    Private Sub Sender_DropDownItemClicked(ByVal sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub Sender_DropDownItemClicked(ByVal sender As Object, e As ToolStripItemClickedEventArgs) Handles mnSender.DropDownItemClicked, cmSender.DropDownItemClicked
         SetText(e.ClickedItem.Text)
     End Sub
 
@@ -330,7 +330,7 @@ Partial Public Class ILayoutFrm
         Else
             PrintLayout.Printer.Records = RecordMod.ToArray(RecordTab.ActiveRecord)
         End If
-        PrintLayout.LayoutHtml = MSDoc.documentElement.outerHTML
+        PrintLayout.PreviewHtml = MSDoc.documentElement.outerHTML
         PrintLayout.Printer.Settings = Me.Settings
         ' The selected-only and reverse options are disabled for a design print.
         PrintLayout.Printer.chSelected.Enabled = False
@@ -344,7 +344,7 @@ Partial Public Class ILayoutFrm
         CheckChangePaper(False)
     End Sub
 
-    Private Sub mnSkipBack_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnSkipBack_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSkipBack.Click, cmSkipBack.Click
         'Print both labels
         If Gbl.PrintExtras Then
             If CBool(sender.Checked) = True Then
@@ -357,13 +357,13 @@ Partial Public Class ILayoutFrm
         End If
     End Sub
 
-    Private Sub msCentre_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub msCentre_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles msCentre.Click
         'Centre the selected text
         FieldAlign = FieldAlignEnum.Centre
         UpdateToolBar()
     End Sub
 
-    Private Sub PerLabel_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PerLabel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmPerLabel.Click, mnPerLabel.Click
         'Print a record on each label
         If Gbl.PrintExtras Then
             SetFramesFormat("perlabel", sender.Checked)
@@ -371,12 +371,12 @@ Partial Public Class ILayoutFrm
         End If
     End Sub
 
-    Private Sub PerLabel_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PerLabel_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmPerLabel.CheckedChanged, mnPerLabel.CheckedChanged
         'Display the checked status
         sender.Image = Checked(My.Resources.perlabel, sender.checked)
     End Sub
 
-    Private Sub mnWide_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnWide_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnWide.Click
         'Show text in wide letters
         If Features.CheckFeature("Print Extras") Then FrameBarcodeName = "3 of 9 Wide"
     End Sub
@@ -628,6 +628,11 @@ Partial Public Class ILayoutFrm
             .select()
         End With
     End Sub
+
+    Private Function TxtRange(ByVal Elem As IHTMLElement) As IHTMLTxtRange
+        ' A text range over the element's text, which the caller can move to each child in turn.
+        Return DirectCast(Elem, IHTMLBodyElement).createTextRange()
+    End Function
 
     Private Function SelectRng() As IHTMLTxtRange
         'Return the selected text range

@@ -276,7 +276,7 @@ Partial Public Class ILayoutFrm : Inherits HForm
         ' Drag bars are shown only when the active frame's first child is a table. Otherwise they
         ' are hidden.
         If MSHTMLMod.Count(frm) <> 0 Then
-            If ExtensionMod.IsID(MSHTMLMod.Child(frm, 0), "table") Then
+            If MSHTMLMod.IsID(MSHTMLMod.Child(frm, 0), "table") Then
                 SetDragBars(frm)
                 Exit Sub
             End If

@@ -60,6 +60,23 @@ Partial Public Class ILayoutFrm : Inherits HForm
 #End Region
 
 #Region "Methods"
+    ''' <summary>
+    ''' The menu image for a checked state: a checked item shows its image framed, as a checked
+    ''' tool-strip button is drawn; an unchecked one shows it plain. The image's Tag keeps the
+    ''' state, which the click handlers toggle.
+    ''' </summary>
+    Private Function Checked(ByVal Img As Image, ByVal State As Boolean) As Image
+        If Img Is Nothing Then Return Nothing
+        Dim Bmp As New Bitmap(Img)
+        If State Then
+            Using G = Graphics.FromImage(Bmp)
+                G.DrawRectangle(SystemPens.Highlight, 0, 0, Bmp.Width - 1, Bmp.Height - 1)
+            End Using
+        End If
+        Bmp.Tag = State
+        Return Bmp
+    End Function
+
     Private Sub UpdateToolBar()
         ' Item is late-bound, so a failed property call skips that line and the loop goes on.
         On Error Resume Next

@@ -88,6 +88,11 @@ Partial Public Class ILayoutFrm
     Private Range As IHTMLControlRange
     Private DragDiv As IHTMLElement
     Private DragBar As IHTMLElement
+    ' The frame ActiveFrame last highlighted, and the printer and paper names CheckChangePaper
+    ' stored.
+    Private fx As IHTMLElement
+    Private fy As String
+    Private fz As String
 
     Private Moving As Boolean
     Private PageCount As Integer

@@ -33,7 +33,7 @@ Partial Class IOrderFrm
         Me.mnAll = New System.Windows.Forms.ToolStripMenuItem()
         Me.lbInfo = New System.Windows.Forms.ToolStripLabel()
         Me.tStrip = New System.Windows.Forms.ToolStrip()
-        Me.txFilter = New GarteFen.Extensions.TSTextBox(Me.components)
+        Me.txFilter = New TSInputBox(Me.components)
         Me.btFilters = New System.Windows.Forms.ToolStripDropDownButton()
         Me.btInvert = New System.Windows.Forms.ToolStripButton()
         Me.btCheck = New System.Windows.Forms.ToolStripButton()
@@ -400,6 +400,6 @@ Partial Class IOrderFrm
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnCopy As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnUrl As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents txFilter As GarteFen.Extensions.TSTextBox
+    Friend WithEvents txFilter As TSInputBox
 
 End Class

@@ -87,7 +87,7 @@ Public Class IOrderFrm
     Private Sub FixErrorRecords()
         On Error Resume Next
         If StartConversions() Then
-            If ShowErrorDialog(OrderRecs, True, False) = DialogResult.OK Then
+            If ShowErrorDialog(OrderRecs, "Manual order issues") = DialogResult.OK Then
                 ShowViewChange()
                 SaveOrderRecords()
             End If
@@ -100,7 +100,7 @@ Public Class IOrderFrm
         ' The dialog edits a one-item copy. The result only replaces the stored record when
         ' TrailState comes back as 0, and Index is reset so the slot rule holds.
         Dim Records As RecordMod.RecordStruct() = RecordMod.ToArray(OrderRecs(Index))
-        If ShowErrorDialog(Records, True, True) = DialogResult.OK Then
+        If ShowErrorDialog(Records, "Manual order issues") = DialogResult.OK Then
             If Records(0).Status.TrailState = 0 Then
                 OrderRecs(Index) = Records(0)
                 OrderRecs(Index).Index = Index
@@ -208,7 +208,7 @@ Public Class IOrderFrm
                 ' If any record failed preparation, the user can cancel the whole transfer.
                 ' FinishConversions runs on both paths to match StartConversions.
                 If Failed Then
-                    If ShowErrorDialog(.Records, False, False) = DialogResult.Cancel Then
+                    If ShowErrorDialog(.Records, "Manual order issues") = DialogResult.Cancel Then
                         FinishConversions()
                         Exit Sub
                     End If
@@ -216,7 +216,7 @@ Public Class IOrderFrm
                 FinishConversions()
                 TransferToCollected(Collect)
             End With
-            ClearSelected(OrderRecs)
+            RecordMod.ClearSelected(OrderRecs)
             Enabled = True
         End If
     End Sub
@@ -249,10 +249,10 @@ Public Class IOrderFrm
 
     Private Sub CreateOrder()
         On Error Resume Next
-        ' Sync stays off from here until EnableSync at the end, so it covers the whole dialog.
-        DisableSync(True)
+        ' Sync stays off from here until EnableFolderSync at the end, so it covers the whole dialog.
+        DisableFolderSync(True)
         Dim Order As RecordMod.RecordStruct = Nothing
-        Clear(Order.Invoice.Items)
+        ExtensionMod.Clear(Order.Invoice.Items)
         Dim SerialNo As Integer = NextOrderNo()
         Order.Flags = RecordMod.RecordFlagEnum.Order
         Order.Channel = "Local"
@@ -281,7 +281,7 @@ Public Class IOrderFrm
                 End If
             End With
         End Using
-        EnableSync()
+        EnableFolderSync()
     End Sub
 
     Private Sub ShowOrder(ByVal Index As Integer)
@@ -446,7 +446,7 @@ Public Class IOrderFrm
     Private Sub btFilters_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles btFilters.DropDownItemClicked
         ' "Define filters" opens the editor; every other item carries its filter text in Tag.
         If e.ClickedItem.Text = "Define filters" Then
-            EditFilters("orders")
+            EditTextFilters("orders")
             Exit Sub
         End If
         rView.txFilter.Focus()
@@ -454,7 +454,7 @@ Public Class IOrderFrm
     End Sub
 
     Private Sub btFilters_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles btFilters.DropDownOpening
-        ListFilters(btFilters, "orders")
+        ListTextFilters(btFilters, "orders")
     End Sub
 
     Private Sub btInvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btInvert.Click
@@ -472,9 +472,9 @@ Public Class IOrderFrm
         If Features.CheckFeature("Sales Invoice") = False Then Exit Sub
         Using Dlg As New ProductDlg
             Dlg.SizeToMain()
-            Dlg.Product = ProductData.Clone
+            Dlg.Products = ProductData.Clone
             If Dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ProductData = Dlg.Product.Clone
+                ProductData = Dlg.Products.Clone
                 ProductMod.ItemDlg.Loaded = False
                 BGSaveProducts()
             End If

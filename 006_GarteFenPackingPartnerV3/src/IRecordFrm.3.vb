@@ -21,7 +21,7 @@ Partial Public Class IRecordFrm
     Private Sub CreateDemand_Click(sender As Object, e As EventArgs) Handles mnCreateDemand.Click, cmCreateDemand.Click
 
         StartAction(False)
-        DemandLabel.QueryCreateDemandLabels(Me(False))
+        QueryCreateLabels(Me(False))
         FinishAction()
 
     End Sub
@@ -46,7 +46,7 @@ Partial Public Class IRecordFrm
         End If
         SaveCurrentRecords()
 
-        ShowViewUpdate()
+        ShowRecordUpdate()
 
     End Sub
 
@@ -153,7 +153,7 @@ Partial Public Class IRecordFrm
             With dlg
                 ' GetConfirmList returns False when no records qualify, and a prompt is shown
                 ' instead of the dialog.
-                If GetConfirmList(Records, .InnerHtml, TrailStateEnum.Collected) Then
+                If GetConfirmList(Records, .InnerHtml) Then
                     .Text = "Move records to holding"
                     .Caption = "Move {0} records to holding"
                     .HelpTopic = "Records.html#Holding records"
@@ -447,7 +447,7 @@ Partial Public Class IRecordFrm
                 Else
                     cmCombine.Visible = False
                 End If
-                If ActiveRecord.SplitID > 0 Then
+                If ActiveRecord.Status.ParcelID > 0 Then
                     cmSplit.Text = "Unsplit Despatch"
                     cmSplit.Visible = True
                 ' A despatch can only be split when the invoice has more than one item.
@@ -574,7 +574,7 @@ Partial Public Class IRecordFrm
             ' after-script runs only after a confirmed update.
             Call InvokeScript("Records_BeforeMarkPrinted", Records)
             With dlg
-                If GetConfirmList(Records, .InnerHtml, TrailStateEnum.Collected) Then
+                If GetConfirmList(Records, .InnerHtml) Then
                     .Text = "Mark Records as Printed"
                     .Caption = "Mark {0} records as printed"
                     .HelpTopic = "Mark_Printed.html"
@@ -619,7 +619,7 @@ Partial Public Class IRecordFrm
         Using dlg As New ConfirmDlg
 
             With dlg
-                If GetConfirmList(Records, .InnerHtml, TrailStateEnum.Collected) Then
+                If GetConfirmList(Records, .InnerHtml) Then
                     .Text = "Release records from holding"
                     .Caption = "Release {0} records from holding"
                     .HelpTopic = "Records.html#Holding records"
@@ -646,7 +646,7 @@ Partial Public Class IRecordFrm
         Using dlg As New ConfirmDlg
 
             With dlg
-                If GetConfirmList(Records, .InnerHtml, -1) Then
+                If GetConfirmList(Records, .InnerHtml) Then
                     .Text = "Confirm remove records"
                     .Caption = "Confirm removal of {0} records"
                     .HelpTopic = "Records.html#Remove records"
@@ -656,7 +656,7 @@ Partial Public Class IRecordFrm
                     .chOpt1.Checked = ViewMode = ViewModeEnum.Archive
                     .chOpt1.Enabled = ViewMode <> ViewModeEnum.Archive
                     ' The express removal option is set up only while the express tab is active.
-                    If ExpressTab.Status = IExpressFrm.StatusEnum.Active Then
+                    If ExpressTab.Status.State = MngAccount.StatusEnum.Active Then
                         .chOpt2.Text = "Also remove from express"
                         .chOpt2.Checked = False
                         .chOpt2.Enabled = True
@@ -683,7 +683,7 @@ Partial Public Class IRecordFrm
         Using dlg As New ConfirmDlg
 
             With dlg
-                If GetConfirmList(Records, .InnerHtml, TrailStateEnum.Collected) Then
+                If GetConfirmList(Records, .InnerHtml) Then
                     .Text = "Mark records for reprinting"
                     .Caption = "Mark {0} records for reprinting"
                     .HelpTopic = "Records.html"
@@ -710,7 +710,7 @@ Partial Public Class IRecordFrm
         Using dlg As New ConfirmDlg
 
             With dlg
-                If GetConfirmList(Records, .InnerHtml, TrailStateEnum.Collected) Then
+                If GetConfirmList(Records, .InnerHtml) Then
                     .Text = "Mark records for resending"
                     .Caption = "Mark {0} records for resending"
                     .HelpTopic = "Records.html#Resend records"
@@ -745,7 +745,7 @@ Partial Public Class IRecordFrm
             ' The after-script runs only on OK.
             Call InvokeScript("Records_BeforeMarkShipped", Records)
             With dlg
-                If GetShippingList(Records, .InnerHtml, "", False, Scan) Then
+                If GetShippingList(Records, "", False, Scan, .InnerHtml) Then
                     If Scan Then
                         .Text = "Scan Records"
                         .Caption = "Scan {0} records"
@@ -776,7 +776,7 @@ Partial Public Class IRecordFrm
                     ' The express option shows only while express is active, and is enabled only
                     ' when express upload is on. Its checked state comes from the saved Tracking
                     ' setting, which defaults to on.
-                    .chOpt2.Visible = ExpressTab.Status = IExpressFrm.StatusEnum.Active
+                    .chOpt2.Visible = ExpressTab.Status.State = MngAccount.StatusEnum.Active
                     .chOpt2.Enabled = Ini("Express", "Upload", False)
                     .chOpt2.Checked = Ini("Express", "Tracking", True)
                     .chOpt2.Text = "Include tracking with auto despatch upload"

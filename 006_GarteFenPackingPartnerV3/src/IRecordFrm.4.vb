@@ -10,12 +10,12 @@ Partial Public Class IRecordFrm
     Dim SplitRecs(-1) As RecordMod.RecordStruct
 
     For F = 0 To UBound(Splits)
-      Dim Rec = Cloned(ActiveRecord)
+      Dim Rec = ActiveRecord.Cloned()
       [Set](Rec.Flags, RecordMod.RecordFlagEnum.NoCombine)
       Rec.Invoice = Splits(F).Invoice
       Rec.Carrier = Splits(F).Carrier
-      ' SplitID is 1-based, matching the despatch number in GroupText.
-      Rec.SplitID = F + 1
+      ' ParcelID is 1-based, matching the despatch number in GroupText.
+      Rec.Status.ParcelID = F + 1
       Rec.GroupText = String.Format("Split Despatch {0}", F + 1)
       AddRecord(SplitRecs, Rec)
     Next F
@@ -65,7 +65,7 @@ Partial Public Class IRecordFrm
     Get
       ' This relies on every live view mode ordering below Archive.
       Return (ViewMode < RecordMod.ViewModeEnum.Archive) _
-       AndAlso (DemandLabel.DemandCount.Desktop.Subscribed Or DemandLabel.DemandCount.Carriers.Subscribed)
+       AndAlso DemandLabel.DemandLabels.Active
     End Get
   End Property
 
@@ -73,22 +73,22 @@ Partial Public Class IRecordFrm
   ''' Returns the enum's default value when nothing can be marked, when Cancel is chosen, or when an
   ''' error is skipped.
   ''' </summary>
-  Private Function DlgAfterPrint() As DlgAfterPrintEnum
+  Private Function DlgAfterPrint() As RecordFrm.DlgAfterPrintEnum
     On Error Resume Next
 
     Select Case Ini.Str("Options", "AfterPrint", "Printed")
       Case "Printed"
-        If CanMark(RecordMod.ViewModeEnum.Printed) Then Return DlgAfterPrintEnum.Printed
+        If CanMark(RecordMod.ViewModeEnum.Printed) Then Return RecordFrm.DlgAfterPrintEnum.Printed
       Case "Shipped"
-        If CanMark(RecordMod.ViewModeEnum.Shipped) Then Return DlgAfterPrintEnum.Shipped
+        If CanMark(RecordMod.ViewModeEnum.Shipped) Then Return RecordFrm.DlgAfterPrintEnum.Shipped
       Case Else
         If CanMark(RecordMod.ViewModeEnum.Printed) Then
           Select Case Msg.Show("Mark records as printed or shipped?", , "Printed|Shipped|Cancel")
-            Case 1 : Return DlgAfterPrintEnum.Printed
-            Case 2 : Return DlgAfterPrintEnum.Shipped
+            Case 1 : Return RecordFrm.DlgAfterPrintEnum.Printed
+            Case 2 : Return RecordFrm.DlgAfterPrintEnum.Shipped
           End Select
         ElseIf CanMark(RecordMod.ViewModeEnum.Shipped) Then
-          Return DlgAfterPrintEnum.Shipped
+          Return RecordFrm.DlgAfterPrintEnum.Shipped
         End If
     End Select
   End Function
@@ -172,29 +172,29 @@ Partial Public Class IRecordFrm
     Record.Carrier.Weight = Row.children(5).All(0).value
   End Function
 
-	Private Sub ExportToFile(Type As ExportTypeEnum)
+	Private Sub ExportToFile(Type As RecordFrm.ExportTypeEnum)
     On Error Resume Next
 
     StartAction()
 
     Using SaveDlg As New SaveFileDialog
       Select Case Type
-        Case ExportTypeEnum.PagesCSV
+        Case RecordFrm.ExportTypeEnum.PagesCSV
           SaveDlg.Title = "Export all pages as CSV"
           SaveDlg.Filter = "CSV files (*.csv)|*.csv"
-        Case ExportTypeEnum.PagesXML
+        Case RecordFrm.ExportTypeEnum.PagesXML
           SaveDlg.Title = "Export all pages as XML"
           SaveDlg.Filter = "XML files (*.xml)|*.xml"
-        Case ExportTypeEnum.SelectedCSV
+        Case RecordFrm.ExportTypeEnum.SelectedCSV
           SaveDlg.Title = "Export selected as CSV"
           SaveDlg.Filter = "CSV files (*.csv)|*.csv"
-        Case ExportTypeEnum.SelectedXML
+        Case RecordFrm.ExportTypeEnum.SelectedXML
           SaveDlg.Title = "Export selected as XML"
           SaveDlg.Filter = "XML files (*.xml)|*.xml"
-        Case ExportTypeEnum.VisibleCSV
+        Case RecordFrm.ExportTypeEnum.VisibleCSV
           SaveDlg.Title = "Export all visible as CSV"
           SaveDlg.Filter = "CSV files (*.csv)|*.csv"
-        Case ExportTypeEnum.VisibleXML
+        Case RecordFrm.ExportTypeEnum.VisibleXML
           SaveDlg.Title = "Export all visible as XML"
           SaveDlg.Filter = "XML files (*.xml)|*.xml"
       End Select
@@ -203,13 +203,13 @@ Partial Public Class IRecordFrm
 
       If NonModal.ShowCentre(SaveDlg) = DialogResult.OK Then
         Select Case Type
-          Case ExportTypeEnum.VisibleCSV
+          Case RecordFrm.ExportTypeEnum.VisibleCSV
             ExportMod.ExportCSV(SaveDlg.FileName, FilteredRecords)
-          Case ExportTypeEnum.VisibleXML
+          Case RecordFrm.ExportTypeEnum.VisibleXML
             ExportMod.ExportXML(SaveDlg.FileName, FilteredRecords)
-          Case ExportTypeEnum.SelectedCSV
+          Case RecordFrm.ExportTypeEnum.SelectedCSV
             ExportMod.ExportCSV(SaveDlg.FileName, SelectedRecords)
-          Case ExportTypeEnum.SelectedXML
+          Case RecordFrm.ExportTypeEnum.SelectedXML
             ExportMod.ExportXML(SaveDlg.FileName, SelectedRecords)
         End Select
         Ini.Write("Export", "FileFolder", FileMod.FolderPart(SaveDlg.FileName))
@@ -288,7 +288,7 @@ Partial Public Class IRecordFrm
 	Private Sub FileAsync_WriteFiles()
 		' On app close the whole view state is saved; otherwise only the current records are
 		' written.
-		If MainFrm.AppClosing Then
+		If AppClosing Then
 			SaveRecordView()
 		Else
 			WriteRecords(CurrFile, CurrData.Records)
@@ -351,7 +351,7 @@ Partial Public Class IRecordFrm
       End Select
     Next Span
     ' Weight comes from the first input in the sixth cell.
-    Carrier.Weight = Child(Row, 5).getElementsByTagName("input").Cast(Of Object)(0).value
+    Carrier.Weight = Child(Row, 5).getElementsByTagName("input").Cast(Of Object).ElementAtOrDefault(0).value
   End Sub
 
   Private Sub GetCurrentRecs(ByRef Records() As RecordMod.RecordStruct,
@@ -414,8 +414,8 @@ Partial Public Class IRecordFrm
 		Next F
 	End Sub
 
-  Private Sub GetViewData(ByRef Data As DataStruct)
-    Data.SortName = SortName
+  Private Sub GetViewData(ByRef Data As RecordFrm.DataStruct)
+    Data.SortedBy = SortName
     Data.SortInvert = LastInvert
     Data.FilterText = txFilter.Text
     Data.FindText = FindText
@@ -507,7 +507,7 @@ Partial Public Class IRecordFrm
       Dim Records(-1) As RecordMod.RecordStruct
       GetCurrentRecs(Records, TrailMod.TrailStateEnum.Shipped, True, True)
       Dim NewRecs(Records.Length) As RecordMod.RecordStruct
-      For Each Info In Track.Info
+      For Each Info As InsertTrackingCls.InfoStruct In Track.Info
         ' Each tracking entry fills only the first matching record. The matching set covers
         ' records below Shipped, including held ones, in view order.
         For Each Rec In Records

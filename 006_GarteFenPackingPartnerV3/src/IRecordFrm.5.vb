@@ -41,7 +41,7 @@ Partial Public Class IRecordFrm
             UpdateView = True
         End If
         If UpdateView Then
-            ShowViewUpdate()
+            ShowRecordUpdate()
         End If
     End Sub
 
@@ -84,7 +84,7 @@ Partial Public Class IRecordFrm
 
     Private Sub IRecordFrm_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F5 Then
-            RecoverCurrentRecords()
+            QueryRecoverCurrent()
             ' Marking F5 handled stops it being processed further.
             e.Handled = True
         End If
@@ -102,7 +102,7 @@ Partial Public Class IRecordFrm
         LoadControls()
         CarrierQuickPresets.LoadQuickPresets()
         LoadScanOption()
-        DemandLabel.GetDemandLabelState()
+        DemandLabel.GetDemandLabelStatus()
         DateMen.UseCollect = Ini("Records", "UseCollect", False)
         DateMen.FromDate = DateValue(Ini.Str("Records", "FromDate", Today.ToLongDateString()))
         DateMen.ToDate = DateValue(Ini.Str("Records", "ToDate", Today.ToLongDateString()))
@@ -169,12 +169,12 @@ Partial Public Class IRecordFrm
 
     Private Sub LoadRecordView()
         On Error Resume Next
-        Me.CurrData = CType(ReadSerial(String.Format("{0}current.view", DataFolder)), DataStruct)
+        Me.CurrData = CType(ReadSerial(String.Format("{0}current.view", DataFolder)), RecordFrm.DataStruct)
         ' Records are read from their own file after the view is deserialized. InitData runs only
         ' after Records is assigned, so it sees the loaded records.
         CurrData.Records = ReadRecords(CurrFile)
         CurrData.InitData()
-        Me.ArchData = CType(ReadSerial(String.Format("{0}archive.view", DataFolder)), DataStruct)
+        Me.ArchData = CType(ReadSerial(String.Format("{0}archive.view", DataFolder)), RecordFrm.DataStruct)
         ArchData.Records = ReadRecords(ArchFile)
         ArchData.InitData()
     End Sub
@@ -286,7 +286,7 @@ Partial Public Class IRecordFrm
     End Sub
 
     Private Sub mnEditShipper_Click(ByVal sender As Object, ByVal e As EventArgs)
-        NonModal.ShowOptions("tpShipper", "")
+        NonModal.ShowSettings("tpShipper", "")
     End Sub
 
     Private Sub mnEditXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnEditXML.Click
@@ -343,7 +343,7 @@ Partial Public Class IRecordFrm
         spTradebox.Enabled = Archived
         mnTradeBox.Enabled = Archived
         If Archived Then
-            mnTradeBox.Text = ViewCount & " for TradeBox"
+            mnTradeBox.Text = ViewCount(ViewMode) & " for TradeBox"
         Else
             mnTradeBox.Text = "For TradeBox"
         End If
@@ -428,7 +428,7 @@ Partial Public Class IRecordFrm
     End Sub
 
     Private Sub mnPrintOptions_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnPrintOptions.Click
-        NonModal.ShowOptions("tpPrinting", "")
+        NonModal.ShowSettings("tpPrinting", "")
     End Sub
 
     Private Sub mnQuickPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnQuickPrint.Click
@@ -464,13 +464,13 @@ Partial Public Class IRecordFrm
 
     Private Sub mnSelectedCSV_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSelectedCSV.Click
         If Features.CheckFeature("Import Export") Then
-            ExportToFile(ExportTypeEnum.SelectedCSV)
+            ExportToFile(RecordFrm.ExportTypeEnum.SelectedCSV)
         End If
     End Sub
 
     Private Sub mnSelectedXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnSelectedXML.Click
         If Features.CheckFeature("Import Export") Then
-            ExportToFile(ExportTypeEnum.SelectedXML)
+            ExportToFile(RecordFrm.ExportTypeEnum.SelectedXML)
         End If
     End Sub
 
@@ -509,18 +509,18 @@ Partial Public Class IRecordFrm
     End Sub
 
     Private Sub mnUKMail_Click(ByVal sender As Object, ByVal e As EventArgs)
-        NonModal.ShowOptions("tpsettings", "UKMail Label")
+        NonModal.ShowSettings("tpsettings", "UKMail Label")
     End Sub
 
     Private Sub mnVisibleCSV_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnVisibleCSV.Click
         If Features.CheckFeature("Import Export") Then
-            ExportToFile(ExportTypeEnum.VisibleCSV)
+            ExportToFile(RecordFrm.ExportTypeEnum.VisibleCSV)
         End If
     End Sub
 
     Private Sub mnVisibleXML_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnVisibleXML.Click
         If Features.CheckFeature("Import Export") Then
-            ExportToFile(ExportTypeEnum.VisibleXML)
+            ExportToFile(RecordFrm.ExportTypeEnum.VisibleXML)
         End If
     End Sub
 
@@ -554,18 +554,18 @@ Partial Public Class IRecordFrm
         For Each Rec As RecordStruct In Records
             ' Items are rebuilt and re-sorted only when one of the two sort orders depends on item
             ' data. Otherwise the item order is left untouched.
-            If SortByItem(Order1) Or SortByItem(Order2) Then
+            If SortByItem(SortNames(Order1)) Or SortByItem(SortNames(Order2)) Then
                 For Each Item As ItemStruct In Rec.Invoice.Items
                     ' The item's own index is appended as three digits, for example 7 becomes
                     ' "007". Items with equal keys therefore keep their original order.
-                    Rec.Invoice.Items(Item.Index).SortText = ItemSortText(Item, Order1) & ItemSortText(Item, Order2) & String.Format("{0:000}", Item.Index)
+                    Rec.Invoice.Items(Item.Index).SortText = ItemSortText(Item, SortNames(Order1), True, Invert) & ItemSortText(Item, SortNames(Order2), False, Invert) & String.Format("{0:000}", Item.Index)
                 Next
                 SortItems(Rec.Invoice.Items, Invert)
                 ' The scripting hook gets each record after its items are sorted, and its result
                 ' replaces the stored record.
-                Records(Rec.Index) = Scripting.Records_AfterOrderItems(Rec)
+                ScriptEvents.Records_AfterOrderItems(Rec) : Records(Rec.Index) = Rec
             End If
-            Records(Rec.Index).SortText = RecordSortText(Rec, Order1) & RecordSortText(Rec, Order2)
+            Records(Rec.Index).SortText = RecordSortText(Rec, SortNames(Order1), True, Invert) & RecordSortText(Rec, SortNames(Order2), False, Invert)
             ' Each record's sort text ends in an 18-digit age, measured as SortTime ticks minus
             ' download ticks. Records with equal keys then sort by age, youngest first when
             ' ascending. For example, a record downloaded one second before SortTime gets
@@ -573,7 +573,7 @@ Partial Public Class IRecordFrm
             Records(Rec.Index).SortText &= String.Format("{0:000000000000000000}", SortTime.Ticks - Rec.Status.DownDate.Ticks)
         Next
         SortRecords(Records, True, Invert)
-        Records = Scripting.Records_AfterOrderRecords(Records)
+        ScriptEvents.Records_AfterOrderRecords(Records)
     End Sub
 
     Private Sub PrintCustomsInvoice()
@@ -601,10 +601,10 @@ Partial Public Class IRecordFrm
             ' used.
             If Ini("Records", "Print64", False) Then
                 Layout.Printer.Text = "Print 6x4 Customs Details"
-                PlPrinter.PrintLayoutDirect(Commercial64File, String.Format("{0}commercial64.printset", DataFolder), False)
+                PlPrinter.PrintDirect(Commercial64File, String.Format("{0}commercial64.printset", DataFolder), False)
             Else
                 Layout.Printer.Text = "Print A4 Customs Details"
-                PlPrinter.PrintLayoutDirect(CommercialA4File, String.Format("{0}commercialA4.printset", DataFolder), False)
+                PlPrinter.PrintDirect(CommercialA4File, String.Format("{0}commercialA4.printset", DataFolder), False)
             End If
         Else
             Msg.Show("There are no records in this view that require a customs invoice", "", "", MsgButtons.OK, MsgIcons.None, MsgBeeps.Beep, "", "")
@@ -623,9 +623,9 @@ Partial Public Class IRecordFrm
                 ' Only the records the printer reports as printed (PrintRecs) are marked. The
                 ' after-print dialog decides between printed alone or printed and shipped.
                 Select Case DlgAfterPrint()
-                    Case DlgAfterPrintEnum.Printed
+                    Case RecordFrm.DlgAfterPrintEnum.Printed
                         ConfirmPrinted(Layout.Printer.PrintRecs)
-                    Case DlgAfterPrintEnum.Shipped
+                    Case RecordFrm.DlgAfterPrintEnum.Shipped
                         MarkPrintedConfirmShipped(Layout.Printer.PrintRecs)
                 End Select
             End If
@@ -649,9 +649,9 @@ Partial Public Class IRecordFrm
             If PlPrinter.PrintLayout(Ini.Str("Records", "Layout", ""), String.Format("{0}records.printset", DataFolder),
                                          Preview, NoDialog) Then
                 Select Case DlgAfterPrint()
-                    Case DlgAfterPrintEnum.Printed
+                    Case RecordFrm.DlgAfterPrintEnum.Printed
                         ConfirmPrinted(Layout.Printer.PrintRecs)
-                    Case DlgAfterPrintEnum.Shipped
+                    Case RecordFrm.DlgAfterPrintEnum.Shipped
                         MarkPrintedConfirmShipped(Layout.Printer.PrintRecs)
                 End Select
             End If
@@ -668,10 +668,10 @@ Partial Public Class IRecordFrm
             With CrDlg
                 'Check dimension change
                 If Records.Count <> 0 AndAlso MetricsChanged(Records(0).Carrier, Carrier) Then
-                    .chWeight.Text = String.Format("Change  parcel dimensions ({0}H {1}W {2}D {3}Kg)", Carrier.Height, Carrier.Width, Carrier.Depth, Carrier.Weight)
-                    .chWeight.Checked = True : .chWeight.Visible = True
+                    .chMetrics.Text = String.Format("Change  parcel dimensions ({0}H {1}W {2}D {3}Kg)", Carrier.Height, Carrier.Width, Carrier.Depth, Carrier.Weight)
+                    .chMetrics.Checked = True : .chMetrics.Visible = True
                 Else
-                    .chWeight.Visible = False
+                    .chMetrics.Visible = False
                 End If
                 ' The account panel appears only for presets, and only when Export is contained in
                 ' this literal text.
@@ -684,7 +684,7 @@ Partial Public Class IRecordFrm
                 If .ShowDialog(Me) = DialogResult.OK Then
                     ' A blank account leaves the preset's account unchanged.
                     If .cbAccount.Text > "" Then Carrier.Account = .cbAccount.Text
-                    AmendCarrier(Records, Carrier, .chWeight.Checked, .chTrack.Checked)
+                    AmendCarrier(Records, Carrier, .chMetrics.Checked, .chTrack.Checked)
                 End If
             End With
         End Using

@@ -44,10 +44,10 @@ Partial Public Class IRecordFrm
                               HtmlText(Rec.GroupText), HtmlText(Rec.Delivery.Address).Replace(vbCrLf, "<br>"), If(Gbl.ShowBilling, "display:block", ""), HtmlText(Rec.Customer.Address).Replace(vbCrLf, "<br>"))
 
       Call RoBas.Append("<td>")
-      EBay = ChannelImage(HostName(URLs(0)))
+      EBay = ImagesMod.FaviconPath(URLs(0))
       If EBay > "" Then Call RoBas.AppendFormat("<img style='width:20px;float:right' src='{0}'>", EBay)
 
-      Call RoBas.Append(OrderLinks(IDs, URLs))
+      Call RoBas.Append(ToLinks(Rec))
       Call RoBas.AppendFormat("<div title='Ship Method'>{0}</div>{1}<div class=divtop>{2}</div><div title='Payment method'>{3}</div>{4}{5}</td><td>",
                               HtmlText(Rec.ShipMethod), UserDetails(Rec), SellerSpan(Rec), ToView(Rec.Invoice.PayType), ToSelect(Rec.Serial, "Serial No"), ToSelect(Rec.Luid, "Record Id"))
       If Rec.Status.SendCount > 0 Then
@@ -55,8 +55,8 @@ Partial Public Class IRecordFrm
       End If
       Call RoBas.AppendFormat("<div>{0}</div><div class=divtop style='color:#004000'>{1}{2}{3}</div>{4}<div class=tid title='Tracking ID' style='line-height:95%'>{5}</div><div>",
                               DateList(Rec), LabelIcon(Rec.Carrier), CarrierIcon(Rec), CarrierMethod(Rec.Carrier), CarrierExport(Rec.Carrier, False), CarrierLinks(Rec.Carrier))
-      If Gbl.ShipExtras Then Call RoBas.AppendFormat("<span title='Ship Extra Codes'>{0}</span>", HtmlText(Rec.ShipExtra))
-      If Gbl.MailSort Then Call RoBas.AppendFormat("  <span title='Mailsort Code'>{0}</span>", HtmlText(Rec.ShipSort))
+      If Rec.ShipExtra > "" Then Call RoBas.AppendFormat("<span title='Ship Extra Codes'>{0}</span>", HtmlText(Rec.ShipExtra))
+      If Rec.ShipSort > "" Then Call RoBas.AppendFormat("  <span title='Mailsort Code'>{0}</span>", HtmlText(Rec.ShipSort))
       Call RoBas.Append("</div></td><td style='padding:0'><table class=inner style='table-layout:auto;min-height:100%'>")
       If Gbl.CompactDisplay Then ' Compact Record Display  -------------------------------------
          For Each Item In Rec.Invoice.Items
@@ -135,7 +135,7 @@ Partial Public Class IRecordFrm
    Private Function RowElement(Rec As RecordStruct) As mshtml.IHTMLElement
       On Error Resume Next
       If Gbl.ShowFilter And Filters.Count Then
-         MSBase.innerHTML = ExtensionMod.Filter(RowBase(Rec), Filters)
+         MSBase.innerHTML = RowBase(Rec).Highlight(Filters.Select(Function(F) F.Find).ToArray)
       Else
          MSBase.innerHTML = RowBase(Rec)
       End If
@@ -230,7 +230,7 @@ Partial Public Class IRecordFrm
       On Error Resume Next
       Call StartAction(True)
       FindText = txFind.Text
-      If FindInArchive(DateMen.FromDate, DateMen.ToDate, FindText, UseCollect, ArchData.Records) Then
+      If RecordSearch.SearchRecords(DateMen.FromDate, DateMen.ToDate, FindText, True, UseCollect, ArchData.Records) Then
          Prg.Caption = "Loading search..."
          Searching = True
          Call ShowRecordChange()
@@ -287,8 +287,8 @@ Partial Public Class IRecordFrm
       LastInvert = Invert
    End Sub
 
-   Private Sub SetViewData(Data As DataStruct)
-      SortName = Data.SortName
+   Private Sub SetViewData(Data As RecordFrm.DataStruct)
+      SortName = Data.SortedBy
       LastInvert = Data.SortInvert
       txFilter.Text = Data.FilterText
       FindText = Data.FindText
@@ -319,11 +319,9 @@ Partial Public Class IRecordFrm
       On Error Resume Next
       Using Carrier As New CarrierSettingsDlg
          Carrier.Text = "Amend Carrier for selected records"
-         Carrier.Carrier = Records(0).Carrier
-         Call CarrierQuickPresets.GetQuickPresets(Carrier.cbQuick)
+         Carrier.SetCarrier(Records)
          If Carrier.ShowDialog = DialogResult.OK Then
-            Call CarrierQuickPresets.SetQuickPresets(Carrier.cbQuick)
-            Call QueryAmendCarrier(Records, Carrier.Carrier, False)
+            Call QueryAmendCarrier(Records, Carrier.GetCarrier, False)
          End If
       End Using
    End Sub
@@ -331,11 +329,8 @@ Partial Public Class IRecordFrm
    Public Sub ShowAmendPresetMenu()
       On Error Resume Next
       Using Carrier As New CarrierSettingsDlg
-         Call CarrierQuickPresets.GetQuickPresets(Carrier.cbQuick)
          Carrier.Text = "Edit Carrier Presets Menu"
-         If Carrier.ShowDialog = DialogResult.OK Then
-            Call CarrierQuickPresets.SetQuickPresets(Carrier.cbQuick)
-         End If
+         Carrier.ShowDialog()
       End Using
    End Sub
 
@@ -401,7 +396,7 @@ Partial Public Class IRecordFrm
       On Error Resume Next
       txFilter.Text = ""
       Prg.Caption = "Adding new records..."
-      If Clear Then CurrData.Records.Clear()
+      If Clear Then Call ExtensionMod.Clear(Of RecordStruct)(CurrData.Records)
       Call ChangeViewMode(ViewModeEnum.Collected)
       Call SaveArchiveRecords()
       Call SaveCurrentRecords()

@@ -77,8 +77,8 @@ Partial Public Class IRecordFrm
 
     Friend ViewChanged As Boolean
 
-    Private ArchData As DataStruct
-    Private CurrData As DataStruct
+    Private ArchData As RecordFrm.DataStruct
+    Private CurrData As RecordFrm.DataStruct
 
     ''' <summary>
     ''' These string fields start as Nothing, not an empty string. VB's = operator treats Nothing

@@ -52,11 +52,11 @@ Public Class IReportFrm
     End Sub
 
     Private Sub btOptions_Click(sender As Object, e As EventArgs) Handles btOptions.Click
-        ShowOptions("tpsettings", "Sales Summary")
+        NonModal.ShowSettings("tpsettings", "Sales Summary")
     End Sub
 
     Private Sub btRefresh_Click(sender As Object, e As EventArgs) Handles btRefresh.Click
-        Summary.UpdateSummary(True)
+        Summary.UpdateSummary()
     End Sub
 
     Private Sub btReport_Click(sender As Object, e As EventArgs) Handles btReport.Click
@@ -236,7 +236,7 @@ Public Class IReportFrm
         Dim Txt = lbInfo.Text
         InfoText = "Creating Report..."
         ChangeView(True)
-        DisableSync(True)
+        FolderSync.DisableFolderSync(True)
         ' Different types of report
         Cancel.Start()
         Report.Start()
@@ -248,7 +248,7 @@ Public Class IReportFrm
         End Select
         If OK Then LoadReport(Report) Else InfoText = Txt
         Prg.Finish()
-        EnableSync()
+        FolderSync.EnableFolderSync()
     End Sub
 
     Private Sub ChangeView(Report As Boolean)
@@ -404,7 +404,7 @@ Public Class IReportFrm
     Private Sub LoadReport(Report As ReportCls)
         ' Write report data to www
         On Error Resume Next
-        Cancel.[End]()
+        Cancel.Finish()
         Prg.Caption = "Loading report..."
         InfoText = "Loading report..."
         ' Remember for sorting
@@ -550,7 +550,7 @@ Public Class IReportFrm
                     "<html><head><style type='text/css' media='all'>" &
                     "body,td,th,div{font:9pt Segoe UI}td{padding:5px;border-top:1px solid}" &
                     "</style></head><body></body></html>")
-        Summary.BGUpdateSummary()
+        Summary.BGCreateReportSummary()
         ' View summary
         ChangeView(False)
     End Sub

@@ -11,7 +11,7 @@ Public Module ImportMod
     Cursor.Current = Cursors.WaitCursor
     ' CInt(True) is -1, so this is 3 with product images and 2 without. The total rows span that
     ' many columns.
-    Dim ColSpan As Integer = 2 - CInt(Gbl.ProductImages)
+    Dim ColSpan As Integer = 2 - CInt(Gbl.ShowImages)
     Dim Data As New StringBuilder
     Data.AppendFormat("<table style='width:100%;{0}'><thead id=header><th width=24px><th width=18% id='Delivery Address'><th width=18% id='Details'><th id='Products'></thead><tbody id=rows>", TopMargin)
 
@@ -30,7 +30,7 @@ Public Module ImportMod
             Data.AppendFormat("<tr class=non id=item:{0}>", .Index)
 
             ' product image
-            If Gbl.ProductImages Then
+            If Gbl.ShowImages Then
               If .Image > "" Then
                 ' The thumbnail starts as a placeholder with the real image in its title. Clicking
                 ' swaps the real image in, so product images load only on demand.
@@ -194,7 +194,7 @@ Public Module ImportMod
       Dlg.Records = Records
       ' With Retry hidden, only OK and Cancel are expected. Any other result falls through and
       ' returns False.
-      Dlg.btRetry.Visible = False
+      Dlg.BtnRetry.Visible = False
 
       Select Case Dlg.ShowDialog
         Case DialogResult.OK

@@ -111,7 +111,7 @@ Module ImportRecords
         SetDateFormat(DateFormat)
         LoadLookup()
 
-        Clear(ImportRecs)
+        ExtensionMod.Clear(ImportRecs)
         Count = Length
         Failed = 0
         Complete = 0

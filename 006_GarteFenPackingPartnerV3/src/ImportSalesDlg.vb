@@ -103,7 +103,7 @@ Friend Class ImportSalesDlg
         Count = Updates.Count
 
         If InvokeReturn("Despatch_Start", Channel, Updates, False) Then
-            For Each Update In Updates
+            For Each Update As DespatchMod.UpdateStruct In Updates
                 If InvokeReturn("Despatch_GetStatus", Channel, Update, False) Then
                     ' The status is written through Updates() by Update.Index, so Index must match
                     ' the update's position in the array.
@@ -286,7 +286,7 @@ Friend Class ImportSalesDlg
         ' that repeat it add items. Rows A, A, B give order A with two items and order B with one.
         ' Rows whose column count differs from the template are skipped, and SkipFirst drops the
         ' first row that has the right count.
-        For Each Input In Cols
+        For Each Input As PublicMod.InputStruct In Cols
             If Input.Cols.Count = CSVList.Count Then
                 If Skip Then
                     Skip = False

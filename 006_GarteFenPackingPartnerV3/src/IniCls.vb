@@ -22,7 +22,7 @@ Public Class IniCls
         ' Account keeps its name and slot. Otherwise the section is appended under a new name.
         Dim Prefix = ExtensionMod.Left(Section.Name, "_", False) & "_"
         For Each Existing In Sections.Where(Function(s) s.Name.StartsWith(Prefix))
-            If Account(Section) = Account(Existing) Then
+            If Section.Account = Existing.Account Then
                 Section.Name = Existing.Name
                 Sections(Existing.Index) = Section
                 Return
@@ -550,6 +550,16 @@ L0:
 
         Public Function CompareTo(other As SectionStruct) As Integer Implements IComparable(Of SectionStruct).CompareTo
             Return Name.CompareTo(other.Name)
+        End Function
+
+        ''' <summary> The section's Channel value (a shared credential's channel). </summary>
+        Public Function Channel() As String
+            Return Value("Channel")
+        End Function
+
+        ''' <summary> The section's Account value. </summary>
+        Public Function Account() As String
+            Return Value("Account")
         End Function
 
         Public Function Value(Name As String) As String

@@ -173,7 +173,7 @@ Public Class IniFileCls
 	End Property
 	Friend Sub LoadFile(Optional UseReg As Boolean = True)
 		Dim Text = FileMod.ReadText(RegFile)
-		If My.Application.ProgramLoaded Then
+		If ProgramMode <> ProgramEnum.None Then
 			' Recovery runs only when a checksum has been stored and the file on disk no longer
 			' matches it.
 			If UseReg AndAlso CStr(RegStr("Settings", "MD5")) > "" AndAlso _
@@ -276,7 +276,7 @@ Public Class IniFileCls
 	End Sub
 	Public ReadOnly Property Section(Name As String) As GarteFen.Extensions.SectionStruct
 		Get
-			Return New GarteFen.Extensions.SectionStruct With {.Section = Name, .Values = Ini.SectionValues(Name)}
+			Return New GarteFen.Extensions.SectionStruct With {.Section = Name, .Values = SectionValues(Name)}
 		End Get
 	End Property
 	Public Function SectionExists(Section As String) As Boolean
@@ -290,12 +290,13 @@ Public Class IniFileCls
 		If ValueList.Name Is Nothing Then
 			SectionValues = {}
 		Else
-			ReDim SectionValues(ValueList.Values.Length - 1)
+			Dim Values(ValueList.Values.Length - 1) As GarteFen.Extensions.RegValues
 			For Each Value In ValueList.Values
-				SectionValues(Count).Name = Value.Name
-				SectionValues(Count).Value = Value.Value
+				Values(Count).Name = Value.Name
+				Values(Count).Value = Value.Value
 				Count += 1
 			Next
+			SectionValues = Values
 		End If
 	End Function
 	Private Sub SortSections()
@@ -387,7 +388,7 @@ Public Class IniFileCls
 		Changed = True
 	End Sub
 	Private Sub WriteReg(Text As String)
-		If My.Application.ProgramLoaded Then
+		If ProgramMode <> ProgramEnum.None Then
 			RegStr("Settings", "MD5") = MD5File(RegFile)
 			RegStr("Settings", "LastGood") = Text
 		End If

@@ -108,7 +108,7 @@ Friend Class ItemImportDlg
     Private Sub ConfirmLookup()
         If Lookup.Length > Length Then
             Using dlg As New LookupDlg
-                dlg.btSave.Text = "Import"
+                dlg.BtnSave.Text = "Import"
                 dlg.Text = "Confirm Import of " & Lookup.Length - Length & " Items"
                 dlg.Mode = LookupDlg.ModeEnum.Confirm
                 dlg.spImport.Visible = False
@@ -139,14 +139,14 @@ Friend Class ItemImportDlg
         If Product.Length > Length Then
             QueueImages(Product)
             Using dlg As New ProductDlg
-                dlg.btConfirm.Text = "Import"
+                dlg.BtnSave.Text = "Import"
                 dlg.Text = "Comfirm Import of " & Product.Length - Length & " Products"
                 dlg.spImport.Visible = False
                 dlg.btFromFile.Visible = False
                 dlg.btFromProducts.Visible = False
-                dlg.Product.CopyFrom(Product, Length)
+                dlg.Products.CopyFrom(Product, Length)
                 If dlg.ShowDialog = vbOK Then
-                    Product.AddFrom(dlg.Product, Length)
+                    Product.AddFrom(dlg.Products, Length)
                     Me.DialogResult = vbOK
                 Else
                     Product.Resize(Length - 1, False)
@@ -247,13 +247,13 @@ Friend Class ItemImportDlg
     Private Sub tStart_Tick(sender As Object, e As EventArgs) Handles tStart.Tick
         On Error Resume Next
         tStart.Stop()
-        DisableSync(True)
+        FolderSync.DisableFolderSync(True)
         ' The button stays disabled while DoEvents runs, so a second click cannot start a nested
         ' search.
         btSearch.Enabled = False
         ImportFromRecords()
         btSearch.Enabled = True
-        EnableSync()
+        FolderSync.EnableFolderSync()
     End Sub
 
 End Class

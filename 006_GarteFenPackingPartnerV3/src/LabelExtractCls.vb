@@ -346,6 +346,41 @@ Class LabelExtractCls
         Return RecordsFromList()
     End Function
 
+    ''' <summary>
+    ''' Downloads the label PDFs of ImportUrls in turn into FileName and matches their pages. True
+    ''' when at least one label matched.
+    ''' </summary>
+    Friend Function DownloadPDFPages() As Boolean
+        OutRecs.Clear()
+        Pdg.Start("Downloading PDF labels...")
+        Pdg.ShowProgress(AddressOf ExtractSinglePDF, False)
+        Return RecordsFromList()
+    End Function
+
+    ''' <summary>
+    ''' Downloads the label images of ImportUrls in turn and matches each by the IDs read from it
+    ''' (ExtractUPS). True when at least one label matched.
+    ''' </summary>
+    Friend Function DownloadPNGLabels() As Boolean
+        OutRecs.Clear()
+        Pdg.Start("Downloading labels...")
+        Pdg.ShowProgress(AddressOf ExtractImageLabels, False)
+        Return RecordsFromList()
+    End Function
+
+    Private Sub ExtractImageLabels()
+        Dim File As String = $"{CarrierFolder}{ImportName}.png"
+        For Each Url In ImportUrls
+            If Pdg.DialogResult = DialogResult.Cancel Then Exit For
+            If DownloadFile(Url, File) Then
+                Using Img As Image = Image.FromFile(File)
+                    ExtractUPS(New Bitmap(Img))
+                End Using
+            End If
+        Next
+        Pdg.Close(DialogResult.OK)
+    End Sub
+
     Private Sub ExtractProShipping(PDF As PDFLibNet.PDFWrapper)
         PE.CropRect = New Rectangle(7, 7, 757, 1151)
         Pdg.Caption = "Extracting " & PDF.PageCount & " Pro shipping labels..."

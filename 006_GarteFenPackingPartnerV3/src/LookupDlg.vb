@@ -235,7 +235,7 @@ Partial Friend Class LookupDlg
 
         ' Remove checked rows
 
-        Resize(Lookup, Index, False)
+        ExtensionMod.Resize(Lookup, Index, False)
         ' Working still holds positions from before the deletion, so it has to be rebuilt.
         FilterLookup()
     End Sub

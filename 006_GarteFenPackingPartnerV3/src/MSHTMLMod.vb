@@ -160,7 +160,7 @@ Public Module MSHTMLMod
 				' With Invert set, the rows that do not match are the ones shown. Stripes follow
 				' the count of shown rows, not their table position, so they stay unbroken after
 				' filtering: the first three shown rows get ghostwhite, white, ghostwhite.
-				If [Like](Row.RowText, Ptrn_) Xor Invert Then
+				If CompareMod.Like(Row.RowText, Ptrn_) Xor Invert Then
 					Row.style.backgroundColor = RowColor(Rows_)
 					Row.style.display = ""
 					Rows_ += 1
@@ -284,6 +284,25 @@ Public Module MSHTMLMod
 		WaitBusy(Web)
 	End Sub
 
+	''' <summary>
+	''' Opens the address in the browser; with Wait, returns once the page has loaded.
+	''' </summary>
+	Friend Sub NavigateBrowser(Web As WebBrowser, Url As String, Optional Wait As Boolean = False)
+		Web.Navigate(Url)
+		If Wait Then WaitBusy(Web)
+	End Sub
+
+	''' <summary>
+	''' Waits while the browser loads its page. Only Windows' WebBrowser has an engine: elsewhere
+	''' (Mono) it stays busy and loads nothing, so there is nothing to wait for.
+	''' </summary>
+	Private Sub WaitBusy(Web As WebBrowser)
+		If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub
+		Do While Web.IsBusy
+			Application.DoEvents()
+		Loop
+	End Sub
+
 	<System.Runtime.CompilerServices.Extension()>
 	Friend Function MarkupServices(Doc As HTMLDocument) As IMarkupServices2
 		Return DirectCast(Doc, IMarkupServices2)
@@ -365,7 +384,7 @@ Public Module MSHTMLMod
 		While Elm IsNot Nothing
 			' Tags are matched with Like, so TagName may be a pattern. The element itself is
 			' tested first, and the result is Nothing when no element up the chain matches.
-			If [Like](Elm.tagName, TagName) Then
+			If CompareMod.Like(Elm.tagName, TagName) Then
 				Return Elm
 			Else
 				Elm = Elm.parentElement

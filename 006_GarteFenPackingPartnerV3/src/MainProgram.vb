@@ -55,14 +55,20 @@ Module MainProgram
     End If
 
     If NewInstance = False Then
-      ' The PP_ACTIVATE broadcast of user32 reaches no window under Mono: the running copy of this
-      ' mode is asked through its port, and hands PP_ACTIVATE (wParam ProgramMode) to its windows.
-      Try
-        Using Client As New Net.Sockets.TcpClient
-          Client.Connect(Net.IPAddress.Loopback, ActivatePort + ProgramMode)
-        End Using
-      Catch ex As Net.Sockets.SocketException
-      End Try
+      ' ProgramMode is passed as wParam, so the running copy can tell which mode is being asked to
+      ' come forward.
+      If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+        PostMessage(HWND_BROADCAST, PP_ACTIVATE, ProgramMode, 0)
+      Else
+        ' There is no user32 to broadcast through under Mono: the running copy of this mode is
+        ' asked through its port, and hands PP_ACTIVATE (wParam ProgramMode) to its windows.
+        Try
+          Using Client As New Net.Sockets.TcpClient
+            Client.Connect(Net.IPAddress.Loopback, ActivatePort + ProgramMode)
+          End Using
+        Catch ex As Net.Sockets.SocketException
+        End Try
+      End If
       Return False
     End If
 
@@ -116,6 +122,9 @@ Module MainProgram
     Msg.Renderer = CommonMod.Render
 
     AddHandler Msg.HelpClicked, AddressOf Msg_HelpClicked
+
+    ' F1 in the library's forms (HForm) opens its page in the program's help window.
+    GarteFen.HelpViewer.Viewer = AddressOf HelpMod.ShowHelpView
 
   End Sub
 

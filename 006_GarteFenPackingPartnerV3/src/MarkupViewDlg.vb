@@ -104,7 +104,7 @@ Public Class MarkupViewDlg
     End Sub
 
     Private Sub FilterBox_TypingStopped() Handles TxtFilter.TypingStopped
-        CreateFilters(TxtFilter.Text, Filters)
+        RecViewMod.CreateFilters(TxtFilter.Text, Filters)
         Dim Text As String
         Dim Output As New List(Of String)
 

@@ -149,7 +149,7 @@ L0:
     End Function
 
     Private Function HexUser() As String
-        Return MD5Uni($"{PCMachine}{PCUser}").Substring(0, 8).Insert(4, "-")
+        Return MD5Uni($"{ClientSharing.PCMachine}{ClientSharing.PCUser}").Substring(0, 8).Insert(4, "-")
     End Function
 
     Private Function HexVolume() As String
@@ -157,6 +157,8 @@ L0:
         Dim VolumeName As String = New String(" "c, 32)
         Dim TypeName As String = New String(" "c, 32)
 
+        ' kernel32 is not there outside Windows: the machine id stands for the volume serial.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Return IO.File.ReadAllText("/etc/machine-id").Substring(0, 8).ToUpper.Insert(4, "-")
         GetVolumeInformation("c:\", VolumeName, 32, SerialNum, 0, 0, TypeName, 32)
         Return String.Format("{0:X8}", SerialNum).Substring(0, 8).Insert(4, "-")
     End Function

@@ -13,7 +13,7 @@ Module MngSerial
         Ren.Dispose()
     End Function
 
-    Private Sub Ren_DocumentCompleted(Sender As CSBrowser.DOMBase, e As CSBrowser.Structures.WindowLoadingArgs) Handles Ren.DocumentComplete
+    Private Sub Ren_DocumentCompleted(Sender As CSBrowser.DOMView) Handles Ren.DocumentComplete
         If Ren.CEFDoc.title.Contains("Manage") Then
             AddSerial()
         End If

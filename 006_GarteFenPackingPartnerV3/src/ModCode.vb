@@ -1,4 +1,4 @@
-Imports GarteFen.CSBrowser
+Imports CSBrowser
 Imports GarteFen.Extensions
 Imports Gecko
 Imports Gecko.DOM
@@ -29,12 +29,12 @@ Friend Module AutoAction
                     Using newDlg As New AutoLoginDlg
                         newDlg.txName.Text = .Name
                         newDlg.txUser.Text = .User.Value
-                        newDlg.txPass.Text = Decrypt(.Pass.Value)
+                        newDlg.txPass.Text = SecurityMod.Decrypt(.Pass.Value)
                         If newDlg.ShowDialog = DialogResult.OK Then
                             Name = newDlg.txName.Text
                             .Name = Name
                             .User.Value = newDlg.txUser.Text
-                            .Pass.Value = Encrypt(newDlg.txPass.Text)
+                            .Pass.Value = SecurityMod.Encrypt(newDlg.txPass.Text)
                         End If
                     End Using
                     Exit For
@@ -72,7 +72,7 @@ Friend Module AutoAction
     End Sub
 
     Friend Sub RemoveAutoLogin(ByVal Name As String)
-        If Msg.Show("Remove auto login for " & Name, "", "", ExtMsgBox.MsgButtons.OKCancel, ExtMsgBox.MsgIcons.None, ExtMsgBox.MsgBeeps.Beep, "", "") <> ExtMsgBox.MsgResult.OK Then Return
+        If Msg.Show("Remove auto login for " & Name, "", "", ExtMsgBox.MsgButtons.YesNo, ExtMsgBox.MsgIcons.None, ExtMsgBox.MsgBeeps.Beep, "", "") <> ExtMsgBox.MsgResult.OK Then Return
 
         For a = 0 To UBound(AutoLogins)
             If AutoLogins(a).Name = Name Then
@@ -127,7 +127,7 @@ Friend Module AutoAction
         End Function
         Public Function ToSearch() As String
             ' This includes the decrypted password, so a search can match on password text.
-            Return $"{Name}|{Text}|{Host}|{Action}|{User.Value}|{Decrypt(Pass.Value)}".ToLower
+            Return $"{Name}|{Text}|{Host}|{Action}|{User.Value}|{SecurityMod.Decrypt(Pass.Value)}".ToLower
         End Function
     End Structure
     Friend Structure AutoItemStruct

@@ -44,17 +44,17 @@ Partial Friend Class Options2Dlg
 
     Private Sub btExAdd_Click(sender As Object, e As EventArgs) Handles btExAdd.Click
         ' Adding stops once the subscribed account limit is reached.
-        If Express.ExpressAccounts.Count >= ExpressTab.MaxAccounts Then Msg.Show("You are using all of your subscribed accounts\nEither remove an account, or increase your subscription") : Exit Sub
+        If Express.ExpressAccounts.Count >= ExpressTab.Status.MaxAccounts Then Msg.Show("You are using all of your subscribed accounts\nEither remove an account, or increase your subscription") : Exit Sub
 
-        For Each iSection In SharedCreds
+        For Each iSection In Credentials.SharedCreds
             Dim iSite As String = iSection.Value("Channel").Split(CType("#", Char)).First
             Dim iSeller As String = iSection.Value("Account")
             ' This must match the text built in ListExpressCredentials: the part of Channel before
             ' the first '#', " - ", then Account. If the two formats differ, no account is added.
             If cbCreds.Text = $"{iSite} - {iSeller}" Then
                 Dim iAccount As New Express.ExpressAccountStruct
-                iAccount.SellerId = iSeller
-                iAccount.Site = iSite
+                iAccount.Account = iSeller
+                iAccount.Channel = iSite
                 iAccount.Enabled = True
                 iAccount.Download = True
                 Express.ExpressAccounts.Add(iAccount)
@@ -163,7 +163,7 @@ Partial Friend Class Options2Dlg
     End Sub
 
     Private Sub BtnExSubscribe_Click(sender As Object, e As EventArgs) Handles BtnExSubscribe.Click
-        Subscribe()
+        PayExpress.Subscribe()
     End Sub
 
     Private Sub BtnHostClear_Click(sender As Object, e As EventArgs) Handles BtnHostClear.Click
@@ -233,11 +233,11 @@ Partial Friend Class Options2Dlg
             Case "Apply script to records" : ApplyScriptToRecords()
             Case "Edit settings.ini" : EditSettingsIni()
             Case "Recover records" : ShowRecoverRecords()
-            Case "Create channel update" : CreateChannelUpdate(RecordTab.SelectedRecords)
+            Case "Create channel update" : RecreateChannelUpdate(RecordTab.SelectedRecords)
             Case "Create Express despatch" : CreateExpressUpdate(RecordTab.SelectedRecords)
             Case "Create Amazon despatch file" : CreateAmazonUpdate(RecordTab.SelectedRecords)
             Case "Migrate Click & Drop to API" : MigrateCnDToAPI()
-            Case "Remove corrupt in archive" : RemoveCorruptInArchive()
+            Case "Remove corrupt in archive" : RemoveCorruptRecords()
             Case "Remove duplicates in archive" : RemoveDuplicatesInArchive()
 
         End Select
@@ -317,7 +317,7 @@ Partial Friend Class Options2Dlg
     End Sub
 
     Private Sub btRefresh_Click(sender As Object, e As EventArgs) Handles btRefresh.Click
-        ExpressTab.GetSubscriberStatus()
+        ExpressTab.GetAccountStatus()
         ShowExpressStatus()
     End Sub
 
@@ -334,7 +334,7 @@ Partial Friend Class Options2Dlg
     End Sub
 
     Private Sub btViewLogs_Click(sender As Object, e As EventArgs) Handles btViewLogs.Click
-        ShowHistoryFile()
+        ShowProgramLogViewer()
     End Sub
 
     Private Sub Collect_Combine_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Collect_Combine_I.SelectedIndexChanged
@@ -366,20 +366,20 @@ Partial Friend Class Options2Dlg
 
             'Write all selections to file so it can edited here
             SaveAllSettings()
-            Ini.SaveFile()
+            Ini.SaveSettings()
 
             eDlg.Text = "Edit Settings.ini"
             eDlg.BtnApply.Visible = False
             eDlg.btFormat.Visible = False
             eDlg.btWrap.Visible = False
-            eDlg.SciEdit(ScintillaNET.Lexer.Properties) = ReadText(Ini.RegFile)
+            eDlg.SciEdit.Text(ScintillaNET.Lexer.Properties) = ReadText(Ini.RegFile)
 
             ' If the editor is cancelled, the save made before it opened still stands. On OK the
             ' edited file is imported before reloading, so the controls read the new values, and
             ' only then are the sync user and globals refreshed.
             If eDlg.ShowDialog = DialogResult.OK Then
-                WriteText(Ini.RegFile, eDlg.SciEdit(ScintillaNET.Lexer.Null))
-                Ini.ImportFile()
+                WriteText(Ini.RegFile, eDlg.SciEdit.Text(ScintillaNET.Lexer.Null))
+                Ini.ImportSettings()
                 LoadAllSettings()
                 SaveSyncUser()
                 CacheGlobals()
@@ -463,7 +463,7 @@ Partial Friend Class Options2Dlg
 
     Friend Sub ListExpressCredentials()
         cbCreds.Items.Clear()
-        For Each iSite In SharedCreds
+        For Each iSite In Credentials.SharedCreds
             If iSite.Value("Channel") > "" Then
                 cbCreds.Items.Add($"{iSite.Value("Channel").Split(CType("#", Char))(0)} - {iSite.Value("Account")}")
             End If
@@ -547,7 +547,7 @@ Partial Friend Class Options2Dlg
             QuerySaveSettings()
         End If
 
-        EnableSync()
+        FolderSync.EnableFolderSync()
         EnableMail()
 
         ' On every close path the system tab is hidden and the Express serial and key fields are

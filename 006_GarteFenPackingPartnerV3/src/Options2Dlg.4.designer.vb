@@ -1,5 +1,5 @@
 Partial Class Options2Dlg
-    Inherits GarteFen.PackingPartnerV3.HForm
+    Inherits HForm
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  

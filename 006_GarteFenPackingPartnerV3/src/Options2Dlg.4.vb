@@ -67,7 +67,7 @@ Partial Friend Class Options2Dlg
         If TabName > "" Then
             tbOptions.SelectedTab = tbOptions.TabPages(TabName)
             If GroupName > "" Then
-                Setts.FilterSettings(GroupName)
+                Setts.FilterSettings(GroupName, False)
                 txFilter.Text = GroupName
             End If
         End If
@@ -208,7 +208,7 @@ Partial Friend Class Options2Dlg
 
         ' The file is written and the app notified only when something changed.
         If Change <> NotifyChangeEnum.None Then
-            Ini.SaveFile()
+            Ini.SaveSettings()
             CacheGlobals()
             MainFrm.NotifyAppChange(Change)
         End If
@@ -254,13 +254,13 @@ Partial Friend Class Options2Dlg
     Friend Sub ShowExpressStatus()
         Cursor.Current = Cursors.WaitCursor
         ReadExpressLogin()
-        ExpressTab.GetAccountList()
+        ExpressTab.GetActiveExpressList()
         TblExpress.Display(Express.ExpressAccounts.Count - 1, 0, 0)
         ' Subscribe is offered for any known status. Accounts and export need an active status.
-        BtnExSubscribe.Enabled = (ExpressTab.Status <> IExpressFrm.StatusEnum.Unknown)
-        tbAccounts.Enabled = ExpressTab.Status = IExpressFrm.StatusEnum.Active
+        BtnExSubscribe.Enabled = (ExpressTab.Status.State <> MngAccount.StatusEnum.Unknown)
+        tbAccounts.Enabled = ExpressTab.Status.State = MngAccount.StatusEnum.Active
         btExExport.Enabled = tbAccounts.Enabled
-        lbStatus.Text = ExpressTab.StatusText
+        lbStatus.Text = ExpressTab.Status.TextDescription
         Cursor.Current = Cursors.Default
     End Sub
 
@@ -322,7 +322,7 @@ Partial Friend Class Options2Dlg
         Next
     End Sub
 
-    Private Sub tlExpress_CellPaint(sender As Object, e As TableLayoutCellPaintEventArgs)
+    Private Sub tlExpress_CellPaint(sender As Object, e As TableLayoutCellPaintEventArgs) Handles tbAccounts.CellPaint
         Try
             With e.CellBounds
                 ' Bottom is one pixel past the cell, so the line is drawn on its last row.
@@ -335,7 +335,7 @@ Partial Friend Class Options2Dlg
     End Sub
 
     Private Sub txFilter_TypingStopped(Enter As Boolean) Handles txFilter.TypingStopped
-        Setts.FilterSettings(txFilter.Text)
+        Setts.FilterSettings(txFilter.Text, False)
     End Sub
 
     Private Sub TxtHostFilter_TypingStopped(Enter As Boolean) Handles TxtHostFilter.TypingStopped
@@ -379,7 +379,7 @@ Partial Friend Class Options2Dlg
         WriteOption(Express_Key)
         WriteOption(Express_Serial)
         ExpressTab.UpdateAccounts(Express.ExpressAccounts.ToArray)
-        ShowExpressStatus() : lbStatus.Text = ExpressTab.StatusText
+        ShowExpressStatus() : lbStatus.Text = ExpressTab.Status.TextDescription
         btExUpdate.Enabled = True
         Cursor.Current = Cursors.Default
     End Sub

@@ -1,5 +1,5 @@
 Partial Class Options2Dlg
-    Inherits GarteFen.PackingPartnerV3.HForm
+    Inherits HForm
 
     Friend WithEvents Label29 As Label
     Friend WithEvents Label27 As Label

@@ -43,7 +43,7 @@ Partial Friend Class Options2Dlg : Inherits HForm
     ''' <summary>
     ''' Must return by setting NotifyChange by user action ONLY
     ''' </summary>
-    Friend Change As PublicMod.NotifyChangeEnum
+    Friend Change As NotifyChangeEnum
 
     ''' <summary>
     ''' Record of loaded options values

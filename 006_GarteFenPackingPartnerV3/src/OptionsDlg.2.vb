@@ -114,7 +114,7 @@ Partial Friend Class OptionsDlg
 
     Private Sub btEditFilters_Click(sender As Object, e As EventArgs) Handles btEditFilters.Click
         On Error Resume Next
-        EditFilters("records")
+        RecordTab.ShowEditFilterRules()
     End Sub
 
     Private Sub btEditQueue_Click(sender As Object, e As EventArgs) Handles btEditQueue.Click, Email_Schedule.DoubleClick
@@ -134,14 +134,14 @@ Partial Friend Class OptionsDlg
         ' The e-mail tab is saved before TestEmail runs, and the button stays disabled until it
         ' returns, so one test cannot start over another.
         SaveControl(tpEmail)
-        TestEmail()
+        SendTestEmail()
         btEmail.Enabled = True
     End Sub
 
     Private Sub btExAdd_Click(sender As Object, e As EventArgs) Handles btExAdd.Click
         On Error Resume Next
-        ' The count of linked accounts may not exceed ExpressTab.MaxAccounts.
-        If lbExpress.Items.Count >= ExpressTab.MaxAccounts Then
+        ' The count of linked accounts may not exceed ExpressTab.Status.MaxAccounts.
+        If lbExpress.Items.Count >= ExpressTab.Status.MaxAccounts Then
             Msg.Show("You are already using all of your subscribed accounts\nYou can either remove an account, or increase your subscription", , , ExtMsgBox.MsgButtons.OK)
             Exit Sub
         End If
@@ -193,13 +193,13 @@ Partial Friend Class OptionsDlg
     Private Sub btExRemove_Click(sender As Object, e As EventArgs) Handles btExRemove.Click
         On Error Resume Next
         If Msg.Show("This will stop this account being downloaded to this PC", , "OK|Cancel", ExtMsgBox.MsgButtons.OK) = 1 Then
-            RemoveSelected(Express_Collect)
+            Express_Collect.Items.Remove(Express_Collect.SelectedItem)
             btExUpdate.Enabled = True
         End If
     End Sub
 
     Private Sub btExSubscribe_Click(sender As Object, e As EventArgs) Handles btExSubscribe.Click
-        Subscribe()
+        PayExpress.Subscribe()
     End Sub
 
     Private Sub btExUpdate_Click(sender As Object, e As EventArgs) Handles btExUpdate.Click
@@ -229,7 +229,7 @@ Partial Friend Class OptionsDlg
     End Sub
 
     Private Sub btInvert_CheckedChanged(sender As Object, e As EventArgs) Handles btInvert.CheckedChanged
-        FilterSettings(txFilter.Text, btInvert.Checked)
+        Setts.FilterSettings(txFilter.Text, btInvert.Checked)
     End Sub
 
     Private Sub btLogo_Click(sender As Object, e As EventArgs) Handles btLogo.Click
@@ -246,7 +246,7 @@ Partial Friend Class OptionsDlg
     End Sub
 
     Private Sub btNew_Click(sender As Object, e As EventArgs) Handles btNew.Click
-        If Not Inp.ShowInput("Email template name") Then Exit Sub
+        If Not Inp.ShowDialog("Email template name", "", False, False) Then Exit Sub
         Dim path As String = MailFolder() & Inp.Result & ".eml"
         Dim m As New Chilkat.Email() With {.Subject = "Email Subject", .Body = My.Resources.EmailTemplate}
         m.SaveEml(path) ' Save blank template
@@ -279,7 +279,7 @@ Partial Friend Class OptionsDlg
     End Sub
 
     Private Sub BtnViewTraffic_Click(sender As Object, e As EventArgs) Handles BtnViewTraffic.Click
-        ShowNetworkTrafficDlg()
+        ShowNetworkMonitor()
     End Sub
 
     Private Sub btOpen_Click(sender As Object, e As EventArgs) Handles btOpen.Click, EmailList.DoubleClick
@@ -328,7 +328,7 @@ Partial Friend Class OptionsDlg
         Enabled = False
         ' PrevFile is deleted before NewRecords runs.
         DeleteFile(PrevFile)
-        RecordTab.NewRecords()
+        RecordTab.ShowChangeView()
         Enabled = True
         Cursor.Current = Cursors.Default
     End Sub
@@ -345,16 +345,16 @@ Partial Friend Class OptionsDlg
                 ApplyScriptToRecords()
             Case "Edit settings.ini" : EditSettingsIni()
             Case "Recover archive records" : ShowRecoverRecords()
-            Case "Recover current records" : RecoverCurrentRecords()
-            Case "Recover express records" : RecoverExpressRecords()
-            Case "Create channel update" : CreateChannelUpdate(RecordTab.SelectedRecords())
+            Case "Recover current records" : QueryRecoverCurrent()
+            Case "Recover express records" : QueryRecoverExpress()
+            Case "Create channel update" : RecreateChannelUpdate(RecordTab.SelectedRecords())
             Case "Create Express despatch" : CreateExpressUpdate(RecordTab.SelectedRecords())
             Case "Create Amazon despatch file" : CreateAmazonUpdate(RecordTab.SelectedRecords())
             Case "Migrate Click & Drop to API" : MigrateCnDToAPI()
             Case "Remove duplicates in archive" : RemoveDuplicatesInArchive()
-            Case "Remove corrupt in archive" : RemoveCorruptInArchive()
+            Case "Remove corrupt in archive" : RemoveCorruptRecords()
             Case "Remove repeats in archive" : RemoveRepeatsInArchive()
-            Case "Reattach orphan carrier labels" : ReattachLabelsToSelected()
+            Case "Reattach orphan carrier labels" : AttachLabelsToSelected()
         End Select
         ' Hidden after every choice, even when no Case matched.
         opSystem.Hide()
@@ -388,7 +388,7 @@ Partial Friend Class OptionsDlg
     End Sub
 
     Private Sub btViewHistory_Click(sender As Object, e As EventArgs) Handles btViewHistory.Click
-        ShowHistoryFile()
+        ShowProgramLogViewer()
     End Sub
 
     Private Sub btXMLExport_Click(sender As Object, e As EventArgs) Handles btXMLExport.Click

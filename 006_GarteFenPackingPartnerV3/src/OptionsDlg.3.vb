@@ -46,7 +46,7 @@ Partial Friend Class OptionsDlg : Inherits GarteFen.HelpViewer.HForm
 			' Saving and flushing first means the editor shows what the dialog currently holds,
 			' not an older file.
 			SaveAllSettings()
-			Ini.SaveFile()
+			Ini.SaveSettings()
 			fSyntax.Text = "Edit Settings.ini"
 			fSyntax.SHEdit.Language = SHEditor.shLanguage.shIniFile
 			fSyntax.SHEdit.Text = ReadText(Ini.RegFile)
@@ -54,7 +54,7 @@ Partial Friend Class OptionsDlg : Inherits GarteFen.HelpViewer.HForm
 				WriteText(Ini.RegFile, fSyntax.SHEdit.Text)
 				' After the edit, the file is re-imported before the controls reload, so they pick
 				' up the edited values.
-				Ini.ImportFile()
+				Ini.ImportSettings()
 				LoadAllSettings()
 				FolderSync.SaveSyncUser()
 				CacheGlobals()
@@ -127,17 +127,21 @@ Partial Friend Class OptionsDlg : Inherits GarteFen.HelpViewer.HForm
 		Cursor.Current = Cursors.WaitCursor
 
 		ExpressTab.GetAccountStatus()
-		ExpressTab.GetAccountList(lbExpress)
+		ExpressTab.GetActiveExpressList()
+		lbExpress.Items.Clear()
+		For Each Account As Express.ExpressAccountStruct In Express.ExpressAccounts
+			lbExpress.Items.Add(Account.Name, Account.Enabled)
+		Next
 		ReadExpressLogin()
 
 		CheckExpressActive()
 
-		btExSubscribe.Enabled = ExpressTab.Status <> IExpressFrm.StatusEnum.Unknown
+		btExSubscribe.Enabled = ExpressTab.Status.State <> MngAccount.StatusEnum.Unknown
 
-		pnExAccounts.Enabled = ExpressTab.Status = IExpressFrm.StatusEnum.Active
+		pnExAccounts.Enabled = ExpressTab.Status.State = MngAccount.StatusEnum.Active
 		btExExport.Enabled = pnExAccounts.Enabled
 
-		lbExUser.Text = String.Format("Status: {0}", ExpressTab.StatusText)
+		lbExUser.Text = String.Format("Status: {0}", ExpressTab.Status.TextDescription)
 		Cursor.Current = Cursors.Default
 	End Sub
 	Public Function GetOption(Ctl As Object) As String
@@ -231,10 +235,10 @@ Partial Friend Class OptionsDlg : Inherits GarteFen.HelpViewer.HForm
 		Next
 	End Sub
 	Friend Sub ListExpressCredentials()
-		Dim fCred As SectionStruct
+		Dim fCred As IniCls.SectionStruct
 
 		cbCreds.Items.Clear()
-		For Each fCred In SharedCreds
+		For Each fCred In Credentials.SharedCreds
 			' Credentials with an empty Channel are skipped.
 			If fCred.Value("Channel") > "" Then
 				' Only the channel text before the first "#" is shown. For example, "Shop#2" with
@@ -346,7 +350,7 @@ Partial Friend Class OptionsDlg : Inherits GarteFen.HelpViewer.HForm
 		Else
 			QuerySaveSettings()
 		End If
-		EnableSync()
+		FolderSync.EnableFolderSync()
 		EnableMail()
 
 		' The hidden System panel and the Express serial/key fields are locked again on every
@@ -449,7 +453,7 @@ Partial Friend Class OptionsDlg : Inherits GarteFen.HelpViewer.HForm
 	Private Sub QuerySaveSettings()
 
 		If OptionsChanged Or Setts.Changed Then
-			If Msg.Show("Options have changed, do you want to save them?", , , MsgButtons.Ok_Cancel) = MsgResult.Ok Then
+			If Msg.Show("Options have changed, do you want to save them?", , "OK|Cancel") = MsgResult.Ok Then
 				SaveAllSettings()
 			Else
 				RevertAllSettings()
@@ -567,13 +571,13 @@ Partial Friend Class OptionsDlg : Inherits GarteFen.HelpViewer.HForm
 			Change += NotifyChangeEnum.Settings
 		End If
 		' The update button is enabled by edits to the key, the serial or the account checks.
-		If btExUpdate.Enabled Then ExpressTab.UpdateAccounts(lbExpress, "")
+		If btExUpdate.Enabled Then ExpressTab.UpdateAccounts(ListedAccounts(""))
 
 		FolderSync.SaveSyncUser()
 		' The INI is written, globals are cached and the main form is notified only when something
 		' changed. The sync user is saved either way.
 		If Change Then
-			Ini.SaveFile()
+			Ini.SaveSettings()
 			CacheGlobals()
 			MainFrm.NotifyAppChange(Change)
 		End If

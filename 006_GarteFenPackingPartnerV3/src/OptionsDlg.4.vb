@@ -51,13 +51,33 @@ Partial Friend Class OptionsDlg
     End If
   End Sub
 
+  ''' <summary>
+  ''' The accounts of lbExpress ("Channel - Account", ticked when enabled) as the Express screen
+  ''' takes them: downloaded when listed in Express_Collect, removed when named by Remove.
+  ''' </summary>
+  Private Function ListedAccounts(Remove As String) As Express.ExpressAccountStruct()
+    Dim Accounts As New List(Of Express.ExpressAccountStruct)
+    For Index As Integer = 0 To lbExpress.Items.Count - 1
+      Dim Name As String = lbExpress.Items(Index).ToString
+      Dim Parts() As String = Split(Name, " - ", 2)
+      Dim Account As New Express.ExpressAccountStruct
+      Account.Channel = Parts.First
+      Account.Account = Parts.Last
+      Account.Enabled = lbExpress.GetItemChecked(Index) And Name <> Remove
+      Account.Download = Express_Collect.Items.Contains(Name)
+      Account.Remove = (Name = Remove)
+      Accounts.Add(Account)
+    Next
+    Return Accounts.ToArray
+  End Function
+
   Private Sub UpdateExpressAccounts(Optional Remove As String = "")
     Cursor.Current = Cursors.WaitCursor
     ' Fields are saved before the account list is rebuilt.
     WriteExpressOptions()
-    ExpressTab.UpdateAccounts(lbExpress, Remove)
+    ExpressTab.UpdateAccounts(ListedAccounts(Remove))
     CheckExpressActive()
-    lbExUser.Text = ExpressTab.StatusText
+    lbExUser.Text = ExpressTab.Status.TextDescription
     Cursor.Current = Cursors.Default
   End Sub
 

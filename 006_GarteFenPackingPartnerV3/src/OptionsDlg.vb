@@ -36,7 +36,7 @@ Partial Friend Class OptionsDlg
     ''' An enum field starts at underlying value 0, whether or not NotifyChangeEnum defines a member
     ''' for 0, until code assigns a change kind.
     ''' </summary>
-    Friend Change As PublicMod.NotifyChangeEnum
+    Friend Change As NotifyChangeEnum
     ''' <summary>
     ''' Being Private, this is read and written only by code inside OptionsDlg, and it stays Nothing
     ''' until set.

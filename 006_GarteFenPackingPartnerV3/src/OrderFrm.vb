@@ -662,7 +662,7 @@ Public Class OrderFrm
             FinishConversions()
 
             TransferToCollected(tr)
-            ClearSelected(OrderRecs)
+            RecordMod.ClearSelected(OrderRecs)
             Me.Enabled = True
         End If
 

@@ -44,7 +44,7 @@ Public Class OrderTab
 
     Private Sub btFilters_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles btFilters.DropDownItemClicked
         If e.ClickedItem.Text = "Define filters" Then
-            EditFilterRules("orders")
+            EditTextFilters("orders")
         Else
             rView.txFilter.Focus()
             ' Menu items other than "Define filters" carry their filter text in Tag.
@@ -178,11 +178,11 @@ Public Class OrderTab
         On Error Resume Next
 
         ' Sync stays paused while the dialog is open. On Error Resume Next means a failing step
-        ' still reaches EnableSync.
-        DisableSync(True)
+        ' still reaches EnableFolderSync.
+        DisableFolderSync(True)
 
         Dim NewOrder As New RecordStruct
-        Clear(NewOrder.Invoice.Items)
+        ExtensionMod.Clear(NewOrder.Invoice.Items)
         ' The number is only read here. The serial file moves on only after OK, so cancelling
         ' leaves the number free for the next order.
         Dim ID = NextOrderNo()
@@ -217,7 +217,7 @@ Public Class OrderTab
             End Using
         End With
 
-        EnableSync()
+        EnableFolderSync()
     End Sub
 
     Private Sub EditOrder(Index As Integer)
@@ -428,6 +428,13 @@ Public Class OrderTab
         ClickShortcutMenu(tStrip, e)
     End Sub
 
+    ''' <summary>
+    ''' Clicks the menu item of Strip whose shortcut is the key pressed, as the tabs do.
+    ''' </summary>
+    Private Sub ClickShortcutMenu(Strip As ToolStrip, e As PreviewKeyDownEventArgs)
+        TabForm.FindShortcutMenu(Strip, e.KeyCode + If(e.Control, Keys.Control, 0) + If(e.Shift, Keys.Shift, 0) + If(e.Alt, Keys.Alt, 0))
+    End Sub
+
     Private Sub rView_ViewClicked(Text As String, Index As Integer) Handles rView.ViewClicked
         If Text = "Errors" Then
             FixSingleRecord(Index)
@@ -616,7 +623,7 @@ Public Class OrderTab
             FinishConversions()
 
             TransferToCollected(Deliv)
-            ClearSelected(OrderRecs)
+            RecordMod.ClearSelected(OrderRecs)
             Enabled = True
         End If
     End Sub

@@ -9,6 +9,13 @@ Imports UglyToad.PdfPig.Writer
 ''' </summary>
 Public Module PDFInvoice
 
+    ''' <summary>The logo file for PDF documents; the settings dialog saves the chosen logo there.</summary>
+    Friend ReadOnly Property PDFImageFile As String
+        Get
+            Return $"{ResourceFolder}invoice.png"
+        End Get
+    End Property
+
     ''' <summary>The seller's details an invoice needs (its address lines and VAT number) are set.</summary>
     Friend Function CheckInvoiceDetails() As Boolean
         Return Ini.Str("Invoice", "Info", "").Trim > "" AndAlso Ini.Str("Invoice", "VATNo", "").Trim > ""

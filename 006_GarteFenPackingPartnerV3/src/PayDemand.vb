@@ -31,7 +31,7 @@ Module PayDemand
 
     End If
   End Sub
-  Private Sub Ren_DocumentComplete(Sender As DOMBase, e As Structures.WindowLoadingArgs) Handles Ren.DocumentComplete
+  Private Sub Ren_DocumentComplete(Sender As DOMView) Handles Ren.DocumentComplete
     If Ren.CEFDoc.title = "On Demand Carrier Label Subscription" Then
       Ren.CEFDoc.getElementById("current").innerHTML = Current
       Select Case Response

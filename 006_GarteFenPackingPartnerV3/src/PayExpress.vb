@@ -102,7 +102,7 @@ Friend Module PayExpress
     Total = 20 + (Qty - 1) * 10
 
     ' Update the costs fields
-    Ren.WebDoc.getElementById("sub_item").innerText = $"Monthly subscription to Express Collect for {Qty} account{Qty.Plural("s")}"
+    Ren.WebDoc.getElementById("sub_item").innerText = $"Monthly subscription to Express Collect for {Qty} account{Plural(Qty, "s")}"
     ' Cost and total show the same value because there is a single line item.
     Ren.WebDoc.getElementById("sub_cost").innerText = $"£{Total.fCur2}"
     Ren.WebDoc.getElementById("sub_total").innerText = $"£{Total.fCur2}"

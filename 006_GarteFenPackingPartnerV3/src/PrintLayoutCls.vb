@@ -930,7 +930,7 @@ ErrorHandler:
         PerLabel = ItmIndex < ItmUpper
     End Sub
 
-    Private Sub ShowTotals(ByVal Tbl As HTMLTable, ByVal Complete As Boolean)
+    Private Sub ShowTotals(ByVal Tbl As mshtml.HTMLTable, ByVal Complete As Boolean)
 
         For Each TotalRow As HTMLTableRow In Tbl.tFoot.rows
 

@@ -10,7 +10,7 @@ Public Class PrintListCls
     Public HtmlHead, HtmlFoot As String
     Public ListHtml As String
     Dim Body As HTMLBody
-    Dim Table As HTMLTable
+    Dim Table As mshtml.HTMLTable
     Dim PageHigh As Integer
     Dim RowFirst, RowLast, RowCount As Integer
     Dim Row1Colour, Row2Colour, SpanColour As String

@@ -127,6 +127,9 @@ Public Module PrintMod
     Private HDevMode As IntPtr
     Private PDevMode As IntPtr
 
+    ' The user's IE print-background value while SetIEBackground has it on
+    Private IEBackground As String
+
     '*******************************************************************************
     ' Settings constants
     '*******************************************************************************
@@ -213,6 +216,14 @@ Public Module PrintMod
 #End Region
 
 #Region " Private Methods "
+
+    '*******************************************************************************
+    ' Put a document type in front of page html that has none, so pages lay out the same
+    '*******************************************************************************
+    Friend Function AddDTD(ByVal Html As String) As String
+        If Html Is Nothing OrElse Html.TrimStart.StartsWith("<!doctype", StringComparison.OrdinalIgnoreCase) Then Return Html
+        Return "<!DOCTYPE html>" & Html
+    End Function
 
     '*******************************************************************************
     ' Delete all files
@@ -321,7 +332,7 @@ Public Module PrintMod
         ' are never shown.
         Browser.Visible = False
         LoadBrowser(Browser, ModifyPrintHtml(Html))
-        Dim Doc As HTMLDocument = DirectCast(Browser.Document.DomDocument, HTMLDocument)
+        Dim Doc As mshtml.HTMLDocument = DirectCast(Browser.Document.DomDocument, mshtml.HTMLDocument)
         ' remove the grid from display
         RemoveNode(Doc.getElementById("drag"), True)
         Dim pageFields As String = ""
@@ -454,6 +465,20 @@ Public Module PrintMod
             WriteCatch(ex, "")
         End Try
     End Function
+
+    '*******************************************************************************
+    ' Turn IE's print-background setting on for a print (True) and back to the user's
+    ' own value afterwards (False)
+    '*******************************************************************************
+    Friend Sub SetIEBackground(ByVal Enable As Boolean)
+        Const PageSetup As String = "HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup\"
+        If Enable Then
+            IEBackground = Microsoft.Win32.Registry.GetValue(PageSetup, "Print_Background", "no")
+            Microsoft.Win32.Registry.SetValue(PageSetup, "Print_Background", "yes")
+        Else
+            Microsoft.Win32.Registry.SetValue(PageSetup, "Print_Background", If(IEBackground, "no"))
+        End If
+    End Sub
 
     '*******************************************************************************
     ' Unlock DevMode Handle Pointer from API;

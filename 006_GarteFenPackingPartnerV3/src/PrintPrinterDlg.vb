@@ -259,6 +259,8 @@ Public Class PrintObjCls
     Public Event PrintStart()
     Public Event PrintComplete()
     Public Event Spooling()
+    Public Event LayoutComplete()
+    Public Event PageComplete()
 
     ' These routines are called from the print template through ObjectForScripting
     Public Sub PrintBegin()
@@ -271,6 +273,14 @@ Public Class PrintObjCls
 
     Public Sub Spool()
         RaiseEvent Spooling()
+    End Sub
+
+    Public Sub LayoutDone()
+        RaiseEvent LayoutComplete()
+    End Sub
+
+    Public Sub PageDone()
+        RaiseEvent PageComplete()
     End Sub
 
 End Class

@@ -38,7 +38,7 @@ Partial Class ProdExtractDlg
         Me.cbFrom = New System.Windows.Forms.ComboBox()
         Me.ChMetrics = New System.Windows.Forms.CheckBox()
         Me.chImages = New System.Windows.Forms.CheckBox()
-        Me.sStrip = New GarteFen.Extensions.StatusStripEx()
+        Me.sStrip = New StatusStripEx()
         Me.PrgSearch = New GarteFen.Extensions.TSProgress()
         Me.LblSpring = New System.Windows.Forms.ToolStripStatusLabel()
         Me.BtnSearch = New System.Windows.Forms.ToolStripDropDownButton()

@@ -14,6 +14,8 @@ Public Class ProgressCls
 
     Public MSDiv As HtmlElement
     Public DVDiv As DOMView2.DVHTMLElement
+    ''' <summary>The busy cover's text on the older CSBrowser (Chrome) screens.</summary>
+    Public CEFDiv As CSBrowser.CSHTMLElement
 
 
     Private ActiveTab As Form
@@ -37,6 +39,8 @@ Public Class ProgressCls
                     MSDiv.InnerHtml = value
                 ElseIf DVDiv IsNot Nothing Then
                     DVDiv.innerHTML = value
+                ElseIf CEFDiv IsNot Nothing Then
+                    CEFDiv.innerHTML = value
                 Else
                     MainFrm.ProgressText = value
                 End If
@@ -92,6 +96,8 @@ Public Class ProgressCls
                 MSDiv.InnerHtml = String.Format("{0} {1:0%}", CaptionText, Value / Maximum)
             ElseIf DVDiv IsNot Nothing Then
                 DVDiv.innerHTML = String.Format("{0} {1:0%}", CaptionText, Value / Maximum)
+            ElseIf CEFDiv IsNot Nothing Then
+                CEFDiv.innerHTML = String.Format("{0} {1:0%}", CaptionText, Value / Maximum)
             End If
         End If
 

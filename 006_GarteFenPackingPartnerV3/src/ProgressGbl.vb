@@ -26,7 +26,7 @@ Public Class ProgressGbl
               If CEFDiv IsNot Nothing Then
                 CEFDiv.innerHTML = value
               Else
-                If My.Application.ProgramLoaded = My.Application.ProgramEnum.Main Then
+                If ProgramMode = ProgramEnum.Main Then
                   MainFrm.ProgressText = value
                 End If
               End If
@@ -44,7 +44,7 @@ Public Class ProgressGbl
 
   Public Sub Finish()
     Reset()
-    Cancel.End()
+    Cancel.Finish()
     If ActiveTab IsNot Nothing Then
       ActiveTab.Enabled = True
       ActiveTab = Nothing
@@ -72,7 +72,7 @@ Public Class ProgressGbl
 
   End Sub
   Private Sub ShowValue()
-    If My.Application.ProgramLoaded = My.Application.ProgramEnum.Main Then
+    If ProgramMode = ProgramEnum.Main Then
       ' "/" yields a Double fraction, e.g. 25 / 100 = 0.25.
       MainFrm.ProgressGlobal = Value / Maximum
       Application.DoEvents()
@@ -80,7 +80,7 @@ Public Class ProgressGbl
   End Sub
   Public Sub Start(Optional Text As String = "")
 
-    If My.Application.ProgramLoaded = My.Application.ProgramEnum.Main Then
+    If ProgramMode = ProgramEnum.Main Then
       ActiveTab = MainFrm.ActiveTab
       ' Stays disabled until Finish re-enables it.
       ActiveTab.Enabled = False

@@ -168,6 +168,13 @@ Partial Module PublicMod
     ''' <summary>[Boolean] Invoice auto email sent.</summary>
     Public OnPacked As Boolean
 
+    ''' <summary>[Boolean] The Print Extras feature is enabled.</summary>
+    Public ReadOnly Property PrintExtras As Boolean
+      Get
+        Return ValidFeature(Feature.PrintExtras)
+      End Get
+    End Property
+
   End Structure
 
 End Module

@@ -25,7 +25,7 @@ Friend Class RecViewCtl
   Private Filters As New List(Of RecViewMod.FilterStruct)
 
   Private MSDoc As HTMLDocument
-  Private MSBase As HTMLTable
+  Private MSBase As mshtml.HTMLTable
   Private MSView As IHTMLElement
   Private ActiveRow As HTMLTableRow
 

@@ -362,7 +362,7 @@ Partial Public Class RecordFrm
         Ini("Records", "FilterAll", False) = BtnFilterAll.Checked
     End Sub
 
-    Private Sub btSearch_Click(sender As Object, e As EventArgs)
+    Private Sub btSearch_Click(sender As Object, e As EventArgs) Handles btSearch.Click
         QuerySearchArchive()
     End Sub
 
@@ -646,7 +646,7 @@ Partial Public Class RecordFrm
     End Sub
 
 
-    Private Sub cmHolding_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub cmHolding_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles cmHolding.ItemClicked
 
         If CheckEditSectionNames(e.ClickedItem.Text) = False Then
 
@@ -663,7 +663,7 @@ Partial Public Class RecordFrm
         End If
     End Sub
 
-    Private Sub cmHolding_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub cmHolding_MouseLeave(sender As Object, e As EventArgs) Handles cmHolding.MouseLeave
 
         ' The menu hides only when the pointer has also left the holding button, so moving back
         ' onto the button keeps the menu open.
@@ -671,14 +671,14 @@ Partial Public Class RecordFrm
 
     End Sub
 
-    Private Sub cmHolding_Opening(sender As Object, e As CancelEventArgs)
+    Private Sub cmHolding_Opening(sender As Object, e As CancelEventArgs) Handles cmHolding.Opening
         ' Normal opening is cancelled, and the menu window is shown directly through ShowWindow
         ' instead.
         e.Cancel = True 'preview handler instead
         Interop.ShowWindow(cmHolding.Handle, 8)
     End Sub
 
-    Private Sub cmPackingStatus_DropDownOpening(sender As Object, e As EventArgs)
+    Private Sub cmPackingStatus_DropDownOpening(sender As Object, e As EventArgs) Handles cmPackingStatus.DropDownOpening
         cmStatusPicking.Enabled = Gbl.Picking
         cmStatusPacking.Enabled = Gbl.Packing
         cmStatusPacked.Enabled = Gbl.Packing

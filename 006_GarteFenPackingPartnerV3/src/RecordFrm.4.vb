@@ -677,7 +677,7 @@ Private Sub HoldActiveRecord()
   '========
 End Sub
 
-Private Sub HTBody_Click(sender As Object, e As HtmlElementEventArgs)
+Private Sub HTBody_Click(sender As Object, e As HtmlElementEventArgs) Handles HTBody.Click
   '========
   'Route events to the right place
 
@@ -694,7 +694,7 @@ Private Sub HTBody_Click(sender As Object, e As HtmlElementEventArgs)
   '========
 End Sub
 
-Private Sub HTBody_DoubleClick(sender As Object, e As HtmlElementEventArgs)
+Private Sub HTBody_DoubleClick(sender As Object, e As HtmlElementEventArgs) Handles HTBody.DoubleClick
   '========
 
   If Not Title.EndsWith("address") Then Exit Sub
@@ -707,7 +707,7 @@ Private Sub HTBody_DoubleClick(sender As Object, e As HtmlElementEventArgs)
   '========
 End Sub
 
-Private Sub HTBody_MouseDown(sender As Object, e As HtmlElementEventArgs)
+Private Sub HTBody_MouseDown(sender As Object, e As HtmlElementEventArgs) Handles HTBody.MouseDown
   '========
 
   ActiveElm = DirectCast(MSDoc, HTMLDocument).parentWindow.event.srcElement

@@ -157,13 +157,13 @@ Partial Public Class RecordFrm
 
 #Region "Events"
 
-    Private Sub Mouse_Down(sender As Object, e As EventArgs)
+    Private Sub Mouse_Down(sender As Object, e As EventArgs) Handles DateMen.MouseDown
         ' AutoClose is off while the mouse is pressed so the date dropdown stays open during
         ' interaction. It is restored when the pointer leaves.
         btDates.DropDown.AutoClose = False
     End Sub
 
-    Private Sub Mouse_Leave(sender As Object, e As EventArgs)
+    Private Sub Mouse_Leave(sender As Object, e As EventArgs) Handles DateMen.MouseLeave
         btDates.DropDown.AutoClose = True
     End Sub
 
@@ -255,11 +255,11 @@ Partial Public Class RecordFrm
     ''' Trimming and re-adding one space gives the same text on a second pass, so the assignment
     ''' settles after one change.
     ''' </summary>
-    Private Sub LblView_TextChanged(sender As Object, e As EventArgs)
+    Private Sub LblView_TextChanged(sender As Object, e As EventArgs) Handles LblView.TextChanged
         LblView.Text = LblView.Text.Trim() + " "
     End Sub
 
-    Private Sub lbMarked_Click(sender As Object, e As EventArgs)
+    Private Sub lbMarked_Click(sender As Object, e As EventArgs) Handles LbMarked.Click
         LbMarked.Text = ""
     End Sub
 
@@ -471,7 +471,7 @@ L0:     WriteError("")
         Next
     End Sub
 
-    Private Sub mnHolding_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub mnHolding_MouseDown(sender As Object, e As MouseEventArgs) Handles mnHolding.MouseDown
         HoldData.NextName = ""
         mnHolding.Image = My.Resources.holding
         ' Clicking toggles the holding menu, and the button image is reset on every press.
@@ -482,12 +482,12 @@ L0:     WriteError("")
         End If
     End Sub
 
-    Private Sub mnHolding_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub mnHolding_MouseEnter(sender As Object, e As EventArgs) Handles mnHolding.MouseEnter
         ' The menu opens on hover only when it has items.
         If cmHolding.Items.Count <> 0 Then cmHolding.Show(TsMenu, New Point(mnHolding.Bounds.Right, mnHolding.Bounds.Top))
     End Sub
 
-    Private Sub mnHolding_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub mnHolding_MouseLeave(sender As Object, e As EventArgs) Handles mnHolding.MouseLeave
         ' The menu stays open when the pointer leaves the button onto the menu itself.
         If Not cmHolding.Bounds.Contains(Cursor.Position) Then cmHolding.Hide()
     End Sub
@@ -530,7 +530,7 @@ L0:     WriteError("")
         End If
     End Sub
 
-    Private Sub mnPackerNote_Click(sender As Object, e As EventArgs) Handles mnPackerNote.Click
+    Private Sub mnPackerNote_Click(sender As Object, e As EventArgs) Handles mnPackerNote.Click, cmPackerNote.Click
         If CheckSelected() Then
             AddPackerNote(SelectedRecords)
         Else
@@ -539,11 +539,11 @@ L0:     WriteError("")
         End If
     End Sub
 
-    Private Sub mnPackerRefresh_Click(sender As Object, e As EventArgs)
+    Private Sub mnPackerRefresh_Click(sender As Object, e As EventArgs) Handles mnPackerRefresh.Click, cmPackerRefresh.Click
         StartPackingCheck()
     End Sub
 
-    Private Sub mnPackerSend_Click(sender As Object, e As EventArgs) Handles mnPackerSend.Click
+    Private Sub mnPackerSend_Click(sender As Object, e As EventArgs) Handles mnPackerSend.Click, cmPackerSend.Click
         If CheckSelected() Then
             ConfirmSendClient(SelectedRecords)
         Else
@@ -552,7 +552,7 @@ L0:     WriteError("")
         End If
     End Sub
 
-    Private Sub mnPackingNote_Click(sender As Object, e As EventArgs)
+    Private Sub mnPackingNote_Click(sender As Object, e As EventArgs) Handles mnPackingNote.Click, cmPackingNote.Click
         If CheckSelected() Then
             AddPackingNote(SelectedRecords)
         Else
@@ -561,7 +561,7 @@ L0:     WriteError("")
         End If
     End Sub
 
-    Private Sub mnPackingStatus_DropDownOpening(sender As Object, e As EventArgs)
+    Private Sub mnPackingStatus_DropDownOpening(sender As Object, e As EventArgs) Handles mnPackingStatus.DropDownOpening
         mnStatusPicking.Enabled = Gbl.Picking
         mnStatusPacking.Enabled = Gbl.Packing
         mnStatusPacked.Enabled = Gbl.Packing
@@ -651,23 +651,23 @@ L0:     WriteError("")
         EditShippingRules()
     End Sub
 
-    Private Sub mnStatusPacked_Click(sender As Object, e As EventArgs)
+    Private Sub mnStatusPacked_Click(sender As Object, e As EventArgs) Handles mnStatusPacked.Click, cmStatusPacked.Click
         ConfirmPackingStatus(Me(False), RecordMod.PackingStateEnum.Packed)
     End Sub
 
-    Private Sub mnStatusPacking_Click(sender As Object, e As EventArgs)
+    Private Sub mnStatusPacking_Click(sender As Object, e As EventArgs) Handles mnStatusPacking.Click, cmStatusPacking.Click
         ConfirmPackingStatus(Me(False), RecordMod.PackingStateEnum.Packing)
     End Sub
 
-    Private Sub mnStatusPicking_Click(sender As Object, e As EventArgs)
+    Private Sub mnStatusPicking_Click(sender As Object, e As EventArgs) Handles mnStatusPicking.Click, cmStatusPicking.Click
         ConfirmPackingStatus(Me(False), RecordMod.PackingStateEnum.Picking)
     End Sub
 
-    Private Sub mnStatusPrinted_Click(sender As Object, e As EventArgs)
+    Private Sub mnStatusPrinted_Click(sender As Object, e As EventArgs) Handles mnStatusPrinted.Click, cmStatusPrinted.Click
         StartConfirmPrinted(Me(False))
     End Sub
 
-    Private Sub mnStatusShipped_Click(sender As Object, e As EventArgs)
+    Private Sub mnStatusShipped_Click(sender As Object, e As EventArgs) Handles mnStatusShipped.Click, cmStatusShipped.Click
         StartConfirmShipped(Me(False), False)
     End Sub
 

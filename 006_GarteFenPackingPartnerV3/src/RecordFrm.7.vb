@@ -271,7 +271,7 @@ L0:
             Prg.Start("Searching records...")
             Cancel.Start()
             ' Without Clear, the existing archive records are passed to the search as they are.
-            If Clear Then ArchData.Records.Clear()
+            If Clear Then ExtensionMod.Clear(ArchData.Records)
             FindText = txSearch.Text.Trim()
             If RecordSearch.SearchRecords(DateMen.FromDate, DateMen.ToDate, FindText, True, DateMen.UseCollect, ArchData.Records) Then
                 Prg.Caption = "Loading search..."
@@ -505,7 +505,7 @@ L0:
         End Select
     End Sub
 
-    Private Sub ShowEditFilterRules()
+    Friend Sub ShowEditFilterRules()
         If Not EditFilterRules() Then Return
         ListFilterRules(btFilters, tsFilters, "records")
         ShowChangeView()

@@ -553,7 +553,7 @@ Partial Public Class RecordFrm
         End If
     End Sub
 
-    Private Sub tsRule_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub tsRule_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles tsFilters.ItemClicked
         ' Only text-only items act as toggle rules.
         If e.ClickedItem.DisplayStyle = ToolStripItemDisplayStyle.Text Then
             Dim Btn As ToolStripButton = e.ClickedItem.ToButton
@@ -562,11 +562,11 @@ Partial Public Class RecordFrm
         End If
     End Sub
 
-    Private Sub tStrip_ItemAdded(sender As Object, e As ToolStripItemEventArgs)
+    Private Sub tStrip_ItemAdded(sender As Object, e As ToolStripItemEventArgs) Handles tStrip.ItemAdded
         tStrip.Refresh()
     End Sub
 
-    Private Sub tStrip_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub tStrip_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles tStrip.ItemClicked
         tStrip.Focus()
     End Sub
 

@@ -10,6 +10,8 @@ Partial Public Class RecordFrm
         Public SortedBy, FilterText, FindText As String
         Public HighIndex As Integer
         Public ViewMode As ViewModeEnum
+        ''' <summary>The older record screen (IRecordFrm) keeps its sort direction here.</summary>
+        Public SortInvert As Boolean
         <NonSerialized()>
         Public Records() As RecordStruct
         Public Sub InitData()
@@ -24,13 +26,13 @@ Partial Public Class RecordFrm
 #End Region
 
 #Region " Enumerators "
-    Private Enum DlgAfterPrintEnum
+    Friend Enum DlgAfterPrintEnum
         Cancel
         Printed
         Shipped
     End Enum
 
-    Private Enum ExportTypeEnum
+    Friend Enum ExportTypeEnum
         VisibleCSV
         SelectedCSV
         PagesCSV

@@ -114,6 +114,20 @@ Partial Public Class RecordFrm
     End Sub
 
     ''' <summary>
+    ''' Downloads a carrier's PDF of labels to File and takes the labels of the unshipped records
+    ''' from it.
+    ''' </summary>
+    Friend Sub DownloadExtractPDF(Url As String, File As String)
+        Prg.Start("Downloading PDF Labels...")
+        If DownloadFile(Url, File) Then
+            ExtractCarrierPDF(File)
+        Else
+            Msg.Show("Failed to download the PDF label file")
+        End If
+        Prg.Finish()
+    End Sub
+
+    ''' <summary>
     ''' Readies records read again from their file for the views built on them: Index and
     ''' ViewIndex become their positions, which the views and the ticks write back through.
     ''' </summary>

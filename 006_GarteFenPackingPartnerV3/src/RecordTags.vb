@@ -13,6 +13,15 @@ Module RecordTags
         End Function
     End Structure
 
+    ''' <summary>
+    ''' The user's tag definitions, in menu order.
+    ''' </summary>
+    Public ReadOnly Property UserTags As TagStruct()
+        Get
+            Return dv
+        End Get
+    End Property
+
     Public ReadOnly Property TagButton As ToolStripButton
         Get
             Return New ToolStripButton With {.Margin = New Padding(2, 4, 0, 2), .Padding = New Padding(3),

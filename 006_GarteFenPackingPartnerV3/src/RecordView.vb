@@ -24,7 +24,7 @@ Friend Class RecordView
    End Structure
 
    Private Filters As New List(Of RecordViewMod.FilterStruct)
-   Private MSBase As HTMLTable, MSView As IHTMLElement, ActiveRow As HTMLTableRow, ExtIndex As Integer
+   Private MSBase As mshtml.HTMLTable, MSView As IHTMLElement, ActiveRow As HTMLTableRow, ExtIndex As Integer
    Private _HighIndex As Integer = -1
 
    Private Sub AddRowEnd(ByVal Rec As RecordMod.RecordStruct)

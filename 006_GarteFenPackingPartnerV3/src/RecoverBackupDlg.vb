@@ -84,7 +84,7 @@ Friend Class RecoverBackupDlg
     End Sub
 
     Private Sub GetFileList()
-        Clear(FileList)
+        ExtensionMod.Clear(FileList)
         For Each F In New DirectoryInfo(SrcFolder).EnumerateFiles("*", SearchOption.AllDirectories)
             Dim File As FileItem
             File.Info = F

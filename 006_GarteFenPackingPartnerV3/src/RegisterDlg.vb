@@ -274,20 +274,20 @@ Friend Class RegisterDlg
         On Error Resume Next
         Dim days As Integer = DaysLeft
         Dim note As String = ""
-        Dim lvl As Notification.NotifyStatusEnum
+        Dim lvl As NotificationMod.NotifyStatusEnum
         If days < 7 Then
-            lvl = Notification.NotifyStatusEnum.Red
+            lvl = NotificationMod.NotifyStatusEnum.Red
             note = $"Expires: {EndDate.ToLongDateString} ({Math.Abs(days)} days)"
         ElseIf days < 28 Then
-            lvl = Notification.NotifyStatusEnum.Yellow
+            lvl = NotificationMod.NotifyStatusEnum.Yellow
             note = $"Expires: {EndDate.ToLongDateString} ({Math.Abs(days)} days)"
         Else
-            lvl = Notification.NotifyStatusEnum.Green
+            lvl = NotificationMod.NotifyStatusEnum.Green
             note = $"Valid until: {EndDate.ToLongDateString} ({Math.Abs(days)} days)"
 
         End If
 
-        Notification.AddNotifyItem("expiry", "!Subscription", note, lvl, Nothing)
+        NotificationMod.AddNotifyItem("expiry", "!Subscription", note, lvl, Nothing)
 
     End Sub
 

@@ -893,7 +893,7 @@ EH:     WriteError() : Resume Next
         '*
         On Error Resume Next
         HTDoc = wbView.Document
-        High.AttachView(HTDoc)
+        High.AttachView(HTDoc, Nothing)
     End Sub
 
     Private Sub wbView_NewWindow(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles wbView.NewWindow

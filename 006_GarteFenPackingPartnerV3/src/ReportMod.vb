@@ -225,6 +225,18 @@ PROC_ERR:
         Resume Next
     End Function
 
+    ''' <summary>
+    ''' Opens a file with its default program (or runs a program) through the shell. With Wait
+    ''' set, it returns once that program has ended.
+    ''' </summary>
+    Friend Sub Launch(ByVal FileName As String, Optional ByVal Arguments As String = "", Optional ByVal WorkingDir As String = "",
+                      Optional ByVal Style As ProcessWindowStyle = ProcessWindowStyle.Normal, Optional ByVal Wait As Boolean = False)
+        Dim Info As New ProcessStartInfo(FileName, Arguments) With {.UseShellExecute = True, .WorkingDirectory = WorkingDir, .WindowStyle = Style}
+        Using Proc As Process = Process.Start(Info)
+            If Wait AndAlso Proc IsNot Nothing Then Proc.WaitForExit()
+        End Using
+    End Sub
+
     Private Function IncludeItem(ByVal Item As ItemStruct, ByVal Report As ReportCls) As Boolean
 
         On Error Resume Next

@@ -181,3 +181,17 @@ Public Class SQLite
     End Function
 
 End Class 'SQLite
+
+''' <summary>
+''' The column a field is read from in SQLite.Query(Of T), where it differs from the field name.
+''' </summary>
+<AttributeUsage(AttributeTargets.Field)>
+Public Class SQName
+    Inherits Attribute
+
+    Public ReadOnly Name As String
+
+    Public Sub New(Name As String)
+        Me.Name = Name
+    End Sub
+End Class

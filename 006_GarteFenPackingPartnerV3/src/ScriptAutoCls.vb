@@ -169,7 +169,7 @@ Class ScriptAutoCls
     ' Without an assembly-qualified name this finds only mscorlib or calling-assembly types.
     Return Type.GetType(Name)
   End Function
-  Private Function FindParentType(ByRef Name As String, Scope As String) As Type
+  Friend Function FindParentType(ByRef Name As String, Scope As String) As Type
     If Name.EndsWith(Chr(34)) Then
       Return GetType(String)
     ElseIf IsNumeric(Name) Then

@@ -86,21 +86,21 @@ Public Module ScriptMod
 	End Sub
 
 	''' <summary>
-	''' Empties an array. It is an overload of the script's Clear, because a Clear in another module
-	''' would make every call of either ambiguous.
-	''' </summary>
-	<Runtime.CompilerServices.Extension>
-	Public Sub Clear(Of T)(ByRef Values As T())
-		Values = New T() {}
-	End Sub
-
-	''' <summary>
 	''' Holds the frame at a break: ScriptFrm.IsOnBreak reads Continue, and each step command clears
 	''' it.
 	''' </summary>
 	<Runtime.CompilerServices.Extension>
 	Friend Sub Synchronizing(Frame As System.Windows.Threading.DispatcherFrame)
 		Frame.Continue = True
+	End Sub
+
+	''' <summary>
+	''' Runs a script over stored records (a repair task of the options): the amend dialog.
+	''' </summary>
+	Friend Sub ApplyScriptToRecords()
+		Using Dlg As New AmendRecordsDlg
+			Dlg.ShowDialog()
+		End Using
 	End Sub
 
 	Friend Function DashboardHtml() As String

@@ -13,7 +13,7 @@ Friend Class Settings
     Private High As New HighlightCls
     Private LoadedValues As String
     Private Section As IHTMLElement
-    Private WithEvents HTDoc As HtmlDocument
+    Private WithEvents HTDoc As System.Windows.Forms.HtmlDocument
 
     ''' <summary>
     ''' Returns "" when no row has focus, because ActiveRow is then Nothing.
@@ -222,7 +222,7 @@ Friend Class Settings
             If A.TagName = "INPUT" Then A.SetAttribute("value", A.GetAttribute("value").Trim)
             If ShowAccount Then
                 With A.Parent.Parent
-                    If .Id.EndsWith("Account") Then Inner(Section, 3).innerText = A.GetAttribute("value")
+                    If .Id.EndsWith("Account") Then MSHTMLMod.Inner(Section, 3).innerText = A.GetAttribute("value")
                 End With
             End If
         End If
@@ -373,7 +373,7 @@ Friend Class Settings
 
     Friend WriteOnly Property Title(ByVal Name As String) As String
         Set(ByVal value As String)
-            Inner(MSElement(HTDoc.GetElementById(Name)), 3).innerText = value
+            MSHTMLMod.Inner(MSElement(HTDoc.GetElementById(Name)), 3).innerText = value
         End Set
     End Property
 
@@ -395,11 +395,11 @@ Friend Class Settings
         ' Clears bold from the previous header before marking the new one. On the first call
         ' Section is Nothing, and those errors are skipped.
         On Error Resume Next
-        Inner(Section, 2).style.fontWeight = Nothing
-        Inner(Section, 3).style.fontWeight = Nothing
+        MSHTMLMod.Inner(Section, 2).style.fontWeight = Nothing
+        MSHTMLMod.Inner(Section, 3).style.fontWeight = Nothing
         Section = Elm
-        Inner(Section, 2).style.fontWeight = "bold"
-        Inner(Section, 3).style.fontWeight = "bold"
+        MSHTMLMod.Inner(Section, 2).style.fontWeight = "bold"
+        MSHTMLMod.Inner(Section, 3).style.fontWeight = "bold"
     End Sub
 
     Private Sub ShowSettings()

@@ -69,7 +69,7 @@ Partial Class SettingsDlg
         ' The subscription limit is checked before any account is added, so the list never grows
         ' past MaxAccounts here.
         If ExpressAccounts.Count < ExpressTab.Status.MaxAccounts Then
-            For Each Section As SectionStruct In SharedCreds
+            For Each Section As IniCls.SectionStruct In Credentials.SharedCreds
                 Dim Channel = Section.Channel
                 Dim Account = Section.Account
                 ' Only the combo text identifies the account, so this must be built in the same

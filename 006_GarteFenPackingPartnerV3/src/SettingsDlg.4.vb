@@ -25,7 +25,7 @@ Partial Friend Class SettingsDlg
 
     Private Sub BtnExSubscribe_Click(sender As Object, e As EventArgs) Handles BtnExSubscribe.Click
 
-        Subscribe()
+        PayExpress.Subscribe()
     End Sub
 
     Private Sub BtnImport_Click(sender As Object, e As EventArgs) Handles BtnImport.Click
@@ -373,7 +373,7 @@ Partial Friend Class SettingsDlg
         ' Parts.First is the credential name and Parts.Last is the account.
         Dim Parts = SplitStr(cbCliCreds.Text, " - ", 2, CompareMethod.Binary)
 
-        For Each KV In CredentialNames()
+        For Each KV In Credentials.CredentialNames()
             If KV.Value = Parts.First Then
                 For Each Section In Credentials.SectionNames(KV.Key)
                     ' The double negative means "Account equals the account part", so only
@@ -424,7 +424,7 @@ Partial Friend Class SettingsDlg
     Public Sub LoadClientCredentials()
 
         cbCliCreds.Items.Clear()
-        For Each KV In CredentialNames()
+        For Each KV In Credentials.CredentialNames()
             If IsClientCarrier(KV.Value) Then
                 For Each Section In Credentials.SectionNames(KV.Key)
                     cbCliCreds.Items.Add($"{KV.Value} - {Ini.Str(Section, "Account", "")}")
@@ -447,7 +447,7 @@ Partial Friend Class SettingsDlg
     Public Sub LoadControl(Control As Control)
 
         If IsContainer(Control) Then
-            For Each Child In Control.Controls
+            For Each Child As Control In Control.Controls
                 LoadControl(Child)
             Next
             Exit Sub
@@ -494,7 +494,7 @@ Partial Friend Class SettingsDlg
 
         ' Both sort combos are filled before LoadControl, so the stored selections can be applied
         ' to them.
-        For Each Name In Records_AddSortMenu(RecordMod.SortNames.ToList)
+        For Each Name As String In Records_AddSortMenu(RecordMod.SortNames.ToList)
             Records_SortName1.Items.Add(Name)
             Records_SortName2.Items.Add(Name)
         Next

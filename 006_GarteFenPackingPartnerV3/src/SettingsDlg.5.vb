@@ -67,7 +67,7 @@ Partial Friend Class SettingsDlg
 
     Private Sub SaveAllSettings()
         Cursor.Current = Cursors.WaitCursor
-        Change = PublicMod.NotifyChangeEnum.Options
+        Change = NotifyChangeEnum.Options
 
         'Save Image
         If pnImage.BackgroundImage Is Nothing Then
@@ -137,7 +137,7 @@ Partial Friend Class SettingsDlg
         Next
     End Sub
 
-    Private Sub SettingsDlg_Activated(sender As Object, e As EventArgs)
+    Private Sub SettingsDlg_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         If TabName > "" Then
             ' TabName and GroupName apply to one activation only and are cleared below.
             tbOptions.SelectedTab = tbOptions.TabPages(TabName)
@@ -150,7 +150,7 @@ Partial Friend Class SettingsDlg
         GroupName = ""
     End Sub
 
-    Private Sub SettingsDlg_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub SettingsDlg_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Only a user close is intercepted. The form is hidden rather than closed so the same
         ' instance is reused, and other close reasons let it close without saving.
         If e.CloseReason = CloseReason.UserClosing Then 'Save when closing
@@ -170,7 +170,7 @@ Partial Friend Class SettingsDlg
         End If
     End Sub
 
-    Private Sub SettingsDlg_Load(sender As Object, e As EventArgs)
+    Private Sub SettingsDlg_Load(sender As Object, e As EventArgs) Handles Me.Load
         'Collect order by
         Collect_Priority.Tag = My.Resources.ship_priority
 
@@ -206,7 +206,7 @@ Partial Friend Class SettingsDlg
                                                      "<th width=11% name='Remove'>Remove</th>"))
     End Sub
 
-    Private Sub SettingsDlg_VisibleChanged(sender As Object, e As EventArgs)
+    Private Sub SettingsDlg_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Visible Then
             LoadSortOptions()
             LoadClientCredentials()
@@ -379,7 +379,7 @@ Partial Friend Class SettingsDlg
         End Try
     End Function
 
-    Private Sub tlExpress_CellPaint(sender As Object, e As TableLayoutCellPaintEventArgs)
+    Private Sub tlExpress_CellPaint(sender As Object, e As TableLayoutCellPaintEventArgs) Handles tbAccounts.CellPaint
         'Draw a boarder line at bottom of each cell, beware first row which is also first hidden
         Try
             ' Bottom lies just outside the cell, so the line is drawn one pixel above it.

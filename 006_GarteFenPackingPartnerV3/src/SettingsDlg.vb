@@ -74,7 +74,7 @@ Partial Friend Class SettingsDlg
     ''' An enum field starts at the zero value of PublicMod.NotifyChangeEnum until something assigns
     ''' it.
     ''' </summary>
-    Friend Change As PublicMod.NotifyChangeEnum
+    Friend Change As NotifyChangeEnum
     ''' <summary>
     ''' This is Nothing until values are loaded. VB's = operator treats Nothing and an empty string
     ''' as equal, so a comparison with = cannot tell "never loaded" apart from "loaded as empty".

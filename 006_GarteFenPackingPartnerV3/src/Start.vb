@@ -2,7 +2,7 @@ Imports Gecko
 Imports MessagingToolkit.Barcode
 Imports System.IO
 Imports System.Runtime.InteropServices
-Imports GarteFen.Extensions.ExtMsgBox
+Imports GarteFen.PackingPartnerV3.ExtMsgBox
 Imports System.Security.Permissions
 Imports System.Security
 
@@ -16,7 +16,7 @@ Module External
   Friend Function CallExternal(ByRef Data As ExternalStruct, Args As String) As Boolean
 
     If FileExists($"{ExeFolder}{ExternalFile}") Then
-      Ini.SaveFile()
+      Ini.SaveSettings()
       Data.SetSharedData()
       WriteDirect(SendFile, Data)
       Using Proc As New Process
@@ -28,7 +28,7 @@ Module External
           Proc.Start()
           Proc.WaitForExit()
           If Proc.ExitCode <> 0 Then
-            Ini.LoadFile(True)
+            Ini.LoadSettings()
             Data.External = ReadSerial(ReturnFile)
             CallExternal = Data.External IsNot Nothing
           End If
@@ -71,8 +71,19 @@ Module External
 
   End Function
 
+  ''' <summary>The sign-in saved for a host (as GeckoPrompt keeps it); left blank when there is none.</summary>
+  Friend Sub GetAuth(Host As String, ByRef User As String, ByRef Pass As String)
+    For Each Fill As AutoAction.AutoFillStruct In AutoAction.AutoFills
+      If Fill.Action = Host Then
+        User = Fill.User.Value
+        Pass = Fill.Pass.Value
+        Exit Sub
+      End If
+    Next
+  End Sub
+
   Friend Function LaunchExternal() As Boolean
-    Return ExternalChannel And Ini("Options", "UseExternal", True) AndAlso Not (IsDebug Or DebugView.ShowDebug Or ScriptDebug Or My.Computer.Keyboard.CtrlKeyDown)
+    Return ExternalChannel And Ini("Options", "UseExternal", True) AndAlso Not (IsDebug Or DebugView.ShowDebug Or ScriptMod.StepMode = ScriptMod.StepModeEnum.Stepping Or My.Computer.Keyboard.CtrlKeyDown)
   End Function
 
   Private Sub LoadCookies(Cookies As List(Of CookieStruct))
@@ -102,7 +113,7 @@ Module External
       SetBasicAuth(Data)
       LoadCookies(Data.Cookies)
       SetUserAgent(Data.Site.ToString)
-      LoadScriptModules()
+      ScriptMod.StartScript(True)
       Msg.Owner = Data.External.Handle
       Select Case Type
         Case "collect"
@@ -126,7 +137,7 @@ End Module
 
   Friend Sub SetSharedData()
 
-    Site = BrowseTab.ActiveFrm.Url
+    Site = BrowseTab.ActiveBrowser.Url
     Cookies = New List(Of CookieStruct)
     Dim Cookie As CookieStruct
     Using HostCookies = CookieManager.GetCookiesFromHost(Site.Host)
@@ -160,7 +171,7 @@ End Structure
   Public Overrides Function PromptAuth(aChannel As nsIChannel, level As UInteger, authInfo As nsIAuthInformation) As Boolean
 
     authInfo.SetUsernameAttribute(ToNS(User))
-    authInfo.SetPasswordAttribute(ToNS(Decrypt(Pass)))
+    authInfo.SetPasswordAttribute(ToNS(SecurityMod.Decrypt(Pass)))
     Return True
 
   End Function

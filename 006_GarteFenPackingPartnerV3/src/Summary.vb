@@ -135,7 +135,7 @@ Friend Module Summary
                 .Record = .Display.Contains("value") OrElse .Display.Contains("count")
                 ' Only displays ending in "value" get the currency prefix and two decimals. Counts
                 ' print plainly.
-                .Format = [Like](.Display, "*value")
+                .Format = CompareMod.Like(.Display, "*value")
             End With
         Next
 
@@ -275,10 +275,10 @@ Friend Module Summary
             ' to empty.
             If SummaryArray Is Nothing Then
                 DeleteFile(SummaryFile)
-                Clear(SummaryArray)
+                ExtensionMod.Clear(SummaryArray)
             End If
         Else
-            Clear(SummaryArray)
+            ExtensionMod.Clear(SummaryArray)
         End If
 
         'Create Summary
@@ -310,7 +310,7 @@ Friend Module Summary
     Private Function UseRecord(ByVal Rec As RecordStruct, ByVal Currency As String, ByVal Find As String, ByVal FromDate As Date, ByVal ToDate As Date, ByVal UseCollect As Boolean) As Boolean
         ' "ALL" accepts every currency. A Find of "*" skips the text match.
         If Currency <> "ALL" AndAlso Currency <> Rec.Invoice.Currency Then Return False
-        If Find <> "*" AndAlso Not [Like](Rec.ToSearch, Find) Then Return False
+        If Find <> "*" AndAlso Not CompareMod.Like(Rec.ToSearch, Find) Then Return False
         Return IsInDate(FromDate, ToDate, Rec, UseCollect)
     End Function
 End Module

@@ -205,7 +205,7 @@ Friend Class SummaryDlg
         ' With no row selected, the new row goes at the top.
         InsertRow = If(High.SelectedRow Is Nothing, 0, High.SelectedRow.rowIndex)
 
-        Summary.Insert(NewItem, InsertRow)
+        Summary.Insert({NewItem}, InsertRow)
 
         ShowSummary()
 

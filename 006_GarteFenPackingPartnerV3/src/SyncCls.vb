@@ -12,7 +12,7 @@ Public Class SyncCls
     ''' </summary>
     Friend ReadOnly Property Connected() As Boolean
         Get
-            Return FolderExists(Gbl.NetRoot)
+            Return FolderExists(Gbl.RemoteRoot)
         End Get
     End Property
 
@@ -53,7 +53,7 @@ Public Class SyncCls
 
     Private ReadOnly Property RootFolder() As String
         Get
-            Return Gbl.NetRoot
+            Return Gbl.RemoteRoot
         End Get
     End Property
 

@@ -36,7 +36,9 @@ Public Class TSInputBox
                 components.Dispose()
             End If
         Finally
-            MyBase.Dispose(disposing)
+            ' Mono's ToolStripControlHost throws when it is disposed from the finalizer, which ends
+            ' the process; the base is disposed by Dispose only.
+            If disposing Then MyBase.Dispose(disposing)
         End Try
     End Sub
 

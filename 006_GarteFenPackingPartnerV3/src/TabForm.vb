@@ -49,7 +49,7 @@ Public Class TabForm : Inherits HelpForm
     ''' Depth-first over submenus, so the first match in menu order is the one clicked. Returns
     ''' False when nothing matches.
     ''' </summary>
-    Private Function ClickShortcut(ByVal Menu As ToolStripMenuItem, ByVal Shortcut As Keys) As Boolean
+    Private Shared Function ClickShortcut(ByVal Menu As ToolStripMenuItem, ByVal Shortcut As Keys) As Boolean
         If Menu.ShortcutKeys = Shortcut Then
             UILogger.LogShortcut(Menu)
             Menu.PerformClick()
@@ -67,7 +67,7 @@ Public Class TabForm : Inherits HelpForm
     ''' An item with no shortcut has Keys.None (0), so a zero key would match it. This guard
     ''' prevents that.
     ''' </summary>
-    Private Function FindShortcutMenu(ByVal Strip As ToolStrip, ByVal Shortcut As Keys) As Boolean
+    Friend Shared Function FindShortcutMenu(ByVal Strip As ToolStrip, ByVal Shortcut As Keys) As Boolean
         If Shortcut > 0 Then
             For Each i As ToolStripDropDownButton In Strip.Items.OfType(Of ToolStripDropDownButton)
                 For Each j As ToolStripMenuItem In i.DropDownItems.OfType(Of ToolStripMenuItem)

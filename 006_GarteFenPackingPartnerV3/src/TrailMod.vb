@@ -152,7 +152,7 @@ Public Module TrailMod
     End Sub
     Private Function ReadTrail() As TrailStruct()
         Dim Array As TrailStruct() = ReadSerial(TrailFile)
-        If Array Is Nothing Then Clear(Array)
+        If Array Is Nothing Then ExtensionMod.Clear(Array)
         Return Array
     End Function
     Friend Sub RemoveFromTrail(ByVal List As String())

@@ -102,8 +102,8 @@ Public Class TranslateDlg
             End If
         Next t
 
-        Resize(Working, TranslateCount, False)
-        Resize(Translates, TranslateCount, False)
+        ExtensionMod.Resize(Working, TranslateCount, False)
+        ExtensionMod.Resize(Translates, TranslateCount, False)
 
         ' Translates is rebuilt from the packed list, so each entry sits at its new Index.
         For Each t In Working
@@ -161,7 +161,7 @@ Public Class TranslateDlg
             End If
         Next t
         ' Trims the buffer to the TranslateCount + 1 entries that were kept.
-        Resize(Working, TranslateCount, False)
+        ExtensionMod.Resize(Working, TranslateCount, False)
         tView.Display(UBound(Working), 0, -1)
         ShowCaption()
     End Sub

@@ -135,7 +135,7 @@ Module TrueSKU
         End If
     End Sub
     Friend Sub CreateStockQueueFromRecords()
-        Dim Records = RecordTab.Items
+        Dim Records = RecordTab.Items(False)
 
         If Msg.Show($"Create TrueSKU queue from {CStr(Records.Count)} records?", "", "", ExtMsgBox.MsgButtons.YesNo, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
             CreateStockQueue(Records)

@@ -58,10 +58,10 @@ Module Updates
 
     Public Property DownloadVersion As Long
         Get
-            Return Ini.Get("System", "Update", 0L)
+            Return Ini.Lng("System", "Update", 0L)
         End Get
         Set(value As Long)
-            Ini.Set("System", "Update", 0L, value)
+            Ini.Lng("System", "Update", 0L) = value
         End Set
     End Property
 

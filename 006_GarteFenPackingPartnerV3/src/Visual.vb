@@ -31,6 +31,7 @@ Public Module Visual
 	Friend HighColor As String = Color.Lavender.Name
 	Friend BackColor As Color = Color.WhiteSmoke
 	Friend MenuColor As Color = Color.White
+	Friend HoverColor As Color = Color.Gainsboro
 	Friend WhiteBrush As Brush = Brushes.White
 	Friend BackBrush As Brush = Brushes.WhiteSmoke
 	Friend PressBrush As Brush = Brushes.GhostWhite
@@ -174,6 +175,14 @@ Public Module Visual
 	''' The figure is left open, so the side facing the content has no line and the tab joins it.
 	''' Top rounds the upper corners; otherwise the lower ones are rounded.
 	''' </summary>
+	''' <summary>
+	''' Resize handler of a panel that holds a flat tab control: the panel and its tabs are drawn
+	''' again at the new size.
+	''' </summary>
+	Friend Sub Tab_Resize(sender As Object, e As EventArgs)
+		CType(sender, Control).Invalidate(True)
+	End Sub
+
 	Friend Function TabPath(Size As Size, Top As Boolean) As GraphicsPath
 		Dim GP As New GraphicsPath
 		Dim Width As Integer = Size.Width - 1

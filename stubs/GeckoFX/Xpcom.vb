@@ -338,6 +338,19 @@ Public Class PromptService
 
 End Class
 
+''' <summary>
+''' The engine's download prompt: Download is raised for a file a page asks to save. The stand-in
+''' loads no pages, so it raises none.
+''' </summary>
+Public NotInheritable Class LauncherDialog
+
+    Private Sub New()
+    End Sub
+
+    Public Shared Event Download As EventHandler(Of LauncherDialogEvent)
+
+End Class
+
 Public NotInheritable Class PromptFactory
 
     Private Sub New()

@@ -12,6 +12,7 @@ Public Interface IHTMLDocument2
     ReadOnly Property body As IHTMLElement
     ReadOnly Property activeElement As IHTMLElement
     ReadOnly Property images As IHTMLElementCollection
+    ReadOnly Property styleSheets As IHTMLStyleSheetsCollection
     ReadOnly Property selection As IHTMLSelectionObject
     ReadOnly Property parentWindow As IHTMLWindow2
     Property title As String

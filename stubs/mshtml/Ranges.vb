@@ -20,6 +20,7 @@ Public Interface IHTMLTxtRange
     Function isEqual(Range As IHTMLTxtRange) As Boolean
     Function getBookmark() As String
     Function moveToBookmark(Bookmark As String) As Boolean
+    Function execCommand(cmdID As String, Optional showUI As Boolean = False, Optional value As Object = Nothing) As Boolean
 End Interface
 
 Public Interface IHTMLControlRange

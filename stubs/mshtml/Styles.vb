@@ -36,6 +36,12 @@ Public Interface IHTMLStyle
     Property fontWeight As String
     Property textDecoration As String
     Property textTransform As String
+    Property paddingTop As Object
+    Property paddingLeft As Object
+    Property paddingRight As Object
+    Property paddingBottom As Object
+    Property pixelHeight As Integer
+    Property posHeight As Single
     Function getAttribute(strAttributeName As String, Optional lFlags As Integer = 0) As Object
     Sub setAttribute(strAttributeName As String, AttributeValue As Object, Optional lFlags As Integer = 1)
     Function removeAttribute(strAttributeName As String, Optional lFlags As Integer = 1) As Boolean
@@ -55,6 +61,11 @@ End Interface
 Public Interface IHTMLStyleSheet
     Property cssText As String
     ReadOnly Property rules As IHTMLStyleSheetRulesCollection
+End Interface
+
+Public Interface IHTMLStyleSheetsCollection
+    ReadOnly Property length As Integer
+    Default ReadOnly Property item(index As Object) As Object
 End Interface
 
 Public Interface IHTMLStyleSheetRulesCollection
