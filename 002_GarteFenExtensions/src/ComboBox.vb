@@ -40,6 +40,12 @@ Private Sub ComboBox_SizeChanged(sender As Object, e As EventArgs) Handles Combo
     Path = BorderPath(Rect)
 End Sub
 
+Protected Overrides Sub Dispose(disposing As Boolean)
+    ' Mono's ToolStripControlHost throws when it is disposed from the finalizer, which ends the
+    ' process; the base is disposed by Dispose only.
+    If disposing Then MyBase.Dispose(disposing)
+End Sub
+
 Public Function FindStringExact(Find As String) As Integer
     Return ComboBox.FindStringExact(Find)
 End Function

@@ -6,19 +6,25 @@ Public Class SHAuto
 
     Public Property MinusEndsAuto As Boolean = True
 
-    Public Sub AddAuto(ByVal List() As String, Optional ByVal Word As String = "")
-        ' A Nothing Word compares like "", so AutoWord becomes "".
-        If Word > "" Then
-            AutoWord = Word.ToLower
-        Else
-            AutoWord = ""
-        End If
+    ''' <summary>
+    ''' Starts a list for the typed Word.
+    ''' </summary>
+    Public Sub AddAuto(ByVal List() As String, ByVal Word As String)
+        AutoWord = If(Word, "").ToLower
+        lbAuto.Items.Clear()
+        AddAuto(List)
+    End Sub
+
+    ''' <summary>
+    ''' Adds items to the list started last, for its word (006 ScintillaEdit adds its lists so).
+    ''' </summary>
+    Public Sub AddAuto(ByVal List() As String)
         With lbAuto
             .BeginUpdate()
-            .Items.Clear()
             .Items.AddRange(List)
-            ' FindString gives -1 when no item starts with Word, which leaves nothing selected.
-            .SelectedIndex = .FindString(Word)
+            ' The item that is the word, else the first that starts with it; -1 (none) when no
+            ' item starts with the word.
+            .SelectedIndex = If(.FindStringExact(AutoWord) >= 0, .FindStringExact(AutoWord), .FindString(AutoWord))
             .EndUpdate()
         End With
     End Sub

@@ -606,6 +606,8 @@ Partial Public Class RichTextBoxEx
             Return MyBase.SelectedRtf
         End Get
         Set(value As String)
+            ' Empty RTF clears the selection, as on Windows (Mono's RichTextBox throws on it).
+            If Not OnWindows AndAlso String.IsNullOrEmpty(value) Then SelectedText = "" : Exit Property
             If OnWindows OrElse Not value.StartsWith("{\rtf1{\colortbl") Then
                 MyBase.SelectedRtf = value
                 Exit Property

@@ -33,7 +33,7 @@ Friend Class CSVExportDlg
             For Each Record In Records
                 Text.Append(CreateExport(Record, txMap.Text & vbCrLf))
             Next
-            ExportText(Save.FileName, Text.ToString)
+            ExportText(EnsureExtension(Save.FileName, ".csv"), Text.ToString)
         End Using
     End Sub
 

@@ -348,6 +348,8 @@ Friend Class CSVImportDlg
         ScrRight.Enabled = cStrip.Right > PnlMap.Width
         LblColumn.Visible = ColIndex > -1
         LblColumn.Left = (ColIndex * (102)) + cStrip.Left + 1
+        ' The preview has no document where the browser has no engine (Mono).
+        If wbView.Document Is Nothing Then Exit Sub
         wbView.Document.Body.ScrollLeft = -cStrip.Left
     End Sub
 
@@ -564,6 +566,7 @@ Friend Class CSVImportDlg
             Next
             HTML.Append("</tbody></table>")
         End If
+        If wbView.Document Is Nothing Then Exit Sub
         wbView.Document.Body.InnerHtml = HTML.ToString
         wbView.Document.Body.ScrollLeft = 0
     End Sub
@@ -592,7 +595,8 @@ Friend Class CSVImportDlg
     ''' </summary>
     Private Sub SaveImportTemplate()
         GetActiveTemplate()
-        WriteJson(FileName, Active)
+        ' A bare name (a matched or the default template) is kept with the templates.
+        WriteJson(IO.Path.Combine(ResourceFolder, FileName), Active)
         CheckSum = MD5Object(Active)
     End Sub
 

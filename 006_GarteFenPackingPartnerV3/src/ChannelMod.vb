@@ -111,7 +111,7 @@ Public Module ChannelMod
     ''' <summary>
     ''' Hands the processed sales of a collect (or a transfer) on: the archive gives new sales their
     ''' Luid and serial number and keeps a copy, the trail takes their status, sales sent straight
-    ''' to the packers are marked printed, and the records view merges them with the current
+    ''' to the packers are marked printed, the TrueSKU upload queues them (when on), and the records view merges them with the current
     ''' records and shows them. The channel's queue is then empty.
     ''' </summary>
     Friend Sub TransferChannel(Channel As CollectCls)
@@ -122,6 +122,7 @@ Public Module ChannelMod
             ChangeTrailStatus(Record)
         Next
         FolderSync.BGWriteSyncArchive(Channel.Records)
+        TrueSKU.CreateStockQueue(Channel.Records)
         RecordTab.MergeWithCurrent(Channel)
         RecordTab.ShowNewRecords(Channel.Records)
         Channel.Records = {}

@@ -8,6 +8,18 @@ Module ClicknDropAPI
     Private Batch As String
 
     ''' <summary>
+    ''' Moves the carrier presets (quick and client presets) from the Click &amp; Drop file export
+    ''' to Click &amp; Drop labels through this API (the older options' repair task "Migrate Click
+    ''' &amp; Drop to API").
+    ''' </summary>
+    Friend Sub MigrateCnDToAPI()
+        CarrierQuickPresets.LoadQuickPresets()
+        CarrierQuickPresets.MigrateQuickPresets()
+        ' Reading the presets loads them.
+        If CarrierClientPresetsMod.CarrierPresets.Count <> 0 Then CarrierClientPresetsMod.MigrateClientPresets()
+    End Sub
+
+    ''' <summary>
     ''' The CN23 is fetched only for CN22 orders whose invoice total is over 270.
     ''' </summary>
     Private Sub CheckDownloadCN23(ByRef Record As RecordStruct, OrderId As String)

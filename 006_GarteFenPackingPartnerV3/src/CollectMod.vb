@@ -792,6 +792,8 @@ L_Error:
             AbacusExport(_Channel.Records)
         Else
             TransferChannel(_Channel)
+            ' Ends the progress this runs under, as AbacusExport does.
+            Pdg.Close(DialogResult.OK)
         End If
     End Sub
 

@@ -330,13 +330,15 @@ L0:
 
   Friend ReadOnly Property ExeFolder As String
     Get
-      Return String.Format("{0}\", IO.Path.GetDirectoryName(ExePath))
+      ' The system's separator: a program started from here takes its folder from this path.
+      Return String.Format("{0}{1}", IO.Path.GetDirectoryName(ExePath), IO.Path.DirectorySeparatorChar)
     End Get
   End Property
 
   Friend ReadOnly Property ExePath As String
     Get
-      Return CurrentProcess.MainModule.FileName
+      ' The program's exe (under Mono the process's main module is the runtime).
+      Return Reflection.Assembly.GetExecutingAssembly.Location
     End Get
   End Property
 

@@ -123,6 +123,33 @@ Public Module DespatchMod
   End Sub
 
   ''' <summary>
+  ''' Writes the Amazon records among Records to a shipping confirmation file for upload in Amazon's
+  ''' Seller Central, in the export folder (the older options' repair task "Create Amazon despatch
+  ''' file"). Tab separated: order-id, order-item-id, quantity, ship-date, carrier-code,
+  ''' carrier-name, tracking-number, ship-method; a blank item and quantity confirm the whole order.
+  ''' </summary>
+  Friend Sub CreateAmazonUpdate(Records() As RecordStruct)
+    Dim Lines As New List(Of String) From {
+      String.Join(vbTab, "order-id", "order-item-id", "quantity", "ship-date", "carrier-code", "carrier-name", "tracking-number", "ship-method")}
+
+    For Each Record As RecordStruct In Records
+      If If(Record.Channel, "").Contains("Amazon") Then
+        Dim Carrier As CarrierStruct = Record.Carrier
+        ' As the despatch through Amazon's API: Amazon's own carrier code when it knows the
+        ' carrier, else "Other" with the carrier's name.
+        Dim Code As String = If(AmazonAmendCarrier(Carrier), Carrier.Name, "Other")
+        Lines.Add(String.Join(vbTab, Record.SaleID, "", "", Record.Status.ShipDate.ToString("yyyy-MM-dd"),
+                              Code, Carrier.Name, Carrier.TrackNo, Carrier.Method))
+      End If
+    Next
+    Dim Path As String = $"{ExportFolder()}amazon despatch.txt"
+    ExportText(Path, String.Join(vbCrLf, Lines))
+    Msg.Show(String.Format("Amazon despatch file was created for {0} records\n{1}",
+                           Lines.Count - 1, Path), "", "", ExtMsgBox.MsgButtons.OKOnly,
+             ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+  End Sub
+
+  ''' <summary>
   ''' Loads the saved updates for this channel and seller and lets the user confirm them. It then
   ''' removes the despatched sales from the file and marks them complete. Returns True only when at
   ''' least one sale was marked.

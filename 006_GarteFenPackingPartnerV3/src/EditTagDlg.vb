@@ -97,7 +97,7 @@ Friend Class EditTagDlg
         If ActiveButton IsNot Nothing Then ActiveButton.Text = TxtMarker.Text
     End Sub
 
-    Private Sub cPicker_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub cPicker_Load(sender As System.Object, e As System.EventArgs) Handles cPicker.Load
 
     End Sub
 End Class

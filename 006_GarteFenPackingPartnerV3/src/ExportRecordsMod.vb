@@ -48,7 +48,7 @@ Public Module ExportRecordsMod
     Return iStr.ToString
   End Function
 
-  Private Function EnsureExtension(ByVal File As String,
+  Friend Function EnsureExtension(ByVal File As String,
                                    ByVal Ext As String) As String
     If FileMod.ExtensionPart(File) > "" Then Return File
     ' "out." with ".csv" gives "out.csv" rather than "out..csv".

@@ -30,6 +30,8 @@ Module Express
 		Record.Flags = RecordFlagEnum.Express
 		Record.BuyerID = CType(Input("BuyerID"), String)
 		Record.Channel = CType(Input("Channel"), String)
+		' The platform id of the sale's channel goes back with its despatch (p_id).
+		Record.PlatformID = GetPlatformID(Record.Channel)
 		Record.Stream = Input("Stream").ToString.ToLower
 		Record.SellerID = CType(Input("SellerID"), String)
 		Record.SaleID = CType(Input("SaleID"), String)

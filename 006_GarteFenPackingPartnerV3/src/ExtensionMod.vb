@@ -995,7 +995,9 @@ Public Module ExtensionMod
   ''' </summary>
   <Extension>
   Public Sub AddArgument(Info As ProcessStartInfo, Argument As String)
-    Info.Arguments = $"{Info.Arguments} ""{Argument}""".TrimStart
+    ' Backslashes before the closing quote are doubled, or the last one would escape it (a folder).
+    Dim Trailing = Argument.Length - Argument.TrimEnd("\"c).Length
+    Info.Arguments = $"{Info.Arguments} ""{Argument}{New String("\"c, Trailing)}""".TrimStart
   End Sub
 #End Region
 

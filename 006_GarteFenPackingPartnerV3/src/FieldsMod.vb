@@ -390,7 +390,9 @@ Public Module FieldsMod
         Try
             EvalVBS = VBS.Eval(Expression.Replace("'", """"))
         Catch ex As Exception
-            Return VBS.Error.Description + ": " + Expression.Substring(VBS.Error.Column, 5) + "..."
+            ' Up to five characters from where the error was found; Mid stops at the end of a short
+            ' expression, where Substring threw (e.g. for "1/0").
+            Return VBS.Error.Description + ": " + Strings.Mid(Expression, VBS.Error.Column + 1, 5) + "..."
         End Try
     End Function
 

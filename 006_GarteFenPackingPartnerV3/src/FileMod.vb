@@ -134,7 +134,8 @@ Public Module FileMod
     For Each Folder In {DataFolder, ArchiveFolder(), CacheFolder(), CarrierFolder(), CustomFolder(), ExportFolder(),
                         ExpressFolder(), HistoryFolder(), LayoutFolder(), MailFolder(), OrdersFolder(), PackingFolder(),
                         PrintFolder(), ProductFolder(), ResourceFolder(), ScriptFolder(), ScriptFolder() & "include" & Sep,
-                        ScriptHistoryFolder(), StockFolder(), TemplateFolder(), TempFolder(), UpdateFolder(), UploadFolder()}
+                        ScriptHistoryFolder(), StockFolder(), TemplateFolder(), TempFolder(), UpdateFolder(), UploadFolder(),
+                        MailFolder() & "queue" & Sep, MailFolder() & "sent" & Sep, MailFolder() & "failed" & Sep}
       CreateFolder(Folder)
     Next
   End Sub

@@ -548,6 +548,36 @@ Err_:
 
     End Sub
 
+    ''' <summary>
+    ''' Edits the PC names of the synced PCs (the older options' "Edit PC names"): one
+    ''' "identifier=name" line for each PC's user file. A changed name is written to its user file
+    ''' and sent to the sync folder; this PC's own also becomes its sync name.
+    ''' </summary>
+    Friend Sub EditSyncNames()
+
+        SyncUsers()
+        ReadSyncUsers()
+        Using Dlg As New SyntaxEditDlg
+            Dlg.Text = "Edit PC names"
+            Dlg.SHEdit.Language = SHEditor.shLanguage.shIniFile
+            Dlg.SHEdit.Text = String.Join(vbCrLf, UserList.Select(Function(User) $"{User.Id}={User.Name}"))
+            If Dlg.ShowDialog <> DialogResult.OK Then Exit Sub
+            For Each Line In Dlg.SHEdit.Text.SplitLines
+                Dim Part = Line.Split("="c)
+                For Each User In UserList.Where(Function(U) Part.Length = 2 AndAlso U.Id = Part(0) AndAlso U.Name <> Part(1))
+                    Dim UserPath = $"{Gbl.LocalSystem}{User.Serial}.user"
+                    FileMod.WriteText(UserPath, $"{Part(1)}:{User.Id}:{User.Last.ToFileTime}")
+                    If UserPath = SyncUserPath Then
+                        Ini.Str("Sync", "Name") = Part(1)
+                        Gbl.SyncUser = Part(1)
+                    End If
+                    If Sync.Connect("system") Then Sync.ToDrive(UserPath, FileMod.FilePart(UserPath))
+                Next
+            Next
+        End Using
+
+    End Sub
+
     Public Sub ShowLastSync()
         Dim Rows As String = ""
         For Each User In UserList

@@ -331,6 +331,8 @@ Friend Class HTMLList
         If CheckBoxes Then html &= String.Format("<td><input type=checkbox {0}></td>", If(Item.Checked, "checked", ""))
         html &= String.Format("<td>{0}</td></tr>", Item.Html)
       Next
+      ' The list has no document where the browser has no engine (Mono).
+      If MSWeb.Document Is Nothing Then Exit Sub
       MSWeb.Document.Body.InnerHtml = html & "</table>"
     End If
   End Sub

@@ -318,6 +318,8 @@ Friend Class HTMLOptions
     Private ReadOnly Property ItemValues() As String
         Get
             Dim Values As String = ""
+            ' No page (no browser engine): no rows to read.
+            If HTDoc Is Nothing Then Return ""
 
             For Each Row As IHTMLTableRow In TableSection.rows
                 If IsValue(Row.cells(0)) Then Values &= $"{Row.rowIndex}{RowValue(Row)}"
@@ -445,6 +447,8 @@ Friend Class HTMLOptions
     End Sub
 
     Private Sub ShowSettings()
+        ' No page (no browser engine): the list can't be shown.
+        If HTDoc Is Nothing Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         Dim NameValue As String() : Dim Value As String = ""
         Dim Section As String = "", Title As String = ""
@@ -560,6 +564,8 @@ Friend Class HTMLOptions
     End Sub
 
     Public Sub StoreSettings()
+        ' No page (no browser engine): no edited rows to store.
+        If HTDoc Is Nothing Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         For Each Row As IHTMLTableRow In TableSection.rows
             ' Same row selection as ReloadSettings, so hidden rows are written back with their

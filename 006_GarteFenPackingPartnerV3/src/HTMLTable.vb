@@ -220,6 +220,8 @@ Friend Class HTMLTable
     ''' inclusive. A negative Length clears the table. A negative Value shows the end.
     ''' </summary>
     Friend Sub Display(ByVal Length As Integer, ByVal Value As Integer, Optional ByVal Active As Integer = -1)
+        ' Without a page document (Mono's WebBrowser has no engine) there are no rows to show.
+        If MSRows Is Nothing Then Return
         Me.SuspendLayout()
         If Length >= 0 Then
             Dim SRow As Integer = RowIndex

@@ -259,6 +259,8 @@ Public Class IClientFrm
     End Sub
 
     Private Sub IClientFrm_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ' Mono raises Shown even when Load has closed the form (.NET does not).
+        If IsDisposed Then Exit Sub
 
         StartScript(True)
         Script_Start()

@@ -124,6 +124,8 @@ Public Class IMainFrm
         ' The registration is checked while the splash shows "Checking registration...".
         GetAccountSerial()
         CheckAccountStatus()
+        ' The settings the tabs and collects read (as the packing station's window caches them).
+        CacheGlobals()
         ShowExpiry()
         ShowTitle()
 

@@ -263,7 +263,7 @@ Partial Public Class IRecordFrm
     End If
   End Sub
 
-	Private Sub FileAsync_ReadComplete()
+	Private Sub FileAsync_ReadComplete() Handles FileAsync.ReadComplete
 		SetViewData(CurrData)
 		ShowRecordChange()
 		' Deleting old labels is queued with BeginInvoke so the refreshed view is shown before any
@@ -273,19 +273,19 @@ Partial Public Class IRecordFrm
 								End Sub)
 	End Sub
 
-	Private Sub FileAsync_ReadFiles()
+	Private Sub FileAsync_ReadFiles() Handles FileAsync.ReadFiles
 		LoadRecordView()
 		RemoveOldRecords()
 	End Sub
 
-	Private Sub FileAsync_ReadStart()
+	Private Sub FileAsync_ReadStart() Handles FileAsync.ReadStart
 		' The form stays disabled while the files load.
 		Enabled = False
 		LastSort1 = Ini.Int("Records", "LastSort1")
 		LastSort2 = Ini.Int("Records", "LastSort2")
 	End Sub
 
-	Private Sub FileAsync_WriteFiles()
+	Private Sub FileAsync_WriteFiles() Handles FileAsync.WriteFiles
 		' On app close the whole view state is saved; otherwise only the current records are
 		' written.
 		If AppClosing Then
@@ -423,7 +423,7 @@ Partial Public Class IRecordFrm
     Data.ViewMode = ViewMode
   End Sub
 
-	Private Sub HTBody_Click(sender As Object, e As HtmlElementEventArgs)
+	Private Sub HTBody_Click(sender As Object, e As HtmlElementEventArgs) Handles HTBody.Click
 		On Error Resume Next
 
 		Select Case ActiveElm.tagName
@@ -432,11 +432,11 @@ Partial Public Class IRecordFrm
 		End Select
 	End Sub
 
-	Private Sub HTBody_DoubleClick(sender As Object, e As HtmlElementEventArgs)
+	Private Sub HTBody_DoubleClick(sender As Object, e As HtmlElementEventArgs) Handles HTBody.DoubleClick
 		If ActiveTitle.EndsWith("address") AndAlso CanAmendDetails() Then AmendContact()
 	End Sub
 
-	Private Sub HTBody_MouseDown(sender As Object, e As HtmlElementEventArgs)
+	Private Sub HTBody_MouseDown(sender As Object, e As HtmlElementEventArgs) Handles HTBody.MouseDown
     On Error Resume Next
 
     ActiveElm = HTBody.Document.Window.DomWindow.event.srcElement

@@ -47,13 +47,13 @@ Partial Public Class IRecordFrm
 
     Private Sub IRecordFrm_EnabledChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.EnabledChanged
         ' The browser document is enabled and disabled together with the form, and the cursor
-        ' shows the busy state.
+        ' shows the busy state. Mono's WebBrowser loads no document, so HTBody stays Nothing there.
         If Me.Enabled Then
-            BrowseMod.Enable(HTBody.Document, True)
+            BrowseMod.Enable(HTBody?.Document, True)
             Prg.MSDiv = Nothing
             Cursor.Current = Cursors.Default
         Else
-            BrowseMod.Enable(HTBody.Document, False)
+            BrowseMod.Enable(HTBody?.Document, False)
             Cursor.Current = Cursors.WaitCursor
         End If
     End Sub
@@ -285,7 +285,7 @@ Partial Public Class IRecordFrm
         ShowAmendPresetMenu()
     End Sub
 
-    Private Sub mnEditShipper_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnEditShipper_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnEditShipper.Click
         NonModal.ShowSettings("tpShipper", "")
     End Sub
 

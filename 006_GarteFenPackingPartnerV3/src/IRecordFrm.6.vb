@@ -370,6 +370,8 @@ Partial Public Class IRecordFrm
 
    Private Sub ShowFilterRecs(Optional Start As Integer = -1)
       Dim _ScrollTop As Integer = 0
+      ' Mono's WebBrowser has no engine: with no document there is no list to fill.
+      If MSView Is Nothing Then Exit Sub
       If Start = -1 Then
          Start = vsBar.Value
          _ScrollTop = HTBody.ScrollTop

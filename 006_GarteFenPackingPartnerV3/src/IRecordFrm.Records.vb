@@ -511,6 +511,7 @@ Partial Public Class IRecordFrm
 
     ''' <summary>The rows in view drawn again from their records, the active row kept.</summary>
     Private Sub UpdateViewRows()
+        If MSView Is Nothing Then Exit Sub
         For Each Row As IHTMLElement In MSView.children
             Row.outerHTML = RowHtml(FilterRecs(ToInt(Row.id)))
         Next

@@ -3,13 +3,24 @@ Imports Tesseract
 
 Public Class ImageReadCls
     Private BCD As New BarcodeDecoder
-    Private OCR As New TesseractEngine(CommonMod.ExeFolder & "tessdata", "eng")
+    Private Engine As TesseractEngine
     Private Options As New Dictionary(Of DecodeOptions, Object)
 
     Public Sub New()
         Options.Add(DecodeOptions.TryHarder, True)
         Options.Add(DecodeOptions.PureBarcode, True)
     End Sub
+
+    ''' <summary>
+    ''' The OCR engine, started when a label is first read as text: label files with a text layer
+    ''' and barcodes are read without it (its native library and tessdata may be absent).
+    ''' </summary>
+    Private ReadOnly Property OCR As TesseractEngine
+        Get
+            If Engine Is Nothing Then Engine = New TesseractEngine(CommonMod.ExeFolder & "tessdata", "eng")
+            Return Engine
+        End Get
+    End Property
 
     Public Function GetBarcode(Image As Image, Rect As Rectangle) As String
         Using Bitmap As New Bitmap(Rect.Width, Rect.Height)

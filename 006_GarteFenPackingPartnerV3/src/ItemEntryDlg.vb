@@ -91,10 +91,13 @@ Class ItemEntryDlg
         Item.Cost = CDec(txCost.Text)
         Item.TaxRate = CDec(cbTaxRate.Text)
         Item.Total = CDec(txTotal.Text)
-        ' The image path is read back from the picture element's src.
-        With wbImage.Document.GetElementById("img")
-            Item.Image = .MSElement.MSImage.src.ToPath
-        End With
+        ' The image path is read back from the picture element's src (Mono's WebBrowser has no
+        ' engine: with no document the item keeps the image it had).
+        If wbImage.Document IsNot Nothing Then
+            With wbImage.Document.GetElementById("img")
+                Item.Image = .MSElement.MSImage.src.ToPath
+            End With
+        End If
         ' Package and dimensions come from the last product a lookup matched, not from the fields
         ' on screen.
         Item.Package = Product.Package
@@ -220,9 +223,11 @@ Class ItemEntryDlg
         cbTitle.Text = Item.Title
         txCost.Text = ""
         txCost.Text = CStr(Item.Cost)
-        With wbImage.Document.GetElementById("img")
-            .SetAttribute("src", ImageUri(Item.Image))
-        End With
+        If wbImage.Document IsNot Nothing Then
+            With wbImage.Document.GetElementById("img")
+                .SetAttribute("src", ImageUri(Item.Image))
+            End With
+        End If
     End Sub
 
     Private Sub ShowProduct(Entry As ProductMod.ProductStruct)
@@ -233,10 +238,13 @@ Class ItemEntryDlg
         cbTitle.Text = Product.Title
         txCost.Text = CStr(Product.SaleValue)
         cbTaxRate.Text = CStr(Product.TaxRate)
-        With wbImage.Document.GetElementById("img")
-            .SetAttribute("src", ImageUri(Product.Image))
-            .SetAttribute("img", Product.Image)
-        End With
+        ' Mono's WebBrowser has no engine: with no document no picture is shown.
+        If wbImage.Document IsNot Nothing Then
+            With wbImage.Document.GetElementById("img")
+                .SetAttribute("src", ImageUri(Product.Image))
+                .SetAttribute("img", Product.Image)
+            End With
+        End If
     End Sub
 
     Private Sub txCost_TextChanged(sender As Object, e As EventArgs) Handles txCost.TextChanged

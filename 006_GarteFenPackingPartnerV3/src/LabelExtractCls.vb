@@ -43,7 +43,8 @@ Class LabelExtractCls
             Dim L = String.Format("{0}_{1:000}", Rec.MatchID, PE.LabelNo)
             Rec.Carrier.Label = L
             SaveCarrierImage(Img, L, PE.TrackID)
-            Rec.Carrier.TrackNo = PE.TrackID
+            ' An extra page that carries no tracking number (a customs form) keeps the label's.
+            If PE.TrackID > "" Or PE.LabelNo = 1 Then Rec.Carrier.TrackNo = PE.TrackID
         Else
             Rec.Carrier.LabelError = "Failed to create label from PDF"
         End If

@@ -12,15 +12,19 @@ Friend NotInheritable Class MessageDlg
     ''' dialog.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Answered = True
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Answered = True
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Answered = True
         Me.DialogResult = System.Windows.Forms.DialogResult.Abort
     End Sub
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Answered = True
         Me.DialogResult = System.Windows.Forms.DialogResult.Retry
     End Sub
 
@@ -45,10 +49,13 @@ Friend NotInheritable Class MessageDlg
         Me.MinimumSize = New Size(Math.Max(w, 420), 0)
     End Sub
 
+    ''' <summary>A button was clicked (Mono reports a close by DialogResult as UserClosing too).</summary>
+    Private Answered As Boolean
+
     Private Sub MsgBoxEx_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Closing from the title bar reports Ignore, so callers can tell it apart from the four
         ' button results.
-        If (e.CloseReason = CloseReason.UserClosing) Then Me.DialogResult = System.Windows.Forms.DialogResult.Ignore
+        If (e.CloseReason = CloseReason.UserClosing) And Not Answered Then Me.DialogResult = System.Windows.Forms.DialogResult.Ignore
     End Sub
 
     Private Sub TmrHide_Tick(sender As Object, e As EventArgs) Handles TmrHide.Tick

@@ -219,6 +219,8 @@ Partial Class OptionsDlg
         Me.btCancel.TabIndex = 1
         Me.btCancel.Text = "Cancel"
         Me.tbOptions.Appearance = System.Windows.Forms.TabAppearance.FlatButtons
+        ' Mono's TabPage.ImageKey reads the control's image list (.NET ignores a key without one).
+        Me.tbOptions.ImageList = New System.Windows.Forms.ImageList()
         Me.tbOptions.Controls.Add(Me.tpBrowse)
         Me.tbOptions.Controls.Add(Me.tpCollect)
         Me.tbOptions.Controls.Add(Me.tpRecords)

@@ -466,8 +466,11 @@ Public Class OrderEntryDlg
             Next
             SB.Append("</table>")
             ' Replacing the body also clears any highlight, so callers re-select with ShowRow.
-            HTDoc.Body.InnerHtml = SB.ToString
-            SizeHeader(tlHeader, HTDoc)
+            ' Mono's WebBrowser has no engine: with no document the item list stays blank.
+            If HTDoc IsNot Nothing Then
+                HTDoc.Body.InnerHtml = SB.ToString
+                SizeHeader(tlHeader, HTDoc)
+            End If
             ShowTotal()
         End With
 
@@ -478,7 +481,7 @@ Public Class OrderEntryDlg
         ' Clamps to the last row. With no items the index becomes -1, no element is found, and
         ' nothing is highlighted.
         If Index >= Order.Invoice.Items.Length Then Index = Order.Invoice.Items.Length - 1
-        If HTDoc.GetElementById(CStr(Index)) IsNot Nothing Then _
+        If HTDoc IsNot Nothing AndAlso HTDoc.GetElementById(CStr(Index)) IsNot Nothing Then _
             High.HighlightRow(CType(HTDoc.GetElementById(CStr(Index)).DomElement, HTMLTableRow), False)
 
     End Sub

@@ -86,12 +86,15 @@ Public Class ProgressDlg
     ''' closes, so a reused dialog does not run the same job twice.
     ''' </summary>
     Public Function ShowProgress(ByVal Address As EventHandler, Optional ByVal ShowCancel As Boolean = False) As DialogResult
-        AddHandler Shown, Address
+        ' The job runs just after the Shown handlers: Mono raises no Shown on the next ShowDialog
+        ' of a dialog that was closed inside its Shown handler.
+        Dim Job As EventHandler = Sub(sender, e) BeginInvoke(Address, sender, e)
+        AddHandler Shown, Job
         ' This must be set before ShowDialog, because ProgressDlg_Shown only enables cancelling
         ' when the button is visible.
         BtnCancel.Visible = ShowCancel
         ShowProgress = ShowDialog()
-        RemoveHandler Shown, Address
+        RemoveHandler Shown, Job
     End Function
 
     Public Sub Start(Optional ByVal Text As String = "")

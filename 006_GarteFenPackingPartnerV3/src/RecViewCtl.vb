@@ -375,6 +375,8 @@ Friend Class RecViewCtl
   End Sub
 
   Public Sub ShowWorking(Optional Start As Integer = -1)
+    ' Mono's WebBrowser has no engine: with no document there is no list to fill.
+    If MSView Is Nothing Then Exit Sub
     Start = If(Start = -1, vsBar.Value, Start)
     MSView.innerHTML = ""
     If Working.Length Then

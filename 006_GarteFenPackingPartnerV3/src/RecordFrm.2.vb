@@ -673,7 +673,8 @@ Partial Public Class RecordFrm
 
     Private Sub cmHolding_Opening(sender As Object, e As CancelEventArgs) Handles cmHolding.Opening
         ' Normal opening is cancelled, and the menu window is shown directly through ShowWindow
-        ' instead.
+        ' instead. user32 is Windows only: elsewhere the menu opens the WinForms way.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Exit Sub
         e.Cancel = True 'preview handler instead
         Interop.ShowWindow(cmHolding.Handle, 8)
     End Sub

@@ -438,7 +438,7 @@ Friend Sub ExtractCarrierPDF(File As String)
   '========
 End Sub
 
-Private Sub FileAsync_ReadComplete()
+Private Sub FileAsync_ReadComplete() Handles FileAsync.ReadComplete
   '========
 
   Enabled = True
@@ -457,7 +457,7 @@ Private Sub FileAsync_ReadComplete()
   '========
 End Sub
 
-Private Sub FileAsync_ReadFiles()
+Private Sub FileAsync_ReadFiles() Handles FileAsync.ReadFiles
   '========
 
   'NB: Delayed loading of this
@@ -468,7 +468,7 @@ Private Sub FileAsync_ReadFiles()
   '========
 End Sub
 
-Private Sub FileAsync_ReadStart()
+Private Sub FileAsync_ReadStart() Handles FileAsync.ReadStart
   '========
   'Lock certain menu during files reading
 
@@ -476,7 +476,7 @@ Private Sub FileAsync_ReadStart()
   '========
 End Sub
 
-Private Sub FileAsync_WriteComplete()
+Private Sub FileAsync_WriteComplete() Handles FileAsync.WriteComplete
   '========
   'Culminates asynchronously in file write
 
@@ -484,7 +484,7 @@ Private Sub FileAsync_WriteComplete()
   '========
 End Sub
 
-Private Sub FileAsync_WriteFiles()
+Private Sub FileAsync_WriteFiles() Handles FileAsync.WriteFiles
   '========
 
   WriteRecords(CurrFile, CurrData.Records)
@@ -932,15 +932,16 @@ Private Sub IRecordFrm_EnabledChanged(sender As Object, e As EventArgs) Handles 
 
   If Visible Then
 
-  ' Only a visible form changes the web view and the cursor.
+  ' Only a visible form changes the web view and the cursor. Mono's WebBrowser loads no
+  ' document, so HTBody stays Nothing there.
   If Enabled Then
-      BrowseMod.Enable(HTBody.Document, True)
+      BrowseMod.Enable(HTBody?.Document, True)
 
     Prg.MSDiv = Nothing
 
       Cursor.Current = Cursors.Default
     Else
-      BrowseMod.Enable(HTBody.Document, False)
+      BrowseMod.Enable(HTBody?.Document, False)
 
     Cursor.Current = Cursors.WaitCursor
   End If

@@ -356,6 +356,8 @@ Partial Public Class RecordFrm
 
     Private Sub RefreshViewRows()
         'refresh existing rows (no need to re-setup navigation)
+        ' Mono's WebBrowser has no engine: with no document there are no rows to refresh.
+        If MSView Is Nothing Then FinishAction() : Exit Sub
         For Each mshRow As mshtml.IHTMLElement In MSView.children
             'ignore properties have changed, just update html
             mshRow.outerHTML = RowHtml(FilterRecs(ToInt(mshRow.id)))

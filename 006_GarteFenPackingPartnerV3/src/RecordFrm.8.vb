@@ -2,6 +2,8 @@ Partial Public Class RecordFrm
     Inherits TabForm
     Private Sub ShowFilterRecs(Optional Start As Integer = -1)
         Dim ScrollPos As Integer
+        ' Mono's WebBrowser has no engine: with no document there is no list to fill.
+        If MSView Is Nothing Then Exit Sub
 
         ' Only the default Start keeps the scroll position. An explicit Start leaves ScrollPos at
         ' 0, so the view returns to the top.

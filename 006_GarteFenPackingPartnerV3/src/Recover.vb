@@ -286,6 +286,34 @@ Module Recover
 		Cursor.Current = Cursors.Default
 	End Sub
 
+	''' <summary>
+	''' Removes the records held more than once in the archive (the same Luid again, in the same or
+	''' a later week file), keeping the first copy (the older options' repair task "Remove repeats
+	''' in archive"). Other records of the same sale, such as split parts, stay.
+	''' </summary>
+	Public Sub RemoveRepeatsInArchive()
+
+		Cursor.Current = Cursors.WaitCursor
+		Dim _FI() = New DirectoryInfo(ArchiveFolder).GetFiles("*.records").OrderBy(Function(f) f.Name).ToArray
+		Dim _Seen As New HashSet(Of String)
+		Dim _S = 1
+		For Each _File In _FI
+			MainFrm.ProgressText = $"Checking file {_S} of {_FI.Count}"
+			Dim _Rec = ReadRecords(_File.FullName)
+			Dim _Keep = _Rec.Where(Function(r) r.Luid = "" OrElse _Seen.Add(r.Luid)).ToArray
+			If _Keep.Length < _Rec.Length Then
+				CreateOldFile(_File.FullName)
+				For _I = 0 To _Keep.Length - 1
+					_Keep(_I).Index = _I
+				Next
+				WriteRecords(_File.FullName, _Keep)
+			End If
+			_S += 1
+		Next
+		MainFrm.ProgressText = "Complete"
+		Cursor.Current = Cursors.Default
+	End Sub
+
 	Public Sub RemoveDuplicatesInFile(File As String)
 
 		CreateOldFile(File)

@@ -351,7 +351,10 @@ Public Class ReportFrm
         CurrentReport = Report
         ' Order matters. CurrentReport must be set before the title is shown, and LoadView must
         ' rebind the table before the header and sort arrow are laid out.
-        ShowInfoText() : LoadView() : SetHeader(tlHeader, HTDoc)
+        ' HTDoc is set once the view has loaded its page. A browser without an engine (Mono)
+        ' never loads one, and the report is then kept without being shown.
+        ShowInfoText()
+        If HTDoc IsNot Nothing Then LoadView() : SetHeader(tlHeader, HTDoc)
         ShowSortColumn() : EnableToolBar()
         Prg.Finish()
     End Sub
@@ -739,7 +742,9 @@ EH:     WriteError() : Resume Next
         '*
         '* Show the sales summary
         '*
-        wbSum.Document.Body.InnerHtml = Html : ShowView()
+        ' Mono's WebBrowser has no engine: with no document the summary is not shown.
+        If wbSum.Document IsNot Nothing Then wbSum.Document.Body.InnerHtml = Html
+        ShowView()
     End Sub
 
     Private Sub ShowToolbarItems(Flag As Boolean)
@@ -761,14 +766,15 @@ EH:     WriteError() : Resume Next
         '* Show the correct window
         '*
         If ReportView Then
-            ' An empty body means nothing is loaded yet, so the hint page is shown instead.
-            If wbView.Document.Body.InnerText > "" Then
+            ' An empty body means nothing is loaded yet, so the hint page is shown instead. Mono's
+            ' WebBrowser has no engine and no document: that reads as empty too.
+            If wbView.Document?.Body?.InnerText > "" Then
                 pnReport.BringToFront()
             Else
                 wbHint.Navigate("Reports", "Reports")
             End If
         Else
-            If wbSum.Document.Body.InnerText > "" Then
+            If wbSum.Document?.Body?.InnerText > "" Then
                 pnSummary.BringToFront()
             Else
                 wbHint.Navigate("Reports", "Summary")

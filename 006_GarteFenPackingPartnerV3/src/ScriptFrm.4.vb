@@ -86,8 +86,8 @@ Partial Friend Class ScriptFrm
             MyBase.Show()
         End If
 
-        ' The window is re-enabled through its handle before it is activated.
-        Interop.EnableWindow(Me.Handle, True)
+        ' The window is re-enabled through its handle before it is activated (user32: Windows only).
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then Interop.EnableWindow(Me.Handle, True)
         Activate()
     End Sub
 

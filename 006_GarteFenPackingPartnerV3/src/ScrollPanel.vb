@@ -93,7 +93,14 @@ Class ScrollPanel
 
 
     Dim SBW As Integer = SystemInformation.VerticalScrollBarWidth
-    GetScrollInfo(Sci.Handle, 1, Info)
+    If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+      GetScrollInfo(Sci.Handle, 1, Info)
+    Else
+      ' user32 is not there under Mono: the editor's lines give the same range, page and position.
+      Info.max = Sci.Lines.Count - 1
+      Info.nPage = Sci.LinesOnScreen
+      Info.nPos = Sci.FirstVisibleLine
+    End If
     ' The thumb shows only when a page does not cover the whole scroll range.
     ThumbVis = Info.nPage <= Info.max
     If Resize Then

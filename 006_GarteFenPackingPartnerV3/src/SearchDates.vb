@@ -61,7 +61,8 @@ Friend Class SearchDates
         ' cbSize must be set before GetComboBoxInfo fills the structure, and hwndList is read
         ' later on each tick.
         ComboInfo.cbSize = Marshal.SizeOf(ComboInfo)
-        Interop.GetComboBoxInfo(cbDates.Handle, ComboInfo)
+        ' user32 is Windows only; elsewhere the list keeps the place WinForms gives it.
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then Interop.GetComboBoxInfo(cbDates.Handle, ComboInfo)
         Timer.Interval = 1
     End Sub
 
@@ -70,7 +71,7 @@ Friend Class SearchDates
     ''' raised after it is displayed. Stopping here keeps it one-shot.
     ''' </summary>
     Private Sub Timer_Tick(sender As Object, e As EventArgs) Handles Timer.Tick
-        Interop.BringWindowToTop(ComboInfo.hwndList)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then Interop.BringWindowToTop(ComboInfo.hwndList)
         Timer.Stop()
     End Sub
 

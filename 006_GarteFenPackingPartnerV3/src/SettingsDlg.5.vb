@@ -447,7 +447,7 @@ Partial Friend Class SettingsDlg
                 If DirectCast(Ctl, TextBox).PasswordChar = "•" Then
                     Ini.Enc(Sect(0), Sect(1), "") = Ctl.Text
                 ElseIf Sect.Length = 2 Then 'Single line string
-                    Ini(Sect(0), Sect(1)) = Ctl.Text.Replace(vbCrLf, "~") 'Replace carriage returns with placeholder
+                    Ini.Str(Sect(0), Sect(1)) = Ctl.Text.Replace(vbCrLf, "~") 'Replace carriage returns with placeholder
                 Else 'Registry setting
                     Ini.RegStr(Sect(0), Sect(1), "") = Ctl.Text
                 End If

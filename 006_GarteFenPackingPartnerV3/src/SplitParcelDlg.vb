@@ -267,7 +267,8 @@ Friend Class SplitParcelDlg
                               Split.Index)
         Next
         html.Append("</table>")
-        HTBody.InnerHtml = html.ToString
+        ' Mono's WebBrowser has no engine: with no document the parcels are not shown.
+        If HTBody IsNot Nothing Then HTBody.InnerHtml = html.ToString
 
         ' ItemCount is the unit total at load, so this counts units already in parcels.
         Assigned = ItemCount - RecordMod.ItemCount(ItemList)

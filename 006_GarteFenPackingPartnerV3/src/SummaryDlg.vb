@@ -336,8 +336,9 @@ Friend Class SummaryDlg
         sb.Append("</table>")
 
         ' Replacing the body discards the previously highlighted row element; callers that want a
-        ' selection afterwards re-highlight it by id.
-        wbSum.Document.Body.InnerHtml = sb.ToString
+        ' selection afterwards re-highlight it by id. Mono's WebBrowser has no engine: with no
+        ' document the rows are not shown.
+        If wbSum.Document IsNot Nothing Then wbSum.Document.Body.InnerHtml = sb.ToString
 
     End Sub
 

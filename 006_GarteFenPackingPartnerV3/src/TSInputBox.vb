@@ -134,7 +134,9 @@ Public Class TSInputBox
         End Get
         Set(ByVal NewPrompt As String)
             Me._prompt = NewPrompt
-            If Not Me.Focused Then
+            ' Mono raises TextChanged when Nothing replaces empty text (.NET does not), so equal
+            ' text is left alone.
+            If Not Me.Focused AndAlso TextBox.Text <> NewPrompt Then
                 TextBox.Text = NewPrompt
             End If
         End Set
@@ -260,8 +262,9 @@ Public Class TSInputBox
     Private Sub TxtBox_SizeChanged(sender As Object, e As EventArgs) Handles TxtBox.SizeChanged
 
         ' Height is fixed at 26 px. The border path is one pixel narrower so its right edge is
-        ' drawn: a 120 px box gives a 119 px path.
-        Me.Height = 26
+        ' drawn: a 120 px box gives a 119 px path. Under Mono setting the height again relays the
+        ' strip out and raises SizeChanged anew, so it is set only when it differs.
+        If Me.Height <> 26 Then Me.Height = 26
         Dim r As New Rectangle(0, 0, Me.Width - 1, 26)
         Path = BorderPath(r)
 

@@ -101,7 +101,7 @@ Friend Class TagDlg
 #End Region
 
 #Region "Private Methods"
-    Private Sub cPicker_Load(sender As Object, e As EventArgs)
+    Private Sub cPicker_Load(sender As Object, e As EventArgs) Handles cPicker.Load
 
     End Sub
 #End Region

@@ -169,9 +169,10 @@ Friend Class UILogCls
             ' its control.
             Case &H201, &H202
                 ' The copy is passed to Invoke, which runs the logging on the main form's thread
-                ' before the message is dispatched.
+                ' before the message is dispatched. The main form is the mode's window: MainFrm is
+                ' never shown in client mode.
                 Dim Copy As New Message With {.Msg = m.Msg, .HWnd = m.HWnd, .WParam = m.WParam, .LParam = m.LParam}
-                MainFrm.Invoke(Sub() LogMouseAction(Copy))
+                MainWindow.Invoke(Sub() LogMouseAction(Copy))
         End Select
     End Function
 End Class

@@ -26,7 +26,7 @@ Public Class WaitingCls
     Public Function Pause(Seconds As Decimal) As Boolean
         CountDown = TimeOut * 1000
         Timer.Interval = Seconds * 1000
-        Timer.Enabled = True
+        StartTimer()
         Frame.Continue = True
         PushFrame()
         Timer.Enabled = False
@@ -48,14 +48,24 @@ Public Class WaitingCls
     End Sub
 
     Public Function WaitEvent() As Boolean
-        Timer.Enabled = True : PushFrame() : Timer.Enabled = False : Return CountDown > 0
+        StartTimer() : PushFrame() : Timer.Enabled = False : Return CountDown > 0
     End Function
 
     Public Sub WaitFinish(TimeOut As Decimal)
-        Timer.Interval = TimeOut * 1000 : Timer.Enabled = True : PushFrame() : Timer.Enabled = False
+        Timer.Interval = TimeOut * 1000 : StartTimer() : PushFrame() : Timer.Enabled = False
     End Sub
     Public Sub WaitHere()
         Frame.Continue = True : PushFrame()
+    End Sub
+
+    ''' <summary>
+    ''' Starts the timer on this thread. Mono keeps a timer in the message queue of the thread that
+    ''' starts it only when that thread already has one (else the timer never ticks), and a thread
+    ''' gets its queue when it first runs its messages: so they are run first.
+    ''' </summary>
+    Private Sub StartTimer()
+        Application.DoEvents()
+        Timer.Enabled = True
     End Sub
 
     ''' <summary>

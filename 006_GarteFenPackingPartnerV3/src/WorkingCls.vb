@@ -31,6 +31,9 @@ Public Class WorkingCls
             ' A Windows Forms timer needs an interval of at least 1 ms, so a zero TimeOut throws
             ' here.
             Timer.Interval = _TimeOut
+            ' Mono keeps a timer in the message queue of the thread that starts it only when that
+            ' thread already has one (a thread gets it when it first runs its messages).
+            System.Windows.Forms.Application.DoEvents()
             Timer.Start()
             ' This runs the program's messages until Clear, Working = False or the timer tick sets
             ' Continue to False. Dispatcher.PushFrame would not run WinForms messages under Mono.

@@ -193,6 +193,8 @@ Public Class MarginCollection
 
     Default Public ReadOnly Property Item(Index As Integer) As Margin
         Get
+            ' Scintilla ignores a margin it doesn't have: such an index gives a margin not shown.
+            If Index < 0 OrElse Index >= Items.Count Then Return New Margin
             Return Items(Index)
         End Get
     End Property

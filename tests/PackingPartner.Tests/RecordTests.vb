@@ -5,14 +5,16 @@ Imports GarteFen.PackingPartnerV3.TrailMod
 Imports Xunit
 
 ''' <summary>
-''' The record files (current records and the weekly archive), the record views and the record
-''' sort, through RecordMod and ArchiveMod.
+''' The record files (current records and the weekly archive), the record views, the record sort
+''' and the status trail, through RecordMod, ArchiveMod and TrailMod.
 ''' </summary>
 Public Class RecordTests
 
     Shared Sub New()
         ' The program keeps its data under the user's application data; the tests use their own.
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath, "pp-tests-" & Guid.NewGuid.ToString("N")))
+        If Environment.GetEnvironmentVariable("XDG_CONFIG_HOME") Is Nothing Then
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath, "pp-tests-" & Guid.NewGuid.ToString("N")))
+        End If
         CreateAppFolders()
     End Sub
 
@@ -99,6 +101,44 @@ Public Class RecordTests
         Next
         Assert.True(SortByItem("SKU"))
         Assert.False(SortByItem("Channel"))
+    End Sub
+
+    <Fact>
+    Public Sub SalesAreArchivedByTheWeekOfTheirSaleDate()
+        ' A week is the day of the year divided by 7, in two digits.
+        Assert.Equal({"202400", "202401", "202452"}, {#1/6/2024#, #1/7/2024#, #12/31/2024#}.Select(Function(d) YearWeekName(d)))
+        Dim Records = {Sale("W" & Now.Ticks, TrailStateEnum.Collected)}
+        Records(0).SaleDate = #3/14/2024#
+        Records(0).Luid = ""
+        ArchiveMod.MergeWithArchive(Records)
+        ' The Luid begins with the week (past 201000) in hex, so a later status update finds the
+        ' sale's week file again from the Luid alone.
+        Assert.StartsWith("0582", Records(0).Luid)
+        Records(0).Status.TrailState = TrailStateEnum.Shipped
+        ArchiveMod.UpdateArchiveStatus(Records)
+        Assert.Equal(TrailStateEnum.Shipped, ReadRecords(ArchiveFolder() & "202410.records").Single(Function(r) r.Luid = Records(0).Luid).Status.TrailState)
+        ' A search reads each week's file once, from the week before its first day.
+        Assert.Equal({"202409", "202410", "202411"}, ArchiveMod.ArchiveFiles(#3/14/2024#, #3/20/2024#).Select(Function(f) Path.GetFileNameWithoutExtension(f)))
+    End Sub
+
+    <Fact>
+    Public Sub TheTrailKeepsTheLatestStateOfEachSale()
+        Dim Rec = Sale("T" & Now.Ticks, TrailStateEnum.Printed)
+        ChangeTrailStatus(Rec)
+        ' The browser's ticks read the trail state as the tick action of the same value.
+        Assert.Equal(TickActionEnum.Printed, TickStatus(Rec.TrailID))
+        Rec.Status.TrailState = TrailStateEnum.Shipped
+        Rec.Status.TrailFlags = TrailFlagsEnum.Updating
+        ChangeTrailStatus(Rec)
+        Assert.Equal(TickActionEnum.Shipped, TickStatus(Rec.TrailID))
+        Assert.Equal(TickActionEnum.None, TickStatus("unknown"))
+        ' Printed shows as packing, a shipped sale still updating its channel as updating, and a
+        ' held one says so on a second line.
+        Dim Trail As New TrailStruct With {.Status = TrailStateEnum.Printed, .Flags = TrailFlagsEnum.Holding}
+        Assert.Equal("Packing", Trail.Name)
+        Assert.EndsWith(vbLf & "(Holding)", Trail.Title)
+        Assert.Equal("Updating", New TrailStruct With {.Status = TrailStateEnum.Shipped, .Flags = TrailFlagsEnum.Updating}.Name)
+        Assert.NotEqual(TrailColor(TrailStateEnum.Printed), Trail.Colour)
     End Sub
 
 End Class

@@ -1,0 +1,143 @@
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports GarteFen.PackingPartnerV3
+Imports GarteFen.PackingPartnerV3.ScriptMod
+Imports GarteFen.Shared
+Imports Xunit
+
+''' <summary>
+''' Scripts (S1): the script editor ScriptFrm (Tools > Scripts) edits, test-compiles as typing stops,
+''' builds (CompileCls over the BaseScript template; Mono's vbnc is stubs/vbnc, handing on to
+''' Roslyn) and runs a script, keeps its history (ScriptHistoryDlg). Needs stubs/vbnc on PATH.
+''' </summary>
+Public Class ScriptTests
+
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath, "pp-scripts-" & Guid.NewGuid.ToString("N"))
+
+    ''' <summary>
+    ''' Before each test: this class's data folder (other classes point the variable at theirs).
+    ''' </summary>
+    Sub New()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
+        CreateAppFolders()
+    End Sub
+
+    ''' <summary> The text a new script starts with (ReadScript with no script file). </summary>
+    Private Const NewScript As String = "Module Scripting" & vbLf & "End Module"
+
+    ''' <summary> Pumps the window messages until Done holds (at most a minute). </summary>
+    Private Shared Sub WaitFor(Done As Func(Of Boolean))
+        Dim Limit = Now.AddMinutes(1)
+        Do Until Done() OrElse Now > Limit
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Opens the script editor as the main window's Tools > Scripts does, with the window thread's
+    ''' synchronisation context (the editor's background compile reports back through it).
+    ''' </summary>
+    Private Shared Function OpenEditor() As ScriptFrm
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
+        ScriptDlg.ShowDialog()
+        ' A new script, and the test compile its loading starts (one runs at a time).
+        Compiler.RefAssembly = Nothing
+        ScriptDlg.SciMain.Text(ScintillaNET.Lexer.Vb) = NewScript
+        WaitFor(Function() Compiler.RefAssembly IsNot Nothing)
+        Return ScriptDlg
+    End Function
+
+    <Fact>
+    Public Sub ScriptIsEditedBuiltRunAndKeptInHistory()
+        Dim Mode = ProgramMode, Context = SynchronizationContext.Current
+        ' The packing station (client mode) runs scripts without a subscription.
+        ProgramMode = ProgramEnum.Client
+        Try
+            ' A text asset, as the asset editor leaves it; the script reads it by its name.
+            ScriptAssets.AssetTexts = {New TextStruct With {.Tag = "Greeting", .Text = "hello"}}
+            Dim Dlg = OpenEditor()
+            Compiler.RefAssembly = Nothing
+            Dlg.SciMain.InsertText(Dlg.SciMain.Lines(1).Position,
+                                   "Sub Script_Start()" & vbLf & "Print(""Started with "" & Greeting)" & vbLf & "End Sub" & vbLf)
+            WaitFor(Function() Compiler.RefAssembly IsNot Nothing)
+            Assert.Empty(Dlg.LVErrors.Items)
+
+            ' The build's messages and the history dialog are answered as a user would.
+            Dim Versions As New List(Of String), Shown = ""
+            Using Reply As New Answers
+                Reply.Window(Of ScriptHistoryDlg)(Sub(History)
+                                                      Versions.AddRange(History.LstFiles.Items.Cast(Of String))
+                                                      History.BtnHistory.PerformClick()
+                                                      Shown = History.SciDiff.Text(ScintillaNET.Lexer.Null)
+                                                      History.BtnCancel.PerformClick()
+                                                  End Sub)
+                Dlg.btBuild.PerformClick()
+                Assert.Empty(Reply.Messages)
+                Assert.Equal("Running live", Dlg.LblStatus.Text)
+                Assert.Equal("Started with hello", Dlg.SciOutput.Text(ScintillaNET.Lexer.Null))
+                Assert.True(File.Exists(ScriptPath))
+
+                ' The saved edit is a version in the history dialog, shown against the current text.
+                WaitFor(Function() Directory.GetFiles(ScriptHistoryFolder, "Client_*.vb").Any)
+                Dlg.btHistory.PerformClick()
+            End Using
+            Assert.Single(Versions)
+            Assert.Contains("Print(""Started with "" & Greeting)", Shown)
+        Finally
+            StopScript()
+            ScriptDlg.Hide()
+            ProgramMode = Mode
+            SynchronizationContext.SetSynchronizationContext(Context)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CompileErrorIsShownAtItsLine()
+        Dim Context = SynchronizationContext.Current
+        Try
+            Dim Dlg = OpenEditor()
+            Dlg.SciMain.InsertText(Dlg.SciMain.Lines(1).Position,
+                                   "Sub Script_Start()" & vbLf & "Dim Count As Integer = Counted" & vbLf & "End Sub" & vbLf)
+            WaitFor(Function() Dlg.LVErrors.Items.Count > 0)
+
+            ' The error list: text, number, file, line (1-based), kind; and the marked line.
+            Dim Item = Dlg.LVErrors.Items(0)
+            Assert.StartsWith("'Counted' is not declared.", Item.Text)
+            Assert.Equal({"BC30451", "Main script", "3", "Error"}, Item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text))
+            Assert.StartsWith("'Counted' is not declared.", Dlg.SciMain.Lines(2).AnnotationText)
+        Finally
+            ScriptDlg.Hide()
+            SynchronizationContext.SetSynchronizationContext(Context)
+        End Try
+    End Sub
+
+    ' The older script editor, which nothing opens, constructs, shows and loads the script.
+    <Fact>
+    Public Sub OlderScriptEditorOpensWithTheScript()
+        Using Frm As New IScriptFrm
+            Frm.Show()
+            Application.DoEvents()
+            Assert.True(Frm.Visible)
+            Assert.StartsWith("Module Scripting", Frm.MainEdit.SourceCode)
+        End Using
+    End Sub
+
+    ' The licence gate: in main mode a script runs only with a subscription.
+    <Fact>
+    Public Sub ScriptsNeedASubscriptionInMainMode()
+        Dim Mode = ProgramMode
+        ProgramMode = ProgramEnum.Main
+        Try
+            Assert.Equal(MngAccount.LevelEnum.None, MngAccount.RegStatus.Level)
+            StartScript()
+            Assert.False(Compiler.IsRunning)
+            Assert.True(ScriptDlg.btPause.Checked)
+            Assert.Equal("Script paused", ScriptDlg.LblStatus.Text)
+        Finally
+            ScriptDlg.btPause.Checked = False
+            ProgramMode = Mode
+        End Try
+    End Sub
+End Class

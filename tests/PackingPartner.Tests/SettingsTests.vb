@@ -1,0 +1,115 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports GarteFen.PackingPartnerV3
+Imports Xunit
+
+''' <summary>
+''' Settings (S6): the settings dialog SettingsDlg (Tools > Settings) and the settings file IniCls.
+''' </summary>
+Public Class SettingsTests
+
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath, "pp-settings-" & Guid.NewGuid.ToString("N"))
+
+    ''' <summary>
+    ''' Before each test: this class's data folder (other classes point the variable at theirs).
+    ''' </summary>
+    Sub New()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
+        CreateAppFolders()
+    End Sub
+
+    <Fact>
+    Public Sub SettingsDialogShowsItsPagesAndSavesToSettingsIni()
+        Dim Before = Ini.ToString, RegFile = Ini.RegFile
+        Dim Reply As New Answers
+        Try
+            ' The start: settings.ini as installed in the data folder, loaded; the main window
+            ' caches the settings and its record tab loads the records (its questions answered).
+            Ini.RegFile = AppFolder & "\settings.ini"
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.ini"), Ini.RegFile, True)
+            Ini.LoadSettings()
+            CacheGlobals()
+            RecordTab.ReloadArchive()
+            RecordTab.ReloadCurrent()
+
+            MainFrm.mnSettings.PerformClick()
+            Application.DoEvents()
+            Dim Dlg = Application.OpenForms.OfType(Of SettingsDlg).Single
+            Assert.True(Dlg.Visible)
+            Assert.Equal(13, Dlg.tbOptions.TabPages.Count)
+            ' A click on the tab bar's Email button (the strip raises ItemClicked on a mouse click).
+            Dim Email = Dlg.TabBar.Items.Cast(Of ToolStripItem).Single(Function(Item) Item.Text = "Email")
+            GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(Dlg.TabBar, {New ToolStripItemClickedEventArgs(Email)})
+            Application.DoEvents()
+            Assert.Same(Dlg.tpEmail, Dlg.tbOptions.SelectedTab)
+
+            Dlg.Email_Host.Text = "smtp.example.com"
+            Dlg.Email_Password.Text = "s3cret"
+            Dlg.Records_MatchSKU.Checked = True
+            Dlg.BtnSave.PerformClick()
+            Assert.False(Dlg.Visible)
+
+            ' The file holds the values; the password only encrypted.
+            Dim Text = File.ReadAllText(Ini.RegFile)
+            Assert.Contains("Host=smtp.example.com", Text)
+            Assert.DoesNotContain("s3cret", Text)
+            Dim Back As New IniCls
+            Back.LoadSettings()
+            Assert.Equal("smtp.example.com", Back.Str("Email", "Host"))
+            Assert.Equal("s3cret", Back.Enc("Email", "Password"))
+            Assert.True(Back("Records", "MatchSKU"))
+        Finally
+            Reply.Dispose()
+            Ini.RegFile = RegFile
+            Ini.LoadSections(Before)
+        End Try
+    End Sub
+
+    ' A save and a load keep sections and values: names match without regard to case, line breaks
+    ' survive, numbered sections are renumbered in order.
+    <Fact>
+    Public Sub SettingsFileKeepsSectionsAndValues()
+        Dim FileName = Path.GetTempFileName
+        File.WriteAllText(FileName, "[System]" & vbCrLf & "Ident=A" & vbCrLf)
+        Dim Settings As New IniCls With {.RegFile = FileName}
+        Settings.LoadSettings()
+        Settings.Str("Sender", "Address") = "1 High St" & vbCrLf & "Town"
+        Settings.Int("Trail", "KeepFor") = 12
+        Settings("Records", "MatchSKU") = True
+        Settings.Str("Printer_10", "Name") = "Labels"
+        Settings.Str("Printer_2", "Name") = "Invoices"
+        Settings.SaveSettings()
+
+        Dim Back As New IniCls With {.RegFile = FileName}
+        Back.LoadSettings()
+        Assert.Equal("A", Back.Str("system", "IDENT"))
+        Assert.Equal("1 High St" & vbCrLf & "Town", Back.Str("Sender", "Address"))
+        Assert.Equal(12, Back.Int("Trail", "KeepFor"))
+        Assert.True(Back("Records", "MatchSKU"))
+        Assert.Equal("Labels", Back.Str("Printer_1", "Name"))
+        Assert.Equal("Invoices", Back.Str("Printer_2", "Name"))
+        Assert.False(Back.SectionExists("Printer_10"))
+        File.Delete(FileName)
+    End Sub
+
+    ' Missing, empty and unreadable values give the caller's default; deleted ones are gone.
+    <Fact>
+    Public Sub MissingEmptyAndUnreadableValuesGiveTheDefault()
+        Dim Settings As New IniCls
+        Settings.LoadSections("[Options]" & vbLf & "KeepRecent=" & vbLf & "Count=many" & vbLf & "Flag=yes" & vbLf &
+                              "[Email]" & vbLf & "Password=plain")
+        Assert.Equal(2, Settings.Int("Options", "KeepRecent", 2))
+        Assert.True(Settings.ValueExists("Options", "KeepRecent"))
+        Assert.Equal(5, Settings.Int("Options", "Count", 5))
+        Assert.Equal("x", Settings.Str("Nowhere", "Name", "x"))
+        Assert.True(Settings("Options", "Flag"))
+        Assert.True(Settings("Options", "Missing", True))
+        Assert.Equal("", Settings.Enc("Email", "Password"))
+
+        Settings.DeleteValue("Options", "Flag")
+        Settings.DeleteSection("Email")
+        Assert.False(Settings.ValueExists("Options", "Flag"))
+        Assert.DoesNotContain("[Email]", Settings.ToString)
+    End Sub
+End Class

@@ -1,0 +1,206 @@
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports GarteFen.PackingPartnerV3
+Imports Xunit
+
+''' <summary>
+''' The program's starts through MainProgram.Main, as the program runs: main mode to the main
+''' window, client mode to the packing station, a second copy, and the account gate they leave.
+''' Each start runs in an AppDomain of its own, so the program's singletons (MainFrm, the tabs, Ini)
+''' are new there and the other tests' copies stay as they are; its settings and records go to a
+''' fresh ApplicationData holding the shipped settings.ini, as the README's start puts it there.
+''' The connection check and the account server (which refuses) are answered by the stand-ins of
+''' stubs/ServiceHosts.
+''' </summary>
+Public Class StartTests
+
+  ''' <summary>
+  ''' One start of the program in its AppDomain. Its UI thread runs MainProgram.Main; a timer on that
+  ''' thread notes what the program shows and answers it: a message box with its last button (OK,
+  ''' or No), the station's connection dialog with Close, and the main window, once its tabs are in
+  ''' and the splash is gone, by closing it. While Hold is set the station's dialog is left open.
+  ''' </summary>
+  Public Class StartRun
+    Inherits MarshalByRefObject
+
+    Public Hold As Boolean
+    Private ReadOnly Seen As New List(Of String)
+    Private ReadOnly Asked As New List(Of String)
+    Private Hosts As ServiceHosts.HostServer
+    Private UI As Thread
+
+    Public Sub Start(Args As String())
+      Hosts = New ServiceHosts.HostServer
+      Hosts.Add("www.msftncsi.com", Function(Request) New ServiceHosts.HostReply("Microsoft NCSI", 200, "text/plain"))
+      Dim Account As New ServiceHosts.ExpressCollect
+      Hosts.Add("account.vendor.example", AddressOf Account.Serve)
+      UI = New Thread(
+        Sub()
+          Using Watch As New Windows.Forms.Timer With {.Interval = 200}
+            AddHandler Watch.Tick, AddressOf Look
+            Watch.Start()
+            MainProgram.Main(Args)
+          End Using
+        End Sub) With {.IsBackground = True}
+      UI.SetApartmentState(ApartmentState.STA)
+      UI.Start()
+    End Sub
+
+    ''' <summary>Whether the program has shown something that starts with Text.</summary>
+    Public Function Saw(Text As String) As Boolean
+      SyncLock Seen
+        Return Seen.Any(Function(Item) Item.StartsWith(Text))
+      End SyncLock
+    End Function
+
+    ''' <summary>
+    ''' Waits up to Seconds for Main to return; gives what was shown, then "ended" when it returned,
+    ''' then the hosts the program asked.
+    ''' </summary>
+    Public Function Finish(Seconds As Integer) As String()
+      Dim Ended = UI.Join(Seconds * 1000)
+      Hosts.Dispose()
+      SyncLock Seen
+        Return Seen.Concat(If(Ended, {"ended"}, {})).Concat(Hosts.Received.Select(Function(R) "asked " & R.Host).Distinct).ToArray
+      End SyncLock
+    End Function
+
+    Private Sub Note(Text As String)
+      SyncLock Seen
+        Seen.Add(Text)
+      End SyncLock
+    End Sub
+
+    Private Sub Look(sender As Object, e As EventArgs)
+      If Application.OpenForms.OfType(Of SplScreen).Any(Function(F) F.Visible) AndAlso Not Saw("splash") Then Note("splash")
+      For Each Box In Application.OpenForms.OfType(Of MessageDlg).Where(Function(F) F.Visible).ToArray
+        Note("message: " & Box.LblCaption.Text)
+        Box.pnButtons.Items.OfType(Of ToolStripDropDownButton).Last(Function(B) B.Visible).PerformClick()
+      Next
+      For Each Dlg In Application.OpenForms.OfType(Of ClientDlg).Where(Function(F) F.Visible).ToArray
+        If Not Saw("station: " & Dlg.LabTitle.Text) Then Note("station: " & Dlg.LabTitle.Text)
+        If Not Hold Then Dlg.btnCancel.PerformClick()
+      Next
+      Dim Main = Application.OpenForms.OfType(Of IMainFrm).FirstOrDefault(Function(F) F.Visible)
+      If Main IsNot Nothing AndAlso Not Application.OpenForms.OfType(Of SplScreen).Any Then
+        If Not Saw("main window") Then
+          Note("main window: " & Main.Text)
+          Note("tabs: " & String.Join(",", Main.tsTabs.Items.OfType(Of TabButton).Select(Function(B) B.Tab.GetType.Name)))
+          Note($"tool strip {Main.tsTools.Visible}, status strip {Main.sBar.Visible}")
+          Note($"level {MngAccount.RegStatus.Level}, Express {MngAccount.CheckFeatureValid("Express")}, Reports {MngAccount.CheckFeatureValid("Reports")}")
+        End If
+        ' A tab still reading its files holds the window open: it is asked again on the next tick.
+        Main.Close()
+      End If
+    End Sub
+  End Class
+
+  ''' <summary>
+  ''' An AppDomain for one start, with ApplicationData in a new folder that holds the shipped
+  ''' settings.ini (or, with NewData False, the one in use). Unloading it ends the start's
+  ''' instance (mutex, loopback port).
+  ''' </summary>
+  Private Class ProgramDomain
+    Implements IDisposable
+    Public ReadOnly Run As StartRun
+    Private ReadOnly Domain As AppDomain
+    Private ReadOnly SavedConfig As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+
+    Sub New(Optional NewData As Boolean = True)
+      If NewData Then
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath, Path.GetRandomFileName))
+        Dim Folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "GarteFen Software", "Packing Partner")
+        Directory.CreateDirectory(Folder)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.ini"), Path.Combine(Folder, "settings.ini"))
+      End If
+      Domain = AppDomain.CreateDomain("Start", Nothing, AppDomain.CurrentDomain.SetupInformation)
+      Run = CType(Domain.CreateInstanceAndUnwrap(GetType(StartRun).Assembly.FullName, GetType(StartRun).FullName), StartRun)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+      Try
+        AppDomain.Unload(Domain)
+      Catch ex As CannotUnloadAppDomainException
+      End Try
+      Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", SavedConfig)
+    End Sub
+  End Class
+
+  ' Main mode: the account check reaches the refusing account server, the program says so and goes
+  ' on at level None to the main window with its seven tabs, tool strip and status strip, and the
+  ' splash closes once every tab has loaded.
+  <Fact>
+  Public Sub MainModeReachesTheMainWindow()
+    Using Start As New ProgramDomain
+      Start.Run.Start({})
+      Dim Seen = Start.Run.Finish(90)
+      Assert.Contains("asked www.msftncsi.com", Seen)
+      Assert.Contains("asked account.vendor.example", Seen)
+      Assert.Equal("splash", Seen.First)
+      Assert.Contains(Seen, Function(S) S.StartsWith("message: Error checking account status"))
+      Assert.Contains("tabs: RecordFrm,LayoutFrm,BrowseFrm,ExpressFrm,AccountFrm,OrderFrm,ReportFrm", Seen)
+      Assert.Contains("tool strip True, status strip True", Seen)
+      Assert.Contains("level None, Express False, Reports False", Seen)
+      Assert.Contains("ended", Seen)
+    End Using
+  End Sub
+
+  ' Client mode: the station asks the account server for its connection, which is refused; it asks
+  ' for a connection code, and closing that dialog closes the station and ends the program.
+  <Fact>
+  Public Sub ClientModeEndsWhenTheAccountServerRefuses()
+    Using Start As New ProgramDomain
+      Start.Run.Start({"client"})
+      Dim Seen = Start.Run.Finish(60)
+      Assert.Contains("asked account.vendor.example", Seen)
+      Assert.Contains("station: Connect Packing Station", Seen)
+      Assert.DoesNotContain(Seen, Function(S) S.StartsWith("message:"))
+      Assert.Contains("ended", Seen)
+    End Using
+  End Sub
+
+  ' A second copy in the same mode ends at once, showing nothing, while the first holds the
+  ' instance.
+  <Fact>
+  Public Sub SecondCopyEnds()
+    Using First As New ProgramDomain
+      First.Run.Hold = True
+      First.Run.Start({"client"})
+      Dim Wait = Stopwatch.StartNew
+      Do Until First.Run.Saw("station:") OrElse Wait.Elapsed.TotalSeconds > 60
+        Thread.Sleep(100)
+      Loop
+      Assert.True(First.Run.Saw("station:"), "the first copy did not start")
+      Using Second As New ProgramDomain(NewData:=False)
+        Second.Run.Start({"client"})
+        Assert.Equal({"ended"}, Second.Run.Finish(10))
+      End Using
+      First.Run.Hold = False
+      Assert.Contains("ended", First.Run.Finish(30))
+    End Using
+  End Sub
+
+  ' The account server refuses (its stand-in always does): the status the program reloads from it
+  ' stays at level None, and CheckFeatureValid refuses every feature it gates.
+  <Fact>
+  Public Sub FeatureGateRefusesAtLevelNone()
+    Dim Saved = MngAccount.RegStatus
+    Dim Account As New ServiceHosts.ExpressCollect
+    Using Hosts As New ServiceHosts.HostServer
+      Hosts.Add("account.vendor.example", AddressOf Account.Serve)
+      Try
+        MngAccount.RegStatus = Nothing
+        MngAccount.ReloadRegStatus()
+        Assert.Contains(Hosts.Received, Function(R) R.Host = "account.vendor.example")
+        Assert.Equal(MngAccount.LevelEnum.None, MngAccount.RegStatus.Level)
+        For Each Feature In {"Express", "Orders", "Emails", "Syncing", "Import", "Export", "Reports", "Scripts"}
+          Assert.False(MngAccount.CheckFeatureValid(Feature), Feature)
+        Next
+      Finally
+        MngAccount.RegStatus = Saved
+      End Try
+    End Using
+  End Sub
+
+End Class
