@@ -32,6 +32,12 @@ Private Sub TSDropMenu_DropDownItemClicked(sender As Object, e As ToolStripItemC
     Text = e.ClickedItem.Text
 End Sub
 
+Private Sub Menu_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles Menu.ItemClicked
+    ' Mono raises DropDownItemClicked only for a drop-down the button made itself, not for this
+    ' menu set in its place, so the menu's clicks are handed on there (Windows raises it already).
+    If Environment.OSVersion.Platform <> PlatformID.Win32NT Then OnDropDownItemClicked(e)
+End Sub
+
 Private Sub TSDropMenu_DropDownOpening(sender As Object, e As EventArgs) Handles Me.DropDownOpening
     For Each i As ToolStripItem In Menu.Items
         ' Highlights the item matching the current button text each time the menu opens.

@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Threading
 Imports System.Windows.Forms
 Imports GarteFen.PackingPartnerV3
@@ -38,7 +37,7 @@ Public Class LayoutTests
   ''' while it works.
   ''' </summary>
   Private Shared Sub SelectReportsTab()
-    If MainFrm.ActiveTab Is Nothing Then MainFrm.SelectTab(IMainFrm.TabEnum.Reports)
+    MainFrm.SelectTab(IMainFrm.TabEnum.Reports)
   End Sub
 
   ''' <summary> Runs the window's messages for a while. </summary>
@@ -70,8 +69,9 @@ Public Class LayoutTests
 
   ' The main window hosts each tab inside its panel (IMainFrm_Load): the layout and report tabs
   ' load to the end, their tool strips come to rest (the layout tab's input boxes and Mono's
-  ' tool strip layout once resized each other for ever), and the report button builds a report
-  ' and shows its title although the view has no page to show it in.
+  ' tool strip layout once resized each other for ever), a report picked from its menu offers
+  ' its sort options, and the report button builds it and shows its title although the view has
+  ' no page to show it in.
   <Fact>
   Public Sub LayoutAndReportTabsOpenInTheMainWindow()
     CreateAppFolders()
@@ -98,14 +98,18 @@ Public Class LayoutTests
           Next
           Host.Show()
           Pump(1000)
-          Report.cbReport.Text = "Product Sales"
+          ' A report is picked as a click in its menu picks it: the menu raises ItemClicked.
+          Dim Menu = Report.cbReport.DropDown
+          Dim Pick = Menu.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "Product Sales")
+          GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(Menu, {New ToolStripItemClickedEventArgs(Pick)})
           Report.btReport.PerformClick()
         End Sub)
       Assert.Empty(Errors)
       Assert.InRange(Resizes, 0, 40)
       Assert.Contains("{SaleID}", Texts(Layout.mnRecord))
       Assert.Contains("{DelName}", Texts(Layout.mnDelivery))
-      Assert.Contains("Product Sales", Texts(Report.cbReport))
+      Assert.Contains("SKU", Texts(Report.cbOptions))
       Assert.StartsWith("Sales for 0 products in GBP", Report.lbInfo.Text)
     End Using
   End Sub

@@ -13,17 +13,17 @@ Imports Xunit
 Public Class RecordScreenTests
 
     Shared Sub New()
-        ' The run's own data folder (tests/run gives each run one); never the user's.
-        If Environment.GetEnvironmentVariable("XDG_CONFIG_HOME") Is Nothing Then
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath, "pp-tests-" & Guid.NewGuid.ToString("N")))
-        End If
+        RecordData.UseHome()
         ' What the start and the main window's load do.
-        CreateAppFolders()
         CacheGlobals()
         ' An empty view would otherwise ask to change to the next view with records.
         Ini.Str("Options", "ChangeView") = "Never"
         ' The record screen's actions run with the main window's active tab (its progress).
         If MainFrm.ActiveTab Is Nothing Then MainFrm.SelectTab(IMainFrm.TabEnum.Records)
+    End Sub
+
+    Public Sub New()
+        RecordData.UseHome()
     End Sub
 
     ''' <summary>
@@ -237,7 +237,7 @@ Public Class RecordScreenTests
         Records(0).Invoice.Items(0) = New ItemStruct With {.Title = "Lamp", .Quantity = 1, .Cost = 10, .Total = 10}
         Records(2).Invoice.Items(0) = New ItemStruct With {.Title = "Lamp", .Quantity = 2, .Cost = 7, .Total = 14}
         Records(0).Invoice.Total = 13 : Records(2).Invoice.Total = 17
-        SetIndex(Records)
+        Collected(Records)
         CombineMod.CombineAndIndexRecords(Records)
         Assert.Equal(2, Records.Length)
         Dim Combined = Records.Single(Function(r) r.IsCombined)
@@ -257,10 +257,11 @@ Public Class RecordScreenTests
         RecordTab.ReloadArchive()
         RecordTab.ReloadCurrent()
         OrdersTab.Show()
-        Dim Until = Now.AddSeconds(5)
+        Dim Until = Now.AddSeconds(20)
         Do While Now < Until AndAlso Not OrdersTab.Enabled
             Application.DoEvents()
         Loop
+        Assert.True(OrdersTab.Enabled)
         WriteSerial(ProductMod.ProductFile, {New ProductMod.ProductStruct With {.SKU = "W-1", .Title = "Blue widget", .SaleValue = 4.5D, .TaxRate = 20}})
         ProductMod.LoadProducts()
 

@@ -10,12 +10,8 @@ Imports Xunit
 ''' </summary>
 Public Class RecordTests
 
-    Shared Sub New()
-        ' The program keeps its data under the user's application data; the tests use their own.
-        If Environment.GetEnvironmentVariable("XDG_CONFIG_HOME") Is Nothing Then
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath, "pp-tests-" & Guid.NewGuid.ToString("N")))
-        End If
-        CreateAppFolders()
+    Public Sub New()
+        RecordData.UseHome()
     End Sub
 
     Private Shared Function Sale(Id As String, State As TrailStateEnum, Optional Packing As PackingStateEnum = PackingStateEnum.None) As RecordStruct
@@ -142,3 +138,20 @@ Public Class RecordTests
     End Sub
 
 End Class
+
+''' <summary>
+''' The data folder (the program's application data) of both record test classes. Other test
+''' classes move XDG_CONFIG_HOME, so it is set again before each test: ArchiveMod keeps the week's
+''' records in memory while the Luid counter (count.value) is per folder, so records archived in
+''' two folders would get the same Luids.
+''' </summary>
+Friend Module RecordData
+
+    Private ReadOnly Home As String = Path.Combine(Path.GetTempPath, "pp-tests-" & Guid.NewGuid.ToString("N"))
+
+    Friend Sub UseHome()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Home)
+        CreateAppFolders()
+    End Sub
+
+End Module

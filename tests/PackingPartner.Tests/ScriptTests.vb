@@ -45,8 +45,16 @@ Public Class ScriptTests
         ' A new script, and the test compile its loading starts (one runs at a time).
         Compiler.RefAssembly = Nothing
         ScriptDlg.SciMain.Text(ScintillaNET.Lexer.Vb) = NewScript
-        WaitFor(Function() Compiler.RefAssembly IsNot Nothing)
+        WaitFor(Function() Compiler.RefAssembly IsNot Nothing AndAlso CompileIdle())
         Return ScriptDlg
+    End Function
+
+    ''' <summary>
+    ''' The editor's background compile has ended (while one runs, an edit starts no other).
+    ''' </summary>
+    Private Shared Function CompileIdle() As Boolean
+        Dim Worker = GetType(CompileCls).GetField("_BGCompile", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Compiler)
+        Return Not CType(Worker, System.ComponentModel.BackgroundWorker).IsBusy
     End Function
 
     <Fact>
@@ -61,7 +69,7 @@ Public Class ScriptTests
             Compiler.RefAssembly = Nothing
             Dlg.SciMain.InsertText(Dlg.SciMain.Lines(1).Position,
                                    "Sub Script_Start()" & vbLf & "Print(""Started with "" & Greeting)" & vbLf & "End Sub" & vbLf)
-            WaitFor(Function() Compiler.RefAssembly IsNot Nothing)
+            WaitFor(Function() Compiler.RefAssembly IsNot Nothing AndAlso CompileIdle())
             Assert.Empty(Dlg.LVErrors.Items)
 
             ' The build's messages and the history dialog are answered as a user would.

@@ -22,6 +22,10 @@ Public Class SettingsTests
     Public Sub SettingsDialogShowsItsPagesAndSavesToSettingsIni()
         Dim Before = Ini.ToString, RegFile = Ini.RegFile
         Dim Reply As New Answers
+        ' As the program's start does: an exception in a window is logged (Mono's default would
+        ' close every window).
+        Dim Logged As Threading.ThreadExceptionEventHandler = Sub(Sender, e) WriteCatch(e.Exception, "Thread Exception")
+        AddHandler Application.ThreadException, Logged
         Try
             ' The start: settings.ini as installed in the data folder, loaded; the main window
             ' caches the settings and its record tab loads the records (its questions answered).
@@ -60,6 +64,7 @@ Public Class SettingsTests
             Assert.Equal("s3cret", Back.Enc("Email", "Password"))
             Assert.True(Back("Records", "MatchSKU"))
         Finally
+            RemoveHandler Application.ThreadException, Logged
             Reply.Dispose()
             Ini.RegFile = RegFile
             Ini.LoadSections(Before)
