@@ -138,7 +138,7 @@ Friend Class HTMLList
     Get
       ' Only the rendered text counts, so edits to Name or Data that leave the visible text alone
       ' do not mark the list changed.
-      Return CheckSum <> MD5Uni(Body.InnerText)
+      Return CheckSum <> MD5Uni(Body?.InnerText)
     End Get
   End Property
 
@@ -176,7 +176,7 @@ Friend Class HTMLList
   End Sub
 
   Public Sub ClearChanged()
-    CheckSum = MD5Uni(Body.InnerText)
+    CheckSum = MD5Uni(Body?.InnerText)
   End Sub
 
   Public Sub ClearItems()

@@ -181,6 +181,7 @@ Friend Class Settings
     End Sub
 
     Friend Sub FilterSettings(ByVal Text As String, ByVal Invert As Boolean)
+        If HTDoc Is Nothing Then Exit Sub
         MSHTMLMod.FilterRows(TableSection, Text, Invert)
         Dim ShowRows As Boolean = False, LastHead As HTMLTableRow = Nothing
         For Each R As HTMLTableRow In TableSection.rows
@@ -253,6 +254,7 @@ Friend Class Settings
     Private ReadOnly Property ItemValues As String
         Get
             Dim Str As String = ""
+            If HTDoc Is Nothing Then Return ""
             For Each Rw As IHTMLTableRow In TableSection.rows
                 ' Only setting rows have a first cell with colspan 1. Prefixing rowIndex makes
                 ' equal values in different positions hash differently. The MD5 is compared with
@@ -403,7 +405,8 @@ Friend Class Settings
     End Sub
 
     Private Sub ShowSettings()
-
+        ' Mono's WebBrowser has no engine, so no page: the settings grid stays blank.
+        If wbView.Document Is Nothing Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
 
         Dim A As String(), ID As String = "", V As String = "", T As String = "", VL As String = "", F As String = "", H As String = "", R As String = ""

@@ -34,6 +34,18 @@ Public Class TabForm : Inherits HelpForm
     End Property
 
     ''' <summary>
+    ''' A tab is disabled while it works (progress, file reads). Mono's WebBrowser has no engine:
+    ''' a browser first used after another one was disposed throws from the Refresh that the change
+    ''' runs on it. The tab's change stands; its browsers stay blank as they are.
+    ''' </summary>
+    Protected Overrides Sub OnEnabledChanged(e As EventArgs)
+        Try
+            MyBase.OnEnabledChanged(e)
+        Catch ex As NullReferenceException When Environment.OSVersion.Platform <> PlatformID.Win32NT
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Builds one Keys value from the key and its modifiers, e.g. Ctrl+Shift+P gives Keys.P Or
     ''' Keys.Control Or Keys.Shift. The tab's own strip is tried before the main toolbar.
     ''' </summary>
