@@ -543,7 +543,8 @@ Namespace WinForms
             If Not _IsBrowserInitialized Then
                 _IsBrowserInitialized = True
                 RaiseEvent IsBrowserInitializedChanged(Me, EventArgs.Empty)
-                If _Address > "" Then Queue(_Address, BrowserCore.Move.New)
+                ' As Chromium's, the first page starts once the control is created (Created set).
+                If _Address > "" Then BeginInvoke(Sub() Queue(_Address, BrowserCore.Move.New))
             End If
         End Sub
 
