@@ -747,6 +747,8 @@ L0:
 
   Public Sub SetHeader(Header As TableLayoutPanel, Doc As HtmlDocument)
     Dim I As Integer
+    ' Mono's WebBrowser has no engine, so no document: the header keeps its labels.
+    If Doc Is Nothing Then Exit Sub
 
     Header.SuspendLayout()
     Header.Width = Doc.Body.ClientRectangle.Width

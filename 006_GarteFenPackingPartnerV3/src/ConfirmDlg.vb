@@ -256,7 +256,8 @@ Public Class ConfirmDlg
 
     Private Sub ConfirmDlg_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-        RemoveHandler Me.HTDoc.Click, DocumentClick
+        ' No document under Mono, whose WebBrowser has no engine.
+        If Me.HTDoc IsNot Nothing Then RemoveHandler Me.HTDoc.Click, DocumentClick
 
     End Sub
 

@@ -258,7 +258,8 @@ Friend Class EditEmailDlg
 
     Private Sub EditEmailDlg_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Only the body HTML is compared. Edits to subject, sender fields, plain text or layout do
-        ' not trigger this prompt.
+        ' not trigger this prompt. Mono's WebBrowser has no engine, so no document to compare.
+        If Doc Is Nothing Then Exit Sub
         If CheckSum <> MD5Uni(Doc.body.innerHTML) Then
             Select Case Msg.Show(FileTitle(FilePath) & " has changed, save the changes?", "", "", ExtMsgBox.MsgButtons.YesNoCancel, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
                 ' Button1 saves and lets the form close, and Button3 keeps it open. Button2 closes

@@ -266,7 +266,8 @@ Friend Class EmailDlg
 
     Private Sub EditEmailDlg_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Only the body HTML is compared. Changing the subject, sender boxes or plain text alone
-        ' does not bring up this prompt.
+        ' does not bring up this prompt. Mono's WebBrowser has no engine, so no document to compare.
+        If Doc Is Nothing Then Exit Sub
         If CheckSum <> MD5Uni(Doc.body.innerHTML) Then
             Select Case Msg.Show(FileTitle(FilePath) & " has changed, save the changes?", "", "", ExtMsgBox.MsgButtons.YesNoCancel, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
                 ' Button1 saves and closes, Button3 keeps the form open, and any other answer

@@ -44,7 +44,8 @@ Friend Class HTMLList
 
   Public Overrides ReadOnly Property Focused As Boolean
     Get
-      Return MSWeb.Document.Focused
+      ' No document under Mono, whose WebBrowser has no engine.
+      Return MSWeb.Document IsNot Nothing AndAlso MSWeb.Document.Focused
     End Get
   End Property
 

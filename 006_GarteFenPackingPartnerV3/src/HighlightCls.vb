@@ -121,6 +121,8 @@ Friend Class HighlightCls
 
     Friend Function GetChecked(Optional ByVal All As Boolean = False) As Integer
         Dim Elm As HTMLInputElement
+        ' No document under Mono, whose WebBrowser has no engine: nothing is checked.
+        If MSDoc Is Nothing Then Return 0
 
         For Each Elm In CType(MSDoc, DispHTMLDocument).getElementsByName("check")
             If All Or CType(Elm, DispHTMLInputElement).parentElement.parentElement.style.display = "" Then
