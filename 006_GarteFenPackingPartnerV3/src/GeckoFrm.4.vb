@@ -14,7 +14,7 @@ Partial Public Class GeckoFrm
     Tab = &H2
   End Enum
 
-  Private FindNodes As List(Of GeckoHtmlElement)
+  Private FindNodes As New List(Of GeckoHtmlElement)
   Private FindIndex As Integer
 
   Private Sub QueryLastPage()

@@ -92,14 +92,17 @@ Partial Public Class GeckoFrm
         End Try
     End Sub
 
-    ''' <summary>The browser screen whose tab shows this form (this form's tab bar).</summary>
+    ''' <summary>
+    ''' The browser screen whose tab shows this form (this form's tab bar); before the form is in
+    ''' a tab, the open browser screen that makes it.
+    ''' </summary>
     Private ReadOnly Property BrowseTab As IBrowseFrm
         Get
             Dim Host As Control = Parent
             Do Until Host Is Nothing OrElse TypeOf Host Is IBrowseFrm
                 Host = Host.Parent
             Loop
-            Return Host
+            Return If(Host, Application.OpenForms.OfType(Of IBrowseFrm).FirstOrDefault)
         End Get
     End Property
 

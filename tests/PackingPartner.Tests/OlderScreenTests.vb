@@ -1,0 +1,36 @@
+Imports System.Windows.Forms
+Imports GarteFen.PackingPartnerV3
+Imports Xunit
+
+''' <summary>
+''' The older screens, which the current tabs replaced and nothing in the program opens: each
+''' constructs and shows.
+''' </summary>
+Public Class OlderScreenTests
+
+    Shared Sub New()
+        RecordData.UseHome()
+        CacheGlobals()
+    End Sub
+
+    <Fact>
+    Public Sub OlderScreensConstructAndShow()
+        For Each Screen In {GetType(IOrderFrm), GetType(IExpressFrm), GetType(IDashFrm), GetType(IStockFrm),
+                            GetType(CEFTabFrm), GetType(CEFForm), GetType(AccountCEF),
+                            GetType(HelpViewFrm)}
+            Using Frm = CType(Activator.CreateInstance(Screen), Form)
+                Frm.Show()
+                Application.DoEvents()
+                Assert.True(Frm.Visible, Screen.Name)
+            End Using
+        Next
+        ' The tray panel hides once shown; its tray menu shows it.
+        Using Frm As New IDesktopFrm
+            Frm.Show()
+            Application.DoEvents()
+            Assert.False(Frm.Visible)
+            Frm.MenShow.PerformClick()
+            Assert.True(Frm.Visible)
+        End Using
+    End Sub
+End Class
