@@ -67,6 +67,13 @@ Public Module PDFImageMod
         End If
     End Function
 
+    ''' <summary>The reader that label PDFs sent as base64 text (GLS) are rendered through.</summary>
+    Friend PDFJS As New PDFLibNet.PDFWrapper
+
+    Public Function LoadBase64(ByVal PDF As PDFLibNet.PDFWrapper, ByVal Data As String, Optional RenderDPI As Integer = 200) As Boolean
+        Return LoadStream(PDF, New MemoryStream(Convert.FromBase64String(Data)), RenderDPI)
+    End Function
+
     Public Function LoadStream(ByVal PDF As PDFLibNet.PDFWrapper, ByVal Stream As Stream, Optional RenderDPI As Integer = 200) As Boolean
         Try
             If PDF.LoadPDF(Stream) Then
