@@ -130,7 +130,9 @@ Public Class TabControl
         Dim Form As Form = Page.Form
         Form.TopLevel = False
         Form.FormBorderStyle = FormBorderStyle.None
-        Form.Dock = DockStyle.Fill
+        ' The caller pins the form's size to ClientArea; docking a form inside a control loops in
+        ' Mono's window-state handling.
+        Form.Location = Point.Empty
         ClientPanel.Controls.Add(Form)
         TabStrip.Controls.Add(Page)
         Form.Visible = False

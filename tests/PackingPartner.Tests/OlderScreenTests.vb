@@ -32,5 +32,12 @@ Public Class OlderScreenTests
             Frm.MenShow.PerformClick()
             Assert.True(Frm.Visible)
         End Using
+        ' The older browser screen opens its start page in a tab of its own Gecko form.
+        Using Frm As New IBrowseFrm
+            Frm.Show()
+            Application.DoEvents()
+            Assert.Equal(1, Frm.Tabs.TabPages.Count)
+            Assert.True(Frm.Tabs.TabPages.SelectedTab.GeckoFrm.Visible)
+        End Using
     End Sub
 End Class
