@@ -561,10 +561,11 @@ Repeat:
     End Function
 
     ''' <summary>
-    ''' The text resource of that name (an export template).
+    ''' The export template of that name: {Name}.txt in the resource folder, which
+    ''' EditResourceText edits; "" when there is none.
     ''' </summary>
     Private Function ResourceText(Name As String) As String
-        Return My.Resources.ResourceManager.GetString(Name)
+        Return ReadText(ResourceFolder & Name & ".txt")
     End Function
 
     ''' <summary>
