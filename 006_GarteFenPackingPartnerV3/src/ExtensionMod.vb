@@ -13,7 +13,6 @@ Public Module ExtensionMod
 #Region " Constants "
   Friend Const LF As String = vbLf
   Friend Const CrLf As String = vbCrLf
-  Friend Const DQ As String = """"
   Friend Const aSlash As Char = "\"c
   Friend Const aQuote As Char = """"c
   Friend Const a7Bit As Char = ChrW(127)
@@ -46,9 +45,7 @@ Public Module ExtensionMod
   ''' </summary>
   <Extension>
   Public Function Left(Text As String, Find As String, Optional FromRight As Boolean = False) As String
-    If Text Is Nothing Then Return ""
-    Dim Pos = If(FromRight, Text.LastIndexOf(Find), Text.IndexOf(Find))
-    Return If(Pos < 0, Text, Text.Substring(0, Pos))
+    Return If(Text Is Nothing, "", LeftExc(Text, Find, FromRight))
   End Function
 
   <Extension>
@@ -61,9 +58,7 @@ Public Module ExtensionMod
   ''' </summary>
   <Extension>
   Public Function Right(Text As String, Find As String) As String
-    If Text Is Nothing Then Return ""
-    Dim Pos = Text.LastIndexOf(Find)
-    Return If(Pos < 0, Text, Text.Substring(Pos + Find.Length))
+    Return If(Text Is Nothing, "", RightExc(Text, Find))
   End Function
 
   <Extension>
@@ -77,7 +72,6 @@ Public Module ExtensionMod
   ''' </summary>
   <Extension>
   Public Function Mid(Text As String, StartAt As String, Optional UpTo As String = vbCrLf) As String
-    If Text Is Nothing Then Return ""
     Return MidExc(Text, StartAt, UpTo)
   End Function
 
@@ -368,7 +362,7 @@ Public Module ExtensionMod
   End Function
 
   Public Function FormEncode(Text As String) As String
-    Return WebUtility.UrlEncode(If(Text, ""))
+    Return UrlEncode(Text)
   End Function
 
   ''' <summary>
@@ -473,7 +467,7 @@ Public Module ExtensionMod
   ''' </summary>
   <Extension>
   Public Function ToCur(Text As String) As Decimal
-    Return Math.Round(Nval(If(Text, "")), 2)
+    Return ToDec(Text, 2)
   End Function
 
   ''' <summary>
@@ -529,7 +523,7 @@ Public Module ExtensionMod
 
   <Extension>
   Public Function fWgt(Value As Decimal, Optional Pattern As String = "0.000") As String
-    Return Format(Value, Pattern)
+    Return fKgs(Value, Pattern)
   End Function
 
   ''' <summary>
@@ -597,7 +591,7 @@ Public Module ExtensionMod
 
   <Extension>
   Public Function IsNull(Value As Date) As Boolean
-    Return Value = Date.MinValue
+    Return IsBlank(Value)
   End Function
 
   ''' <summary>
@@ -673,17 +667,23 @@ Public Module ExtensionMod
   End Function
 
   ''' <summary>
+  ''' The UK time zone, found on the first ToUKDate.
+  ''' </summary>
+  Private UKZone As TimeZoneInfo
+
+  ''' <summary>
   ''' A UTC time as UK local time.
   ''' </summary>
   <Extension>
   Public Function ToUKDate(Value As Date) As Date
-    Dim UK As TimeZoneInfo
-    Try
-      UK = TimeZoneInfo.FindSystemTimeZoneById("Europe/London")
-    Catch ex As TimeZoneNotFoundException
-      UK = TimeZoneInfo.FindSystemTimeZoneById("GMT Standard Time")
-    End Try
-    Return TimeZoneInfo.ConvertTimeFromUtc(Date.SpecifyKind(Value, DateTimeKind.Unspecified), UK)
+    If UKZone Is Nothing Then
+      Try
+        UKZone = TimeZoneInfo.FindSystemTimeZoneById("Europe/London")
+      Catch ex As TimeZoneNotFoundException
+        UKZone = TimeZoneInfo.FindSystemTimeZoneById("GMT Standard Time")
+      End Try
+    End If
+    Return TimeZoneInfo.ConvertTimeFromUtc(Date.SpecifyKind(Value, DateTimeKind.Unspecified), UKZone)
   End Function
 
   Private ReadOnly Epoch As New Date(1970, 1, 1, 0, 0, 0, DateTimeKind.Utc)

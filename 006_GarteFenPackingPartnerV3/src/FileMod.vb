@@ -558,10 +558,6 @@ Public Module FileMod
     End Try
   End Function
 
-  Public Function ExportUTF8(FilePath As String, Text As String) As Boolean
-    Return ExportText(FilePath, Text, True)
-  End Function
-
   ''' <summary>
   ''' Reads a delimited file into lines of columns. FileType "CSV" splits on commas, "TAB" (or
   ''' "TSV", "TXT") on tabs; "Type" takes the delimiter from the file's extension.

@@ -129,9 +129,6 @@ Public Module ImagesMod
     If Img = "" Then Return ""
     If Regex.IsMatch(Img, "^\w+$") Then Return $"{ResourceFolder()}{Img}.png".ToUrl
     Dim FilePath = CachePath(Img)
-    If FilePath = Img Then
-      Return If(FileExists(Img), Img.ToUrl, Img)
-    End If
     Return If(FileExists(FilePath), FilePath.ToUrl, Img)
   End Function
 

@@ -32,10 +32,6 @@ Module Interop
   End Function
 
   <DllImport("user32.dll")>
-  Friend Function PostMessage(hWnd As IntPtr, Msg As Integer, wParam As IntPtr, lParam As IntPtr) As Boolean
-  End Function
-
-  <DllImport("user32.dll")>
   Friend Function PostMessage(hWnd As IntPtr, Msg As Integer, wParam As Integer, lParam As Integer) As Boolean
   End Function
 

@@ -74,10 +74,6 @@ Public Module LoggingMod
     Log.AddLogItem($"Failed in {Caller}: {Data}")
   End Sub
 
-  Friend Sub WriteEnter(Optional Text As String = "", <CallerMemberName> Optional Caller As String = "")
-    Log.AddLogItem($"Enter {Caller} {Text}".Trim)
-  End Sub
-
   Friend Sub WriteLeave(Optional Text As String = "", <CallerMemberName> Optional Caller As String = "")
     Log.AddLogItem($"Leave {Caller} {Text}".Trim)
   End Sub

@@ -107,13 +107,9 @@ Public Module SecurityMod
     End Try
   End Function
 
-  Private Function Hex(Hash As Byte()) As String
-    Return String.Concat(Hash.Select(Function(b) b.ToString("x2")))
-  End Function
-
   Public Function MD5Bytes(Data As Byte()) As String
     Using Hasher As MD5 = MD5.Create
-      Return Hex(Hasher.ComputeHash(Data))
+      Return ToHex(Hasher.ComputeHash(Data))
     End Using
   End Function
 
