@@ -19,7 +19,7 @@ Friend Class RequestHandler
     End Function
 
     Protected Overrides Function GetAuthCredentials(ChromiumWebBrowser As IWebBrowser, Browser As IBrowser, OriginUrl As String, IsProxy As Boolean, Host As String, Port As Integer, Realm As String, Scheme As String, Callback As IAuthCallback) As Boolean
-        Dim View = TryCast(GetDOMBase(ChromiumWebBrowser), DOMView)
+        Dim View = GetDOMView(ChromiumWebBrowser)
         If View Is Nothing Then Return False
         View.TryBeginInvoke(Sub() View.ShowAuth(Callback))
         Return True
@@ -44,7 +44,7 @@ Friend Class LifeSpanHandler
     Inherits CefSharp.Handler.LifeSpanHandler
 
     Protected Overrides Function OnBeforePopup(ChromiumWebBrowser As IWebBrowser, Browser As IBrowser, Frame As IFrame, TargetUrl As String, TargetFrameName As String, TargetDisposition As WindowOpenDisposition, UserGesture As Boolean, PopupFeatures As IPopupFeatures, WindowInfo As IWindowInfo, BrowserSettings As IBrowserSettings, ByRef NoJavascriptAccess As Boolean, ByRef NewBrowser As IWebBrowser) As Boolean
-        Dim View = TryCast(GetDOMBase(ChromiumWebBrowser), DOMView)
+        Dim View = GetDOMView(ChromiumWebBrowser)
         If View Is Nothing Then Return False
         Dim Handled = False
         View.TryInvoke(Sub() Handled = View.OpenPopup(TargetUrl, TargetFrameName, TargetDisposition, PopupFeatures))
@@ -61,7 +61,7 @@ Friend Class MenuHandler
     Inherits CefSharp.Handler.ContextMenuHandler
 
     Protected Overrides Sub OnBeforeContextMenu(ChromiumWebBrowser As IWebBrowser, Browser As IBrowser, Frame As IFrame, Parameters As IContextMenuParams, Model As IMenuModel)
-        Dim View = TryCast(GetDOMBase(ChromiumWebBrowser), DOMView)
+        Dim View = GetDOMView(ChromiumWebBrowser)
         If View Is Nothing Then Return
         Dim Clear = False
         View.TryInvoke(Sub() Clear = View.OnContextMenu(Parameters))
@@ -74,7 +74,7 @@ Friend Class DownloadHandler
     Inherits CefSharp.Handler.DownloadHandler
 
     Protected Overrides Sub OnBeforeDownload(ChromiumWebBrowser As IWebBrowser, Browser As IBrowser, DownloadItem As DownloadItem, Callback As IBeforeDownloadCallback)
-        Dim Bar = TryCast(GetDOMBase(ChromiumWebBrowser), DOMView)?.DownloadBar
+        Dim Bar = GetDOMView(ChromiumWebBrowser)?.DownloadBar
         If Bar Is Nothing Then
             Callback.Continue("", True)
         Else
@@ -83,7 +83,7 @@ Friend Class DownloadHandler
     End Sub
 
     Protected Overrides Sub OnDownloadUpdated(ChromiumWebBrowser As IWebBrowser, Browser As IBrowser, DownloadItem As DownloadItem, Callback As IDownloadItemCallback)
-        TryCast(GetDOMBase(ChromiumWebBrowser), DOMView)?.DownloadBar?.OnDownloadUpdate(DownloadItem, Callback)
+        GetDOMView(ChromiumWebBrowser)?.DownloadBar?.OnDownloadUpdate(DownloadItem, Callback)
     End Sub
 End Class
 
@@ -92,7 +92,7 @@ Friend Class JsDialogHandler
     Inherits CefSharp.Handler.JsDialogHandler
 
     Protected Overrides Function OnJSDialog(ChromiumWebBrowser As IWebBrowser, Browser As IBrowser, OriginUrl As String, DialogType As CefJsDialogType, MessageText As String, DefaultPromptText As String, Callback As IJsDialogCallback, ByRef SuppressMessage As Boolean) As Boolean
-        Dim View = TryCast(GetDOMBase(ChromiumWebBrowser), DOMView)
+        Dim View = GetDOMView(ChromiumWebBrowser)
         If View Is Nothing Then Return False
         Dim Handled = False
         View.TryInvoke(Sub() Handled = View.OnJSDialog(OriginUrl, DialogType, MessageText, DefaultPromptText, Callback))

@@ -336,7 +336,7 @@ Module Locals
         Return Epoch.AddMilliseconds(Milliseconds)
     End Function
     Public Function GetDOMView(Browser As IWebBrowser) As DOMView
-        Return CType(CType(Browser, ChromiumWebBrowser).Parent, DOMView)
+        Return TryCast(GetDOMBase(Browser), DOMView)
     End Function
     Public Function GetPassword(ByRef Item As Structures.AutoFillItem) As String
         If Utilities.Decrypter Is Nothing Then Return Item.PassValue
