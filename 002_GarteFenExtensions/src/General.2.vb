@@ -8,8 +8,6 @@ Imports System.Reflection
 ''' </summary>
 Partial Module General
 
-    Private ReadOnly OnWindows As Boolean = (Environment.OSVersion.Platform = PlatformID.Win32NT)
-
     ''' <summary>
     ''' Rounded outline, 2 px corner radius, that tool-strip hosts fill and draw round their control.
     ''' </summary>

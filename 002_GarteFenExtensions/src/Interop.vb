@@ -9,7 +9,7 @@ Friend Module Interop
         ShowNA = 8
     End Enum
 
-    Private ReadOnly OnWindows As Boolean = (Environment.OSVersion.Platform = PlatformID.Win32NT)
+    Friend ReadOnly OnWindows As Boolean = (Environment.OSVersion.Platform = PlatformID.Win32NT)
 
     Private Declare Function NativeShowWindow Lib "user32.dll" Alias "ShowWindow" (ByVal hWnd As IntPtr, ByVal nCmdShow As ShowWindowCommands) As Boolean
     Private Declare Auto Function NativeSetWindowLong Lib "user32.dll" Alias "SetWindowLong" (ByVal hWnd As IntPtr, ByVal nIndex As Integer, ByVal dwNewLong As IntPtr) As IntPtr

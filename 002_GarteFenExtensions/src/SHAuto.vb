@@ -24,7 +24,8 @@ Public Class SHAuto
             .Items.AddRange(List)
             ' The item that is the word, else the first that starts with it; -1 (none) when no
             ' item starts with the word.
-            .SelectedIndex = If(.FindStringExact(AutoWord) >= 0, .FindStringExact(AutoWord), .FindString(AutoWord))
+            Dim Exact As Integer = .FindStringExact(AutoWord)
+            .SelectedIndex = If(Exact >= 0, Exact, .FindString(AutoWord))
             .EndUpdate()
         End With
     End Sub

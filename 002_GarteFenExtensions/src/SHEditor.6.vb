@@ -436,11 +436,7 @@ Partial Public Class SHEditor
         Graphics.FillRectangle(Colour, 2, CInt(cWide + (Line - 1) * Scale), pbScrollY.Width - 4, 2)
     End Sub
 
-    Private Sub pbScrollY_MouseDown(sender As Object, e As MouseEventArgs) Handles pbScrollY.MouseDown
-        If e.Button = MouseButtons.Left Then ScrollToY(e.Y)
-    End Sub
-
-    Private Sub pbScrollY_MouseMove(sender As Object, e As MouseEventArgs) Handles pbScrollY.MouseMove
+    Private Sub pbScrollY_MouseDownMove(sender As Object, e As MouseEventArgs) Handles pbScrollY.MouseDown, pbScrollY.MouseMove
         If e.Button = MouseButtons.Left Then ScrollToY(e.Y)
     End Sub
 
@@ -460,11 +456,7 @@ Partial Public Class SHEditor
         End If
     End Sub
 
-    Private Sub pbScrollX_MouseDown(sender As Object, e As MouseEventArgs) Handles pbScrollX.MouseDown
-        If e.Button = MouseButtons.Left Then ScrollToX(e.X)
-    End Sub
-
-    Private Sub pbScrollX_MouseMove(sender As Object, e As MouseEventArgs) Handles pbScrollX.MouseMove
+    Private Sub pbScrollX_MouseDownMove(sender As Object, e As MouseEventArgs) Handles pbScrollX.MouseDown, pbScrollX.MouseMove
         If e.Button = MouseButtons.Left Then ScrollToX(e.X)
     End Sub
 
@@ -523,7 +515,6 @@ Partial Public Class RichTextBoxEx
     ''' </summary>
     Friend EventMask As Integer = -1
 
-    Private Shared ReadOnly OnWindows As Boolean = (Environment.OSVersion.Platform = PlatformID.Win32NT)
     Private Shared ReadOnly ControlWord As New Regex("\G\\([a-z]+)(-?\d*) ?")
 
     Protected Overrides Sub OnSelectionChanged(e As EventArgs)

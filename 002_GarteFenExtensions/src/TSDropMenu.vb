@@ -35,7 +35,7 @@ End Sub
 Private Sub Menu_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles Menu.ItemClicked
     ' Mono raises DropDownItemClicked only for a drop-down the button made itself, not for this
     ' menu set in its place, so the menu's clicks are handed on there (Windows raises it already).
-    If Environment.OSVersion.Platform <> PlatformID.Win32NT Then OnDropDownItemClicked(e)
+    If Not OnWindows Then OnDropDownItemClicked(e)
 End Sub
 
 Private Sub TSDropMenu_DropDownOpening(sender As Object, e As EventArgs) Handles Me.DropDownOpening
