@@ -15,25 +15,13 @@ Public Class FXBrowser
 
         If Observe Then
             AddMessageEventListener("PP_Changed", Sub(Data As String) RaiseEvent DocumentChanged())
-            Evaluate("if(!window.PP_Observer){window.PP_Observer=new MutationObserver(function(){" &
-                     "let ev=document.createEvent('MessageEvent');ev.initMessageEvent('PP_Changed',false,false,null);" &
-                     "document.dispatchEvent(ev)})};PP_Observer.observe(document.body,{childList:true,subtree:true})")
+            ExecScript(Window, "if(!window.PP_Observer){window.PP_Observer=new MutationObserver(function(){" &
+                               "let ev=document.createEvent('MessageEvent');ev.initMessageEvent('PP_Changed',false,false,null);" &
+                               "document.dispatchEvent(ev)})};PP_Observer.observe(document.body,{childList:true,subtree:true})")
         Else
-            Evaluate("if(window.PP_Observer)PP_Observer.disconnect()")
+            ExecScript(Window, "if(window.PP_Observer)PP_Observer.disconnect()")
         End If
 
     End Sub
-
-    Private Function Evaluate(Script As String) As String
-
-        Try
-            Using Context As New Gecko.AutoJSContext(Window)
-                Return Context.EvaluateScript(Script).ToString
-            End Using
-        Catch ex As Exception
-            Return ex.Message
-        End Try
-
-    End Function
 
 End Class

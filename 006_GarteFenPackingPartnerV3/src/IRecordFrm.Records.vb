@@ -82,13 +82,13 @@ Partial Public Class IRecordFrm
         Return Nothing
     End Function
 
+    ''' <summary>EnumReprint, and a new label: the count raised, label and track number cleared.</summary>
     Friend Function EnumResend(ByRef Record As RecordStruct, Row As HTMLTableRow) As Boolean
-        ResetStatus(Record.Status, ViewMode = ViewModeEnum.Archive)
+        EnumReprint(Record, Row)
         ' Each resend raises the count; label and track number are cleared so new ones are made.
         Record.Status.SendCount += 1
         Record.Carrier.Label = ""
         Record.Carrier.TrackNo = ""
-        Record.Carrier.Saved = False
         LookupMod.AddLookupToRecord(Record, True)
         Return Nothing
     End Function

@@ -428,34 +428,37 @@ Partial Public Module RecordMod
     ''' </summary>
     Public Sub SortRecords(ByRef Records() As RecordStruct, Optional Reindex As Boolean = True, Optional Invert As Boolean = False)
         If Records Is Nothing Then Exit Sub
-        Dim Sorted = If(Invert,
-                        Records.OrderByDescending(Function(r) If(r.SortText, ""), StringComparer.Ordinal),
-                        Records.OrderBy(Function(r) If(r.SortText, ""), StringComparer.Ordinal)).ToArray
-        Array.Copy(Sorted, Records, Sorted.Length)
+        SortInPlace(Records, Function(r) r.SortText, Invert)
         If Reindex Then SetIndex(Records)
     End Sub
 
     ''' <summary>Orders the items by SortText, in place, and renumbers Index.</summary>
     Public Sub SortItems(ByRef Items() As ItemStruct, Optional Invert As Boolean = False)
         If Items Is Nothing Then Exit Sub
-        Dim Sorted = If(Invert,
-                        Items.OrderByDescending(Function(i) If(i.SortText, ""), StringComparer.Ordinal),
-                        Items.OrderBy(Function(i) If(i.SortText, ""), StringComparer.Ordinal)).ToArray
-        Array.Copy(Sorted, Items, Sorted.Length)
+        SortInPlace(Items, Function(i) i.SortText, Invert)
         SetIndex(Items)
     End Sub
 
     ''' <summary>Orders records by Luid, so those of one archive file come together.</summary>
     Public Sub SortByLuid(ByRef Records() As RecordStruct)
         If Records Is Nothing Then Exit Sub
-        Dim Sorted = Records.OrderBy(Function(r) If(r.Luid, ""), StringComparer.Ordinal).ToArray
-        Array.Copy(Sorted, Records, Sorted.Length)
+        SortInPlace(Records, Function(r) r.Luid)
     End Sub
 
     Public Sub SortByLuid(ByRef Updates() As DespatchMod.UpdateStruct)
         If Updates Is Nothing Then Exit Sub
-        Dim Sorted = Updates.OrderBy(Function(u) If(u.Luid, ""), StringComparer.Ordinal).ToArray
-        Array.Copy(Sorted, Updates, Sorted.Length)
+        SortInPlace(Updates, Function(u) u.Luid)
+    End Sub
+
+    ''' <summary>
+    ''' Orders Values in place by their Key (ordinal, Nothing as ""; falling when Invert); values
+    ''' with equal keys keep their order.
+    ''' </summary>
+    Private Sub SortInPlace(Of T)(Values() As T, Key As Func(Of T, String), Optional Invert As Boolean = False)
+        Dim Sorted = If(Invert,
+                        Values.OrderByDescending(Function(v) If(Key(v), ""), StringComparer.Ordinal),
+                        Values.OrderBy(Function(v) If(Key(v), ""), StringComparer.Ordinal)).ToArray
+        Array.Copy(Sorted, Values, Sorted.Length)
     End Sub
 #End Region
 

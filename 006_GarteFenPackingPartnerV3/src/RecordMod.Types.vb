@@ -347,13 +347,13 @@ Partial Public Module RecordMod
 
         Public ReadOnly Property CostX As Decimal
             Get
-                Return ExcTax(Cost, TaxRate)
+                Return CollectMod.VAT.Exc(Cost, TaxRate)
             End Get
         End Property
 
         Public ReadOnly Property TotalX As Decimal
             Get
-                Return ExcTax(Total, TaxRate)
+                Return CollectMod.VAT.Exc(Total, TaxRate)
             End Get
         End Property
 
@@ -460,7 +460,7 @@ Partial Public Module RecordMod
 
         Public ReadOnly Property SubTotalX As Decimal
             Get
-                Return ExcTax(SubTotal, TaxRate)
+                Return CollectMod.VAT.Exc(SubTotal, TaxRate)
             End Get
         End Property
 
@@ -1024,11 +1024,6 @@ Partial Public Module RecordMod
     Friend Function BarParts(Text As String) As String()
         If String.IsNullOrEmpty(Text) Then Return {""}
         Return Text.Split({"||"}, StringSplitOptions.None)
-    End Function
-
-    ''' <summary>A value with tax taken out: 120 at 20% gives 100.</summary>
-    Friend Function ExcTax(IncValue As Decimal, TaxRate As Decimal) As Decimal
-        Return IncValue / (1 + TaxRate / 100)
     End Function
 
     <Serializable>
