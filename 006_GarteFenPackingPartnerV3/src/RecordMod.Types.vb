@@ -1009,8 +1009,9 @@ Partial Public Module RecordMod
             Return Copy
         End Function
 
+        ''' <summary>This record alone in an array, with Index 0 (its position there).</summary>
         Public Function ToArray() As RecordStruct()
-            Return {Me}
+            Return RecordMod.ToArray(Me)
         End Function
 
         Private Shared Function Parts(Text As String) As String()
