@@ -70,10 +70,8 @@ End Interface
 Public Class WindowInfo
     Implements IWindowInfo
 
-    Friend ParentHandle As IntPtr
-
+    ''' <summary>No native window is made here, so the parent is not kept.</summary>
     Public Sub SetAsChild(ParentHandle As IntPtr) Implements IWindowInfo.SetAsChild
-        Me.ParentHandle = ParentHandle
     End Sub
 End Class
 
@@ -263,7 +261,6 @@ Friend Class BrowserCore
     Friend Loading As Boolean
     Friend Disposed As Boolean
     Friend DevToolsShown As Boolean
-    Friend ReadOnly Words As New List(Of String)
 
     Friend Enum Move
     [New]
@@ -420,10 +417,8 @@ Friend Class BrowserCore
         If ClearSelection Then Answer("getSelection().removeAllRanges()")
     End Sub
 
+    ''' <summary>There is no spell checker here to take the word.</summary>
     Public Sub AddWordToDictionary(Word As String) Implements IBrowserHost.AddWordToDictionary
-        SyncLock Words
-            If Not Words.Contains(Word) Then Words.Add(Word)
-        End SyncLock
     End Sub
 
     Public Sub ReplaceMisspelling(Word As String) Implements IBrowserHost.ReplaceMisspelling

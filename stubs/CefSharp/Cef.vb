@@ -69,7 +69,6 @@ Public Class CefSettings
     Public Property UserAgent As String = ""
     Public Property UserAgentProduct As String = ""
     Public ReadOnly Property CefCommandLineArgs As New CommandLineArgDictionary
-    Public ReadOnly Property CefCustomSchemes As New List(Of CefCustomScheme)
 
     Public Sub DisableGpuAcceleration()
         If Not CefCommandLineArgs.ContainsKey("disable-gpu") Then CefCommandLineArgs.Add("disable-gpu")
@@ -79,8 +78,8 @@ Public Class CefSettings
         If Not CefCommandLineArgs.ContainsKey("enable-print-preview") Then CefCommandLineArgs.Add("enable-print-preview")
     End Sub
 
+    ''' <summary>No engine requests pages here, so the scheme is not kept.</summary>
     Public Sub RegisterScheme(Scheme As CefCustomScheme)
-        CefCustomSchemes.Add(Scheme)
     End Sub
 End Class
 

@@ -11,7 +11,6 @@ Namespace DevTools
 
     Public Class DevToolsMethodResponse
         Public Property Success As Boolean
-        Public Property ResponseAsJsonString As String
     End Class
 
     ''' <summary>Sends DevTools methods to one browser.</summary>
@@ -31,9 +30,7 @@ Namespace DevTools
         Public Function ExecuteDevToolsMethodAsync(Method As String, Optional Parameters As IDictionary(Of String, Object) = Nothing) As Task(Of DevToolsMethodResponse)
             Dim Text = $"{Method} {New JavaScriptSerializer().Serialize(If(Parameters, New Dictionary(Of String, Object)))}"
             Return Owner.EvaluateScriptAsync(Text).ContinueWith(
-                Function(T) New DevToolsMethodResponse With {
-                    .Success = T.Result.Success,
-                    .ResponseAsJsonString = New JavaScriptSerializer().Serialize(T.Result.Result)})
+                Function(T) New DevToolsMethodResponse With {.Success = T.Result.Success})
         End Function
 
         Friend Function EvaluateAsync(Expression As String) As Task(Of JavascriptResponse)

@@ -11,15 +11,11 @@ Namespace SchemeHandler
         Public ReadOnly Property RootFolder As String
         Public ReadOnly Property SchemeName As String
         Public ReadOnly Property HostName As String
-        Public ReadOnly Property DefaultPage As String
-        Public ReadOnly Property ResourceFileShare As FileShare
 
         Public Sub New(RootFolder As String, Optional SchemeName As String = Nothing, Optional HostName As String = Nothing, Optional DefaultPage As String = "index.html", Optional ResourceFileShare As FileShare = FileShare.Read)
             Me.RootFolder = RootFolder
             Me.SchemeName = SchemeName
             Me.HostName = HostName
-            Me.DefaultPage = DefaultPage
-            Me.ResourceFileShare = ResourceFileShare
         End Sub
     End Class
 

@@ -168,19 +168,14 @@ Public Class GeckoWebBrowser
     Public Event Load As EventHandler(Of DomEventArgs)
     Public Event DocumentCompleted As EventHandler(Of GeckoDocumentCompletedEventArgs)
     Public Event DocumentTitleChanged As EventHandler
-    Public Event StatusTextChanged As EventHandler
     Public Event SecurityStateChanged As EventHandler
-    Public Event CanGoBackChanged As EventHandler
-    Public Event CanGoForwardChanged As EventHandler
     Public Event ProgressChanged As EventHandler(Of GeckoProgressEventArgs)
     Public Event CreateWindow As EventHandler(Of GeckoCreateWindowEventArgs)
     Public Event ConsoleMessage As EventHandler(Of ConsoleMessageEventArgs)
-    Public Event ObserveHttpModifyRequest As EventHandler(Of GeckoObserveHttpModifyRequestEventArgs)
     Public Event DomClick As EventHandler(Of DomMouseEventArgs)
     Public Event DomMouseDown As EventHandler(Of DomMouseEventArgs)
     Public Event DomMouseUp As EventHandler(Of DomMouseEventArgs)
     Public Event DomMouseOver As EventHandler(Of DomMouseEventArgs)
-    Public Event DomMouseMove As EventHandler(Of DomMouseEventArgs)
     Public Event DomContextMenu As EventHandler(Of DomMouseEventArgs)
     Public Event DomKeyDown As EventHandler(Of DomKeyEventArgs)
     Public Event DomKeyUp As EventHandler(Of DomKeyEventArgs)
@@ -191,7 +186,6 @@ Public Class GeckoWebBrowser
     Private ReadOnly _Window As New GeckoWindow(Nothing)
     Private ReadOnly History As New List(Of Uri)
     Private HistoryIndex As Integer = -1
-    Private ReadOnly Listeners As New Dictionary(Of String, Action(Of String))
     Private ContextFlags As UInteger
     Private ReadOnly Shell As New nsIDocShellImpl
 
@@ -205,8 +199,6 @@ Public Class GeckoWebBrowser
     Public Property FrameEventsPropagateToMainWindow As Boolean
     <DefaultValue(False)>
     Public Property UseHttpActivityObserver As Boolean
-    <DefaultValue(False)>
-    Public Property NoDefaultContextMenu As Boolean
 
     <Browsable(False)>
     Public ReadOnly Property Window As GeckoWindow
@@ -299,13 +291,8 @@ Public Class GeckoWebBrowser
         ContextFlags = Value
     End Sub
 
-    ''' <summary>Keeps a handler for message events of this name that the page dispatches.</summary>
+    ''' <summary>No page runs script here, so no message event is dispatched to the handler.</summary>
     Public Sub AddMessageEventListener(EventName As String, Action As Action(Of String))
-        Listeners(EventName) = Action
-    End Sub
-
-    Public Sub RemoveMessageEventListener(EventName As String)
-        Listeners.Remove(EventName)
     End Sub
 
     Public Function Navigate(Url As String) As Boolean
@@ -377,12 +364,11 @@ Public Class GeckoWebBrowser
 End Class
 
 ''' <summary>
-''' The document shell's content viewer: zoom and print preview mode are kept, nothing is drawn.
+''' The document shell's content viewer: nothing is drawn, so zoom and print preview mode change nothing.
 ''' </summary>
 Public Interface nsIContentViewer
     Sub SetPageMode(PageMode As Boolean, PrintSettings As nsIPrintSettings)
     Sub SetFullZoomAttribute(Value As Single)
-    Function GetFullZoomAttribute() As Single
 End Interface
 
 Public Interface nsIDocShell
@@ -399,8 +385,6 @@ End Class
 Friend Class nsIDocShellImpl
     Implements nsIDocShell, nsIContentViewer
 
-    Private Zoom As Single = 1.0F
-
     Public Function GetContentViewerAttribute() As nsIContentViewer Implements nsIDocShell.GetContentViewerAttribute
         Return Me
     End Function
@@ -409,11 +393,6 @@ Friend Class nsIDocShellImpl
     End Sub
 
     Public Sub SetFullZoomAttribute(Value As Single) Implements nsIContentViewer.SetFullZoomAttribute
-        Zoom = Value
     End Sub
-
-    Public Function GetFullZoomAttribute() As Single Implements nsIContentViewer.GetFullZoomAttribute
-        Return Zoom
-    End Function
 
 End Class

@@ -19,14 +19,9 @@ Public Class DomEventArgs
 
     Public Property Handled As Boolean
     Public Property Type As String = ""
-    Public ReadOnly Property PropagationStopped As Boolean
 
+    ''' <summary>Events go to no other element here, so there is nothing to stop.</summary>
     Public Sub StopPropagation()
-        _PropagationStopped = True
-    End Sub
-
-    Public Sub PreventDefault()
-        Handled = True
     End Sub
 
 End Class
@@ -39,13 +34,9 @@ Public Class DomMouseEventArgs
     End Sub
 
     Public Property ClientX As Integer
-    Public Property ClientY As Integer
-    Public Property ScreenX As Integer
-    Public Property ScreenY As Integer
     Public Property Button As GeckoMouseButton = GeckoMouseButton.None
     Public Property CtrlKey As Boolean
     Public Property ShiftKey As Boolean
-    Public Property AltKey As Boolean
 
 End Class
 
@@ -59,7 +50,6 @@ Public Class DomKeyEventArgs
     Public Property KeyCode As UInteger
     Public Property CtrlKey As Boolean
     Public Property ShiftKey As Boolean
-    Public Property AltKey As Boolean
 
 End Class
 

@@ -431,7 +431,6 @@ Friend Class PrintSettings
     Private MarginTop, MarginBottom, MarginLeft, MarginRight As Double
     Private Orientation As Integer
     Private ReadOnly Strings As New Dictionary(Of String, String)
-    Private ShowProgress As Boolean = True
 
     Friend Sub New()
         MarginTop = 0.5 : MarginBottom = 0.5 : MarginLeft = 0.5 : MarginRight = 0.5
@@ -491,7 +490,6 @@ Friend Class PrintSettings
         Value.SetData("")
     End Sub
     Public Sub SetShowPrintProgressAttribute(Value As Boolean) Implements nsIPrintSettings.SetShowPrintProgressAttribute
-        ShowProgress = Value
     End Sub
     Public Sub GetHeaderStrLeftAttribute(Value As nsAString) Implements nsIPrintSettings.GetHeaderStrLeftAttribute
         GetString("HeaderLeft", Value)

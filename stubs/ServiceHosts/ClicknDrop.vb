@@ -88,9 +88,7 @@ Public Class ClicknDrop
     Dim Found = Orders.Where(Function(o) Keys.Contains(CStr(o.Identifier)) OrElse Keys.Contains(o.Reference)).ToArray
     If Found.Length = 0 Then Return New HostReply("{""message"":""Order not found""}", 404)
     Dim Kind = If(Request.Query("documentType"), "postageLabel")
-    Dim Reply As New HostReply("", 200, "application/pdf")
-    Reply.Body = CarrierLabel.LabelsPdf(Found.Select(Function(o) o.Page(If(Kind = "postageLabel", "", Kind))))
-    Return Reply
+    Return New HostReply(CarrierLabel.LabelsPdf(Found.Select(Function(o) o.Page(If(Kind = "postageLabel", "", Kind)))), "application/pdf")
   End Function
 
   Private Shared Function Value(Data As Dictionary(Of String, Object), Name As String) As Object

@@ -26,15 +26,21 @@ Public Class HostRequest
 End Class
 
 Public Class HostReply
-  Public Status As Integer = 200
-  Public ContentType As String = "application/json"
-  Public Body As Byte() = {}
-  Public Headers As New Dictionary(Of String, String)
+  Public Status As Integer
+  Public ContentType As String
+  Public Body As Byte()
 
   Public Sub New(Optional Text As String = "", Optional Status As Integer = 200, Optional ContentType As String = "application/json")
     Me.Status = Status
     Me.ContentType = ContentType
     Body = Encoding.UTF8.GetBytes(Text)
+  End Sub
+
+  ''' <summary>A file: Body as it is, with status 200.</summary>
+  Public Sub New(Body As Byte(), ContentType As String)
+    Status = 200
+    Me.ContentType = ContentType
+    Me.Body = Body
   End Sub
 End Class
 
@@ -114,9 +120,6 @@ Public Class HostServer
     With Context.Response
       .StatusCode = Reply.Status
       .ContentType = Reply.ContentType
-      For Each Header In Reply.Headers
-        .Headers(Header.Key) = Header.Value
-      Next
       .ContentLength64 = Reply.Body.Length
       .OutputStream.Write(Reply.Body, 0, Reply.Body.Length)
       .Close()

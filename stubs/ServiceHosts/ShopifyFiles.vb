@@ -19,7 +19,7 @@ Public Class ShopifyFiles
       Case ".bmp" : Type = "image/bmp"
       Case Else : Type = "application/octet-stream"
     End Select
-    Return New HostReply("", 200, Type) With {.Body = Content}
+    Return New HostReply(Content, Type)
   End Function
 
 End Class

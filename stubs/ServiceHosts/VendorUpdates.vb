@@ -21,7 +21,7 @@ Public Class VendorUpdates
         Case ".txt"
           Return New HostReply($"; {Name}{vbCrLf}VERSION ""{Held.Version}""{vbCrLf}", 200, "text/plain")
         Case ".exe"
-          Return New HostReply("", 200, "application/octet-stream") With {.Body = Held.Installer}
+          Return New HostReply(Held.Installer, "application/octet-stream")
       End Select
     End If
     Return New HostReply("<html><body>404 Not Found</body></html>", 404, "text/html")

@@ -27,9 +27,7 @@ Public Class Yodel
     If Request.Method = "GET" AndAlso Request.Path.StartsWith("/NDServe/labels/") Then
       Dim Found = Jobs.FirstOrDefault(Function(j) Request.Path = $"/NDServe/labels/{j.Number}.pdf")
       If Found Is Nothing Then Return New HostReply("Not found", 404, "text/plain")
-      Dim Reply As New HostReply("", 200, "application/pdf")
-      Reply.Body = CarrierLabel.LabelPdf($"Yodel {Found.Tariff}", Found.Barcode, Found.Address)
-      Return Reply
+      Return New HostReply(CarrierLabel.LabelPdf($"Yodel {Found.Tariff}", Found.Barcode, Found.Address), "application/pdf")
     End If
     Return New HostReply("Not found", 404, "text/plain")
   End Function

@@ -1,5 +1,5 @@
 ' Stand-in for Microsoft.WindowsAPICodePack.Taskbar: the members 006 (TaskbarMod) calls. There is no
-' Windows taskbar button here, so the manager only keeps the state and value it is given.
+' Windows taskbar button here, so the progress it is given goes nowhere.
 Namespace Taskbar
 
     Public Enum TaskbarProgressBarState
@@ -11,16 +11,10 @@ Namespace Taskbar
 
         Public Shared ReadOnly Property Instance As New TaskbarManager
 
-        Private ProgressState As TaskbarProgressBarState
-        Private ProgressValue, ProgressMaximum As Integer
-
         Public Sub SetProgressState(State As TaskbarProgressBarState)
-            ProgressState = State
         End Sub
 
         Public Sub SetProgressValue(CurrentValue As Integer, MaximumValue As Integer)
-            ProgressValue = CurrentValue
-            ProgressMaximum = MaximumValue
         End Sub
 
     End Class

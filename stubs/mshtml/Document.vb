@@ -73,7 +73,6 @@ Public Interface IHTMLEventObj
     ReadOnly Property ctrlKey As Boolean
     ReadOnly Property altKey As Boolean
     Property returnValue As Object
-    Property cancelBubble As Boolean
 End Interface
 
 ''' <summary> Groups edits into one undo step. </summary>

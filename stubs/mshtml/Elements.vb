@@ -268,14 +268,6 @@ Public Interface HTMLImg
     Inherits DispHTMLImg
 End Interface
 
-Public Interface DispHTMLAnchorElement
-    Inherits IHTMLElement2, IHTMLDOMNode, IHTMLAnchorElement
-End Interface
-
-Public Interface HTMLAnchorElement
-    Inherits DispHTMLAnchorElement
-End Interface
-
 Public Interface DispHTMLDivElement
     Inherits IHTMLElement2, IHTMLDOMNode, IHTMLDivElement
 End Interface

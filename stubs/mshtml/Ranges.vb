@@ -10,7 +10,6 @@ Public Interface IHTMLTxtRange
     Sub collapse(Optional Start As Boolean = True)
     Function expand(Unit As String) As Boolean
     Function move(Unit As String, Optional Count As Integer = 1) As Integer
-    Function moveStart(Unit As String, Optional Count As Integer = 1) As Integer
     Function moveEnd(Unit As String, Optional Count As Integer = 1) As Integer
     Sub moveToElementText(element As IHTMLElement)
     Sub moveToPoint(x As Integer, y As Integer)
