@@ -1,8 +1,6 @@
 Imports System.Collections.Concurrent
 Imports System.Dynamic
 Imports System.Reflection
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
 Imports CefSharp.WinForms
 Imports CSBrowser
 Imports Xunit
@@ -50,53 +48,3 @@ Friend Class ReaderPage
         Return Result
     End Function
 End Class
-
-''' <summary>Runs each test body on one window thread with a message loop, as a WinForms program would.</summary>
-Friend Module UI
-
-    Private UIThread As Thread
-    Private Context As SynchronizationContext
-    Private ReadOnly Ready As New ManualResetEventSlim
-
-    Sub Run(Body As Action)
-        SyncLock Ready
-            If UIThread Is Nothing Then
-                UIThread = New Thread(Sub()
-                                          Context = New WindowsFormsSynchronizationContext
-                                          SynchronizationContext.SetSynchronizationContext(Context)
-                                          Ready.Set()
-                                          Application.Run()
-                                      End Sub) With {.IsBackground = True}
-                UIThread.SetApartmentState(ApartmentState.STA)
-                UIThread.Start()
-                Ready.Wait()
-            End If
-        End SyncLock
-        Dim Failure As Exception = Nothing
-        Using Done As New ManualResetEventSlim
-            Context.Post(Sub(State)
-                             Try
-                                 Body()
-                             Catch ex As Exception
-                                 Failure = ex
-                             Finally
-                                 Done.Set()
-                             End Try
-                         End Sub, Nothing)
-            If Not Done.Wait(120000) Then Throw New TimeoutException("The test body did not finish.")
-        End Using
-        If Failure IsNot Nothing Then ExceptionDispatchInfo.Capture(Failure).Throw()
-    End Sub
-
-    ''' <summary>Handles messages until Condition holds; False after TimeOut ms.</summary>
-    Function WaitFor(Condition As Func(Of Boolean), Optional TimeOut As Integer = 5000) As Boolean
-        Dim Watch = Stopwatch.StartNew
-        Do Until Condition()
-            If Watch.ElapsedMilliseconds > TimeOut Then Return False
-            Application.DoEvents()
-            Thread.Sleep(5)
-        Loop
-        Return True
-    End Function
-
-End Module

@@ -14,8 +14,7 @@ Imports Xunit
 Public Class CarrierTests
 
     Shared Sub New()
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath, "pp-tests-" & Guid.NewGuid.ToString("N")))
-        CreateAppFolders()
+        UseHome(Path.Combine(Path.GetTempPath, "pp-tests-" & Guid.NewGuid.ToString("N")))
         ' The sender, as the shipper settings hold it.
         For Each Pair In {"Company=Packing Co", "Name=Sam Sender", "Phone=01000 000000", "Email=sam@example.com", "Address1=2 Mill Lane",
                           "City=Upton", "County=Downshire", "Postcode=CD3 4EF", "ISO=GB"}

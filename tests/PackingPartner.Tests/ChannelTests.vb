@@ -251,11 +251,7 @@ Public Class ChannelTests
 
   ''' <summary>Handles the screens' messages until Done (20 seconds at most), and those it queued.</summary>
   Private Shared Sub Pump(Done As Func(Of Boolean))
-    Dim Watch = Stopwatch.StartNew
-    Do
-      Application.DoEvents()
-      Threading.Thread.Sleep(10)
-    Loop Until Done() OrElse Watch.ElapsedMilliseconds > 20000
+    PumpUntil(Done, 20)
     For n = 1 To 20
       Application.DoEvents()
     Next

@@ -40,15 +40,6 @@ Public Class LayoutTests
     MainFrm.SelectTab(IMainFrm.TabEnum.Reports)
   End Sub
 
-  ''' <summary> Runs the window's messages for a while. </summary>
-  Private Shared Sub Pump(Milliseconds As Integer)
-    Dim Watch = Stopwatch.StartNew
-    Do While Watch.ElapsedMilliseconds < Milliseconds
-      Application.DoEvents()
-      Thread.Sleep(5)
-    Loop
-  End Sub
-
   ''' <summary> Shows the forms and collects what goes to the program's unhandled-error handler. </summary>
   Private Shared Function ShowForms(Action As Action) As List(Of Exception)
     Dim Errors As New List(Of Exception)
@@ -97,7 +88,7 @@ Public Class LayoutTests
             Tab.Show()
           Next
           Host.Show()
-          Pump(1000)
+          PumpUntil(Function() False, 1)
           ' A report is picked as a click in its menu picks it: the menu raises ItemClicked.
           Dim Menu = Report.cbReport.DropDown
           Dim Pick = Menu.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "Product Sales")
@@ -125,14 +116,14 @@ Public Class LayoutTests
         Sub()
           Layout.Show()
           Report.Show()
-          Pump(500)
+          PumpUntil(Function() False, 0.5)
           Unticked = Layout.mnPerLabel.Image
           Layout.mnPerLabel.Checked = True
           Layout.mnBdrLeft.Checked = True
           Layout.msBdr3mm.Checked = True
           Layout.mnBdrStyle.ShowDropDown()
           Layout.mnBdrWidth.ShowDropDown()
-          Pump(200)
+          PumpUntil(Function() False, 0.2)
           Layout.mnBdrWidth.HideDropDown()
           Layout.mnBdrStyle.HideDropDown()
         End Sub)

@@ -12,8 +12,7 @@ Public Class OptionsTests
     Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath, "pp-options-" & Guid.NewGuid.ToString("N"))
 
     Sub New()
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
-        CreateAppFolders()
+        UseHome(Folder)
         CacheGlobals()
     End Sub
 

@@ -72,11 +72,7 @@ Public Class RecordScreenTests
     ''' change, before the current file is written again.
     ''' </summary>
     Private Shared Sub Settle()
-        Dim Until = Now.AddSeconds(1.5)
-        Do While Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
+        PumpUntil(Function() False, 1.5)
     End Sub
 
     ''' <summary>
@@ -126,10 +122,7 @@ Public Class RecordScreenTests
         WriteRecords(CurrFile, {})
         Using Frm As New IRecordFrm
             Frm.Show()
-            Dim Until = Now.AddSeconds(3)
-            Do While Now < Until
-                Application.DoEvents()
-            Loop
+            PumpUntil(Function() False, 3)
             ' With no records none of the tick counts can be chosen.
             Frm.btSelect.ShowDropDown()
             Assert.All(Frm.btSelect.DropDownItems.OfType(Of ToolStripMenuItem), Sub(Item) Assert.False(Item.Enabled))
@@ -257,10 +250,7 @@ Public Class RecordScreenTests
         RecordTab.ReloadArchive()
         RecordTab.ReloadCurrent()
         OrdersTab.Show()
-        Dim Until = Now.AddSeconds(20)
-        Do While Now < Until AndAlso Not OrdersTab.Enabled
-            Application.DoEvents()
-        Loop
+        PumpUntil(Function() OrdersTab.Enabled, 20)
         Assert.True(OrdersTab.Enabled)
         WriteSerial(ProductMod.ProductFile, {New ProductMod.ProductStruct With {.SKU = "W-1", .Title = "Blue widget", .SaleValue = 4.5D, .TaxRate = 20}})
         ProductMod.LoadProducts()

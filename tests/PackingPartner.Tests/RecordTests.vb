@@ -143,15 +143,30 @@ End Class
 ''' The data folder (the program's application data) of both record test classes. Other test
 ''' classes move XDG_CONFIG_HOME, so it is set again before each test: ArchiveMod keeps the week's
 ''' records in memory while the Luid counter (count.value) is per folder, so records archived in
-''' two folders would get the same Luids.
+''' two folders would get the same Luids. UseHome(Folder) and PumpUntil serve the other test
+''' classes too.
 ''' </summary>
 Friend Module RecordData
 
     Private ReadOnly Home As String = Path.Combine(Path.GetTempPath, "pp-tests-" & Guid.NewGuid.ToString("N"))
 
     Friend Sub UseHome()
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Home)
+        UseHome(Home)
+    End Sub
+
+    ''' <summary>Points the program's data folder (XDG_CONFIG_HOME) at Folder and makes its folders.</summary>
+    Friend Sub UseHome(Folder As String)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
         CreateAppFolders()
+    End Sub
+
+    ''' <summary>Handles the window messages until Done holds or Seconds have passed.</summary>
+    Friend Sub PumpUntil(Done As Func(Of Boolean), Seconds As Double)
+        Dim Limit = Now.AddSeconds(Seconds)
+        Do Until Done() OrElse Now > Limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
     End Sub
 
 End Module

@@ -19,21 +19,11 @@ Public Class ScriptTests
     ''' Before each test: this class's data folder (other classes point the variable at theirs).
     ''' </summary>
     Sub New()
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
-        CreateAppFolders()
+        UseHome(Folder)
     End Sub
 
     ''' <summary> The text a new script starts with (ReadScript with no script file). </summary>
     Private Const NewScript As String = "Module Scripting" & vbLf & "End Module"
-
-    ''' <summary> Pumps the window messages until Done holds (at most a minute). </summary>
-    Private Shared Sub WaitFor(Done As Func(Of Boolean))
-        Dim Limit = Now.AddMinutes(1)
-        Do Until Done() OrElse Now > Limit
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-    End Sub
 
     ''' <summary>
     ''' Opens the script editor as the main window's Tools > Scripts does, with the window thread's
@@ -45,7 +35,7 @@ Public Class ScriptTests
         ' A new script, and the test compile its loading starts (one runs at a time).
         Compiler.RefAssembly = Nothing
         ScriptDlg.SciMain.Text(ScintillaNET.Lexer.Vb) = NewScript
-        WaitFor(Function() Compiler.RefAssembly IsNot Nothing AndAlso CompileIdle())
+        PumpUntil(Function() Compiler.RefAssembly IsNot Nothing AndAlso CompileIdle(), 60)
         Return ScriptDlg
     End Function
 
@@ -69,7 +59,7 @@ Public Class ScriptTests
             Compiler.RefAssembly = Nothing
             Dlg.SciMain.InsertText(Dlg.SciMain.Lines(1).Position,
                                    "Sub Script_Start()" & vbLf & "Print(""Started with "" & Greeting)" & vbLf & "End Sub" & vbLf)
-            WaitFor(Function() Compiler.RefAssembly IsNot Nothing AndAlso CompileIdle())
+            PumpUntil(Function() Compiler.RefAssembly IsNot Nothing AndAlso CompileIdle(), 60)
             Assert.Empty(Dlg.LVErrors.Items)
 
             ' The build's messages and the history dialog are answered as a user would.
@@ -88,7 +78,7 @@ Public Class ScriptTests
                 Assert.True(File.Exists(ScriptPath))
 
                 ' The saved edit is a version in the history dialog, shown against the current text.
-                WaitFor(Function() Directory.GetFiles(ScriptHistoryFolder, "Client_*.vb").Any)
+                PumpUntil(Function() Directory.GetFiles(ScriptHistoryFolder, "Client_*.vb").Any, 60)
                 Dlg.btHistory.PerformClick()
             End Using
             Assert.Single(Versions)
@@ -108,7 +98,7 @@ Public Class ScriptTests
             Dim Dlg = OpenEditor()
             Dlg.SciMain.InsertText(Dlg.SciMain.Lines(1).Position,
                                    "Sub Script_Start()" & vbLf & "Dim Count As Integer = Counted" & vbLf & "End Sub" & vbLf)
-            WaitFor(Function() Dlg.LVErrors.Items.Count > 0)
+            PumpUntil(Function() Dlg.LVErrors.Items.Count > 0, 60)
 
             ' The error list: text, number, file, line (1-based), kind; and the marked line.
             Dim Item = Dlg.LVErrors.Items(0)

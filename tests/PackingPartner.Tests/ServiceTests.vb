@@ -213,15 +213,6 @@ Public Class ServiceTests
 
 #Region "S3 stock"
 
-  ''' <summary>Waits (pumping the window messages) until Done or 30 seconds.</summary>
-  Private Shared Sub WaitFor(Done As Func(Of Boolean))
-    Dim Until = Now.AddSeconds(30)
-    Do Until Done() OrElse Now > Until
-      Application.DoEvents()
-      Threading.Thread.Sleep(50)
-    Loop
-  End Sub
-
   ' Sales passed on to the records are queued for TrueSKU when its upload is on, and the queue is
   ' uploaded with the API token of the settings: the service takes the orders and their lines, and
   ' the queue file goes. A token the service refuses keeps the file queued and shows the error.
@@ -234,7 +225,7 @@ Public Class ServiceTests
       Saved("TrueSKU", "Active") = "true"
       Saved("TrueSKU", "APIToken") = "token-x"
       TrueSKU.CreateStockQueue({Sale("T0", "Z")})
-      WaitFor(Function() MainFrm.StockStatus.Text = "TrueSKU upload error")
+      PumpUntil(Function() MainFrm.StockStatus.Text = "TrueSKU upload error", 30)
       Assert.Single(Directory.GetFiles(StockFolder(), "*.stock.json"))
       Assert.Empty(Stock.Sales)
 
@@ -242,10 +233,10 @@ Public Class ServiceTests
       TrueSKU.EnableTrueSKU(True)
       CollectMod.TransferToCollected(New CollectCls With {.Channel = "Shop", .Records = Indexed(Sale("T1", "A", "B"), Sale("T2", "C"))})
       ' The queue's timer sends a file every ten seconds; its tick (RunStockWorker) is run here.
-      WaitFor(Function()
-                TrueSKU.RunStockWorker()
-                Return Stock.Sales.Count = 3 AndAlso Directory.GetFiles(StockFolder(), "*.stock.json").Length = 0
-              End Function)
+      PumpUntil(Function()
+                  TrueSKU.RunStockWorker()
+                  Return Stock.Sales.Count = 3 AndAlso Directory.GetFiles(StockFolder(), "*.stock.json").Length = 0
+                End Function, 30)
       Assert.Equal({"T0", "T1", "T2"}, Stock.Sales.Select(Function(s) s.OrderId).OrderBy(Function(s) s))
       Assert.Equal({"A", "B"}, Stock.Sales.Single(Function(s) s.OrderId = "T1").Lines.Select(Function(l) l.Key))
       Assert.Equal("shop", Stock.Sales(0).Channel)
@@ -288,7 +279,7 @@ Public Class ServiceTests
   ''' subjects in Folder, and returns those.</summary>
   Private Shared Function MailsIn(Folder As String, ParamArray Subjects As String()) As EmailMod.MailIndexStruct()
     Dim Found = Function() EmailMod.GetMailIndex(Folder).Where(Function(m) Subjects.Contains(m.Subject)).ToArray
-    WaitFor(Function() Found().Length >= Subjects.Length)
+    PumpUntil(Function() Found().Length >= Subjects.Length, 30)
     Return Found()
   End Function
 
@@ -311,7 +302,7 @@ Public Class ServiceTests
       Assert.Equal("help@example.com", Mime.ReplyTo.Mailboxes.Single.Address)
     End Using
     ' The queue ends by showing the mail button's state again.
-    WaitFor(Function() MainFrm.btEmail.Text = "Silver or Gold subscription required to send emails")
+    PumpUntil(Function() MainFrm.btEmail.Text = "Silver or Gold subscription required to send emails", 30)
     Assert.Equal("Silver or Gold subscription required to send emails", MainFrm.btEmail.Text)
   End Sub
 
@@ -360,7 +351,7 @@ Public Class ServiceTests
     FolderSync.SyncMode = Mode
     MainFrm.btSync.Text = ""
     FolderSync.BGStartFolderSync()
-    WaitFor(Function() MainFrm.btSync.Text > "")
+    PumpUntil(Function() MainFrm.btSync.Text > "", 30)
   End Sub
 
   ''' <summary>A sync file named as the program names them: the UTC file time of When, the PC's name.</summary>
@@ -447,7 +438,7 @@ Public Class ServiceTests
     Saved.Save()
     File.WriteAllText(DataFolder & "backup-check.txt", "backed up")
     Backup.CheckLastBackup()
-    WaitFor(Function() File.Exists(Path.Combine(Day, "backup-check.txt")))
+    PumpUntil(Function() File.Exists(Path.Combine(Day, "backup-check.txt")), 30)
     Assert.Equal("backed up", File.ReadAllText(Path.Combine(Day, "backup-check.txt")))
     Assert.True(File.Exists(Path.Combine(Day, "settings.ini")))
     Assert.Contains("Last Backup", MainFrm.LstInfo.GetItem("backup").Html)
@@ -584,7 +575,7 @@ Public Class ServiceTests
       Dim Only = Assert.Single(Images)
       Assert.Equal("photo.png", Path.GetFileName(Only))
       ' The program waits two seconds for the resize program; it may take longer here.
-      WaitFor(Function() Width(Only) = 100)
+      PumpUntil(Function() Width(Only) = 100, 30)
       Assert.Equal(100, Width(Only))
     End Using
   End Sub

@@ -14,8 +14,7 @@ Public Class SettingsTests
     ''' Before each test: this class's data folder (other classes point the variable at theirs).
     ''' </summary>
     Sub New()
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Folder)
-        CreateAppFolders()
+        UseHome(Folder)
     End Sub
 
     <Fact>
