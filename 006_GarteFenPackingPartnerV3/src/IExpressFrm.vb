@@ -447,7 +447,7 @@ Public Class IExpressFrm
             Dim DataJson As New StringBuilder
             DataJson.Append("""sale_ids"":[")
             For Each Rec In Despatch
-                DataJson.Append($"{{{JsonPair("platform_id", Express.GetPlatformID(Rec.Channel))}{JsonPair("a_id", Rec.SellerID)}{JsonPair("s_id", Rec.SaleID, False)}}},")
+                DataJson.Append($"{{{PIdJson(Rec.Channel)}{JsonPair("a_id", Rec.SellerID)}{JsonPair("s_id", Rec.SaleID, False)}}},")
             Next
             Dim ReqUrl As String = JsonReq("check_despatched", TrimList(DataJson.ToString) & "]")
             If GetExpress(ReqUrl, Account, Data) Then
@@ -1054,7 +1054,7 @@ Public Class IExpressFrm
             Site = sect.Value("Channel").Split("#")(0)
             SellID = sect.Value("Account")
             If Site = NewItem(0) And SellID = NewItem(1) Then
-                Json &= "{" & JsonPair("platform_id", Express.GetPlatformID(Site)) & JsonPair("seller_id", SellID)
+                Json &= "{" & PIdJson(Site) & JsonPair("seller_id", SellID)
                 For Each val As IniCls.ValueStruct In sect.Values
                     If val.Name.Contains(".") Then Json &= JsonPair(val.Name.Split(".")(1), val.Value)
                 Next
@@ -1113,7 +1113,7 @@ Public Class IExpressFrm
 
         Rec = ScriptMod.InvokeParam("Express_QueueRecord", Rec)
         Json.Append("{")
-        Json.Append(JsonPair("platform_id", Express.GetPlatformID(Rec.Channel)))
+        Json.Append(PIdJson(Rec.Channel))
         Json.Append(JsonPair("a_id", Rec.SellerID))
         Json.Append(JsonPair("s_id", Rec.SaleID))
 
@@ -1269,7 +1269,7 @@ Public Class IExpressFrm
         JsonSellers &= """accounts"":["
         For Each Name As String In SellerIDs()
             Split = Strings.Split(Name, " - ", 2)
-            JsonSellers &= $"{{{JsonPair("platform_id", Express.GetPlatformID(Split(0)))}{JsonPair("seller_id", Split(1), False)}}},"
+            JsonSellers &= $"{{{PIdJson(Split(0))}{JsonPair("seller_id", Split(1), False)}}},"
             Count += SellerCount(Name)
         Next
         Dim ReqUrl = JsonReq("get_sales", TrimList(JsonSellers) & "]")
@@ -1532,6 +1532,14 @@ Public Class IExpressFrm
                                 & If(Extra > "", "," & Extra, "") _
                         & "}" _
                     & "}"
+
+    End Function
+    ''' <summary>
+    ''' The "platform_id" pair of a channel, with its comma.
+    ''' </summary>
+    Private Function PIdJson(ByVal Channel As String) As String
+
+        Return JsonPair("platform_id", Express.GetPlatformID(Channel))
 
     End Function
     Private Sub lbErrors_Click(sender As Object, e As EventArgs) Handles lbErrors.Click

@@ -432,7 +432,7 @@ Public Class OrderTab
     ''' Clicks the menu item of Strip whose shortcut is the key pressed, as the tabs do.
     ''' </summary>
     Private Sub ClickShortcutMenu(Strip As ToolStrip, e As PreviewKeyDownEventArgs)
-        TabForm.FindShortcutMenu(Strip, e.KeyCode + If(e.Control, Keys.Control, 0) + If(e.Shift, Keys.Shift, 0) + If(e.Alt, Keys.Alt, 0))
+        TabForm.FindShortcutMenu(Strip, e.KeyData)
     End Sub
 
     Private Sub rView_ViewClicked(Text As String, Index As Integer) Handles rView.ViewClicked

@@ -26,9 +26,9 @@ Public Class WaitingCls
     Public Function Pause(Seconds As Decimal) As Boolean
         CountDown = TimeOut * 1000
         Timer.Interval = Seconds * 1000
-        StartTimer()
+        StartTimer(Timer)
         Frame.Continue = True
-        PushFrame()
+        PushFrame(Frame)
         Timer.Enabled = False
         Return CountDown > 0
     End Function
@@ -48,22 +48,22 @@ Public Class WaitingCls
     End Sub
 
     Public Function WaitEvent() As Boolean
-        StartTimer() : PushFrame() : Timer.Enabled = False : Return CountDown > 0
+        StartTimer(Timer) : PushFrame(Frame) : Timer.Enabled = False : Return CountDown > 0
     End Function
 
     Public Sub WaitFinish(TimeOut As Decimal)
-        Timer.Interval = TimeOut * 1000 : StartTimer() : PushFrame() : Timer.Enabled = False
+        Timer.Interval = TimeOut * 1000 : StartTimer(Timer) : PushFrame(Frame) : Timer.Enabled = False
     End Sub
     Public Sub WaitHere()
-        Frame.Continue = True : PushFrame()
+        Frame.Continue = True : PushFrame(Frame)
     End Sub
 
     ''' <summary>
     ''' Starts the timer on this thread. Mono keeps a timer in the message queue of the thread that
     ''' starts it only when that thread already has one (else the timer never ticks), and a thread
-    ''' gets its queue when it first runs its messages: so they are run first.
+    ''' gets its queue when it first runs its messages: so they are run first. WorkingCls uses it too.
     ''' </summary>
-    Private Sub StartTimer()
+    Friend Shared Sub StartTimer(Timer As Timer)
         Application.DoEvents()
         Timer.Enabled = True
     End Sub
@@ -71,8 +71,9 @@ Public Class WaitingCls
     ''' <summary>
     ''' Runs the program's messages (timer ticks, events) until Frame.Continue turns False.
     ''' Dispatcher.PushFrame would not run WinForms messages under Mono, so the wait never ended.
+    ''' WorkingCls uses it too.
     ''' </summary>
-    Private Sub PushFrame()
+    Friend Shared Sub PushFrame(Frame As DispatcherFrame)
         Do While Frame.Continue
             Application.DoEvents()
             System.Threading.Thread.Sleep(1)

@@ -31,16 +31,10 @@ Public Class WorkingCls
             ' A Windows Forms timer needs an interval of at least 1 ms, so a zero TimeOut throws
             ' here.
             Timer.Interval = _TimeOut
-            ' Mono keeps a timer in the message queue of the thread that starts it only when that
-            ' thread already has one (a thread gets it when it first runs its messages).
-            System.Windows.Forms.Application.DoEvents()
-            Timer.Start()
+            WaitingCls.StartTimer(Timer)
             ' This runs the program's messages until Clear, Working = False or the timer tick sets
-            ' Continue to False. Dispatcher.PushFrame would not run WinForms messages under Mono.
-            Do While Frame.Continue
-                System.Windows.Forms.Application.DoEvents()
-                System.Threading.Thread.Sleep(1)
-            Loop
+            ' Continue to False.
+            WaitingCls.PushFrame(Frame)
             Timer.Stop()
         Else
             Frame.Continue = True
