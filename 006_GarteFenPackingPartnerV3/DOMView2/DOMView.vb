@@ -56,12 +56,7 @@ Public Class DOMView
     Private _FavIcon As Image
     Private _IsLoading As Boolean
 
-    Private _AllowFetch As Boolean = True
-    Private _AllowFonts As Boolean = True
-    Private _AllowImages As Boolean = True
-    Private _AllowMedia As Boolean = True
     Private _AllowScript As Boolean = True
-    Private _AllowStyles As Boolean = True
     Private _AreDevToolsEnabled As Boolean = True
     Private _IsGeneralAutofillEnabled As Boolean = True
     Private _IsMuted As Boolean
@@ -163,50 +158,11 @@ Public Class DOMView
     ' Settings
     '---------------
 
-    Public Property AllowFetch As Boolean
-        Get
-            Return _AllowFetch
-        End Get
-        Set(value As Boolean)
-            _AllowFetch = value
-        End Set
-    End Property
-
-    Public Property AllowFonts As Boolean
-        Get
-            Return _AllowFonts
-        End Get
-        Set(value As Boolean)
-            _AllowFonts = value
-        End Set
-    End Property
-
-    Public Property AllowImages As Boolean
-        Get
-            Return _AllowImages
-        End Get
-        Set(value As Boolean)
-            _AllowImages = value
-        End Set
-    End Property
-
-    Public Property AllowMedia As Boolean
-        Get
-            Return _AllowMedia
-        End Get
-        Set(value As Boolean)
-            _AllowMedia = value
-        End Set
-    End Property
-
-    Public Property AllowStyles As Boolean
-        Get
-            Return _AllowStyles
-        End Get
-        Set(value As Boolean)
-            _AllowStyles = value
-        End Set
-    End Property
+    Public Property AllowFetch As Boolean = True
+    Public Property AllowFonts As Boolean = True
+    Public Property AllowImages As Boolean = True
+    Public Property AllowMedia As Boolean = True
+    Public Property AllowStyles As Boolean = True
 
     Public Property AllowScript As Boolean
         Get

@@ -38,6 +38,15 @@ Public Class DVTabStrip
     End Property
 
     ''' <summary>
+    ''' The active tab, Nothing when there is none.
+    ''' </summary>
+    Friend ReadOnly Property ActiveTab As DVTabButton
+        Get
+            Return CurrentTab
+        End Get
+    End Property
+
+    ''' <summary>
     ''' Opens a tab on Url (none when empty). The first tab is always made active.
     ''' </summary>
     Public Function CreateTab(Url As String, Activate As Boolean) As DVTabButton
@@ -172,7 +181,7 @@ Public Class DVTabButton
         Dim Fill As Color
         If Pressed Then
             Fill = Strip.TabPressColor
-        ElseIf Strip.ActiveIndex >= 0 AndAlso Strip.TabItems(Strip.ActiveIndex) Is Me Then
+        ElseIf Strip.ActiveTab Is Me Then
             Fill = Strip.TabActiveColor
         ElseIf Selected Then
             Fill = Strip.TabHoverColor

@@ -87,19 +87,22 @@ Public Class DVNode
         Return View.NodeOf(Of T)($"{Ref}.{Member}")
     End Function
 
-    Friend Function QuerySelectorOf(Selector As String) As DVHTMLElement
+    Public Function querySelector(Selector As String) As DVHTMLElement
         Return Node(Of DVHTMLElement)($"querySelector({DOMView.Json(Selector)})")
     End Function
 
-    Friend Function QuerySelectorAllOf(Selector As String) As DVHtmlElementCollection
+    Public Function querySelectorAll(Selector As String) As DVHtmlElementCollection
         Return View.NodesOf(Of DVHTMLElement, DVHtmlElementCollection)($"{Ref}.querySelectorAll({DOMView.Json(Selector)})")
     End Function
 
-    Friend Function XPathOf(Path As String) As DVHTMLElement
+    ''' <summary>
+    ''' The first node the XPath expression finds, evaluated from this node.
+    ''' </summary>
+    Public Function QueryXPath(Path As String) As DVHTMLElement
         Return View.NodeOf(Of DVHTMLElement)($"document.evaluate({DOMView.Json(Path)},{Ref},null,9,null).singleNodeValue")
     End Function
 
-    Friend Function XPathAllOf(Path As String) As DVHtmlElementCollection
+    Public Function QueryXPathAll(Path As String) As DVHtmlElementCollection
         Return View.NodesOf(Of DVHTMLElement, DVHtmlElementCollection)($"__dvSnapshot(document.evaluate({DOMView.Json(Path)},{Ref},null,7,null))")
     End Function
 
@@ -232,25 +235,6 @@ Public Class DVElement
 
     Public Function closest(Selector As String) As DVHTMLElement
         Return Node(Of DVHTMLElement)($"closest({DOMView.Json(Selector)})")
-    End Function
-
-    Public Function querySelector(Selector As String) As DVHTMLElement
-        Return QuerySelectorOf(Selector)
-    End Function
-
-    Public Function querySelectorAll(Selector As String) As DVHtmlElementCollection
-        Return QuerySelectorAllOf(Selector)
-    End Function
-
-    ''' <summary>
-    ''' The first node the XPath expression finds, evaluated from this element.
-    ''' </summary>
-    Public Function QueryXPath(Path As String) As DVHTMLElement
-        Return XPathOf(Path)
-    End Function
-
-    Public Function QueryXPathAll(Path As String) As DVHtmlElementCollection
-        Return XPathAllOf(Path)
     End Function
 
     Public ReadOnly Property DVAnchor As DVAnchor
@@ -621,22 +605,6 @@ Public Class DVDocument
 
     Public Function getElementsByTagName(Name As String) As DVHtmlElementCollection
         Return View.NodesOf(Of DVHTMLElement, DVHtmlElementCollection)($"{Ref}.getElementsByTagName({DOMView.Json(Name)})")
-    End Function
-
-    Public Function querySelector(Selector As String) As DVHTMLElement
-        Return QuerySelectorOf(Selector)
-    End Function
-
-    Public Function querySelectorAll(Selector As String) As DVHtmlElementCollection
-        Return QuerySelectorAllOf(Selector)
-    End Function
-
-    Public Function QueryXPath(Path As String) As DVHTMLElement
-        Return XPathOf(Path)
-    End Function
-
-    Public Function QueryXPathAll(Path As String) As DVHtmlElementCollection
-        Return XPathAllOf(Path)
     End Function
 
     ''' <summary>
