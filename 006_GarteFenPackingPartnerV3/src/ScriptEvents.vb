@@ -89,8 +89,14 @@ Module ScriptEvents
     Return Names(ScriptMod.InvokeScript("Carrier_AddAccount", Export))
   End Function
 
+  ''' <summary>
+  ''' The five field labels the carrier picker shows for an export; Nothing (the field off) for
+  ''' each one the script does not name.
+  ''' </summary>
   Function Carrier_AddLabels(Export As String) As String()
-    Return Names(ScriptMod.InvokeScript("Carrier_AddLabels", Export))
+    Dim Labels = Names(ScriptMod.InvokeScript("Carrier_AddLabels", Export))
+    ReDim Preserve Labels(4)
+    Return Labels
   End Function
 
   Function Carrier_AddFormat(Export As String) As String()
