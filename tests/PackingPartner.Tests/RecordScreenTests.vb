@@ -178,6 +178,30 @@ Public Class RecordScreenTests
         End Using
     End Sub
 
+    ' O2: the carrier link of the active record amends that record alone, wherever it stands in the
+    ' list (the amended copy goes back by its index in the array the record is handed on in).
+    <Fact>
+    Public Sub ActiveRecordCarrierIsAmendedAlone()
+        Collected(Sale("41", TrailStateEnum.Collected, "Ada Hill"), Sale("42", TrailStateEnum.Collected, "Ben Moor"),
+                  Sale("43", TrailStateEnum.Collected, "Cal Dale"))
+        Using Frm As New RecordFrm
+            Frm.ReloadArchive()
+            Frm.ReloadCurrent()
+            Frm.ViewMode = ViewModeEnum.Collected
+            Frm.ShowChangeView()
+            Dim Hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            GetType(RecordFrm).GetField("HighIndex", Hidden).SetValue(Frm, 2)
+            Dim Active = Frm.ActiveRecord.SaleID
+            WhenShown(Of CarrierSettingsDlg)(Sub(D)
+                                                 D.Ctl.txAccount.Text = "Parcel Co"
+                                                 D.BtnSave.PerformClick()
+                                             End Sub)
+            WhenShown(Of CarrierQueryDlg)(Sub(D) D.BtnSave.PerformClick())
+            GetType(RecordFrm).GetMethod("ShowAmendCarrier", Hidden).Invoke(Frm, {Frm.ActiveRecord.ToArray})
+            Assert.Equal({Active}, Frm.CurrentRecords.Where(Function(r) r.Carrier.Account = "Parcel Co").Select(Function(r) r.SaleID))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SplitParcelsShareTheOrdersItemsAndTotals()
         Dim Rec = Sale("31", TrailStateEnum.Collected, "Ivy Lane")
