@@ -1,5 +1,3 @@
-Imports PDFLibNet
-
 ''' <summary>
 ''' ITD Global labels through ITD's own API: one JSON consignment per record, laid out as
 ''' ITDScurri lays it out, posted with the account token. The reply carries the tracking number and
@@ -125,7 +123,7 @@ Module ITDNative
         Else
             Dim TrackId As String = Result.JsonValue("tracking_number")
             ' The tracking number is kept only when every page was saved.
-            If SaveLabels(Result.JsonValue("labels"), Rec.MatchID, TrackId, Rec.Carrier.Label) Then
+            If SavePDFLabels(Result.JsonValue("labels"), Rec.MatchID, TrackId, Rec.Carrier.Label) Then
                 Rec.Carrier.TrackNo = TrackId
             End If
         End If
@@ -135,30 +133,6 @@ ErrorHandler:
         WriteError("")
         Resume Next
     End Sub
-
-    ''' <summary>
-    ''' Every PDF page is saved as Luid_001, Luid_002 and so on. The first failure replaces Label
-    ''' with an error text and returns False.
-    ''' </summary>
-    Private Function SaveLabels(Data As String, Luid As String, TrackId As String, ByRef Label As String) As Boolean
-        Try
-            Using PdfStream As New System.IO.MemoryStream(System.Convert.FromBase64String(Data))
-                Using Wrapper As New PDFWrapper
-                    LoadStream(Wrapper, PdfStream, 200)
-                    For n As Integer = 1 To Wrapper.PageCount
-                        Label = $"{Luid}_{n:000}"
-                        If Not SaveCarrierImage(PDFImageMod.GetImage(Wrapper, n, Nothing), Label, TrackId) Then
-                            Label = $"Failed to save image {n} from PDF"
-                            Return False
-                        End If
-                    Next
-                    Return True
-                End Using
-            End Using
-        Catch ex As Exception
-            WriteCatch(ex, "")
-        End Try
-    End Function
 
     ''' <summary>
     ''' Reads the ITDGlobal_1 token and warehouse; without that section no label is requested.

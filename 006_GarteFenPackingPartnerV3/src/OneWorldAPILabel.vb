@@ -1,6 +1,3 @@
-Imports System.IO
-Imports PDFLibNet
-
 ''' <summary>
 ''' OneWorld labels: a client-credentials token is fetched once a batch, then one JSON shipment
 ''' per record is posted with every parcel in it. The label comes back as a base64 PDF.
@@ -99,7 +96,7 @@ Friend Module OneWorldAPILabel
             If Res.Contains("tracking_number") Then
                 Dim TrackNo As String = Res.JsonValue("tracking_number")
                 ' Label is passed ByRef, so it ends as the last page name or as a failure message.
-                If SaveLabels(Res.JsonValue("label"), Rec.MatchID, TrackNo, Rec.Carrier.Label) Then
+                If SavePDFLabels(Res.JsonValue("label"), Rec.MatchID, TrackNo, Rec.Carrier.Label) Then
                     Rec.Carrier.TrackNo = TrackNo
                 End If
             ElseIf Res.Contains("message") Then
@@ -121,31 +118,6 @@ ErrorHandler:
         Resume Next
 
     End Sub
-
-    ''' <summary>
-    ''' Decodes a base64 PDF and saves every page as Luid_001, Luid_002 and so on. It stops at the
-    ''' first page that fails.
-    ''' </summary>
-    Private Function SaveLabels(Data As String, Luid As String, TrackId As String, ByRef Label As String) As Boolean
-
-        Try
-            Using Ms As New MemoryStream(Convert.FromBase64String(Data)),
-                  Pdf As New PDFWrapper
-                LoadStream(Pdf, Ms, 200)
-                For Idx As Integer = 1 To Pdf.PageCount
-                    Label = $"{Luid}_{Idx:000}"
-                    If Not SaveCarrierImage(PDFImageMod.GetImage(Pdf, Idx), Label, TrackId) Then
-                        Label = $"Failed to save image {Idx} from PDF"
-                        Return False
-                    End If
-                Next
-                Return True
-            End Using
-        Catch Ex As Exception
-            WriteCatch(Ex)
-        End Try
-
-    End Function
 
     ''' <summary>
     ''' Exchanges the OneWorld_1 client ID and secret for a token. Anything but a token in the reply
