@@ -1,4 +1,7 @@
 Public Class AutoFillEditDlg
+    ' The logins deleted here; OK takes them out of Utilities.AutoFillList.
+    Private Deleted As New List(Of Structures.AutoFillItem)
+
     Private Sub btClear_Click(sender As Object, e As EventArgs)
         txFilter.Text = ""
         FilterItems()
@@ -6,8 +9,13 @@ Public Class AutoFillEditDlg
 
     Private Sub btDeletePass_Click(sender As Object, e As EventArgs) Handles btDeletePass.Click
         For Each Item As ListViewItem In LVAuto.SelectedItems
+            Deleted.Add(Item.Tag)
             LVAuto.Items.Remove(Item)
         Next
+    End Sub
+
+    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        Utilities.AutoFillList.RemoveAll(AddressOf Deleted.Contains)
     End Sub
 
     Private Sub btShowPass_Click(sender As Object, e As EventArgs) Handles btShowPass.Click
@@ -51,12 +59,13 @@ Public Class AutoFillEditDlg
         LVAuto.Columns(0).Width = LVAuto.Width - 300 - SystemInformation.VerticalScrollBarWidth
         FilterItems()
     End Sub
-    Private Sub FilterItems()
-        ' Rows are always rebuilt from Utilities.AutoFillList; an empty filter matches every item.
+    Private Sub FilterItems() Handles txFilter.TextChanged
+        ' Rows are always rebuilt from Utilities.AutoFillList, less the logins deleted here; an
+        ' empty filter matches every item.
         LVAuto.Items.Clear()
         Dim Filter As String = txFilter.Text.ToLower
         For Each Item As Structures.AutoFillItem In Utilities.AutoFillList
-            If Item.ToString.Contains(Filter) Then
+            If Item.ToString.ToLower.Contains(Filter) AndAlso Not Deleted.Contains(Item) Then
                 With LVAuto.Items.Add(Item.Domain)
                     ' Tag keeps the item so toggling can reread the password.
                     .Tag = Item
@@ -90,7 +99,7 @@ Public Class AutoFillEditDlg
     End Property
 
     Private Function Word(Auto As Structures.AutoFillItem) As String
-        Return Auto.PassValue
+        Return GetPassword(Auto)
     End Function
 
 End Class

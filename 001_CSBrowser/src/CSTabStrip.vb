@@ -133,6 +133,8 @@ Public Class CSTabStrip
         Me.Renderer = ViewRenderer.ViewRender
         AddBtn.Margin = New Padding(4, 4, 0, 4)
         Items.Add(AddBtn)
+        ' The hosted button's own Click: Mono's ToolStripControlHost does not pass it on as Click.
+        AddHandler AddBtn.Control.Click, AddressOf AddBtn_Click
     End Sub
 
     Private Function NewTab(Active As Boolean) As CSTabButton
@@ -272,7 +274,7 @@ Public Class CSTabStrip
         End Get
     End Property
 
-    Private Sub AddBtn_Click(sender As Object, e As EventArgs) Handles AddBtn.Click
+    Private Sub AddBtn_Click(sender As Object, e As EventArgs)
         NewTab(True).Web.Navigate("about:tab")
     End Sub
 

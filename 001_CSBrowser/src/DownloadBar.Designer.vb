@@ -59,7 +59,7 @@ Partial Class DownloadBar
         Me.ImageScalingSize = New System.Drawing.Size(32, 32)
         Me.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BtnClose})
         Me.Padding = New System.Windows.Forms.Padding(5)
-        Me.Size = New System.Drawing.Size(100, 0)
+        Me.Size = New System.Drawing.Size(100, 44)
         Me.Text = "Download"
         Me.Visible = False
         Me.ResumeLayout(False)

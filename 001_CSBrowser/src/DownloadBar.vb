@@ -2,7 +2,8 @@ Imports CefSharp
 
 ''' <summary>
 ''' Docked at the bottom and hidden until a download button is added. It always holds BtnClose
-''' plus one DownloadBtn per shown download.
+''' plus one DownloadBtn per shown download. Its designer height fits a button, the height that
+''' Mono's ToolStrip keeps (Windows sizes the bar to its items).
 ''' </summary>
 Public Class DownloadBar
     Inherits ToolStrip
@@ -48,9 +49,10 @@ Public Class DownloadBar
 
     Friend Sub OnBeforeDownload(downloadItem As DownloadItem, callback As IBeforeDownloadCallback)
         Dim Cancel = False
-        ' CefSharp calls this off the UI thread. Invoke runs the handlers on the UI thread and
-        ' waits for them, so Cancel is already set when it is read below.
-        Invoke(Sub()
+        ' CefSharp calls this off the UI thread. The form's Invoke runs the handlers on the UI
+        ' thread and waits for them, so Cancel is already set when it is read below. The hidden
+        ' bar has no handle yet, and Mono's Invoke on it would run them on the calling thread.
+        FindForm.Invoke(Sub()
                    RaiseEvent DownloadStarting(downloadItem, Cancel)
                End Sub)
         ' An empty path leaves the target to CEF, and the save dialog is requested only when
@@ -62,7 +64,7 @@ Public Class DownloadBar
         ' Updates that arrive before a target path exists are ignored.
         If downloadItem.FullPath > "" Then
             Dim Cancel = False
-            Invoke(Sub()
+            FindForm.Invoke(Sub()
                        RaiseEvent DownloadProgress(downloadItem, Cancel)
                        ' The first update with a path creates the button, and later updates
                        ' refresh it. Entries leave the list once complete or cancelled.

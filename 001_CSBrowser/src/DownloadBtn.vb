@@ -107,6 +107,7 @@ Public Class DownloadBtn
             If DownloadItem.ContentDisposition = "handled" Then
                 Owner.Items.Remove(Me)
             Else
+                Completed = True
                 Path = DownloadItem.FullPath
                 File = IO.Path.GetFileName(Path)
                 Text = $"{File}{vbLf}{Progress(DownloadItem)} - Complete"

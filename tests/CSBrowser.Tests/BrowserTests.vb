@@ -48,7 +48,8 @@ Public Class BrowserTests
     End Sub
 
     ' C3: the tab strip adds a tab with its own browser, activates a tab (the navigation bar
-    ' follows), and closing the active tab activates the next one and disposes its browser.
+    ' follows), closing the active tab activates the next one and disposes its browser, and "+"
+    ' opens a new active tab.
     <Fact>
     Public Sub TabsAddActivateAndClose()
         Run(Sub()
@@ -68,6 +69,9 @@ Public Class BrowserTests
                     Assert.Single(Frm.Tabs.TabItems)
                     Assert.True(Closed.IsDisposed)
                     Assert.True(WaitFor(Function() Tabs(1).Text = "about:two"))
+                    DirectCast(Frm.Tabs.Items.OfType(Of AddButton).Single.Control, Button).PerformClick()
+                    Assert.Equal(2, Frm.Tabs.TabItems.Count)
+                    Assert.True(WaitFor(Function() Frm.Tabs.ActiveTab.Browser.Address = "about:blank"))
                 End Using
             End Sub)
     End Sub
@@ -94,7 +98,7 @@ Public Class BrowserTests
     End Sub
 
     ' C5: a download shows on the download bar with its progress, and once complete it offers to
-    ' open the file.
+    ' open the file; Close clears the finished downloads and keeps the running ones.
     <Fact>
     Public Sub DownloadShowsProgressAndCompletes()
         Run(Sub()
@@ -123,6 +127,33 @@ Public Class BrowserTests
                     Assert.Equal($"report.pdf{vbLf}2.0 Kb - Complete", Button.Text)
                     Assert.True(Button.DropDownItems.Cast(Of ToolStripItem).First(Function(I) I.Text = "Open").Enabled)
                     Assert.False(Callback.Cancelled)
+                    Dim Running As New DownloadItem With {.Id = 9, .OriginalUrl = "https://files.example/big.zip", .FullPath = Path.Combine(Path.GetTempPath, "big.zip"), .TotalBytes = 4096, .IsInProgress = True, .StartTime = Now}
+                    Handler.OnDownloadUpdated(Web, Web.GetBrowser, Running, Callback)
+                    Dim Kept = Frm.Downloads.Items.OfType(Of DownloadBtn).Last
+                    Frm.Downloads.Items("BtnClose").PerformClick()
+                    Assert.Same(Kept, Frm.Downloads.Items.OfType(Of DownloadBtn).Single)
+                End Using
+            End Sub)
+    End Sub
+
+    ' C5: a download raised on the engine's thread reaches the bar on the window's thread, which
+    ' shows its progress.
+    <Fact>
+    Public Sub DownloadFromEngineThreadShowsOnWindowThread()
+        Run(Sub()
+                Using Frm = BrowserForm.Open()
+                    Dim Web = Frm.View.Browser
+                    Dim Handler As IDownloadHandler = Web.DownloadHandler
+                    Dim Item As New DownloadItem With {.Id = 10, .OriginalUrl = "https://files.example/a.pdf", .FullPath = Path.Combine(Path.GetTempPath, "a.pdf"), .TotalBytes = 2048, .ReceivedBytes = 1024, .PercentComplete = 50, .IsInProgress = True, .StartTime = Now}
+                    Dim Engine As New Threading.Thread(Sub()
+                                                           Handler.OnBeforeDownload(Web, Web.GetBrowser, Item, New BeforeDownload)
+                                                           Handler.OnDownloadUpdated(Web, Web.GetBrowser, Item, New DownloadCallback)
+                                                           Handler.OnDownloadUpdated(Web, Web.GetBrowser, Item, New DownloadCallback)
+                                                       End Sub) With {.IsBackground = True}
+                    Engine.Start()
+                    Assert.True(WaitFor(Function() Not Engine.IsAlive))
+                    Assert.False(Frm.Downloads.InvokeRequired)
+                    Assert.StartsWith($"a.pdf{vbLf}1.0 / 2.0 Kb - ", Frm.Downloads.Items.OfType(Of DownloadBtn).Single.Text)
                 End Using
             End Sub)
     End Sub
@@ -176,24 +207,34 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C6: the saved-logins screen lists the logins with their passwords hidden, shows them on
-    ' request and deletes the selected ones.
+    ' C6: the saved-logins screen lists the logins with their passwords hidden, shows them
+    ' decrypted on request, filters them as the filter box changes and deletes the selected ones
+    ' from AutoFillList on OK.
     <Fact>
     Public Sub SavedLoginsAreListedShownAndDeleted()
         Run(Sub()
+                Decrypter = AddressOf StrReverse
                 AutoFillList = New List(Of AutoFillItem) From {
-                    New AutoFillItem With {.Domain = "https://shop.example", .UserValue = "ann", .PassValue = "secret"},
-                    New AutoFillItem With {.Domain = "https://news.example", .UserValue = "bob", .PassValue = "pw"}}
+                    New AutoFillItem With {.Domain = "https://shop.example", .UserValue = "ann", .PassValue = "terces"},
+                    New AutoFillItem With {.Domain = "https://news.example", .UserValue = "bob", .PassValue = "wp"}}
                 Using Dlg As New AutoFillEditDlg
                     Dlg.Show()
                     Dim List = DirectCast(Dlg.Controls.Find("LVAuto", True)(0), ListView)
+                    Dim Rows = Function() List.Items.Cast(Of ListViewItem).Select(Function(I) I.Text)
                     Assert.Equal({"ann •••••• ", "bob •• "}, List.Items.Cast(Of ListViewItem).Select(Function(I) $"{I.SubItems(1).Text} {I.SubItems(2).Text} "))
                     DirectCast(Dlg.Controls.Find("btShowPass", True)(0), Button).PerformClick()
                     Assert.Equal("secret", List.Items(0).SubItems(2).Text)
-                    List.Items(1).Selected = True
+                    Dim Filter = DirectCast(Dlg.Controls.Find("tsFilter", True)(0), ToolStrip).Items("txFilter")
+                    Filter.Text = "news"
+                    Assert.Equal({"https://news.example"}, Rows())
+                    List.Items(0).Selected = True
                     DirectCast(Dlg.Controls.Find("btDeletePass", True)(0), Button).PerformClick()
-                    Assert.Equal({"https://shop.example"}, List.Items.Cast(Of ListViewItem).Select(Function(I) I.Text))
+                    Filter.Text = ""
+                    Assert.Equal({"https://shop.example"}, Rows())
+                    DirectCast(Dlg.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                    Assert.Equal({"https://shop.example"}, AutoFillList.Select(Function(I) I.Domain))
                 End Using
+                Decrypter = Nothing
             End Sub)
     End Sub
 
