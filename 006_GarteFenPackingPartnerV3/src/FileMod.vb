@@ -560,9 +560,11 @@ Public Module FileMod
 
   ''' <summary>
   ''' Reads a delimited file into lines of columns. FileType "CSV" splits on commas, "TAB" (or
-  ''' "TSV", "TXT") on tabs; "Type" takes the delimiter from the file's extension.
+  ''' "TSV", "TXT") on tabs; "Type" takes the delimiter from the file's extension. An .xls or .xlsx
+  ''' file is read as a workbook whatever the FileType.
   ''' </summary>
   Friend Function ParseFile(FilePath As String, FileType As String) As InputStruct()
+    If "xls xlsx".Split.Contains(ExtensionPart(FilePath)) Then Return ParseExcel(FilePath)
     Dim Result As New List(Of InputStruct)
     If FileType.Equals("Type", StringComparison.OrdinalIgnoreCase) Then FileType = ExtensionPart(FilePath)
     Dim Delimiter = If("tab tsv txt".Contains(FileType.ToLower) And FileType > "", vbTab, ",")
@@ -574,6 +576,30 @@ Public Module FileMod
           Dim Line As New InputStruct With {.LineNo = CInt(Parser.LineNumber)}
           Line.Cols = Parser.ReadFields
           If Line.Cols Is Nothing Then Line.Cols = {}
+          Line.Blank = Line.Cols.All(Function(c) c.Trim = "")
+          Result.Add(Line)
+        Loop
+      End Using
+    Catch ex As Exception
+      WriteCatch(ex, FilePath)
+    End Try
+    Return Result.ToArray
+  End Function
+
+  ''' <summary>
+  ''' The first sheet of an Excel workbook, a line a row, each cell as text: empty cells "",
+  ''' numbers in the invariant form the import reads, dates in ISO 8601.
+  ''' </summary>
+  Private Function ParseExcel(FilePath As String) As InputStruct()
+    Dim Result As New List(Of InputStruct)
+    Try
+      Using Stream = File.OpenRead(FilePath), Reader = ExcelDataReader.ExcelReaderFactory.CreateReader(Stream)
+        Do While Reader.Read
+          Dim Line As New InputStruct With {.LineNo = Result.Count + 1, .Cols = New String(Reader.FieldCount - 1) {}}
+          For i = 0 To Reader.FieldCount - 1
+            Dim Value = Reader.GetValue(i)
+            Line.Cols(i) = If(TypeOf Value Is Date, CDate(Value).ToISO8601(False), System.Convert.ToString(Value, Globalization.CultureInfo.InvariantCulture))
+          Next
           Line.Blank = Line.Cols.All(Function(c) c.Trim = "")
           Result.Add(Line)
         Loop

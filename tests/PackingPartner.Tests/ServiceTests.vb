@@ -45,14 +45,17 @@ Public Class ServiceTests
 
   ' The record screen's import: the file is picked, its columns mapped by their titles and its
   ' rows read into sales (rows of one sale id make one sale); the usage check, which asks the
-  ' account server (refusing here), then stops the import before the sales are confirmed.
-  <Fact>
-  Public Sub CsvImportReadsRowsIntoSalesUpToTheUsageCheck()
+  ' account server (refusing here), then stops the import before the sales are confirmed. A
+  ' workbook (sales.xlsx: the same rows, dates as date cells, the empty title as no cell) is read
+  ' as its CSV.
+  <Theory, InlineData(False), InlineData(True)>
+  Public Sub ImportReadsRowsIntoSalesUpToTheUsageCheck(Workbook As Boolean)
     Dim File = Path.Combine(Work, "sales.csv")
     IO.File.WriteAllText(File, "SaleID,SaleDate,DelName,DelLine1,DelPostcode,DelCountry,Sku,Title,Qty,Cost" & vbCrLf &
       "1001,03/02/2024,Ann Lee,1 High St,AB1 2CD,United Kingdom,SKU1,Widget,2,4.50" & vbCrLf &
       "1001,03/02/2024,Ann Lee,1 High St,AB1 2CD,United Kingdom,SKU2,Gadget,1,3" & vbCrLf &
-      "1002,04/02/2024,Bob Roe,2 Low Rd,CD3 4EF,United Kingdom,SKU1,Widget,1,4.50" & vbCrLf)
+      "1002,04/02/2024,Bob Roe,2 Low Rd,CD3 4EF,United Kingdom,SKU1,,1,4.50" & vbCrLf)
+    If Workbook Then File = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sales.xlsx")
     Using Account = AccountService(), Reply As New Answers
       Reply.File(File).Button(2).Window(Of CSVImportDlg)(Sub(Dlg)
                                                              Dlg.CbxFormat.Text = "DMY"
@@ -67,6 +70,7 @@ Public Class ServiceTests
     Assert.Equal({"SKU1", "SKU2"}, Sales(0).Invoice.Items.Select(Function(i) i.SKU))
     Assert.Equal(12D, Sales(0).Invoice.Total)
     Assert.Equal("CD3 4EF", Sales(1).Delivery.PostCode)
+    Assert.Equal("", Sales(1).Invoice.Items.Single.Title)
     Assert.Equal("Channel", Sales(1).Channel)
   End Sub
 
