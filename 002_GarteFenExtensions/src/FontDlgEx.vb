@@ -8,7 +8,8 @@ Public Class FontDlgEx
     'Toggle Visibility
     Public Property Size() As Integer
         Get
-            Return CInt(Dlg.cbSize2.Text)
+            ' 0 while no size step is set.
+            Return Val(Dlg.cbSize2.Text)
         End Get
         Set(ByVal value As Integer)
             Dlg.cbSize.Visible = False
@@ -32,6 +33,9 @@ Public Class FontDlgEx
             ' FindString takes the first item starting with the name; no match gives -1, which
             ' clears the selection.
             Dlg.lbFonts.SelectedIndex = Dlg.lbFonts.FindString(Value.Name)
+            ' Before the dialog is shown both size boxes count as hidden, so ChangeFont cannot
+            ' build the sample from the choices above: the font given is shown as it is.
+            Dlg.lbSample.Font = Value
         End Set
     End Property
     Public Property Color() As Color

@@ -45,6 +45,39 @@ Public Class HForm
         ForeColor = Color.FromArgb(255, 32, 32, 64)
     End Sub
 
+    Protected Overrides Sub SetBoundsCore(x As Integer, y As Integer, width As Integer, height As Integer, specified As BoundsSpecified)
+        Dim Size As Size = AutoBounds(Me, New Size(width, height), specified)
+        MyBase.SetBoundsCore(x, y, Size.Width, Size.Height, specified)
+    End Sub
+
+    ''' <summary>
+    ''' The size of a form that grows and shrinks with its contents, reckoned as on Windows. Mono
+    ''' sets it here (bounds specified None) from a preferred size of its own, which leaves out the
+    ''' MinimumSize, the width of rows docked at the top or bottom and a child anchored to the
+    ''' bottom, and counts a child anchored left and right at its right edge and margin, so that
+    ''' this child widens the form at each layout. A child anchored right or bottom keeps its
+    ''' distance to that edge, and so the form's size in that direction.
+    ''' </summary>
+    Friend Shared Function AutoBounds(Frm As Form, Size As Size, Specified As BoundsSpecified) As Size
+        If Extensions.Interop.OnWindows Or Not Frm.AutoSize Or Frm.AutoSizeMode <> AutoSizeMode.GrowAndShrink Or Specified <> BoundsSpecified.None Then Return Size
+        Dim Rows, Sides As Integer
+        ' Docked children take their place from the last added on, as the layout docks them.
+        For Each Ctl As Control In Frm.Controls.Cast(Of Control).Reverse
+            If Frm.Visible And Not Ctl.Visible Then Continue For
+            Dim CtlWidth As Integer = If(Ctl.AutoSize, Ctl.PreferredSize.Width, Ctl.Width)
+            Select Case Ctl.Dock
+                Case DockStyle.Top, DockStyle.Bottom : Rows = Math.Max(Rows, Sides + CtlWidth)
+                Case DockStyle.Left, DockStyle.Right : Sides += CtlWidth
+                Case DockStyle.None
+                    If (Ctl.Anchor And AnchorStyles.Right) = 0 Then CtlWidth += Ctl.Left + Ctl.Margin.Right - Frm.Padding.Left Else CtlWidth = Frm.ClientSize.Width - Frm.Padding.Horizontal
+                    Rows = Math.Max(Rows, CtlWidth)
+                    If (Ctl.Anchor And AnchorStyles.Bottom) <> 0 Then Size.Height = Math.Max(Size.Height, Frm.Height)
+            End Select
+        Next
+        Size.Width = Math.Max(Rows, Sides) + Frm.Padding.Horizontal + Frm.Width - Frm.ClientSize.Width
+        Return New Size(Math.Max(Size.Width, Frm.MinimumSize.Width), Math.Max(Size.Height, Frm.MinimumSize.Height))
+    End Function
+
     Friend Sub RaiseAppChanged(Type As NotifyChangeEnum)
         RaiseEvent AppChanged(Type)
     End Sub

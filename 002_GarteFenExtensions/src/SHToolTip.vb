@@ -21,17 +21,22 @@ Public Class SHToolTip
         ' Identical HTML is ignored, keeping the earlier TipType.
         If LastHtml <> Html Then
             Me.Hide()
-            ' Enlarged first so the span lays out at up to 600px before ShowTip measures it.
-            wbTip.Size = New Size(600, 600)
-            wbTip.Document.Body.InnerHtml = "<span style='font:8pt Segoe UI;max-width:600px'>" & Html & "</span>"
+            ' No document under Mono, whose WebBrowser has no engine: the tip stays blank.
+            If wbTip.Document IsNot Nothing Then
+                ' Enlarged first so the span lays out at up to 600px before ShowTip measures it.
+                wbTip.Size = New Size(600, 600)
+                wbTip.Document.Body.InnerHtml = "<span style='font:8pt Segoe UI;max-width:600px'>" & Html & "</span>"
+            End If
             LastHtml = Html
             TipType = Type
         End If
     End Sub
     Public Sub ShowTip(Pos As Point, Optional FromTop As Boolean = False)
         SuspendLayout()
-        wbTip.Width = wbTip.Document.Body.FirstChild.OffsetRectangle.Width + 12
-        wbTip.Height = wbTip.Document.Body.ScrollRectangle.Height + 2
+        If wbTip.Document IsNot Nothing Then
+            wbTip.Width = wbTip.Document.Body.FirstChild.OffsetRectangle.Width + 12
+            wbTip.Height = wbTip.Document.Body.ScrollRectangle.Height + 2
+        End If
         ResumeLayout()
         If FromTop Then Pos.Y -= Height
         ' Only the right screen edge is clamped.

@@ -116,7 +116,8 @@ Public Class ControlTests
     End Sub
 
     ' X11: the completion list moves with the arrow keys and raises AutoItemSelected for Tab; the
-    ' tip windows show without taking the focus from the box being typed in.
+    ' tip windows show without taking the focus from the box being typed in, blank where the
+    ' browser has no document (Mono).
     <Fact>
     Public Sub PopupsKeepTheFocus()
         UI.Run(Sub()
@@ -128,8 +129,11 @@ Public Class ControlTests
                    Auto.ShowAuto(Frm.PointToScreen(New Point(20, 20)), 16)
                    Dim Tip As New CtlWinTool With {.Owner = Frm}
                    Tip.ShowNA(Frm.PointToScreen(New Point(20, 60)))
+                   Dim HoverTip As New SHToolTip With {.Owner = Frm}
+                   HoverTip.SetTipText("<b>Length</b>", SHToolTip.TipTypeEnum.Hover)
+                   HoverTip.ShowTip(Frm.PointToScreen(New Point(20, 100)))
                    UI.Pump(100)
-                   Assert.True(Auto.Visible And Tip.Visible And Box.Focused)
+                   Assert.True(Auto.Visible And Tip.Visible And HoverTip.Visible And Box.Focused)
                    Dim Chosen As String = Nothing
                    AddHandler Auto.AutoItemSelected, Sub() Chosen = Auto.lbAuto.Text
                    Dim Down As New KeyEventArgs(Keys.Down)

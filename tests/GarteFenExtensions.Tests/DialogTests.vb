@@ -33,6 +33,22 @@ Public Class DialogTests
                End Sub)
     End Sub
 
+    ' X4, X5: the boxes that size to their contents open as wide as their rows: the input box as
+    ' its title (Mono left out the rows docked at the top), the box with details within the screen
+    ' (Mono widened it at each layout by its details row, anchored left and right).
+    <Fact>
+    Public Sub AutoSizedBoxesFitTheirRows()
+        UI.Run(Sub()
+                   Dim Widths As New List(Of Integer)
+                   UI.PressWhenShown("InpBoxEx", "OK_Button", Sub(Frm) Widths.AddRange({Frm.ClientSize.Width - Frm.Padding.Horizontal, UI.Find(Of Label)(Frm, "lbTitle").Width, UI.Find(Of TextBox)(Frm, "txInput").Width}))
+                   Call New ExtInpBox().ShowInput("Name?")
+                   UI.PressWhenShown("MsgBoxEx", "Button1", Sub(Frm) Widths.Add(Frm.Width))
+                   Call New ExtMsgBox().Show("Ship parcel now?\nThe carrier collects at 4pm", "", "&Ship|&Keep|&Later", ExtMsgBox.MsgButtons.Accept2 Or ExtMsgBox.MsgButtons.Cancel3, Details:="<b>Order</b> 1001")
+                   Assert.Equal({Widths(0), Widths(0)}, {Widths(1), Widths(2)})
+                   Assert.InRange(Widths(3), 360, Screen.PrimaryScreen.Bounds.Width)
+               End Sub)
+    End Sub
+
     ' X5: the input box returns True and the typed text on OK, False on Cancel; a ClientDlg built
     ' from code shows its inputs and gives back their values.
     <Fact>
@@ -84,6 +100,23 @@ Public Class DialogTests
                    Assert.Equal(DialogResult.OK, Dlg.ShowDialog(Owner))
                    Assert.Equal({Family, "12", "Italic"}, {Dlg.Font.Name, CStr(Dlg.Font.Size), Dlg.Font.Style.ToString})
                    Assert.Equal(Swatch, Dlg.Color)
+               End Sub)
+    End Sub
+
+    ' X6: a font and colour set before the dialog opens are shown and come back on OK; the size
+    ' step reads 0 while none is set.
+    <Fact>
+    Public Sub FontDialogKeepsWhatIsSet()
+        UI.Run(Sub()
+                   Dim Dlg As New FontDlgEx
+                   Assert.Equal(0, Dlg.Size)
+                   Dim Given As New Font(FontFamily.GenericSansSerif.Name, 12, FontStyle.Bold)
+                   Dlg.Font = Given
+                   Dlg.Color = Color.Blue
+                   UI.PressWhenShown("FontSelect", "OK_Button")
+                   Assert.Equal(DialogResult.OK, Dlg.ShowDialog(Nothing))
+                   Assert.Equal(Given, Dlg.Font)
+                   Assert.Equal(Color.Blue, Dlg.Color)
                End Sub)
     End Sub
 
