@@ -325,13 +325,14 @@ Public Class FlowTable
 	End Sub
 
 	''' <summary>
-	''' The control at a cell, found from the cell each control was laid out in. Mono's
-	''' TableLayoutPanel finds only controls given a cell of their own, not the ones that flowed in.
+	''' The control at a cell, found from the cell each control was laid out in and the cells it
+	''' spans. Mono's TableLayoutPanel finds only controls given a cell of their own, not the ones
+	''' that flowed in.
 	''' </summary>
 	Public Shadows Function GetControlFromPosition(Column As Integer, Row As Integer) As Control
 		For Each Ctl As Control In Controls
 			Dim Cell As TableLayoutPanelCellPosition = GetPositionFromControl(Ctl)
-			If Cell.Column = Column And Cell.Row = Row Then Return Ctl
+			If Column >= Cell.Column And Column < Cell.Column + GetColumnSpan(Ctl) And Row >= Cell.Row And Row < Cell.Row + GetRowSpan(Ctl) Then Return Ctl
 		Next
 		Return Nothing
 	End Function

@@ -37,6 +37,8 @@ Public Class AmendRecordsDlg
             Dim Scr As String = My.Resources.BaseAmend.Replace("%script%", My.Resources.AmendRec.Replace("%code%", ShEdit.Code))
             AmendFunc = Compiler.CompileAssembly(Scr).GetType("AmendMod").GetMethod("Amend")
         Catch ex As Exception
+            ' Nothing is applied after a compile error, not the method compiled before it.
+            AmendFunc = Nothing
             Msg.Show(ex.Message)
         End Try
         Return AmendFunc IsNot Nothing

@@ -336,7 +336,7 @@ Public Class CarrierCtl
         If cbExport.Text = "API Label" Then ListDCCarriersOptions()
     End Sub
 
-    Private Sub txAccount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txAccount.TextChanged
+    Private Sub txAccount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txAccount.TextChanged, txAccount.SelectedIndexChanged
         If txAccount.Focused Then RaiseEvent BuildExpression()
     End Sub
 

@@ -321,7 +321,7 @@ Friend Class CarrierPicker
 
     End Sub
 
-    Private Sub txAccount_TextChanged(sender As Object, e As EventArgs) Handles txAccount.TextChanged
+    Private Sub txAccount_TextChanged(sender As Object, e As EventArgs) Handles txAccount.TextChanged, txAccount.SelectedIndexChanged
 
         If txAccount.Focused Then
             RaiseEvent BuildExpression()

@@ -247,6 +247,8 @@ Public Class CollectErrorDlg
     End Property
 
     Private Sub ShowErrorView()
+        ' Mono's WebBrowser has no engine: with no document the list stays blank.
+        If wbErrors.Document Is Nothing Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         With New Text.StringBuilder
             .AppendLine("<table style='width:100%'><thead id=header><th width=24px>" &

@@ -263,8 +263,9 @@ Public Class ConfirmDlg
 
     Private Sub ConfirmDlg_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        ' DocumentClick must be set before Load. The same delegate is removed on closing.
-        AddHandler Me.HTDoc.Click, DocumentClick
+        ' DocumentClick must be set before Load. The same delegate is removed on closing. No
+        ' document under Mono, whose WebBrowser has no engine.
+        If Me.HTDoc IsNot Nothing Then AddHandler Me.HTDoc.Click, DocumentClick
 
 	End Sub
 
@@ -362,6 +363,12 @@ Public Class ConfirmDlg
 		' After any error the handler logs it and resumes at the next statement, so one bad row or
 		' id does not stop the rest.
 		On Error GoTo ErrorHandler
+        ' No document under Mono, whose WebBrowser has no engine: the select-all box stands for
+        ' every row.
+        If HTDoc Is Nothing Then
+            If Not cbAll.Checked Then Records.Resize(-1, False)
+            Exit Sub
+        End If
 
 		Dim I As Integer = -1
         Dim J As Integer = -1
@@ -535,11 +542,12 @@ ErrorHandler:
 
     Public Property InnerHtml() As String
         Get
-            Return wbView.Document.Body.InnerHtml
+            ' No document under Mono, whose WebBrowser has no engine: the list stays blank.
+            Return wbView.Document?.Body.InnerHtml
 
         End Get
         Set(ByVal Value As String)
-            wbView.Document.Body.InnerHtml = Value
+            If wbView.Document IsNot Nothing Then wbView.Document.Body.InnerHtml = Value
 
         End Set
     End Property

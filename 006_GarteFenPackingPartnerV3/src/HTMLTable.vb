@@ -676,7 +676,9 @@ Friend Class HTMLTable
 
     Friend Sub SetSortColumn(ByVal Column As Integer, ByVal Reverse As Boolean)
         ' LastSort starts at 0, so the first call clears the image on column 0. A negative Column
-        ' clears without setting a new one.
+        ' clears without setting a new one. Without a page document (Mono's WebBrowser has no
+        ' engine) there is no header to mark.
+        If MSHead Is Nothing Then Return
         If Not LastSort < 0 Then
             HeadCell(LastSort).style.backgroundImage = ""
         End If

@@ -35,7 +35,7 @@ Friend Class RecoverBackupDlg
         Dim Count As Integer = Selected()
         Dim MustLoad As Boolean = False
         If Msg.Show($"Restore {Count} files from backup from {BoxDay.Text}?\nPlease note: Any errors created cannot be undone", "", "", ExtMsgBox.MsgButtons.YesNo, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
-            Dim Root As String = $"\{BoxDay.Text.Substring(0, 3)}\"
+            Dim Root As String = $"{Path.DirectorySeparatorChar}{BoxDay.Text.Substring(0, 3)}{Path.DirectorySeparatorChar}"
             With Me
                 For Each File In FileList
                     If File.Checked Then
@@ -71,8 +71,8 @@ Friend Class RecoverBackupDlg
     Private Sub FilterFiles()
         Dim Filter As String = TxtFilter.Text.ToLower
         ' Each day's files sit under a subfolder named by the day's first three letters, so
-        ' "Monday" matches paths containing "\Mon\".
-        Dim Root As String = $"\{BoxDay.Text.Substring(0, 3)}\"
+        ' "Monday" matches paths containing "\Mon\" ("/Mon/" under Mono, whose paths use "/").
+        Dim Root As String = $"{Path.DirectorySeparatorChar}{BoxDay.Text.Substring(0, 3)}{Path.DirectorySeparatorChar}"
         Working.Clear()
         For Each File In FileList
             If File.Info.FullName.Contains(Root) And File.Info.Name.ToLower.Contains(Filter) Then

@@ -9,7 +9,7 @@ Friend Class SearchDates
         Timer.Start()
     End Sub
 
-    Private Sub cbDates_TextChanged(sender As Object, e As EventArgs) Handles cbDates.TextChanged
+    Private Sub cbDates_TextChanged(sender As Object, e As EventArgs) Handles cbDates.TextChanged, cbDates.SelectedIndexChanged
         ' Display the correct period, i.e. Last Month shows the previous month: if today is October 2013, it shows 9/1/2013 - 9/30/2013
         DtTo.Value = Today
         Select Case cbDates.Text

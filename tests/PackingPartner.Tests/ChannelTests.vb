@@ -151,6 +151,31 @@ Public Class ChannelTests
     Assert.Equal("fulfilled", Shop.Orders.Single()("fulfillment_status"))
   End Sub
 
+  ' H1: a sale the shop does not know fails alone: the collect's error dialog opens (its list blank
+  ' here) and Continue goes on with the good sales.
+  <Fact>
+  Public Sub CollectGoesOnPastASaleTheShopDoesNotKnow()
+    Dim Shop As New ShopifyShop("teashop", "shpat_13")
+    Hosts.Add(Shop.Host, AddressOf Shop.Serve)
+    Dim Id = Shop.AddOrder(ShopOrder)
+    ShopCredentials("shpat_13")
+    Dim Channel = GetChannel(Of Shopify)()
+    PageLoaded(ShopPage)
+    Dim Collect As New CollectCls With {.Channel = "Shopify English", .SellerId = "teashop"}
+    Collect.Records = {New RecordStruct With {.SaleID = "#1001", .SaleURL = $"{ShopPage}/{Id}?x=1", .SaleRef = CStr(Id), .SaleDate = Today},
+                       New RecordStruct With {.SaleID = "#1002", .SaleURL = $"{ShopPage}/999?x=1", .SaleRef = "999", .SaleDate = Today}}
+    Collect.SetRecords()
+    ' Queued, as the browser ticks them.
+    For Index = 0 To 1
+      Collect.Records(Index).Status.TrailState = TrailStateEnum.Queued
+    Next
+    Using Reply As New Answers
+      Reply.Window(Of CollectErrorDlg)(Sub(Dlg) Dlg.BtnContinue.PerformClick())
+      Assert.True(CollectMod.CollectRecords(Collect, Channel))
+    End Using
+    Assert.Equal("#1001", Collect.Records.Single.SaleID)
+  End Sub
+
   ' An update the shop has already fulfilled counts as done; one it refuses stays shipped, and the
   ' despatch ends telling that some sales were not marked.
   <Fact>

@@ -347,4 +347,23 @@ Public Class RecordScreenTests
         Assert.Equal({"2", "GBP 20.00"}, CType(ReadSerial(Summary.SummaryFile), Summary.SummaryStruct()).Select(Function(r) r.Result))
     End Sub
 
+    ' Amend records (O2) over the archive: a date preset reaches an earlier sale, the script is
+    ' applied once, and after a script that does not compile nothing is applied.
+    <Fact>
+    Public Sub AmendRecordsAppliesNothingAfterACompileError()
+        Dim Sold = Today.AddMonths(-2)
+        Dim Week = ArchiveFolder() & YearWeekName(Sold) & ".records"
+        WriteRecords(Week, {New RecordStruct With {.SaleID = "AM1", .SaleDate = Sold, .BuyerNotes1 = ""}})
+        Using Reply As New Answers, Dlg As New AmendRecordsDlg
+            Dlg.Show()
+            Dlg.Dates.cbDates.SelectedItem = "Last 3 Months"
+            Dlg.ShEdit.Code = "Rec.BuyerNotes1 &= ""x"""
+            Dlg.ApplyBtn.PerformClick()
+            Dlg.ShEdit.Code = "Rec.BuyerNotes1 &= (""x"""
+            Dlg.ApplyBtn.PerformClick()
+            Assert.Equal({"Completed applying", "')' expected."}, Reply.Messages)
+        End Using
+        Assert.Equal("x", ReadRecords(Week).Single.BuyerNotes1)
+    End Sub
+
 End Class

@@ -74,6 +74,20 @@ Public Class ServiceTests
     Assert.Equal("Channel", Sales(1).Channel)
   End Sub
 
+  ' Past the usage check, the import's confirm dialog opens (its list blank here) and OK transfers
+  ' the sales to Collected.
+  <Fact>
+  Public Sub ConfirmedImportIsTransferredToCollected()
+    ImportRecords.ImportRecs = Indexed(Sale("IC1", "SKU1"), Sale("IC2", "SKU2"))
+    Using Reply As New Answers
+      Reply.Window(Of ConfirmDlg)(Sub(Dlg) Dlg.BtnConfirm.PerformClick())
+      ImportRecords.ConfirmImportRecords()
+    End Using
+    Dim Current = RecordTab.CurrentRecords.Where(Function(r) r.SaleID.StartsWith("IC"))
+    Assert.Equal({"IC1", "IC2"}, Current.SelectMany(Function(r) r.SaleIDs).OrderBy(Function(Id) Id))
+    Assert.All(Current, Sub(r) Assert.Equal(TrailMod.TrailStateEnum.Collected, r.Status.TrailState))
+  End Sub
+
   ' Column mapping: titles that name no import field start unmapped; the mapping the user makes is
   ' kept as a template with the import templates and chosen again for a file with the same titles.
   <Fact>
@@ -466,6 +480,26 @@ Public Class ServiceTests
     Backup.CheckLastBackup()
     Threading.Thread.Sleep(3000)
     Assert.Empty(Directory.GetFileSystemEntries(Folder & Today.ToString("ddd")))
+  End Sub
+
+  ' Settings > Restore from backup: the dialog lists the day's files of the backup folder, and the
+  ' ticked ones are restored over the data folder's files, in their sub-folders.
+  <Fact>
+  Public Sub BackupFilesAreRestoredOverTheDataFolder()
+    Dim Day = Path.Combine(Work, "restore", Today.ToString("ddd"), "Layouts")
+    Directory.CreateDirectory(Day)
+    File.WriteAllText(Path.Combine(Day, "restored.txt"), "from backup")
+    Saved("Backup", "Folder") = Path.Combine(Work, "restore")
+    Using Reply As New Answers, Dlg As New RecoverBackupDlg
+      Dlg.Show()
+      Application.DoEvents()
+      Assert.StartsWith($"Showing 1 files for {Dlg.BoxDay.Text}", Dlg.LblMessage.Text)
+      ' The tick of the row's box, as the list's page reports it.
+      GetType(RecoverBackupDlg).GetMethod("TblFiles_CheckClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Dlg, {0, 0, True})
+      Dlg.BtnRestore.PerformClick()
+      Assert.Contains("All files successfully restored with no errors", Reply.Messages)
+    End Using
+    Assert.Equal("from backup", File.ReadAllText(Path.Combine(DataFolder, "Layouts", "restored.txt")))
   End Sub
 
   ' Recovery of the current records (a repair task of the settings): the sync folder's files of

@@ -160,6 +160,23 @@ Public Class StartTests
     End Using
   End Sub
 
+  ' The station's connection code refused: the refusal shows in the dialog's row below the code,
+  ' the dialog stays open, and Close ends it.
+  <Fact>
+  Public Sub RefusedConnectionCodeShowsInTheDialog()
+    Dim Shown = ""
+    Using Hosts As New ServiceHosts.HostServer, Reply As New Answers
+      Hosts.Add("account.vendor.example", AddressOf New ServiceHosts.ExpressCollect().Serve)
+      Reply.Window(Of ClientDlg)(Sub(Dlg)
+                                   Dlg.btnAccept.PerformClick()
+                                   If Dlg.Visible Then Shown = Dlg.GetValue(1, 1)
+                                   Dlg.btnCancel.PerformClick()
+                                 End Sub)
+      Assert.False(ClientApps.ShowConnectDialog())
+    End Using
+    Assert.Contains("(403)", Shown)
+  End Sub
+
   ' A second copy in the same mode ends at once, showing nothing, while the first holds the
   ' instance.
   <Fact>
