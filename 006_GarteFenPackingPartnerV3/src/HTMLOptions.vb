@@ -231,6 +231,8 @@ Friend Class HTMLOptions
     End Function
 
     Private Sub HighlightSection(Name As String)
+        ' No page (no browser engine): no section to highlight.
+        If HTDoc Is Nothing Then Exit Sub
         With HTDoc.GetElementById(Name)
             .ScrollIntoView(True)
             ' All(3) is the first element in the third cell of the first row after the header,
@@ -408,6 +410,8 @@ Friend Class HTMLOptions
     End Sub
 
     Public Sub ReloadSettings()
+        ' No page (no browser engine): no rows to reload.
+        If HTDoc Is Nothing Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         For Each Row As IHTMLTableRow In TableSection.rows
             ' Only three-cell value rows, hidden ones included, are reloaded; headers are skipped.
