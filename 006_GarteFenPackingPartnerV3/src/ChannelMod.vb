@@ -111,7 +111,8 @@ Public Module ChannelMod
     ''' <summary>
     ''' Hands the processed sales of a collect (or a transfer) on: the archive gives new sales their
     ''' Luid and serial number and keeps a copy, the trail takes their status, sales sent straight
-    ''' to the packers are marked printed, the TrueSKU upload queues them (when on), and the records view merges them with the current
+    ''' to the packers are marked printed, the TrueSKU upload queues them (when on), the custom files
+    ''' their items name are queued for download, and the records view merges them with the current
     ''' records and shows them. The channel's queue is then empty.
     ''' </summary>
     Friend Sub TransferChannel(Channel As CollectCls)
@@ -120,9 +121,13 @@ Public Module ChannelMod
         If Gbl.SendDirect Then RecordTab.MarkPrintedOnTransfer(Channel.Records)
         For Each Record As RecordMod.RecordStruct In Channel.Records
             ChangeTrailStatus(Record)
+            For Each Item In Record.Invoice.Items
+                QueueCustom(Item)
+            Next
         Next
         FolderSync.BGWriteSyncArchive(Channel.Records)
         TrueSKU.CreateStockQueue(Channel.Records)
+        BGProcessCustomQueue()
         RecordTab.MergeWithCurrent(Channel)
         RecordTab.ShowNewRecords(Channel.Records)
         Channel.Records = {}

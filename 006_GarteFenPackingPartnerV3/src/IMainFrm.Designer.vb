@@ -25,10 +25,12 @@ Partial Class IMainFrm
         Me.components = New System.ComponentModel.Container()
         Me.cmMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.tNotify = New System.Windows.Forms.Timer(Me.components)
+        Me.tEvents = New System.Windows.Forms.Timer(Me.components)
         Me.tsTools = New GarteFen.PackingPartnerV3.ToolStripEx()
         Me.btTools = New System.Windows.Forms.ToolStripDropDownButton()
         Me.mnSettings = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnScripts = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnSafeSend = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnAbout = New System.Windows.Forms.ToolStripMenuItem()
         Me.btEmail = New System.Windows.Forms.ToolStripDropDownButton()
         Me.mnEmailHistory = New System.Windows.Forms.ToolStripMenuItem()
@@ -64,6 +66,12 @@ Partial Class IMainFrm
         '
         Me.tNotify.Interval = 500
         '
+        'tEvents
+        '
+        Me.tEvents.Enabled = True
+        Me.tEvents.Interval = 900000
+        Me.tEvents.Tag = "15mins"
+        '
         'tsTools
         '
         Me.tsTools.ContextMenuStrip = Me.cmMenu
@@ -78,7 +86,7 @@ Partial Class IMainFrm
         '
         'btTools
         '
-        Me.btTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnSettings, Me.mnScripts, Me.mnAbout})
+        Me.btTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnSettings, Me.mnScripts, Me.mnSafeSend, Me.mnAbout})
         Me.btTools.Name = "btTools"
         Me.btTools.Size = New System.Drawing.Size(47, 22)
         Me.btTools.Text = "Tools"
@@ -94,6 +102,12 @@ Partial Class IMainFrm
         Me.mnScripts.Name = "mnScripts"
         Me.mnScripts.Size = New System.Drawing.Size(180, 22)
         Me.mnScripts.Text = "Scripts"
+        '
+        'mnSafeSend
+        '
+        Me.mnSafeSend.Name = "mnSafeSend"
+        Me.mnSafeSend.Size = New System.Drawing.Size(180, 22)
+        Me.mnSafeSend.Text = "Send secure information"
         '
         'mnAbout
         '
@@ -268,10 +282,12 @@ Partial Class IMainFrm
 
     Friend WithEvents cmMenu As ContextMenuStrip
     Friend WithEvents tNotify As Timer
+    Friend WithEvents tEvents As Timer
     Friend WithEvents tsTools As ToolStripEx
     Friend WithEvents btTools As ToolStripDropDownButton
     Friend WithEvents mnSettings As ToolStripMenuItem
     Friend WithEvents mnScripts As ToolStripMenuItem
+    Friend WithEvents mnSafeSend As ToolStripMenuItem
     Friend WithEvents mnAbout As ToolStripMenuItem
     Friend WithEvents btEmail As ToolStripDropDownButton
     Friend WithEvents mnEmailHistory As ToolStripMenuItem

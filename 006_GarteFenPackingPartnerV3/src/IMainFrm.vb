@@ -126,6 +126,7 @@ Public Class IMainFrm
         CheckAccountStatus()
         ' The settings the tabs and collects read (as the packing station's window caches them).
         CacheGlobals()
+        LoadStoredMetrics()
         ShowExpiry()
         ShowTitle()
 
@@ -148,6 +149,10 @@ Public Class IMainFrm
         LoadMail()
         StartFolderSync()
         EnableTrueSKU()
+        CheckCustomExpiry()
+        CheckBackupFolder()
+        CheckLastBackup()
+        CheckNotifications()
     End Sub
 
     Private Sub IMainFrm_Resize(sender As Object, e As EventArgs) Handles Me.Resize
@@ -176,6 +181,12 @@ Public Class IMainFrm
 
     Private Sub mnEmailSetup_Click(sender As Object, e As EventArgs) Handles mnEmailSetup.Click
         NonModal.ShowSettings("tpEmail")
+    End Sub
+
+    Private Sub mnSafeSend_Click(sender As Object, e As EventArgs) Handles mnSafeSend.Click
+        Using Dlg As New SafeSendDlg
+            Dlg.ShowDialog()
+        End Using
     End Sub
 
     Private Sub mnScripts_Click(sender As Object, e As EventArgs) Handles mnScripts.Click
@@ -276,6 +287,15 @@ Public Class IMainFrm
     Friend Function TabForms() As TabForm()
         Return {RecordTab, LayoutTab, BrowseTab, ExpressTab, AccountTab, OrdersTab, ReportTab}
     End Function
+
+    ''' <summary>
+    ''' The interval is 900000 ms, 15 minutes: the backup check compares only the hour of the last
+    ''' backup, so it runs again within each hour.
+    ''' </summary>
+    Private Sub tEvents_Tick(sender As Object, e As EventArgs) Handles tEvents.Tick
+        CheckLastBackup()
+        CheckNotifications()
+    End Sub
 
     Private Sub tNotify_Tick(sender As Object, e As EventArgs) Handles tNotify.Tick
         btInfo.Image = If(btInfo.Image Is Nothing, InfoImage, Nothing)

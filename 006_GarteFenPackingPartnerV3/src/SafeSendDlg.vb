@@ -94,8 +94,9 @@ Friend Class SafeSendDlg
         Next
     End Sub
     Private Sub ListLogFiles()
-        ' The pattern needs spaces on both sides of "log". Newest files are listed first.
-        For Each i In (New IO.DirectoryInfo(HistoryFolder).GetFiles("* log *.txt")).OrderByDescending(Function(f As IO.FileInfo) (f.CreationTime))
+        ' The pattern needs spaces on both sides of "log", in any case as on Windows (Mono's GetFiles
+        ' matches case). Newest files are listed first.
+        For Each i In (New IO.DirectoryInfo(HistoryFolder).GetFiles("*.txt")).Where(Function(f) CompareMod.Like(f.Name, "* log *.txt")).OrderByDescending(Function(f As IO.FileInfo) (f.CreationTime))
             Dim l As New SafeFileList
             l.Path = i.FullName
             l.Title = i.Name

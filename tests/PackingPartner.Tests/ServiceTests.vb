@@ -444,8 +444,9 @@ Public Class ServiceTests
 
 #Region "S7 backup"
 
-  ' The hourly backup check starts the backup program (003) for the backup folder of the settings:
-  ' it copies the data folder into the folder of the day, and the notification shows the last backup.
+  ' The backup check of the main window's quarter-hour timer starts the backup program (003) for the
+  ' backup folder of the settings: it copies the data folder into the folder of the day, and the
+  ' notification shows the last backup.
   <Fact>
   Public Sub BackupCheckStartsTheBackupProgram()
     Dim Folder = Path.Combine(Work, "backup") & Path.DirectorySeparatorChar
@@ -455,7 +456,7 @@ Public Class ServiceTests
     Saved("Backup", "Folder") = Folder
     Saved.Save()
     File.WriteAllText(DataFolder & "backup-check.txt", "backed up")
-    Backup.CheckLastBackup()
+    MainFrm.GetType.GetMethod("tEvents_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(MainFrm, {MainFrm, EventArgs.Empty})
     PumpUntil(Function() File.Exists(Path.Combine(Day, "backup-check.txt")), 30)
     Assert.Equal("backed up", File.ReadAllText(Path.Combine(Day, "backup-check.txt")))
     Assert.True(File.Exists(Path.Combine(Day, "settings.ini")))
@@ -594,8 +595,9 @@ Public Class ServiceTests
     End Using
   End Sub
 
-  ' Custom images: the images a buyer's personalisation names are downloaded into the item's custom
-  ' folder, and the resize program (004) started on the folder shrinks them to the width set.
+  ' Custom images: when a sale is passed on to the records, the images its buyer's personalisation
+  ' names are downloaded into the item's custom folder, and the resize program (004) started on the
+  ' folder shrinks them to the width set.
   <Fact>
   Public Sub CustomImagesAreDownloadedAndResized()
     Using Hosts As New ServiceHosts.HostServer
@@ -607,14 +609,33 @@ Public Class ServiceTests
       Hosts.Add("cdn.shopify.com", AddressOf Cdn.Serve)
       Saved("Item Images", "ReduceCustom") = "100"
       CacheGlobals()
-      Dim Item As New ItemStruct With {.Key = "K" & Guid.NewGuid.ToString("N"), .Title = "Mug",
-        .Custom = "{""channel"":""shopify"",""url"":"""",""Photo"":""https://cdn.shopify.com/s/files/1/0001/photo.png""}"}
-      Dim Images = CustomMod.CustomImages(Item)
-      Dim Only = Assert.Single(Images)
-      Assert.Equal("photo.png", Path.GetFileName(Only))
-      ' The program waits two seconds for the resize program; it may take longer here.
-      PumpUntil(Function() Width(Only) = 100, 30)
+      Dim Rec = Sale("C1", "MUG")
+      Rec.Invoice.Items(0).Key = "K" & Guid.NewGuid.ToString("N")
+      Rec.Invoice.Items(0).Custom = "{""channel"":""shopify"",""url"":"""",""Photo"":""https://cdn.shopify.com/s/files/1/0001/photo.png""}"
+      CollectMod.TransferToCollected(New CollectCls With {.Channel = "Shop", .Records = Indexed(Rec)})
+      Dim Only = CustomFolder() & Rec.Invoice.Items(0).Key & Path.DirectorySeparatorChar & "photo.png"
+      ' The queue downloads on a pool thread, at times slow to start here (sounds played under Mono
+      ' hold pool threads); the program waits two seconds for the resize program.
+      PumpUntil(Function() Width(Only) = 100, 60)
       Assert.Equal(100, Width(Only))
+    End Using
+  End Sub
+
+  ' Support: the main window's Tools > Send secure information lists the program's logs and sends
+  ' those chosen to the support host; it refuses here, and the program says so.
+  <Fact>
+  Public Sub SupportDialogSendsTheChosenLogs()
+    File.WriteAllText(HistoryFolder() & "Program Log 01-01-2024.txt", "a line of the log")
+    Using Hosts As New ServiceHosts.HostServer, Reply As New Answers
+      Hosts.Add("support.example", Function(Request) New ServiceHosts.HostReply("refused", 403))
+      Reply.Window(Of SafeSendDlg)(Sub(Dlg)
+                                     Dlg.LstLogs.SetItemChecked(Dlg.LstLogs.FindStringExact("Program Log 01-01-2024.txt"), True)
+                                     Dlg.BtnSend.PerformClick()
+                                     Dlg.BtnClose.PerformClick()
+                                   End Sub)
+      MainFrm.mnSafeSend.PerformClick()
+      Assert.Equal({"There was an error sending your information, please try again"}, Reply.Messages)
+      Assert.Contains("&n[]=Program+Log+01-01-2024.txt&f[]=", Hosts.Received.Single.Text)
     End Using
   End Sub
 

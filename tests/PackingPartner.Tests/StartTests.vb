@@ -6,7 +6,8 @@ Imports Xunit
 
 ''' <summary>
 ''' The program's starts through MainProgram.Main, as the program runs: main mode to the main
-''' window, client mode to the packing station, a second copy, and the account gate they leave.
+''' window and the checks it runs as it loads, client mode to the packing station, a second copy,
+''' and the account gate they leave.
 ''' Each start runs in an AppDomain of its own, so the program's singletons (MainFrm, the tabs, Ini)
 ''' are new there and the other tests' copies stay as they are; its settings and records go to a
 ''' fresh ApplicationData holding the shipped settings.ini, as the README's start puts it there.
@@ -66,6 +67,33 @@ Public Class StartTests
       End SyncLock
     End Function
 
+    ''' <summary>
+    ''' Keeps the parcel weight of a sale of one item titled Title and saves the kept metrics, as the
+    ''' record screen does when metrics are amended.
+    ''' </summary>
+    Public Sub KeepWeight(Title As String, Weight As Decimal)
+      Dim Sale = OneItem(Title)
+      Sale.Carrier.Weight = Weight
+      StoredMetrics.KeepStoredMetrics(Sale)
+      StoredMetrics.BGSaveStoredMetrics()
+      Do Until File.Exists(StoredMetrics.MetricFile)
+        Thread.Sleep(50)
+      Loop
+    End Sub
+
+    ''' <summary>The parcel weight the stored metrics give a new sale of one item titled Title.</summary>
+    Public Function StoredWeight(Title As String) As Decimal
+      Dim Sale = OneItem(Title)
+      StoredMetrics.AddStoredMetricsToRecord(Sale)
+      Return Sale.Carrier.Weight
+    End Function
+
+    Private Shared Function OneItem(Title As String) As RecordMod.RecordStruct
+      Dim Sale As New RecordMod.RecordStruct
+      Sale.Invoice.Items = {New RecordMod.ItemStruct With {.Title = Title, .Quantity = 1}}
+      Return Sale
+    End Function
+
     Private Sub Note(Text As String)
       SyncLock Seen
         Seen.Add(Text)
@@ -89,6 +117,7 @@ Public Class StartTests
           Note("tabs: " & String.Join(",", Main.tsTabs.Items.OfType(Of TabButton).Select(Function(B) B.Tab.GetType.Name)))
           Note($"tool strip {Main.tsTools.Visible}, status strip {Main.sBar.Visible}")
           Note($"level {MngAccount.RegStatus.Level}, Express {MngAccount.CheckFeatureValid("Express")}, Reports {MngAccount.CheckFeatureValid("Reports")}")
+          Note("notifications: " & String.Join(",", Main.LstInfo.Items.Select(Function(Item) Item.Name)))
         End If
         ' A tab still reading its files holds the window open: it is asked again on the next tick.
         Main.Close()
@@ -97,22 +126,23 @@ Public Class StartTests
   End Class
 
   ''' <summary>
-  ''' An AppDomain for one start, with ApplicationData in a new folder that holds the shipped
-  ''' settings.ini (or, with NewData False, the one in use). Unloading it ends the start's
-  ''' instance (mutex, loopback port).
+  ''' An AppDomain for one start, with ApplicationData in a new folder (Data) that holds the shipped
+  ''' settings.ini and the lines of Settings (or, with NewData False, the one in use). Unloading it
+  ''' ends the start's instance (mutex, loopback port).
   ''' </summary>
   Private Class ProgramDomain
     Implements IDisposable
     Public ReadOnly Run As StartRun
+    Public ReadOnly Data As String
     Private ReadOnly Domain As AppDomain
     Private ReadOnly SavedConfig As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
 
-    Sub New(Optional NewData As Boolean = True)
+    Sub New(Optional NewData As Boolean = True, Optional Settings As String = "")
+      If NewData Then Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath, Path.GetRandomFileName))
+      Data = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "GarteFen Software", "Packing Partner")
       If NewData Then
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath, Path.GetRandomFileName))
-        Dim Folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "GarteFen Software", "Packing Partner")
-        Directory.CreateDirectory(Folder)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.ini"), Path.Combine(Folder, "settings.ini"))
+        Directory.CreateDirectory(Data)
+        File.WriteAllText(Path.Combine(Data, "settings.ini"), File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.ini")) & Settings)
       End If
       Domain = AppDomain.CreateDomain("Start", Nothing, AppDomain.CurrentDomain.SetupInformation)
       Run = CType(Domain.CreateInstanceAndUnwrap(GetType(StartRun).Assembly.FullName, GetType(StartRun).FullName), StartRun)
@@ -129,10 +159,15 @@ Public Class StartTests
 
   ' Main mode: the account check reaches the refusing account server, the program says so and goes
   ' on at level None to the main window with its seven tabs, tool strip and status strip, and the
-  ' splash closes once every tab has loaded.
+  ' splash closes once every tab has loaded. Its start checks the backup folder (none set: the
+  ' notifications say so) and removes the custom files kept longer than three months.
   <Fact>
   Public Sub MainModeReachesTheMainWindow()
     Using Start As New ProgramDomain
+      Dim Expired = Directory.CreateDirectory(Path.Combine(Start.Data, "Custom", "K1")).FullName
+      ' Mono's creation time is the earlier of the write and change times.
+      Directory.SetCreationTime(Expired, Now.AddMonths(-4))
+      Directory.SetLastWriteTime(Expired, Now.AddMonths(-4))
       Start.Run.Start({})
       Dim Seen = Start.Run.Finish(90)
       Assert.Contains("asked www.msftncsi.com", Seen)
@@ -142,7 +177,23 @@ Public Class StartTests
       Assert.Contains("tabs: RecordFrm,LayoutFrm,BrowseFrm,ExpressFrm,AccountFrm,OrderFrm,ReportFrm", Seen)
       Assert.Contains("tool strip True, status strip True", Seen)
       Assert.Contains("level None, Express False, Reports False", Seen)
+      Assert.Contains("notifications: OneDrive,Backup", Seen)
       Assert.Contains("ended", Seen)
+      Assert.False(Directory.Exists(Expired))
+    End Using
+  End Sub
+
+  ' Stored metrics: a parcel weight kept for a set of items in one session is put on a new sale of
+  ' those items in the next, which loads the kept metrics as its main window loads.
+  <Fact>
+  Public Sub AWeightKeptInOneSessionIsUsedInTheNext()
+    Using First As New ProgramDomain(Settings:="[Records]" & vbCrLf & "UseStored=True" & vbCrLf)
+      First.Run.KeepWeight("Mug", 1.25D)
+      Using Second As New ProgramDomain(NewData:=False)
+        Second.Run.Start({})
+        Assert.Contains("ended", Second.Run.Finish(90))
+        Assert.Equal(1.25D, Second.Run.StoredWeight("Mug"))
+      End Using
     End Using
   End Sub
 
