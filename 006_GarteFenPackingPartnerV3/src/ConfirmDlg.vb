@@ -513,8 +513,12 @@ ErrorHandler:
 
     End Sub
 
-    ''' <summary>The first line of a tracking file, which tells its format; "" when it has none.</summary>
+    ''' <summary>
+    ''' The first line of a tracking file, which tells its format; "" when it has none. A workbook's
+    ''' first row gives its cells joined by commas, as the same file saved as CSV.
+    ''' </summary>
     Private Function ReadHeader(File As String) As String
+        If "xls xlsx".Split.Contains(ExtensionPart(File)) Then Return String.Join(",", If(ParseFile(File, "Type").FirstOrDefault.Cols, {}))
         Try
             Using Reader As New IO.StreamReader(File)
                 Return If(Reader.ReadLine(), "")

@@ -270,6 +270,8 @@ Public Class IClientFrm
         CheckUserLogin()
 
         BGCheckProgramUpdate()
+        ' and again every 15 minutes
+        tEvents.Start()
 
     End Sub
 
