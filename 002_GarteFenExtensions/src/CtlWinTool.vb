@@ -21,6 +21,8 @@ Public Class CtlWinTool
 
         ' The window is hidden while it is resized, so the temporary 600x200 size is never shown.
         Me.Hide()
+        ' No document under Mono, whose WebBrowser has no engine: the tip stays blank.
+        If wbTip.Document Is Nothing Then Exit Sub
         Me.Size = New Size(600, 200)
         wbTip.Document.Body.InnerHtml = "<span>" & Html & "</span>"
         ' The inline span's rectangle is the rendered text size, measured while the window is 600

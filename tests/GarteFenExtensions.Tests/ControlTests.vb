@@ -128,6 +128,7 @@ Public Class ControlTests
                    Auto.AddAuto({"Length", "ToLower", "ToUpper"}, "to")
                    Auto.ShowAuto(Frm.PointToScreen(New Point(20, 20)), 16)
                    Dim Tip As New CtlWinTool With {.Owner = Frm}
+                   Tip.SetTipText("Length")
                    Tip.ShowNA(Frm.PointToScreen(New Point(20, 60)))
                    Dim HoverTip As New SHToolTip With {.Owner = Frm}
                    HoverTip.SetTipText("<b>Length</b>", SHToolTip.TipTypeEnum.Hover)
