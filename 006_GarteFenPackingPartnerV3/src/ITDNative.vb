@@ -123,7 +123,7 @@ Module ITDNative
         Else
             Dim TrackId As String = Result.JsonValue("tracking_number")
             ' The tracking number is kept only when every page was saved.
-            If SavePDFLabels(Result.JsonValue("labels"), Rec.MatchID, TrackId, Rec.Carrier.Label) Then
+            If PostPackages.SaveLabels(Result.JsonValue("labels"), Rec.MatchID, TrackId, Rec.Carrier.Label) Then
                 Rec.Carrier.TrackNo = TrackId
             End If
         End If

@@ -96,7 +96,7 @@ Friend Module OneWorldAPILabel
             If Res.Contains("tracking_number") Then
                 Dim TrackNo As String = Res.JsonValue("tracking_number")
                 ' Label is passed ByRef, so it ends as the last page name or as a failure message.
-                If SavePDFLabels(Res.JsonValue("label"), Rec.MatchID, TrackNo, Rec.Carrier.Label) Then
+                If PostPackages.SaveLabels(Res.JsonValue("label"), Rec.MatchID, TrackNo, Rec.Carrier.Label) Then
                     Rec.Carrier.TrackNo = TrackNo
                 End If
             ElseIf Res.Contains("message") Then

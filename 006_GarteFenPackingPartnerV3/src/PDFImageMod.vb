@@ -74,28 +74,6 @@ Public Module PDFImageMod
         Return LoadStream(PDF, New MemoryStream(Convert.FromBase64String(Data)), RenderDPI)
     End Function
 
-    ''' <summary>
-    ''' Saves every page of a base64 PDF of labels as Luid_001, Luid_002 and so on. The first page
-    ''' that fails replaces Label with an error text and gives False.
-    ''' </summary>
-    Friend Function SavePDFLabels(Data As String, Luid As String, TrackId As String, ByRef Label As String) As Boolean
-        Try
-            Using Pdf As New PDFLibNet.PDFWrapper
-                LoadBase64(Pdf, Data)
-                For Idx As Integer = 1 To Pdf.PageCount
-                    Label = $"{Luid}_{Idx:000}"
-                    If Not SaveCarrierImage(GetImage(Pdf, Idx), Label, TrackId) Then
-                        Label = $"Failed to save image {Idx} from PDF"
-                        Return False
-                    End If
-                Next
-                Return True
-            End Using
-        Catch Ex As Exception
-            WriteCatch(Ex)
-        End Try
-    End Function
-
     Public Function LoadStream(ByVal PDF As PDFLibNet.PDFWrapper, ByVal Stream As Stream, Optional RenderDPI As Integer = 200) As Boolean
         Try
             If PDF.LoadPDF(Stream) Then

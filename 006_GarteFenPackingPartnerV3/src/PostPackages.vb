@@ -145,7 +145,7 @@ ErrorHandler:
     ''' on. It stops at the first page that fails, and returns False if anything throws, e.g.
     ''' invalid base64.
     ''' </summary>
-    Private Function SaveLabels(Data As String, Luid As String, TrackId As String, ByRef Label As String) As Boolean
+    Friend Function SaveLabels(Data As String, Luid As String, TrackId As String, ByRef Label As String) As Boolean
 
         Try
 
