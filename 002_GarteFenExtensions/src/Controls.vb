@@ -251,7 +251,7 @@ Public Class MetricBox
     Public Property Weight As Decimal
         Get
             If ShowGrams Then
-                Return Val(WeightBox.Text / 1000)
+                Return Val(WeightBox.Text) / 1000
             Else
                 Return Val(WeightBox.Text)
             End If

@@ -676,6 +676,18 @@ Friend Class HTMLOptions
         End If
     End Sub
 
+    ''' <summary>
+    ''' The credentials screen passes its enabled state on (also while hidden, when a message box
+    ''' disables it). Mono's WebBrowser has no engine: the Refresh that the change runs on the page
+    ''' throws. The change stands; the page stays blank as it is.
+    ''' </summary>
+    Protected Overrides Sub OnEnabledChanged(e As EventArgs)
+        Try
+            MyBase.OnEnabledChanged(e)
+        Catch ex As NullReferenceException When Environment.OSVersion.Platform <> PlatformID.Win32NT
+        End Try
+    End Sub
+
     Private Sub Settings_EnabledChanged(sender As Object, e As EventArgs) Handles MyBase.EnabledChanged
         BrowseMod.Enable(HTDoc, Enabled)
     End Sub

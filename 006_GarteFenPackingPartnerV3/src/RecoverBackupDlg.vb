@@ -1,7 +1,7 @@
 Imports System.IO
 
 Friend Class RecoverBackupDlg
-    Private FileList() As FileItem
+    Private FileList() As FileItem = {}
     Private Working As New List(Of Integer)
     Private SrcFolder As String = ""
     Private Structure FileItem

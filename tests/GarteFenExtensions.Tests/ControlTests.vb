@@ -31,8 +31,9 @@ Public Class ControlTests
                End Sub)
     End Sub
 
-    ' X10: the metric box shows its weight in kilograms or in grams; the drop box finds the first
-    ' item starting with the typed text and wraps round with the arrow keys.
+    ' X10: the metric box shows its weight in kilograms or in grams (typed grams read as kilograms,
+    ' empty or non-numeric text as 0); the drop box finds the first item starting with the typed
+    ' text and wraps round with the arrow keys.
     <Fact>
     Public Sub MetricAndDropBoxes()
         UI.Run(Sub()
@@ -47,6 +48,10 @@ Public Class ControlTests
                    Metric.Weight = 0.5D
                    Assert.Equal("0500", Metric.Controls.OfType(Of WeightBox).Single.Text)
                    Assert.Equal(0.5D, Metric.Weight)
+                   For Each Typed In {"", "heavy", "1250"}
+                       Metric.Controls.OfType(Of WeightBox).Single.Text = Typed
+                       Assert.Equal(If(Typed = "1250", 1.25D, 0D), Metric.Weight)
+                   Next
                    Drop.Focus()
                    UI.Type(Drop, "b")
                    Assert.Equal("Banana", Drop.DropDownText)

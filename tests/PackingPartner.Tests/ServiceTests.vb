@@ -484,9 +484,19 @@ Public Class ServiceTests
   End Sub
 
   ' Settings > Restore from backup: the dialog lists the day's files of the backup folder, and the
-  ' ticked ones are restored over the data folder's files, in their sub-folders.
+  ' ticked ones are restored over the data folder's files, in their sub-folders. Without a backup
+  ' folder it says so and stays open, filtering an empty list.
   <Fact>
   Public Sub BackupFilesAreRestoredOverTheDataFolder()
+    Saved("Backup", "Folder") = Path.Combine(Work, "missing")
+    Using Reply As New Answers, Dlg As New RecoverBackupDlg
+      Dlg.Show()
+      Application.DoEvents()
+      Assert.Contains("Cannot find backup folder, please choose a folder", Reply.Messages)
+      Dlg.TxtFilter.Text = "restored"
+      GetType(RecoverBackupDlg).GetMethod("TxtFilter_TypingStopped", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Dlg, Nothing)
+      Assert.StartsWith($"Showing 0 files for {Dlg.BoxDay.Text} filtered by 'restored'", Dlg.LblMessage.Text)
+    End Using
     Dim Day = Path.Combine(Work, "restore", Today.ToString("ddd"), "Layouts")
     Directory.CreateDirectory(Day)
     File.WriteAllText(Path.Combine(Day, "restored.txt"), "from backup")

@@ -62,6 +62,27 @@ Public Class SettingsTests
             Assert.Equal("smtp.example.com", Back.Str("Email", "Host"))
             Assert.Equal("s3cret", Back.Enc("Email", "Password"))
             Assert.True(Back("Records", "MatchSKU"))
+
+            ' A change and Cancel: the save question shows and No closes Settings. Again after
+            ' Packing > Edit credentials and the credentials screen's Cancel: the message box
+            ' disables the hidden credentials screen too.
+            For Each WithCredentials In {False, True}
+                Reply.Messages.Clear()
+                MainFrm.mnSettings.PerformClick()
+                Application.DoEvents()
+                If WithCredentials Then
+                    Dlg.tbOptions.SelectedTab = Dlg.tpPacking
+                    Application.DoEvents()
+                    Dlg.BtnCliCredentials.PerformClick()
+                    Application.DoEvents()
+                    Application.OpenForms.OfType(Of CredentialsDlg).Single.BtnCancel.PerformClick()
+                End If
+                Dlg.Records_MatchSKU.Checked = False
+                Reply.Button(2)
+                Dlg.BtnCancel.PerformClick()
+                Assert.Contains("Settings have changed, do you want to save them?", Reply.Messages)
+                Assert.False(Dlg.Visible)
+            Next
         Finally
             RemoveHandler Application.ThreadException, Logged
             Reply.Dispose()
