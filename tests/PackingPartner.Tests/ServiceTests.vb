@@ -518,6 +518,8 @@ Public Class ServiceTests
   ' they become the current records.
   <Fact>
   Public Sub CurrentRecordsAreRecoveredFromTheSyncFiles()
+    ' A save of the record screen still due from an earlier change would write over the recovery.
+    PumpUntil(Function() Not RecordTab.IsBusy, 10)
     Dim First = Sale("RC1", "A"), Second = Sale("RC2", "B")
     First.Status.TrailState = TrailMod.TrailStateEnum.Collected
     Second.Status.TrailState = TrailMod.TrailStateEnum.Collected
