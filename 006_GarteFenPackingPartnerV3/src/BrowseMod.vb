@@ -77,6 +77,18 @@ Public Module BrowseMod
     End Function
 
     ''' <summary>
+    ''' Runs an enabled change of a control that holds a WebBrowser. Mono's WebBrowser has no engine,
+    ''' and once another browser was disposed the Refresh that the change runs on it throws; the
+    ''' change stands and the page stays blank as it is.
+    ''' </summary>
+    Friend Sub EnabledChange(Change As Action)
+        Try
+            Change()
+        Catch ex As NullReferenceException When Environment.OSVersion.Platform <> PlatformID.Win32NT
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Covers an HTML view while the program works (False), with the progress text in the cover,
     ''' and takes the cover away again (True).
     ''' </summary>

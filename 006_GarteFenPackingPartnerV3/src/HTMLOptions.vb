@@ -677,15 +677,11 @@ Friend Class HTMLOptions
     End Sub
 
     ''' <summary>
-    ''' The credentials screen passes its enabled state on (also while hidden, when a message box
-    ''' disables it). Mono's WebBrowser has no engine: the Refresh that the change runs on the page
-    ''' throws. The change stands; the page stays blank as it is.
+    ''' The credentials screen passes its enabled state on, also while hidden, when a message box
+    ''' disables it.
     ''' </summary>
     Protected Overrides Sub OnEnabledChanged(e As EventArgs)
-        Try
-            MyBase.OnEnabledChanged(e)
-        Catch ex As NullReferenceException When Environment.OSVersion.Platform <> PlatformID.Win32NT
-        End Try
+        BrowseMod.EnabledChange(Sub() MyBase.OnEnabledChanged(e))
     End Sub
 
     Private Sub Settings_EnabledChanged(sender As Object, e As EventArgs) Handles MyBase.EnabledChanged

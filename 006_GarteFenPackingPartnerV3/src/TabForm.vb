@@ -34,15 +34,10 @@ Public Class TabForm : Inherits HelpForm
     End Property
 
     ''' <summary>
-    ''' A tab is disabled while it works (progress, file reads). Mono's WebBrowser has no engine:
-    ''' a browser first used after another one was disposed throws from the Refresh that the change
-    ''' runs on it. The tab's change stands; its browsers stay blank as they are.
+    ''' A tab is disabled while it works (progress, file reads).
     ''' </summary>
     Protected Overrides Sub OnEnabledChanged(e As EventArgs)
-        Try
-            MyBase.OnEnabledChanged(e)
-        Catch ex As NullReferenceException When Environment.OSVersion.Platform <> PlatformID.Win32NT
-        End Try
+        BrowseMod.EnabledChange(Sub() MyBase.OnEnabledChanged(e))
     End Sub
 
     ''' <summary>
