@@ -280,8 +280,8 @@ Friend Class AutoFill
         AutoMenu.Items.Clear()
 
         For Each Item As AutoFillItem In Matching
-            If (Box.Name = "TxtPass" And GetPassword(Item).Contains(Text)) Then
-                AddMenu(Item)
+            If (Box.Name = "TxtPass") Then
+                If (GetPassword(Item).Contains(Text)) Then AddMenu(Item)
             ElseIf (Item.UserValue.Contains(Text)) Then
                 AddMenu(Item)
             End If
