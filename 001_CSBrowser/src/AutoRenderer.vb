@@ -60,11 +60,13 @@ Class CSAutoRender
         ' The hover path replaces the base highlight, which is not drawn for selected items.
         If e.Item.Selected Then
             e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-            e.Graphics.FillPath(ViewHoverBrush, MenuPath(e.Item.Size))
+            Using hoverBrush As New SolidBrush(AutoHoverColor), path = MenuPath(e.Item.Size)
+                e.Graphics.FillPath(hoverBrush, path)
+            End Using
         Else
             ' Resets the back colour each time, so an item that stops being selected returns to
             ' the menu colour.
-            e.Item.BackColor = ViewMenuColor
+            e.Item.BackColor = AutoMenColor
             MyBase.OnRenderMenuItemBackground(e)
         End If
     End Sub
@@ -78,12 +80,15 @@ Class CSAutoRender
         ' Only drop-down menus with child controls are clipped and outlined; other strips get no
         ' border at all.
         If TypeOf e.ToolStrip Is ToolStripDropDownMenu And e.ToolStrip.HasChildren Then
-            Dim pa = BorderPath(e.ToolStrip.Size)
-            ' The region clips the drop-down window to the path, so anything outside it is not
-            ' shown.
-            e.ToolStrip.Region = New Region(pa)
-            pa.Widen(AutoBorderPen)
-            e.Graphics.DrawPath(AutoBorderPen, pa)
+            Using pa = BorderPath(e.ToolStrip.Size)
+                ' The region clips the drop-down window to the path, so anything outside it is not
+                ' shown.
+                Dim oldRegion = e.ToolStrip.Region
+                e.ToolStrip.Region = New Region(pa)
+                If oldRegion IsNot Nothing Then oldRegion.Dispose()
+                pa.Widen(AutoBorderPen)
+                e.Graphics.DrawPath(AutoBorderPen, pa)
+            End Using
         End If
     End Sub
 End Class
