@@ -58,8 +58,8 @@ Friend Class ResourceHandler
         ' Each entry is read as "Name: Value" with both parts trimmed, and it replaces any
         ' header already set under that name.
         For Each H In Headers
-            Dim Segs As String() = H.Split(":")
-            request.SetHeaderByName(Segs(0).Trim, Segs(1).Trim, True)
+            Dim Segs As String() = H.Split({":"c}, 2)
+            If Segs.Length > 1 Then request.SetHeaderByName(Segs(0).Trim, Segs(1).Trim, True)
         Next
         Return CefReturnValue.[Continue]
     End Function
