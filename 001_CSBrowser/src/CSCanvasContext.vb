@@ -16,7 +16,7 @@ Public Class CSCanvasGradient
     ''' the canvas standard, the offset runs from 0 to 1.
     ''' </summary>
     Public Sub addColorStop(offset As Decimal, color As String)
-        Exec($".addColorStop({offset},'{color}')")
+        Exec($".addColorStop({offset.ToString(System.Globalization.CultureInfo.InvariantCulture)},'{color}')")
     End Sub
 
     Public Sub New(Browser As DOMBase)
@@ -76,7 +76,7 @@ End Class
 Public Class CSPath2D
     Inherits CSScript
     Public Sub addPath(path As CSPath2D)
-        Exec($".addPath('{path.JSRef}')")
+        Exec($".addPath({path.JSRef})")
     End Sub
 
     ''' <summary>
@@ -84,15 +84,15 @@ Public Class CSPath2D
     ''' boolean.
     ''' </summary>
     Public Sub arc(x As Decimal, y As Decimal, radius As Decimal, startAngle As Decimal, endAngle As Decimal, Optional counterclockwise As Boolean = False)
-        Exec($".arc({x},{y},{radius},{startAngle},{endAngle},{ToJS(counterclockwise)})")
+        Exec(FormattableString.Invariant($".arc({x},{y},{radius},{startAngle},{endAngle},{ToJS(counterclockwise)})"))
     End Sub
 
     Public Sub arcTo(x1 As Decimal, y1 As Decimal, x2 As Decimal, y2 As Decimal, radius As Decimal)
-        Exec($".arcTo({x1},{y1},{x2},{y2},{radius})")
+        Exec(FormattableString.Invariant($".arcTo({x1},{y1},{x2},{y2},{radius})"))
     End Sub
 
     Public Sub bezierCurveTo(cp1x As Decimal, cp1y As Decimal, cp2x As Decimal, cp2y As Decimal, x As Decimal, y As Decimal)
-        Exec($".bezierCurveTo({cp1x},{cp1y},{cp2x},{cp2y},{x},{y})")
+        Exec(FormattableString.Invariant($".bezierCurveTo({cp1x},{cp1y},{cp2x},{cp2y},{x},{y})"))
     End Sub
 
     Public Sub closePath()
@@ -103,15 +103,15 @@ Public Class CSPath2D
     ''' The rotation and both angles are in radians.
     ''' </summary>
     Public Sub ellipse(x As Decimal, y As Decimal, radiusX As Decimal, radiusY As Decimal, rotation As Decimal, startAngle As Decimal, endAngle As Decimal, Optional counterclockwise As Boolean = False)
-        Exec($".ellipse({x},{y},{radiusX},{radiusY},{rotation},{startAngle},{endAngle},{ToJS(counterclockwise)})")
+        Exec(FormattableString.Invariant($".ellipse({x},{y},{radiusX},{radiusY},{rotation},{startAngle},{endAngle},{ToJS(counterclockwise)})"))
     End Sub
 
     Public Sub lineTo(x As Decimal, y As Decimal)
-        Exec($".lineTo({x},{y})")
+        Exec(FormattableString.Invariant($".lineTo({x},{y})"))
     End Sub
 
     Public Sub moveTo(x As Decimal, y As Decimal)
-        Exec($".moveTo({x},{y})")
+        Exec(FormattableString.Invariant($".moveTo({x},{y})"))
     End Sub
 
     Public Sub New(Browser As DOMBase)
@@ -119,7 +119,7 @@ Public Class CSPath2D
     End Sub
 
     Public Sub quadraticCurveTo(cpx As Decimal, cpy As Decimal, x As Decimal, y As Decimal)
-        Exec($".quadraticCurveTo({cpx},{cpy},{x},{y})")
+        Exec(FormattableString.Invariant($".quadraticCurveTo({cpx},{cpy},{x},{y})"))
     End Sub
     ''' <summary>
     ''' Unlike the other methods, this one accepts only whole-number coordinates and sizes.
