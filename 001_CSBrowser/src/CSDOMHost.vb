@@ -280,6 +280,7 @@ End Sub
 Private Sub TmrClean_Tick(sender As Object, e As EventArgs) Handles TmrClean.Tick
 	If DelQueue.Count Then
 		Dim script As New StringBuilder
+		Dim deleted As Integer = DelQueue.Count
 		Do While DelQueue.Count
 			Dim key As String = DelQueue.Dequeue
 			If key > "" Then
@@ -294,7 +295,7 @@ Private Sub TmrClean_Tick(sender As Object, e As EventArgs) Handles TmrClean.Tic
 				If Tsk.IsFaulted Then
 					DOMBase.LogEvent(Tsk.Exception.Message)
 				Else
-					Dim report As String = $"{DOMBase.Url.Host}: {ScriptsPending} scripts, {Events.Count} events, {DelQueue.Count} deleted, {Tsk.Result.Result} refs"
+					Dim report As String = $"{DOMBase.Url.Host}: {ScriptsPending} scripts, {Events.Count} events, {deleted} deleted, {Tsk.Result.Result} refs"
 					DOMBase.LogEvent(report)
 				End If
 			End Sub)
