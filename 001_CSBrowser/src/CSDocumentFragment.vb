@@ -48,13 +48,13 @@ Public Class CSDocumentFragment
         Get
             ' This is the default property, so fragment("sel") returns the first match in
             ' document order. When nothing matches, the script yields null.
-            Return DOMHost.NewElement(String.Format("={0}.querySelector(""{1}"")", [JSRef], Query))
+            Return DOMHost.NewElement(String.Format("={0}.querySelector({1})", [JSRef], ToJson(Query)))
         End Get
     End Property
     'Property querySelectorAll(Query As String) As CSHTMLList() Read-Only
     Public ReadOnly Property querySelectorAll(ByVal Query As String) As CSHTMLList
         Get
-            Return DOMHost.NewHTMLList(String.Format("={0}.querySelectorAll(""{1}"")", [JSRef], Query))
+            Return DOMHost.NewHTMLList(String.Format("={0}.querySelectorAll({1})", [JSRef], ToJson(Query)))
         End Get
     End Property
     'Property queryXPath(XPath  as String) As CSHTMLElement() - not in standard!?
@@ -62,7 +62,7 @@ Public Class CSDocumentFragment
         Get
             ' With no result type given, document.evaluate picks one from the expression.
             ' iterateNext then gives the first node of a node-set result.
-            Return DOMHost.NewElement(String.Format("=document.evaluate(""{0}"",{1}).iterateNext()", XPath, [JSRef]))
+            Return DOMHost.NewElement(String.Format("=document.evaluate({0},{1}).iterateNext()", ToJson(XPath), [JSRef]))
         End Get
     End Property
     'Property queryXPathAll(XPath  as String) As CSEvaluateList
@@ -70,7 +70,7 @@ Public Class CSDocumentFragment
         Get
             ' Type 7 is the standard ordered node snapshot. Its nodes are in document order
             ' and fixed when taken, so later page changes do not alter the list.
-            Return DOMHost.NewEvaluateList(String.Format("=document.evaluate(""{0}"",{1},null,7)", XPath, [JSRef]))
+            Return DOMHost.NewEvaluateList(String.Format("=document.evaluate({0},{1},null,7)", ToJson(XPath), [JSRef]))
         End Get
     End Property
     'Sub replaceChildren(DOMString  As String) 
