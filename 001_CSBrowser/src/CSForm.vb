@@ -77,7 +77,7 @@ Public Class CSForm
             Return [Txt]("noValidate")
         End Get
         Set(ByVal value As Boolean)
-            [Txt]("noValidate") = value
+            [Boolean]("noValidate") = value
         End Set
     End Property
     'Sub submit
