@@ -26,9 +26,9 @@ Public Class CSImg
 			Txt("crossOrigin") = Obj
 		End Set
 	End Property
-	ReadOnly Property currentSrc As Boolean
+	ReadOnly Property currentSrc As String
 		Get
-			Return Me("currentSrc")
+			Return Txt("currentSrc")
 		End Get
 	End Property
 	Property decoding As String
