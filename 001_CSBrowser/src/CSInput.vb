@@ -92,7 +92,7 @@ Public Class CSInput
                 & ";for(let x of $0.files){" _
                 & "h+='{""name"":""'+x.name+'"",""size"":'+x.size+',""type"":""'+x.type+'"",""lastModified"":'+x.lastModified+'},'" _
                 & "}" _
-                & "if(this.files.length){" _
+                & "if($0.files.length){" _
                 & "h=h.substring(0,h.length-1)" _
                 & "}" _
                 & "h+']'"
