@@ -13,7 +13,7 @@ Public Class CSMutationList
 	Private ReadOnly Iterator Property Enumerator As IEnumerator(Of CSMutationRecord)
 		Get
 			For iInv = 0 To length - 1
-				Yield DOMHost.NewMutationRecord($"{JSRef}[{iInv}]")
+				Yield DOMHost.NewMutationRecord($"={JSRef}[{iInv}]")
 			Next
 		End Get
 	End Property
