@@ -278,8 +278,8 @@ Public Class CSNavStrip
     End Property
 
     Private Sub UrlTxt_ImageClicked() Handles UrlTxt.ImageClicked
-        ' Requires Web to be set.
-        Web.ShowStatusMenu()
+        ' Does nothing while no browser is attached.
+        If Web IsNot Nothing Then Web.ShowStatusMenu()
     End Sub
     Private Sub UrlTxt_Navigate(Url As String) Handles UrlTxt.Navigate
         ' With no browser attached, the address is handed to the tab strip.
