@@ -77,7 +77,7 @@ Public Class CSNode
 
     Public ReadOnly Property ownerDocument As CSDocument
         Get
-            Return DOMHost.NewDocument(".ownerDocument")
+            Return DOMHost.NewDocument($"={JSRef}.ownerDocument")
         End Get
     End Property
 
