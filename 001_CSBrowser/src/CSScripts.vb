@@ -25,9 +25,8 @@ Public Class CSCellList
 	Implements IEnumerable(Of CSTableCell)
 
 	Friend Function GetDOMList(Script As String) As CSCellList
-		' Runs the script, then reads the length. Val reads non-numeric text as 0, so only a
-		' negative number returns Nothing.
-		If Val(Eval($"{Script};{JSRef}.length")) >= 0 Then
+		' Runs the script, then reads the length. A failed read returns Nothing.
+		If Val(If(Eval($"{Script};{JSRef}.length"), -1)) >= 0 Then
 			Return Me
 		Else
 			Return Nothing
@@ -77,7 +76,7 @@ Public Class CSCellList
 	Public ReadOnly Property namedItem(Id As String) As CSTableCell
 		Get
 			Try
-				Return DOMHost.NewElement($"={JSRef}.namedItem('{Id}')")
+				Return DOMHost.NewElement($"={JSRef}.namedItem('{Locals.EscapeS(Id)}')")
 			Catch
 				Return Nothing
 			End Try
@@ -118,16 +117,16 @@ Public Class CSCanvasRenderingContext2D
 
 
 	Sub arc(x As Decimal, y As Decimal, radius As Decimal, startAngle As Decimal, endAngle As Decimal, Optional counterclockwise As Boolean = False)
-		Exec($".arc({x},{y},{radius},{startAngle},{endAngle},{Locals.ToJS(counterclockwise)})")
+		Exec(FormattableString.Invariant($".arc({x},{y},{radius},{startAngle},{endAngle},{Locals.ToJS(counterclockwise)})"))
 	End Sub
 	Sub arcTo(x1 As Decimal, y1 As Decimal, x2 As Decimal, y2 As Decimal, radius As Decimal)
-		Exec($".arcTo({x1},{y1},{x2},{y2},{radius})")
+		Exec(FormattableString.Invariant($".arcTo({x1},{y1},{x2},{y2},{radius})"))
 	End Sub
 	Sub beginPath()
 		Exec($".beginPath()")
 	End Sub
 	Sub bezierCurveTo(cp1x As Decimal, cp1y As Decimal, cp2x As Decimal, cp2y As Decimal, x As Decimal, y As Decimal)
-		Exec($".bezierCurveTo({cp1x},{cp1y},{cp2x},{cp2y},{x},{y})")
+		Exec(FormattableString.Invariant($".bezierCurveTo({cp1x},{cp1y},{cp2x},{cp2y},{x},{y})"))
 	End Sub
 	ReadOnly Property canvas As CSCanvas
 		Get
@@ -135,12 +134,12 @@ Public Class CSCanvasRenderingContext2D
 		End Get
 	End Property
 	Sub clearRect(x As Decimal, y As Decimal, width As Decimal, height As Decimal)
-		Exec($".clearRect({x},{y},{width},{height})")
+		Exec(FormattableString.Invariant($".clearRect({x},{y},{width},{height})"))
 	End Sub
-	Sub clip(Optional fillRule As String = "nonZero")
+	Sub clip(Optional fillRule As String = "nonzero")
 		Exec($".clip('{fillRule}')")
 	End Sub
-	Sub clip(path As CSPath2D, Optional fillRule As String = "nonZero")
+	Sub clip(path As CSPath2D, Optional fillRule As String = "nonzero")
 		Exec($".clip({path.JSRef},'{fillRule}')")
 	End Sub
 	Sub closePath()
@@ -151,7 +150,7 @@ Public Class CSCanvasRenderingContext2D
 	''' </summary>
 	Default ReadOnly Property createConicalGradient(startAngle As Decimal, x As Decimal, y As Decimal) As CSCanvasGradient
 		Get
-			Return New CSCanvasGradient(DOMBase).CreateJSRef($"={JSRef}.createConicalGradient({startAngle},{x},{y})")
+			Return New CSCanvasGradient(DOMBase).CreateJSRef(FormattableString.Invariant($"={JSRef}.createConicalGradient({startAngle},{x},{y})"))
 		End Get
 	End Property
 	ReadOnly Property createImageData(imageData As CSImageData) As CSImageData
@@ -166,7 +165,7 @@ Public Class CSCanvasRenderingContext2D
 	End Property
 	ReadOnly Property createLinearGradient(x0 As Decimal, y0 As Decimal, x1 As Decimal, y1 As Decimal) As CSCanvasGradient
 		Get
-			Return New CSCanvasGradient(DOMBase).CreateJSRef($"={JSRef}.createLinearGradient({x0},{y0},{x1},{y1})")
+			Return New CSCanvasGradient(DOMBase).CreateJSRef(FormattableString.Invariant($"={JSRef}.createLinearGradient({x0},{y0},{x1},{y1})"))
 		End Get
 	End Property
 	ReadOnly Property createPath2D() As CSPath2D
@@ -191,7 +190,7 @@ Public Class CSCanvasRenderingContext2D
 	End Property
 	ReadOnly Property createRadialGradient(x0 As Decimal, y0 As Decimal, r0 As Decimal, x1 As Decimal, y1 As Decimal, r1 As Decimal) As CSCanvasGradient
 		Get
-			Return New CSCanvasGradient(DOMBase).CreateJSRef($"={JSRef}.createRadialGradient({x0},{y0},{r0},{x1},{y1},{r1})")
+			Return New CSCanvasGradient(DOMBase).CreateJSRef(FormattableString.Invariant($"={JSRef}.createRadialGradient({x0},{y0},{r0},{x1},{y1},{r1})"))
 		End Get
 	End Property
 	Property direction As String
@@ -212,25 +211,25 @@ Public Class CSCanvasRenderingContext2D
 		Exec($".drawImage({Img(image)})")
 	End Sub
 	Sub drawImage(image As Object, dx As Decimal, dy As Decimal)
-		Exec($".drawImage({Img(image)},{dx},{dy})")
+		Exec(FormattableString.Invariant($".drawImage({Img(image)},{dx},{dy})"))
 	End Sub
 	Sub drawImage(image As Object, dx As Decimal, dy As Decimal, dWidth As Decimal, dHeight As Decimal)
-		Exec($".drawImage({Img(image)},{dx},{dy},{dWidth},{dHeight})")
+		Exec(FormattableString.Invariant($".drawImage({Img(image)},{dx},{dy},{dWidth},{dHeight})"))
 	End Sub
 	Sub drawImage(image As Object, sx As Decimal, sy As Decimal, sWidth As Decimal, sHeight As Decimal, dx As Decimal, dy As Decimal, dWidth As Decimal, dHeight As Decimal)
-		Exec($".drawImage({Img(image)},{sx},{sy},{sWidth},{sHeight},{dx},{dy},{dWidth},{dHeight})")
+		Exec(FormattableString.Invariant($".drawImage({Img(image)},{sx},{sy},{sWidth},{sHeight},{dx},{dy},{dWidth},{dHeight})"))
 	End Sub
 	Sub ellipse(x As Decimal, y As Decimal, radiusX As Decimal, radiusY As Decimal, rotation As Decimal, startAngle As Decimal, endAngle As Decimal, Optional counterclockwise As Boolean = False)
-		Exec($".ellipse({x},{y},{radiusX},{radiusY},{rotation},{startAngle},{endAngle},{Locals.ToJS(counterclockwise)})")
+		Exec(FormattableString.Invariant($".ellipse({x},{y},{radiusX},{radiusY},{rotation},{startAngle},{endAngle},{Locals.ToJS(counterclockwise)})"))
 	End Sub
-	Sub fill(Optional fillRule As String = "nonZero")
+	Sub fill(Optional fillRule As String = "nonzero")
 		Exec($".fill('{fillRule}')")
 	End Sub
-	Sub fill(path As CSPath2D, Optional fillRule As String = "nonZero")
+	Sub fill(path As CSPath2D, Optional fillRule As String = "nonzero")
 		Exec($".fill({path.JSRef},'{fillRule}')")
 	End Sub
 	Sub fillRect(x As Decimal, y As Decimal, width As Decimal, height As Decimal)
-		Exec($".fillRect({x},{y},{width},{height})")
+		Exec(FormattableString.Invariant($".fillRect({x},{y},{width},{height})"))
 	End Sub
 	WriteOnly Property fillStyle As Object
 		Set(Value As Object)
@@ -238,10 +237,10 @@ Public Class CSCanvasRenderingContext2D
 		End Set
 	End Property
 	Sub fillText(text As String, x As Decimal, y As Decimal)
-		Exec($".fillText('{text}',{x},{y})")
+		Exec(FormattableString.Invariant($".fillText('{Locals.EscapeS(text)}',{x},{y})"))
 	End Sub
 	Sub fillText(text As String, x As Decimal, y As Decimal, maxWidth As Decimal)
-		Exec($".fillText('{text}',{x},{y},{maxWidth})")
+		Exec(FormattableString.Invariant($".fillText('{Locals.EscapeS(text)}',{x},{y},{maxWidth})"))
 	End Sub
 	Property filter As String
 		Get
@@ -268,12 +267,12 @@ Public Class CSCanvasRenderingContext2D
 	End Property
 	Property globalAlpha As Decimal
 		Get
-			' The text from Txt is converted to Decimal implicitly. Text that is not a number
-			' throws InvalidCastException, and the same holds for the other Decimal properties.
-			Return Txt("globalAlpha")
+			' Dec reads and writes the number independently of the culture, as do the other
+			' Decimal properties.
+			Return Dec("globalAlpha")
 		End Get
 		Set(Obj As Decimal)
-			Txt("globalAlpha") = Obj
+			Dec("globalAlpha") = Obj
 		End Set
 	End Property
 	Property globalCompositeOperation As String
@@ -291,7 +290,7 @@ Public Class CSCanvasRenderingContext2D
 			Return Txt("imageSmoothingEnabled")
 		End Get
 		Set(Obj As Boolean)
-			Txt("imageSmoothingEnabled") = Obj
+			[Boolean]("imageSmoothingEnabled") = Obj
 		End Set
 	End Property
 	Property imageSmoothingQuality As String
@@ -315,18 +314,18 @@ Public Class CSCanvasRenderingContext2D
 			Return DirectCast(Image, CSScript).JSRef
 		End If
 	End Function
-	Function isPointInPath(path As CSPath2D, x As Decimal, y As Decimal, Optional fillRule As String = "nonZero") As Boolean
+	Function isPointInPath(path As CSPath2D, x As Decimal, y As Decimal, Optional fillRule As String = "nonzero") As Boolean
 		' The script result is converted to Boolean implicitly.
-		Return Eval($".isPointInPath({path.JSRef},{x},{y},'{fillRule}')")
+		Return Eval(FormattableString.Invariant($".isPointInPath({path.JSRef},{x},{y},'{fillRule}')"))
 	End Function
-	Function isPointInPath(x As Decimal, y As Decimal, Optional fillRule As String = "nonZero") As Boolean
-		Return Eval($".isPointInPath({x},{y},'{fillRule}')")
+	Function isPointInPath(x As Decimal, y As Decimal, Optional fillRule As String = "nonzero") As Boolean
+		Return Eval(FormattableString.Invariant($".isPointInPath({x},{y},'{fillRule}')"))
 	End Function
 	Function isPointInStroke(path As CSPath2D, x As Decimal, y As Decimal) As Boolean
-		Return Eval($".isPointInStroke({path.JSRef},{x},{y})")
+		Return Eval(FormattableString.Invariant($".isPointInStroke({path.JSRef},{x},{y})"))
 	End Function
 	Function isPointInStroke(x As Decimal, y As Decimal) As Boolean
-		Return Eval($".isPointInStroke({x},{y})")
+		Return Eval(FormattableString.Invariant($".isPointInStroke({x},{y})"))
 	End Function
 	Property lineCap As String
 		Get
@@ -338,10 +337,10 @@ Public Class CSCanvasRenderingContext2D
 	End Property
 	Property lineDashOffset As Decimal
 		Get
-			Return Txt("lineDashOffset")
+			Return Dec("lineDashOffset")
 		End Get
 		Set(Obj As Decimal)
-			Txt("lineDashOffset") = Obj
+			Dec("lineDashOffset") = Obj
 		End Set
 	End Property
 	Property lineJoin As String
@@ -353,14 +352,14 @@ Public Class CSCanvasRenderingContext2D
 		End Set
 	End Property
 	Sub lineTo(X As Decimal, Y As Decimal)
-		Exec($".lineTo({X},{Y})")
+		Exec(FormattableString.Invariant($".lineTo({X},{Y})"))
 	End Sub
 	Property lineWidth As Decimal
 		Get
-			Return Txt("lineWidth")
+			Return Dec("lineWidth")
 		End Get
 		Set(Obj As Decimal)
-			Txt("lineWidth") = Obj
+			Dec("lineWidth") = Obj
 		End Set
 	End Property
 	Function measureText(text As String) As CSTextMetrics
@@ -370,14 +369,14 @@ Public Class CSCanvasRenderingContext2D
 	End Function
 	Property miterLimit As Decimal
 		Get
-			Return Txt("miterLimit")
+			Return Dec("miterLimit")
 		End Get
 		Set(Obj As Decimal)
-			Txt("miterLimit") = Obj
+			Dec("miterLimit") = Obj
 		End Set
 	End Property
 	Sub moveTo(X As Decimal, Y As Decimal)
-		Exec($".moveTo({X},{Y})")
+		Exec(FormattableString.Invariant($".moveTo({X},{Y})"))
 	End Sub
 
 	Sub New(Browser As DOMBase, RefId As String)
@@ -391,7 +390,7 @@ Public Class CSCanvasRenderingContext2D
 		Exec($".putImageData({imageData.JSRef},{dx},{dy},{dirtyX},{dirtyY},{dirtyWidth},{dirtyHeight})")
 	End Sub
 	Sub quadraticCurveTo(cpx As Decimal, cpy As Decimal, x As Decimal, y As Decimal)
-		Exec($".quadraticCurveTo({cpx}, {cpy}, {x}, {y})")
+		Exec(FormattableString.Invariant($".quadraticCurveTo({cpx}, {cpy}, {x}, {y})"))
 	End Sub
 	''' <summary>
 	''' System.Drawing.Rectangle holds Integer fields. Use the Decimal overload for fractional
@@ -401,20 +400,20 @@ Public Class CSCanvasRenderingContext2D
 		Exec($".rect({Rect.X},{Rect.Y},{Rect.Width},{Rect.Height})")
 	End Sub
 	Sub rect(x As Decimal, y As Decimal, width As Decimal, height As Decimal)
-		Exec($".rect({x},{y},{width},{height})")
+		Exec(FormattableString.Invariant($".rect({x},{y},{width},{height})"))
 	End Sub
 	Sub resetTransform()
 		Exec(".resetTransform()")
 	End Sub
 	Sub setTransform(a As Decimal, b As Decimal, c As Decimal, d As Decimal, e As Decimal, f As Decimal)
-		Exec($".setTransform({a},{b},{c},{d},{e},{f})")
+		Exec(FormattableString.Invariant($".setTransform({a},{b},{c},{d},{e},{f})"))
 	End Sub
 	Property shadowBlur As Decimal
 		Get
-			Return Txt("shadowBlur")
+			Return Dec("shadowBlur")
 		End Get
 		Set(Obj As Decimal)
-			Txt("shadowBlur") = Obj
+			Dec("shadowBlur") = Obj
 		End Set
 	End Property
 	Property shadowColor As String
@@ -427,18 +426,18 @@ Public Class CSCanvasRenderingContext2D
 	End Property
 	Property shadowOffsetX As Decimal
 		Get
-			Return Txt("shadowOffsetX")
+			Return Dec("shadowOffsetX")
 		End Get
 		Set(Obj As Decimal)
-			Txt("shadowOffsetX") = Obj
+			Dec("shadowOffsetX") = Obj
 		End Set
 	End Property
 	Property shadowOffsetY As Decimal
 		Get
-			Return Txt("shadowOffsetY")
+			Return Dec("shadowOffsetY")
 		End Get
 		Set(Obj As Decimal)
-			Txt("shadowOffsetY") = Obj
+			Dec("shadowOffsetY") = Obj
 		End Set
 	End Property
 	Sub stroke()
@@ -451,7 +450,7 @@ Public Class CSCanvasRenderingContext2D
 		Exec($".strokeRect({Rect.X},{Rect.Y},{Rect.Width},{Rect.Height})")
 	End Sub
 	Sub strokeRect(x As Decimal, y As Decimal, width As Decimal, height As Decimal)
-		Exec($".strokeRect({x},{y},{width},{height})")
+		Exec(FormattableString.Invariant($".strokeRect({x},{y},{width},{height})"))
 	End Sub
 	WriteOnly Property strokeStyle As Object
 		Set(Value As Object)
@@ -481,10 +480,10 @@ Public Class CSCanvasRenderingContext2D
 		End Set
 	End Property
 	Sub transform(a As Decimal, b As Decimal, c As Decimal, d As Decimal, e As Decimal, f As Decimal)
-		Exec($".transform({a},{b},{c},{d},{e},{f})")
+		Exec(FormattableString.Invariant($".transform({a},{b},{c},{d},{e},{f})"))
 	End Sub
 	Sub translate(x As Decimal, y As Decimal)
-		Exec($".translate({x},{y})")
+		Exec(FormattableString.Invariant($".translate({x},{y})"))
 	End Sub
 End Class
 #End Region
@@ -563,7 +562,7 @@ Public Class CSLocation
 	End Sub
 	Sub replace(Url As String)
 		' replace navigates without adding a history entry, so Back skips the current page.
-		Exec($".replace('{Url}')")
+		Exec($".replace('{Locals.EscapeS(Url)}')")
 	End Sub
 	Property search As String
 		Get
