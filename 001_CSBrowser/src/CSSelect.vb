@@ -4,9 +4,10 @@ Public Class CSOptionList
     Inherits CSScript
     Implements IEnumerable(Of CSOption)
     Friend Overloads Function GetDOMList(ByVal Script As String) As CSOptionList
-        ' Val returns 0 for text that does not start with a number, so such a result also
-        ' passes the check and returns Me.
-        If Val(Eval(String.Format("{0};{1}.length", Script, [JSRef]))) >= 0 Then Return Me
+        ' A result that is not a number means the script failed or the list does not exist,
+        ' so Nothing is returned.
+        Dim Result As Object = Eval(String.Format("{0};{1}.length", Script, [JSRef]))
+        If IsNumeric(Result) AndAlso Val(Result) >= 0 Then Return Me
         Return Nothing
     End Function
     Public Function GetEnumerator() As IEnumerator(Of CSOption) Implements IEnumerable(Of CSOption).GetEnumerator
