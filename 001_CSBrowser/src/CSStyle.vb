@@ -920,7 +920,8 @@ Public Class CSStyle
     ''' value leaves the existing declaration unchanged.
     ''' </summary>
     Public Sub setProperty(name As String, value As String, Optional priority As String = "")
-        Exec($".setProperty('{name}','{value}','{priority}')")
+        Dim v As String = If(value, "").Replace("\", "\\").Replace("'", "\'")
+        Exec($".setProperty('{name}','{v}','{priority}')")
     End Sub
     Public Property size As String
         Get
