@@ -17,6 +17,8 @@ Public Class CSTabButton : Inherits ToolStripControlHost
 
     Private DragX As Integer
 
+    Private ColorOwner As CSTabStrip
+
     Friend WithEvents Web As DOMView
 
     Private WithEvents Btn As ButtonEx
@@ -54,6 +56,10 @@ Public Class CSTabButton : Inherits ToolStripControlHost
     ''' Subscribes to the new strip's colour changes and applies its colours at once.
     ''' </summary>
     Private Sub AddButton_OwnerChanged(sender As Object, e As EventArgs) Handles Me.OwnerChanged
+        If ColorOwner IsNot Nothing Then
+            RemoveHandler ColorOwner.TabColorChanged, AddressOf TabColorChanged
+        End If
+        ColorOwner = Owner
         If Owner IsNot Nothing Then
             AddHandler Owner.TabColorChanged, AddressOf TabColorChanged
             TabColorChanged()
@@ -86,7 +92,9 @@ Public Class CSTabButton : Inherits ToolStripControlHost
 
             ' The floating Drag form shows a snapshot of the button so the tab can be seen
             ' following the cursor.
+            Dim oldImage As Image = Drag.BackgroundImage
             Drag.BackgroundImage = New Bitmap(Btn.Width, Btn.Height)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             Btn.DrawToBitmap(Drag.BackgroundImage, Btn.ClientRectangle)
             Drag.Location = Btn.PointToScreen(New Point(0, 0))
             Drag.Show()
@@ -114,11 +122,15 @@ Public Class CSTabButton : Inherits ToolStripControlHost
         ' The border is drawn with a radius one larger than the corner radius, while the clip
         ' path is one pixel larger and two tighter, so the border stays inside the clipped
         ' shape.
+        If BorderPath IsNot Nothing Then BorderPath.Dispose()
+        If SmoothPath IsNot Nothing Then SmoothPath.Dispose()
         BorderPath = TabPath(Size, BorderRadius + 1)
         SmoothPath = TabPath(New Size(Size.Width + 1, Size.Height + 1), BorderRadius - 2)
         ' Clipping to the rounded path leaves the corners transparent; the pen drawn in the
         ' strip's back colour softens the clipped edge.
+        Dim OldRegion As Region = Btn.Region
         Btn.Region = New Region(SmoothPath)
+        If OldRegion IsNot Nothing Then OldRegion.Dispose()
     End Sub
 
     Private Sub Lbl_Click(sender As Object, e As EventArgs) Handles Lbl.Click
@@ -221,6 +233,8 @@ Public Class CSTabButton : Inherits ToolStripControlHost
         PressColor = Owner.TabPressColor
         ActiveColor = Owner.TabActiveColor
         BorderRadius = Owner.TabCornerRadius
+        If BorderPen IsNot Nothing Then BorderPen.Dispose()
+        If SmoothPen IsNot Nothing Then SmoothPen.Dispose()
         BorderPen = New Pen(Owner.TabBorderColor, 1)
         SmoothPen = New Pen(Owner.BackColor, 1)
         SetBackColor()
