@@ -88,7 +88,7 @@ Public Class CSWindow
     FrameId = Identifier
   End Sub
   Public Function open(Url As String, Optional Name As String = "", Optional Features As String = "") As CSWindow
-    Return DOMHost.NewWindow($"=open('{Url}','{Name}','{Features}')")
+    Return DOMHost.NewWindow($"=open('{EscapeS(Url)}','{EscapeS(Name)}','{EscapeS(Features)}')")
   End Function
   Public ReadOnly Property opener As CSWindow
     Get
