@@ -200,12 +200,12 @@ Public Class CSHTMLList
   Implements IEnumerable(Of CSHTMLElement)
 
   ''' <summary>
-  ''' Runs Script first so it can bind this list, then reads length in the same call. A negative
-  ''' result gives Nothing.
+  ''' Runs Script first so it can bind this list, then reads length in the same call. A failed
+  ''' read gives Nothing.
   ''' </summary>
   Friend Function GetDOMList(ByVal Script As String) As CSHTMLList
 
-    If Val(Eval(String.Format("{0};{1}.length", Script, JSRef))) >= 0 Then
+    If Val(If(Eval(String.Format("{0};{1}.length", Script, JSRef)), -1)) >= 0 Then
       Return Me
     Else
       Return Nothing
@@ -252,7 +252,7 @@ Public Class CSHTMLList
   Public ReadOnly Property namedItem(ByVal Id As String) As CSHTMLElement
 
     Get
-      Return DOMHost.NewElement(String.Format("={0}.namedItem({1})", JSRef, Id))
+      Return DOMHost.NewElement(String.Format("={0}.namedItem('{1}')", JSRef, Locals.EscapeS(Id)))
     End Get
   End Property
 
@@ -494,7 +494,7 @@ Public Class CSRowList
 
   Friend Function GetDOMList(ByVal Script As String) As CSRowList
 
-    If Val(Eval(String.Format("{0};{1}.length", Script, JSRef))) >= 0 Then
+    If Val(If(Eval(String.Format("{0};{1}.length", Script, JSRef)), -1)) >= 0 Then
       Return Me
     Else
       Return Nothing
@@ -549,7 +549,7 @@ Public Class CSRowList
 
     Get
       Try
-        Return DOMHost.NewElement(String.Format("={0}.namedItem({1})", JSRef, Id))
+        Return DOMHost.NewElement(String.Format("={0}.namedItem('{1}')", JSRef, Locals.EscapeS(Id)))
       Catch
         Return Nothing
       End Try
@@ -567,7 +567,7 @@ Public Class CSSectionList
 
   Friend Function GetDOMList(ByVal Script As String) As CSSectionList
 
-    If Val(Eval(String.Format("{0};{1}.length", Script, JSRef))) >= 0 Then
+    If Val(If(Eval(String.Format("{0};{1}.length", Script, JSRef)), -1)) >= 0 Then
       Return Me
     Else
       Return Nothing
@@ -610,7 +610,7 @@ Public Class CSSectionList
   Public ReadOnly Property namedItem(ByVal Id As String) As CSHTMLElement
 
     Get
-      Return DOMHost.NewElement(String.Format("={0}.namedItem({1})", JSRef, Id))
+      Return DOMHost.NewElement(String.Format("={0}.namedItem('{1}')", JSRef, Locals.EscapeS(Id)))
     End Get
   End Property
 
@@ -675,7 +675,7 @@ Public Class CSSelect
   Public ReadOnly Property namedItem(ByVal Name As String) As CSOption
 
     Get
-      Return DOMHost.NewElement(String.Format("={0}.namedItem('{1}')", JSRef, Name))
+      Return DOMHost.NewElement(String.Format("={0}.namedItem('{1}')", JSRef, Locals.EscapeS(Name)))
     End Get
   End Property
 
