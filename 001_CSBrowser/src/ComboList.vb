@@ -6,7 +6,11 @@ Class ComboList
     Public Sub New()
         ' GetComboBoxInfo needs cbSize set to the structure size before it fills the rest.
         Info.cbSize = Marshal.SizeOf(Info)
-        ' Reading Handle creates the native window, so the list handle is read once here.
+        ' Reading Handle creates the native window, so the list handle is read here and again whenever the window is recreated.
+        GetComboBoxInfo(Handle, Info)
+    End Sub
+    Protected Overrides Sub OnHandleCreated(e As EventArgs)
+        MyBase.OnHandleCreated(e)
         GetComboBoxInfo(Handle, Info)
     End Sub
     Public Shadows Sub Show()
