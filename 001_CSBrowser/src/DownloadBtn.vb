@@ -83,6 +83,8 @@ Public Class DownloadBtn
         ' by the fraction left gives the remaining time. For example, 30 s elapsed at 0.25
         ' gives 120 s in total and "00:01:30" remaining.
         Dim Ret As Double = Now.Subtract(Start).TotalSeconds / Fraction
+        ' An unknown total size (Fraction NaN or infinite) or nothing received yet gives no estimate.
+        If Not (Fraction > 0 AndAlso Fraction <= 1) OrElse Ret * (1 - Fraction) >= Integer.MaxValue Then Return ""
         Return New TimeSpan(0, 0, Ret * (1 - Fraction)).ToString
     End Function
 
