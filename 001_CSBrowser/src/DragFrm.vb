@@ -34,7 +34,12 @@ Friend Class DragFrm
         e.Effect = DragDropEffects.Move
     End Sub
 
+    Private Sub DragFrm_DragLeave(sender As Object, e As System.EventArgs) Handles Me.DragLeave
+        Cursor.Clip = Nothing
+    End Sub
+
     Private Sub DragFrm_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         Me.Hide()
+        Cursor.Clip = Nothing
     End Sub
 End Class
