@@ -174,8 +174,14 @@ Module Locals
     <DllImport("user32.dll", CharSet:=CharSet.Auto, SetLastError:=True)>
     Public Function GetComboBoxInfo(hWnd As IntPtr, ByRef pcbi As COMBOBOXINFO) As Boolean
     End Function
-    <DllImport("user32.dll", CharSet:=CharSet.Auto, SetLastError:=True)>
+    <DllImport("user32.dll", CharSet:=CharSet.Auto, SetLastError:=True, EntryPoint:="GetWindowRect")>
+    Private Function NativeGetWindowRect(ByVal hWnd As IntPtr, ByRef lpRect As RECT) As Boolean
+    End Function
     Public Function GetWindowRect(ByVal hWnd As IntPtr, ByRef lpRect As Rectangle) As Boolean
+        Dim r As RECT
+        If Not NativeGetWindowRect(hWnd, r) Then Return False
+        lpRect = Rectangle.FromLTRB(r.left, r.top, r.right, r.bottom)
+        Return True
     End Function
     <DllImport("user32.dll", CharSet:=CharSet.Auto, SetLastError:=True)>
     Public Function ShowWindow(ByVal hwnd As IntPtr, ByVal nCmdShow As SW_) As Boolean
@@ -298,9 +304,11 @@ Module Locals
         Using Web As New WebClient()
             Try
                 Using Stream As Stream = Web.OpenRead(Url)
-                    Dim img = Image.FromStream(Stream)
-                    Stream.Close()
-                    Return New Bitmap(img, 24, 24)
+                    Using img = Image.FromStream(Stream)
+                        Dim res As New Bitmap(img, 24, 24)
+                        Stream.Close()
+                        Return res
+                    End Using
                 End Using
             Catch ex As Exception
                 Return My.Resources.Internet_24
@@ -492,8 +500,9 @@ Module Locals
     End Sub
     Public Sub SetValue(Data As Dictionary(Of String, Object), Key As String, Value As Object)
         Dim keys() As String = Key.Split(".")
-        For Each Key In keys
-            If Key = keys.Last Then
+        For i As Integer = 0 To keys.Length - 1
+            Key = keys(i)
+            If i = keys.Length - 1 Then
                 If Data.ContainsKey(Key) Then
                     Data(Key) = Value
                 Else
@@ -629,7 +638,7 @@ Module Locals
         ' This returns the value of the specified Name in the Url
         Name &= "="
         For Each x As String In Url.Split(QSplit)
-            If x.StartsWith(Name) Then Return x.Split("=").Last
+            If x.StartsWith(Name) Then Return x.Substring(Name.Length)
         Next
         Return ""
     End Function
