@@ -39,6 +39,7 @@ Friend Class UrlTextbox
         End Get
         Set(value As Color)
             Txt.BackColor = value
+            If BackBrush IsNot Brushes.White Then BackBrush.Dispose()
             BackBrush = New SolidBrush(value)
             Pnl.Invalidate()
         End Set
@@ -60,9 +61,9 @@ Friend Class UrlTextbox
             FindText = Txt.Text.ToLower
             FindList = New List(Of AutoUrlItem)
             If SuggestSearch Then
-                ' If a request is still running, no new one starts. The pending reply then fills
-                ' the FindList just reset here, using the current FindText.
-                If Not Web.IsBusy Then Web.DownloadStringAsync(New Uri(String.Format("https://suggestqueries.google.com/complete/search?client=chrome&hl={0}&q={1}", SuggestLanguage, Uri.EscapeDataString(FindText))))
+                ' If a request is still running, no new one starts. When its reply belongs to an
+                ' older FindText, the request is made again for the current FindText.
+                If Not Web.IsBusy Then RequestSuggestions()
             Else
                 GetUrlSuggestions(8)
                 ShowSuggestions()
@@ -70,6 +71,10 @@ Friend Class UrlTextbox
         Else
             Men.Hide()
         End If
+    End Sub
+
+    Private Sub RequestSuggestions()
+        Web.DownloadStringAsync(New Uri(String.Format("https://suggestqueries.google.com/complete/search?client=chrome&hl={0}&q={1}", SuggestLanguage, Uri.EscapeDataString(FindText))), FindText)
     End Sub
 
     Private Sub GetUrlSuggestions(Count As Integer)
@@ -106,7 +111,7 @@ Friend Class UrlTextbox
 
     Private Sub Men_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles Men.ItemClicked
         ' Item text is "Title" + LF + "Url", so the last line is the address.
-        Txt.Text = e.ClickedItem.Text.Split(ControlChars.Lf).Last
+        Txt.Text = e.ClickedItem.Text.Split(ControlChars.Lf).Last.Replace("&&", "&")
         RaiseEvent Navigate(Txt.Text)
     End Sub
 
@@ -181,7 +186,7 @@ Friend Class UrlTextbox
 
             Men.Items(Index).Select()
             ' Men.Text holds the highlighted address, which Enter and Tab then copy into the box.
-            Men.Text = Men.Items(Index).Text.Split(ControlChars.Lf).Last
+            Men.Text = Men.Items(Index).Text.Split(ControlChars.Lf).Last.Replace("&&", "&")
         End If
     End Sub
 
@@ -211,7 +216,7 @@ Friend Class UrlTextbox
 
     Private Sub Txt_GotFocus(sender As Object, e As EventArgs) Handles Txt.GotFocus
         Txt.SelectAll()
-        Focusing = True
+        Focusing = Control.MouseButtons <> MouseButtons.None
     End Sub
 
     Private Sub Txt_KeyDown(sender As Object, e As KeyEventArgs) Handles Txt.KeyDown
@@ -275,6 +280,10 @@ Friend Class UrlTextbox
 
     Private Sub Web_DownloadStringCompleted(sender As Object, e As Net.DownloadStringCompletedEventArgs) Handles Web.DownloadStringCompleted
         Try
+            If Not FindText.Equals(e.UserState) Then
+                RequestSuggestions()
+                Exit Sub
+            End If
             If e.Error Is Nothing Then
                 ' The reply is wrapped as {words:[...]}. Element 1 of that array is read as the
                 ' list of suggested terms.
@@ -290,8 +299,8 @@ Friend Class UrlTextbox
                         Dim Aut As New AutoUrlItem
                         Aut.Title = Item
                         If SearchUrl > "" Then
-                            ' "{0}" in SearchUrl takes the term, with spaces written as "+".
-                            Aut.Url = SearchUrl.Replace("{0}", Item.Replace(" ", "+"))
+                            ' "{0}" in SearchUrl takes the escaped term, with spaces written as "+".
+                            Aut.Url = SearchUrl.Replace("{0}", Uri.EscapeDataString(Item).Replace("%20", "+"))
                         Else
                             Aut.Url = ""
                         End If
