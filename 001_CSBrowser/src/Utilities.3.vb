@@ -138,8 +138,6 @@ Partial Public Module Utilities
                 CSettings.EnablePrintPreview()
             End If
 
-            CSettings.Locale = Options.Locale
-
             ' even if cache is disabled in incognito mode, auto URL history is still stored
             LoadAutoUrls()
 
@@ -204,7 +202,7 @@ Partial Public Module Utilities
                     End If
                 End If
 
-                Return New SslStatus(True, Status, SslVersion.Ssl3, SslContentStatus.NormalContent, X509Certificate2)
+                Return New SslStatus(True, Status, SslVersion.Tls1_2, SslContentStatus.NormalContent, X509Certificate2)
 
             Else
 
