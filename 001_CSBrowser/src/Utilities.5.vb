@@ -15,7 +15,9 @@ Partial Public Module Utilities
             CheckFaviconExists(Path, Url)
             ' A missing file, unreadable image or unset CacheFolder all fall back to the default
             ' icon at the same Size.
-            Return New Bitmap(Image.FromFile(Path), Size, Size)
+            Using Source As Image = Image.FromFile(Path)
+                Return New Bitmap(Source, Size, Size)
+            End Using
 
         Catch ex As Exception
 
