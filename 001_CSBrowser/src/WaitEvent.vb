@@ -31,12 +31,12 @@ Public Class WaitEvent
 	End Sub
 
 	Private Sub Tick(state As Object)
-		Complete = False
 		Frame.Continue = False
 	End Sub
 
 	Function Wait() As Boolean
 		' TimeOut is in milliseconds and the timer fires once. A value of -1 waits without limit.
+		Complete = False
 		Timer.Change(TimeOut, -1)
 		' This overrides any earlier Continue, so a Continue made before Wait ends only at the
 		' timeout and returns False.
