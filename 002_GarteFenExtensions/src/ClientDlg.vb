@@ -34,7 +34,7 @@ Public Class ClientDlg
     ''' <remarks></remarks>
     Public Property TextEditable As Boolean
         Get
-            Return fpControls.Enabled
+            Return fpControls.Controls.OfType(Of TextBox).All(Function(t) t.Enabled)
         End Get
         Set(value As Boolean)
             ' Only text boxes are changed. Other inputs keep their state.
