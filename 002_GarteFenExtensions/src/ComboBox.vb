@@ -37,6 +37,7 @@ Private Sub ComboBox_SizeChanged(sender As Object, e As EventArgs) Handles Combo
     ' height; New builds the first one.
     Height = 26
     Dim Rect As New Rectangle(0, 0, Width - 2, Height)
+    If Path IsNot Nothing Then Path.Dispose()
     Path = BorderPath(Rect)
 End Sub
 
