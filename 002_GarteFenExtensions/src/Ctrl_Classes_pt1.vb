@@ -68,6 +68,7 @@ Public Class FlowTable
 			Return _BorderPen.Color
 		End Get
 		Set
+			_BorderPen.Dispose()
 			_BorderPen = New Pen(Value)
 			_BorderPen.LineJoin = LineJoin.Round
 		End Set
@@ -160,7 +161,9 @@ Public Class FlowTable
 		If Not Ctl.Visible Then Exit Sub
 		' A radius of 2 makes each corner arc fit a 4x4 square.
 		Using Path As GraphicsPath = RoundedRect(CtlRect(Ctl), 2, 2)
-			Graphics.FillPath(New SolidBrush(Ctl.BackColor), Path)
+			Using Brush As New SolidBrush(Ctl.BackColor)
+				Graphics.FillPath(Brush, Path)
+			End Using
 			Graphics.DrawPath(_BorderPen, Path)
 		End Using
 	End Sub
@@ -226,7 +229,7 @@ Public Class FlowTable
 			_TextColor = Value
 			For Each Ctl In Controls
 				Select Case Ctl.GetType.Name
-					Case "Button", "TextBox", "FolderBox", "FileBox", "PrinterBox", "DropdownBox", "ListBox"
+					Case "Button", "TextBox", "InputBox", "FolderBox", "FileBox", "PrinterBox", "DropBox", "NumberBox", "WeightBox", "ListBox"
 						Ctl.ForeColor = Value
 				End Select
 			Next
