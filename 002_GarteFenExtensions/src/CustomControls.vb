@@ -11,7 +11,7 @@ Public Class SHProgress : Inherits ProgressBar
     End Sub
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         e.Graphics.Clear(Color.WhiteSmoke)
-        Dim m As Rectangle = e.ClipRectangle
+        Dim m As Rectangle = Me.ClientRectangle
         ' Fill is Value/Maximum of the width, inset 1 pixel top and bottom; width 200, Value
         ' 30, Maximum 100 gives 60.
         e.Graphics.FillRectangle(Brush,
