@@ -24,6 +24,7 @@ Friend NotInheritable Class FontSelect
         For Each fnt As System.Drawing.FontFamily In IFC.Families
             lbFonts.Items.Add(fnt.Name)
         Next
+        IFC.Dispose()
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
