@@ -61,7 +61,7 @@ Public Class FormatAdd
     Const AuTerr As String = "Australian Capital Territory|New South Wales|Northern Territory|Queensland|South Australia|Tasmania|Victoria|Western Australia"
     Const AuAbbr As String = "ACT|NSW|NT|QLD|SA|TAS|VIC|WA"
     Const CaTerr As String = "ALBERTA,ALBERTA|BRITISH COLUMBIA,COLOMBIE-BRITANNIQUE|MANITOBA,MANITOBA|NEW BRUNSWICK,NOUVEAU-BRUNSWICK|NEWFOUNDLAND AND LABRADOR,TERRE-NEUVE-ET-LABRADOR|NORTHWEST TERRITORIES,TERRITOIRES DU NORD-OUEST|NOVA SCOTIA,NOUVELLE-ÉCOSSE|NUNAVUT,NUNAVUT|ONTARIO,ONTARIO|PRINCE EDWARD ISLAND,ÎLE-DU-PRINCE-ÉDOUARD,PE|QUÉBEC,QUÉBEC|SASKATCHEWAN,SASKATCHEWAN|YUKON,YUKON"
-    Const CaAbbr As String = "AB|BC|MB|NB|NL|NT|NS|NS|ON|PE|QC|SK|YT"
+    Const CaAbbr As String = "AB|BC|MB|NB|NL|NT|NS|NU|ON|PE|QC|SK|YT"
 
     ''' <summary>
     ''' Characters trimmed from line ends: space, CR, LF and tab.
@@ -129,7 +129,7 @@ Public Class FormatAdd
 
         Select Case ISOCountry(Country, IsoTypeEnum.Alpha2)
             Case "AU"
-                tResult = TidyAU(lin, Formal)
+                tResult = TidyAU(lin, False)
             Case "AT"
                 tResult = TidyEU(lin)
                 Country = "Austria"
@@ -137,7 +137,7 @@ Public Class FormatAdd
                 tResult = TidyEU(lin)
                 Country = "Belgium"
             Case "CA"
-                tResult = TidyCA(lin, Formal)
+                tResult = TidyCA(lin, False)
             Case "DE"
                 tResult = TidyEU(lin)
                 Country = "Germany"
@@ -159,7 +159,7 @@ Public Class FormatAdd
                 tResult = TidyUK(lin)
                 Country = "UNITED KINGDOM"
             Case "US", "UM"
-                tResult = TidyUS(lin, Formal)
+                tResult = TidyUS(lin, False)
             Case "US-PO"
                 tResult = TidyAPO(lin)
                 Country = "UNITED STATES"
@@ -232,9 +232,9 @@ Public Class FormatAdd
         Dim LastRow As Integer = UBound(lin)
         Dim tResult As String = ""
 
-        ' The last line is dropped only when it equals OP.Country exactly, case included. Empty
+        ' The last line is dropped only when it equals OP.Country in upper case. Empty
         ' lines are then removed.
-        If lin(LastRow) = OP.Country Then
+        If lin(LastRow) = OP.Country.ToUpper Then
             lin(LastRow) = ""
         End If
 
@@ -759,7 +759,7 @@ Public Class FormatAdd
         Pnt = InStrRev(Address, vbCrLf) + 1
         Cnt = Right(Address, Len(Address) - Pnt)
 
-        If (Cnt = OP.Country) Or OP.Force Then
+        If (Cnt = OP.Country.ToUpper) Or OP.Force Then
             tResult = Left(Address, Pnt - 2)
         Else
             tResult = Address
@@ -1167,8 +1167,8 @@ Public Class FormatAdd
                         If Pnt = 0 Then
                             Pnt = Post.Length
                         End If
-                        Post = Left(Post, Pnt + 1)
                         Temp = Left(Temp, 8) & Mid(Post, Pnt + 2, Len(Post) - Pnt - 3) & Right(Temp, Len(Temp) - 7)
+                        Post = Left(Post, Pnt + 1)
                     End If
                     ' A postcode without a space is split after its four digits and the first
                     ' seven characters are upper-cased. "1011ab Amsterdam" becomes "1011 AB
@@ -1198,8 +1198,8 @@ Public Class FormatAdd
                 Temp = SetLineCase(lin(Line))
                 If Line = Last And Temp Like "*####*" Then
                     If Temp Like "* ####" Then
-                        Pnt = InStr(Temp, " ")
-                        Post &= Right(Temp, Len(Temp) - Pnt) & Left(Temp, Pnt + 1) & vbCrLf
+                        Pnt = InStrRev(Temp, " ")
+                        Post &= Right(Temp, Len(Temp) - Pnt) & " " & Left(Temp, Pnt - 1) & vbCrLf
                     ElseIf Temp Like "*####" Then
                         Pnt = InStrRev(Post, vbCrLf, Len(Post) - 2)
                         Post = Left(Post, Pnt + 1) & Temp & " " & Right(Post, Len(Post) - Pnt - 1)
