@@ -156,7 +156,7 @@ Public Class IconTextBox
         txText.SelectAll()
         ' A mouse click that gives focus would place the caret and undo SelectAll. The flag lets
         ' the next MouseUp reselect once, and later clicks place the caret normally.
-        txText.Tag = "focus"
+        txText.Tag = If(Control.MouseButtons <> System.Windows.Forms.MouseButtons.None, "focus", "")
         RaiseEvent GotFocus(sender, e)
     End Sub
 
