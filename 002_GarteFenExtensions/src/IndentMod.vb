@@ -26,7 +26,8 @@ Public Module IndentMod
 
         ' The +3 moves past "-->", so the returned text keeps the marker and s lands just after
         ' it.
-        Dim e As Integer = Text.IndexOf("-->", s) + 3
+        Dim e As Integer = Text.IndexOf("-->", s)
+        If e < 0 Then e = Text.Length Else e += 3
         ' The CRLF on both sides puts the comment on its own lines in the output.
         CommentTag = vbCrLf & Text.Substring(s, e - s) & vbCrLf
 
@@ -61,12 +62,13 @@ Public Module IndentMod
         Dim e As Integer = Text.IndexOf("</", s)
         ' The first "</" after s is checked against the nine characters of "</script>"; on a match
         ' e moves past the whole closing tag.
-        If Text.Substring(e, 9) = "</script>" Then
+        If e >= 0 AndAlso e + 9 <= Text.Length AndAlso Text.Substring(e, 9) = "</script>" Then
             e += 9
         Else
             ' In this fallback e points at the ">" itself, so the returned text stops just before
             ' it.
             e = Text.IndexOf(">", s)
+            If e < 0 Then e = Text.Length
         End If
 
         ScriptTag = vbCrLf & Text.Substring(s, e - s) & vbCrLf
@@ -83,7 +85,8 @@ Public Module IndentMod
         On Error Resume Next
 
         ' The +8 is the length of "</style>", so the closing tag is included and s ends after it.
-        Dim e As Integer = Text.IndexOf("</style>", s) + 8
+        Dim e As Integer = Text.IndexOf("</style>", s)
+        If e < 0 Then e = Text.Length Else e += 8
         StyleTag = vbCrLf & Text.Substring(s, e - s) & vbCrLf
 
         s = e
