@@ -109,8 +109,9 @@ Public Class InputBox
             Return _Prompt
         End Get
         Set(value As String)
+            Dim showing As Boolean = Not Focused AndAlso (MyBase.Text = "" OrElse MyBase.Text = _Prompt)
             _Prompt = value
-            If Not Focused Then Text = value
+            If showing Then MyBase.Text = value : ForeColor = Drawing.Color.Gray
         End Set
     End Property
 
