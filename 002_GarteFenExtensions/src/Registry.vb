@@ -26,7 +26,7 @@ Public Class Registry
         On Error Resume Next
 
         My.Computer.Registry.CurrentUser.CreateSubKey(
-            "Software\" & My.Application.Info.ProductName & "\" & Section)
+            "Software\" & My.Application.Info.ProductName & "\" & Section).Close()
         My.Computer.Registry.SetValue(
             "HKEY_CURRENT_USER\Software\" & My.Application.Info.ProductName & "\" & Section, Name, Value)
 
