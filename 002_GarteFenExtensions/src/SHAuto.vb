@@ -104,7 +104,7 @@ Public Class SHAuto
             Me.Location = Pt
             ' If the popup would run past the screen's bottom, it moves above the caret by its own
             ' height plus High.
-            If Screen.GetBounds(Pt).Height < Pt.Y + Me.Height Then Me.Top -= (Me.Height + High)
+            If Screen.GetBounds(Pt).Bottom < Pt.Y + Me.Height Then Me.Top -= (Me.Height + High)
             Interop.ShowWindow(Me.Handle, Interop.ShowWindowCommands.ShowNA)
         Else
             Me.Hide()
