@@ -290,7 +290,6 @@ Partial Public Class SHEditor
             p -= count
         ElseIf count <> 1 Then
             ReduceSpaces(p, count, " ", Text)
-            p += count
         End If
     End Sub
     Private Sub CloseBracket(Close As Char)
@@ -330,7 +329,7 @@ Partial Public Class SHEditor
                 ElseIf sText.StartsWith("with ") Then
                     Follow = "With "
                     Stop1 = "End With"
-                ElseIf sText.StartsWith("do ") Then
+                ElseIf sText = "do" OrElse sText.StartsWith("do ") Then
                     Follow = "Do"
                     Stop1 = "Loop"
                 ElseIf sText.StartsWith("while ") Then
@@ -693,6 +692,10 @@ Partial Public Class SHEditor
                     EncodeRTF(Text.Substring(Pos, WordEnd - Pos + 1), rtfText)
                     Pos = WordEnd
                 Else
+                    If Not Phrase Then
+                        rtfText.Append("\cf1 ")
+                        Phrase = True
+                    End If
                     EncodeRTF(cr, rtfText)
                 End If
             ElseIf Not VBDELIM.Contains(cr) Then
@@ -755,6 +758,9 @@ Partial Public Class SHEditor
 
         StartPos = rText.GetFirstCharIndexFromLine(rText.GetLineFromCharIndex(StartPos))
         EndPos = rText.GetFirstCharIndexFromLine(rText.GetLineFromCharIndex(EndPos) + (If(AddLine, 1, 0)))
+        If EndPos < 0 Then
+            EndPos = rText.TextLength + 1
+        End If
 
         ' The final line feed is left out of the selection.
         rText.Select(StartPos, EndPos - StartPos - 1)
