@@ -75,7 +75,7 @@ Partial Class SHEditor
         For Each c As Char In Text
             Select Case c
                 Case "\", "{", "}" : RTF.Append("\" & c)
-                Case Else : If c < ASCII128 Then RTF.Append((c)) Else RTF.AppendFormat("\u{0}?", Asc(c))
+                Case Else : If c < ASCII128 Then RTF.Append((c)) Else RTF.AppendFormat("\u{0}?", AscW(c) - If(AscW(c) > 32767, 65536, 0))
             End Select
         Next
     End Sub
@@ -89,7 +89,7 @@ Partial Class SHEditor
 
     Private Sub ExtendToLineStart(ByRef Text As String)
         Dim t As Integer = rText.SelectionStart
-        Dim s As Integer = rText.Text.LastIndexOf(vbLf, rText.SelectionStart - 1) + 1
+        Dim s As Integer = If(t > 0, rText.Text.LastIndexOf(vbLf, t - 1) + 1, 0)
         ' Prefixes Text with the line's content before the caret and widens the selection to
         ' match.
         Text = rText.Text.Substring(s, t - s) & Text
@@ -314,6 +314,7 @@ Partial Class SHEditor
     Public Sub GotoLine(ByVal Line As Integer, Optional ByVal Find As String = "")
         ' Line is 1-based and is clamped to the last line.
         If Line > rText.Lines.Count Then Line = rText.Lines.Count
+        If Line < 1 Then Line = 1
         ScrollIntoView(Line)
         rText.Select(rText.GetFirstCharIndexFromLine(Line - 1), 0)
         If Find > "" Then rText.Find(Find, rText.SelectionStart, RichTextBoxFinds.WholeWord)
@@ -461,7 +462,7 @@ Partial Class SHEditor
         ' Seeds Scope from the nearest block header above the view. A Sub/Function/Structure/Enum
         ' means one level deep. If nothing is found, Pos ends at 0 and indenting starts from the
         ' top with scope 0.
-        For Pos = VisStart To 1 Step -1
+        For Pos = VisStart - 1 To 1 Step -1
             s = Lines(Pos).TrimStart(WHITE).ToLower
             If Regex.IsMatch(s, "^function|^sub|^structure|^enum") Then
                 Indent = 1
@@ -566,7 +567,7 @@ Partial Class SHEditor
             e = Text.IndexOfAny(">" & vbLf, p)
             If e > 0 Then
                 ' Counts only when the closing ">" is the last character on its line.
-                If Text(e) = ">" Then Return Text(e + 1) = vbLf
+                If Text(e) = ">" Then Return e = Text.Length - 1 OrElse Text(e + 1) = vbLf
             End If
         End If
     End Function
