@@ -339,7 +339,7 @@ Partial Public Class SHEditor
                                 Case "par" 'line break
                                     Tag = "<br/>" & vbCrLf
                                 Case "pntext" 'skip over bullet/number text
-                                    Tag = "" : i = InStr(p, Rtf, "}")
+                                    Tag = "" : j = InStr(p, Rtf, "}")
                             End Select
                             ' A space after a control word only ends it and is dropped, so p moves
                             ' past it; otherwise p stops one short and the loop's Next lands on
@@ -480,7 +480,7 @@ Partial Public Class SHEditor
         HoverTip.SetTipText(Html)
         Pos.Y += 16
         ' Keeps the tip inside the screen's working area horizontally.
-        Pos.X = Math.Min(Pos.X, Screen.GetWorkingArea(Pos).Width - HoverTip.Width - 2)
+        Pos.X = Math.Min(Pos.X, Screen.GetWorkingArea(Pos).Right - HoverTip.Width - 2)
         HoverTip.ShowNA(Pos)
     End Sub
 
