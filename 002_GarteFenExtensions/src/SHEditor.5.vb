@@ -104,7 +104,7 @@ Partial Public Class SHEditor
 		Dim id As Integer = p - n									'Found end of Spaces
 		If id <> Spaces.Length Then									'And need to make a change?
 			ReduceSpaces(n, id, Spaces, Text)
-			p -= id + Spaces.Length									'Point to end of Operator ie "="
+			p -= id - Spaces.Length									'Point to end of Operator ie "="
 		End If
 	End Sub
 	''' <summary>
@@ -126,6 +126,7 @@ Partial Public Class SHEditor
 		Dim sText As String = rText.Text
 		Dim UseSpace As Boolean, dif As Integer = 0
 		Do
+			dif = 0
 			p = sText.IndexOfAny(VBNEXTOP, p + 1)						'Finds anything that needs reformatting
 			If p >= 0 And p < Finish Then
 				Select Case sText.Chars(p)
@@ -390,7 +391,8 @@ Partial Public Class SHEditor
 #Region "txGoto"
 	Private Sub txGoto_TextChanged(sender As Object, e As EventArgs) Handles txGoto.TextChanged
 		' An empty box is ignored, so clearing it does not move the caret.
-		If txGoto.Text > "" Then GotoLine(CInt(txGoto.Text), "")
+		Dim Line As Integer
+		If txGoto.Text > "" AndAlso Integer.TryParse(txGoto.Text, Line) Then GotoLine(Line, "")
 	End Sub
 #End Region
 #Region "txReplace"
