@@ -53,11 +53,16 @@ Public Class ScaleCls
         For Each Item In DeviceList.Local.GetDevices(DeviceTypes.Hid)
             If IsScale(Item) Then
                 If Item.TryOpen(Stream) Then
+                    Err.Clear()
                     Bytes = Stream.Read
                     ' The weight is 16 bits, low byte at index 4 and high byte at 5: bytes 16 and
                     ' 1 give 16 + 256 = 272. Bytes(5) * 256 is worked out as an Integer, so it
                     ' does not overflow a Byte.
                     Dim Weight As Single = CSng(Bytes(4)) + CSng(Bytes(5) * 256)
+                    If Err.Number <> 0 Then
+                        Stream.Close()
+                        Exit Sub
+                    End If
                     If Weight = 0 Then
                         RaiseEvent WeightChanged(0)
                     Else
@@ -70,7 +75,7 @@ Public Class ScaleCls
                             Case Unit.Ounce
                                 RaiseEvent WeightChanged(Weight * 0.0028354)
                             Case Unit.Pound
-                                RaiseEvent WeightChanged(Weight * 0.00220462)
+                                RaiseEvent WeightChanged(Weight * 0.000453592)
                         End Select
                     End If
                     ' The stream is opened and closed on every tick, so no handle stays open
