@@ -6,6 +6,7 @@ Friend Module ScriptSort
         Dim L As Int32
         Dim Scope As Boolean
         Dim Method As Boolean
+        Dim PropHead As Boolean
         Dim [Declare] As Boolean
         Dim Sort As String = ""
         Dim Block As String = ""
@@ -23,6 +24,21 @@ Friend Module ScriptSort
             ' Scope is only set outside it, so once a Module or Class line is seen it stays set
             ' for the rest of the text.
             If Scope Then
+                ' A property header not followed by Get or Set has no body, so it is already complete.
+                ' Comments after the header are held for the member they stand before.
+                If PropHead AndAlso IsComment(Line) Then
+                    Comment &= ls & vbCrLf
+                    Continue For
+                ElseIf PropHead AndAlso Line.Trim > "" Then
+                    If IsAccessor(Line) Then
+                        Edit.Code &= Comment
+                        Comment = ""
+                    Else
+                        Methods.Add(Edit)
+                        Method = False
+                    End If
+                    PropHead = False
+                End If
                 Def = LineDef(Line)
                 If IsDeclare(Def) Then
                     AddLine(ls, Comment)
@@ -53,6 +69,7 @@ Friend Module ScriptSort
                     End If
                     Edit.Code &= ls & vbCrLf
                     Method = True
+                    PropHead = (Def = "Property")
 
                 ElseIf IsComment(Line) Then
                     Comment &= ls & vbCrLf
@@ -116,6 +133,12 @@ Friend Module ScriptSort
         End If
         Code.AppendLine(Line)
     End Sub
+    Private Function IsAccessor(ByVal Line As String) As Boolean
+        For Each s As String In Line.Split(New Char() {" "c, "("c, ControlChars.Cr})
+            If s = "Get" OrElse s = "Set" Then Return True
+        Next
+        Return False
+    End Function
     Private Function IsComment(ByVal Line As String) As Boolean
         Return Line.StartsWith("'") Or Line.StartsWith("<")
     End Function
