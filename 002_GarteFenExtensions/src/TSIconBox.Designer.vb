@@ -87,6 +87,7 @@ Partial Class TSIconBox
         Me.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.Padding = New System.Windows.Forms.Padding(4)
         Me.Size = New System.Drawing.Size(100, 32)
+        Me.TextBox.ContextMenuStrip = Me.cMenu
         Me.cMenu.ResumeLayout(False)
 
     End Sub
