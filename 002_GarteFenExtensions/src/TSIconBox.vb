@@ -38,12 +38,13 @@ Private Sub cmPaste_Click(sender As Object, e As EventArgs) Handles cmPaste.Clic
 End Sub
 
 Private Sub TSIconBox_BackColorChanged(sender As Object, e As EventArgs) Handles Me.BackColorChanged
+    If BGBrush IsNot Nothing Then BGBrush.Dispose()
     BGBrush = New SolidBrush(BackColor)
 End Sub
 
 Private Sub TSIconBox_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
     SelectAll()
-    Focusing = True
+    Focusing = System.Windows.Forms.Control.MouseButtons <> MouseButtons.None
 End Sub
 
 Private Sub TSIconBox_LocationChanged(sender As Object, e As EventArgs) Handles Me.LocationChanged
