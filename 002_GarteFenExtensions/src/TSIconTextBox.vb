@@ -19,6 +19,13 @@ Public Class TSIconTextBox
     Public Property Bt3 As Button
     Public Property Icon As Label
     Public Property Text As String
+        Get
+            Return IconBox.Text
+        End Get
+        Set(value As String)
+            IconBox.Text = value
+        End Set
+    End Property
     Public Property ToolTipText As String
 
     ' IconBox
@@ -28,9 +35,9 @@ Public Class TSIconTextBox
     Public Sub New()
         MyBase.New(New IconTextBox)
         IconBox = Control
-        ' Button, label and collection properties refer to the inner box's own objects, but Text
-        ' and ToolTipText are strings copied here, so setting them later does not reach the inner
-        ' box.
+        ' Button, label and collection properties refer to the inner box's own objects and Text
+        ' passes through to the inner box, but ToolTipText is a string copied here, so setting it
+        ' later does not reach the inner box.
         AutoCompleteCustomSource = IconBox.AutoCompleteCustomSource
         Bt1 = IconBox.bt1
         Bt2 = IconBox.bt2
