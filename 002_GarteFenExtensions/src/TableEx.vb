@@ -2,7 +2,7 @@ Public Class TableEx
 Inherits TableLayoutPanel
 
 Private Sub ControlBackColorChanged(sender As Object, e As EventArgs)
-    Invalidate(CType(sender, Control).ClientRectangle)
+    Invalidate(CType(sender, Control).Bounds)
 End Sub
 
 Private Sub TableEx_ControlAdded(sender As Object, e As ControlEventArgs) Handles Me.ControlAdded
