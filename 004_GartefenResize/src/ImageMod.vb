@@ -18,6 +18,7 @@ Module ImageMod
             ' Source reads from this copy because Bitmap keeps its file open until disposed, which
             ' leaves the original free to overwrite. CopyTo fails if the .tmp file already exists.
             Dim TempFI As FileInfo = FI.CopyTo($"{FI.FullName}.tmp")
+            Try
             Using Source As New Bitmap(TempFI.FullName)
                 If Source.Width > DestinationWidth Then
                     ' Bitmap constructor wants this as an Integer; Int() drops the fraction
@@ -33,8 +34,10 @@ Module ImageMod
                     End Using
                 End If
             End Using
+            Finally
             ' This runs only after Using has disposed Source, which releases the copy's file.
             TempFI.Delete()
+            End Try
         Next
     End Sub
 
