@@ -19,14 +19,18 @@ Public Class PDFReader
     Private WithEvents Browser As New DOMBase
     Public Sub New()
         ' The temp file name gets ".html" appended so the browser loads the page as HTML.
-        Dim TempFile As String = String.Format("{0}.html", Path.GetTempFileName)
+        Dim BaseFile As String = Path.GetTempFileName
+        Dim TempFile As String = String.Format("{0}.html", BaseFile)
         ' The PDF.js scripts are inlined by replacing the "//pdf_js" and "//pdf_worker"
         ' placeholders in the page.
         Dim HTML As String = My.Resources.capture.Replace("//pdf_js", My.Resources.pdf).Replace("//pdf_worker", My.Resources.pdf_worker)
         File.WriteAllText(TempFile, HTML)
         Browser.Navigate(New Uri(TempFile).ToString)
         ' Waits for the "ready" message that sets Initialized.
-        WaitPromise()
+        If WaitPromise() Then
+            File.Delete(TempFile)
+            File.Delete(BaseFile)
+        End If
     End Sub
 
     Public ReadOnly Property Canvas As CSCanvas
@@ -179,14 +183,15 @@ Public Class PDFReader
     End Function
 
     Public Function SavePageImage(Path As String) As Boolean
-        Dim Image As Image = GetPageImage()
-        If Image Is Nothing Then
-            Return False
-        Else
-            Image.Save(Path)
-            ' Success is judged only by the file existing afterwards.
-            Return File.Exists(Path)
-        End If
+        Using Image As Image = GetPageImage()
+            If Image Is Nothing Then
+                Return False
+            Else
+                Image.Save(Path)
+                ' Success is judged only by the file existing afterwards.
+                Return File.Exists(Path)
+            End If
+        End Using
     End Function
 
     Public Function SetActivePage(Page As Integer) As Boolean
