@@ -138,6 +138,8 @@ Module APCAPILabel
                         i_pos += 1
                     Next
                 End If
+            Else
+                Rec.Carrier.LabelError = $"Cannot get label from APC for waybill {trackid}"
             End If
         ElseIf strResponse.Contains("ErrorMessage") Then
             Rec.Carrier.LabelError = $"{JSONValue(strResponse, "FieldName")}: {JSONValue(strResponse, "ErrorMessage")}"
@@ -149,10 +151,10 @@ Module APCAPILabel
 
         Exit Sub
 local_error:
-        ' Any runtime error is logged and execution carries on at the next statement. The
-        ' order may then end with neither a tracking number nor an error.
+        ' Any runtime error is recorded as the label error, logged, and the sub ends.
+        Rec.Carrier.LabelError = $"APC label error: {Err.Description}"
         WriteError()
-        Resume Next
+        Exit Sub
     End Sub
 
     Private Function SaveLabel(Data As String, TrackId As String, Name As String) As Boolean
