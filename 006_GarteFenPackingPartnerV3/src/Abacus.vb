@@ -23,10 +23,10 @@ Module Abacus
 
     ''' <summary>
     ''' Writes all given records into one new XML file, then transfers every pending abacus_* file.
-    ''' On Error resumes at the next statement, so one failing order or step never stops the loop or
-    ''' the steps after it.
+    ''' Any error stops the export, removes an unfinished file and reports the error.
     ''' </summary>
     Friend Sub AbacusExport(ByVal Records() As RecordStruct)
+        Dim ErrText As String = ""
         On Error GoTo L0 : Cursor.Current = Cursors.WaitCursor
         Pdg.Start("")
         ' Three progress steps: one inside CopyAbacusXML and the two Increments in this method.
@@ -80,21 +80,32 @@ Module Abacus
             XML.WriteEndElement() 'Transaction
             XML.WriteEndElement() 'Transactions
             XML.WriteEndElement() 'Order
-            ' Status changes as each order is written, before the file is closed or transferred. A
-            ' later transfer failure does not reverse it.
-            ChangeTrailStatus(Rec)
         Next
         Pdg.Increment("Writing Abacus export...")
         XML.WriteEndElement() 'Orders
         XML.WriteEndDocument()
         XML.Close()
+        ' Status changes once the whole file is written and closed, before it is transferred. A
+        ' later transfer failure does not reverse it.
+        For Each Rec In Records
+            ChangeTrailStatus(Rec)
+        Next
         ' Also picks up abacus_* files left in the export folder by earlier failed runs.
         CopyAbacusXML()
         Pdg.Increment("Updating browser...")
         BrowseTab.TrailChanged()
         Pdg.Close(DialogResult.OK)
         Exit Sub
-L0:     Resume Next
+L0:     ErrText = Err.Description
+        Resume L2
+L2:     On Error Resume Next
+        Cursor.Current = Cursors.Default
+        If XML IsNot Nothing AndAlso XML.WriteState <> System.Xml.WriteState.Closed Then
+            XML.Close()
+            IO.File.Delete(FileMod.ExportFolder & NewFile)
+        End If
+        Pdg.Close(DialogResult.Cancel)
+        Msg.Show("Failed to create Abacus export. " & ErrText)
     End Sub
 
     Private Sub CopyAbacusXML()
