@@ -58,7 +58,7 @@ Module AccountAPI
     Friend Function CheckAPIResponse(ByRef Data As String, ByRef Head As String) As Boolean
         Dim I As Integer = Data.IndexOf(":{") + 1
         Dim J As Integer = Data.IndexOf("},", I) + 1
-        Head = Data.Substring(I, J - I)
+        Head = If(J > I, Data.Substring(I, J - I), "")
         If Head > "" Then
             Data = Data.Substring(J + 8, Data.Length - J - 9)
             Return SecurityMod.MD5Bytes(System.Text.Encoding.UTF8.GetBytes(Data)).ToLower = JsonValue(Head, "data_md5")
