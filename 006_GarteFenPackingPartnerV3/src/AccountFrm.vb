@@ -9,6 +9,7 @@ Public Class AccountFrm
         "#C0A0A0", "#C04080", "#30A8A8", "#3D603D", "#808080"}
     Private Title As String = ""
     Private TabWidth As Integer
+    Private RestartUser As Boolean
 
     Private Sub BGDash_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BGDash.DoWork
         e.Result = Dashboard_CreateJSON()
@@ -99,6 +100,11 @@ Public Class AccountFrm
 
     Private Sub BGUser_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BGUser.RunWorkerCompleted
         BtnRefresh.Enabled = True
+        ' A page that loaded while the worker was still running is filled now.
+        If RestartUser Then
+            RestartUser = False
+            If AccountView Then BGUser.RunWorkerAsync()
+        End If
     End Sub
 
     Private Sub BtnRefresh_Click(sender As Object, e As EventArgs) Handles BtnRefresh.Click
@@ -522,7 +528,7 @@ Public Class AccountFrm
         If AccountView Then
             SetAccountZoom()
             ' RunWorkerAsync throws while the worker is still running, hence the IsBusy check.
-            If Not BGUser.IsBusy Then BGUser.RunWorkerAsync()
+            If Not BGUser.IsBusy Then BGUser.RunWorkerAsync() Else RestartUser = True
         Else
             ' The chart and gauge scripts must be in the page before BGDash completes and calls
             ' showDash.
