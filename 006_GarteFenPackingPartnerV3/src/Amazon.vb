@@ -155,7 +155,7 @@ Friend Class Amazon
                     With .Items(Idx)
                         .Image = DVImg(eRow.querySelector("td>img")).src.Replace("SX55_", "SX480_")
                         .Title = RowText(eRow, "td[3]/div/div")
-                        .Quantity = RowText(eRow, $"td[{Qty}]").ToDec(3)
+                        .Quantity = RowText(eRow, $"td[{Qty + 1}]").ToDec(3)
                         zSection = eRow.QueryXPath("descendant::span[text()='Item subtotal']").closest("div")
                         .Total = zSection.nextElementSibling.innerText.ToDec(3)
                         ' This is the unit price, e.g. 25.00 over 2 gives 12.50.
@@ -426,11 +426,11 @@ L1:
         ' Any other part count matches no case, so the function returns the default Date.
         Select Case zParts.Length
             Case 2  'Received: Jan 14, 2022 3:42 PM UTC
-                Dim zDate = zParts.Last.Substring(0, zParts.Last.Length - 4)
-                Dim zZone = zParts.Last.Right(" ")
+                Dim zDate = $"{zParts.First.Trim} {zParts.Last.Trim.Split(" "c).First}"
+                Dim zZone = zParts.Last.Trim.Substring(zParts.Last.Trim.IndexOf(" "c) + 1)
                 ' "Sept" is changed to "Sep" because Date.Parse does not accept the
                 ' four-letter abbreviation.
-                Return AmazonDate(Date.Parse(zDate.Replace("Sept", "Sep")), $"00:00 {zZone}")
+                Return AmazonDate(Date.Parse(zDate.Replace("Sept", "Sep")), zZone)
             Case 3
                 Return AmazonDate(Date.Parse(zParts(1).Replace("Sept", "Sep")), zParts(2))
             Case 4
