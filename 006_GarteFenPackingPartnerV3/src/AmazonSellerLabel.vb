@@ -16,8 +16,7 @@ Module AmazonSellerLabel
 
   Public Sub CreateAmazonSellerLabel(ByRef Rec As RecordStruct)
 
-    ' A runtime error is logged and execution resumes at the next statement, so a bad record line
-    ' or response ends with whatever label fields were already set.
+    ' A runtime error is logged and kept as the label error, and the rest is skipped.
     On Error GoTo ErrorHandler
 
     ' Skip if cannot get access token
@@ -189,7 +188,8 @@ Module AmazonSellerLabel
 
 ErrorHandler:
     WriteError("CreateAmazonLabel")
-    Resume Next
+    Rec.Carrier.LabelError = Err.Description
+    DemandLabel.Throttle.Pause(0.5)
 
   End Sub
 
@@ -227,7 +227,9 @@ ErrorHandler:
           End If
         Next
 
-      ElseIf Obj("RejectedShippingServiceList") IsNot Nothing Then
+      End If
+
+      If Not Result AndAlso Obj("RejectedShippingServiceList") IsNot Nothing Then
 
         For Each ShippingService In Obj("RejectedShippingServiceList")
 
@@ -240,7 +242,7 @@ ErrorHandler:
             Exit For
           End If
         Next
-      Else
+      ElseIf Obj("ShippingServiceList") Is Nothing Then
 
         ' Display error log
         Offer = $"{JsonValue(Response, "code")} {JsonValue(Response, "message")}"
