@@ -113,8 +113,12 @@ Module AmazonShipping
         .CloseBrace()
 
         ' Insured value
+        Dim Insured As Decimal = 0
+        For Each Item As ItemStruct In Rec.Invoice.Items
+          Insured += Item.Cost * Item.Quantity
+        Next
         .OpenBrace("insuredValue")
-        .AddPair("value", ToInt(Rec.Carrier.FormatName))
+        .AddPair("value", Insured)
         .AddPair("unit", Rec.Invoice.Currency)
         .CloseBrace()
         .AddPair("packageClientReferenceId", Rec.SaleID)
