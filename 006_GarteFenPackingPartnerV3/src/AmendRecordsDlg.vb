@@ -2,10 +2,14 @@ Imports System.Reflection
 Public Class AmendRecordsDlg
     Private AmendFunc As MethodInfo
     Private StepMode As Boolean
-    Private Waiting, Stopped As Boolean
+    Private Waiting, Stopped, Running, CloseAfter As Boolean
 
     Private Sub AmendRecordDlg_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Ini.Write("Amend", "Code", ShEdit.Code)
+        Stopped = True
+        Waiting = False
+        ' A running search is stopped first; the dialog closes when it has ended.
+        If Running Then e.Cancel = True : CloseAfter = True
     End Sub
 
     Private Sub AmendRecordDlg_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -24,7 +28,7 @@ Public Class AmendRecordsDlg
         If StepMode Then
             ' Releases the current pause so the run moves to the next changed record.
             Waiting = False
-        Else
+        ElseIf Not Running Then
             StepMode = True
             SearchRecords(False)
         End If
@@ -53,6 +57,7 @@ Public Class AmendRecordsDlg
         End If
         ApplyBtn.Enabled = False
         Stopped = False
+        Running = True
         ProgLbl.Text = ""
 
         If GetMethod() Then
@@ -132,7 +137,9 @@ Public Class AmendRecordsDlg
         TestBtn.Enabled = True
         ApplyBtn.Enabled = True
         StepMode = False
+        Running = False
         Cursor.Current = Cursors.Default
+        If CloseAfter Then Close()
     End Sub
 
     Private Sub CopyToDesktop(File As Object)
@@ -185,7 +192,7 @@ Public Class AmendRecordsDlg
             ' Ends step mode, so the remaining records run without pausing. Nothing is written
             ' because Apply is False.
             StepMode = False
-        Else
+        ElseIf Not Running Then
             SearchRecords(False)
         End If
     End Sub
