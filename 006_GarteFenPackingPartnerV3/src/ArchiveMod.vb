@@ -172,8 +172,8 @@ Public Module ArchiveMod
             ' A new Guid is indexed before the array grows. A duplicate Luid throws here, and that
             ' is logged against the Luid.
             If Index = AR.Records.Length Then
-                AR.GuidIndex.Add(Rec.Guid, Index)
                 AR.LuidIndex.Add(Rec.Luid, Index)
+                AR.GuidIndex.Add(Rec.Guid, Index)
                 Resize(AR.Records, Index)
             End If
             Rec.Index = Index
