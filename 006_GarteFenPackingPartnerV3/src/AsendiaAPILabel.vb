@@ -240,7 +240,7 @@ Module AsendiaAPILabel
             End If
 
             ' Any response without BadRequest is parsed as XML. A body that is not XML makes
-            ' LoadXml throw, which the handler logs before carrying on.
+            ' LoadXml throw, which the handler logs and reports as a label error.
             If strResponse.Contains("BadRequest") Then
                 Rec.Carrier.LabelError = strResponse.Mid("BadRequest ", ".").Left("<")
             Else
@@ -284,10 +284,9 @@ Module AsendiaAPILabel
 
         Exit Sub
 local_error:
-        ' Runtime errors are logged and execution resumes at the next statement. A failed step
-        ' can therefore leave the order with neither a tracking number nor an error.
+        ' Runtime errors are logged and reported as a label error, and the label is abandoned.
         WriteError()
-        Resume Next
+        Rec.Carrier.LabelError = "Error creating label for Asendia"
     End Sub
 
     Private Function GetAuthentication() As Boolean
