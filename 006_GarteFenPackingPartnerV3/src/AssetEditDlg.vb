@@ -211,7 +211,7 @@ Partial Friend Class AssetEditDlg
     Private Sub BtnRemoveImage_Click(sender As Object, e As EventArgs) Handles BtnRemoveImage.Click
 
         If LstImage.SelectedItems.Count Then
-            If Msg.Show($"Remove {LstImage.SelectedItems.Count} images from the list?", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Question, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
+            If Msg.Show($"Remove {LstImage.SelectedItems.Count} images from the list?", "", "", ExtMsgBox.MsgButtons.YesNo, ExtMsgBox.MsgIcons.Question, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
                 For Each Item In LstImage.SelectedItems
                     LstImage.Items.Remove(Item)
                 Next
@@ -223,7 +223,7 @@ Partial Friend Class AssetEditDlg
     End Sub
     Private Sub BtnRemoveIni_Click(sender As Object, e As EventArgs) Handles BtnRemoveIni.Click
         If LstIni.SelectedItems.Count Then
-            If Msg.Show($"Remove {LstIni.SelectedItems.Count} settings from the list?", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Question, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
+            If Msg.Show($"Remove {LstIni.SelectedItems.Count} settings from the list?", "", "", ExtMsgBox.MsgButtons.YesNo, ExtMsgBox.MsgIcons.Question, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
                 For Each Item In LstIni.SelectedItems
                     LstIni.Items.Remove(Item)
                 Next
@@ -235,7 +235,7 @@ Partial Friend Class AssetEditDlg
     Private Sub BtnRemoveText_Click(sender As Object, e As EventArgs) Handles BtnRemoveText.Click
 
         If LstText.SelectedItems.Count Then
-            If Msg.Show($"Remove {LstText.SelectedItems.Count} text items from the list?", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Question, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
+            If Msg.Show($"Remove {LstText.SelectedItems.Count} text items from the list?", "", "", ExtMsgBox.MsgButtons.YesNo, ExtMsgBox.MsgIcons.Question, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
                 For Each Item In LstText.SelectedItems
                     LstText.Items.Remove(Item)
                 Next
