@@ -10,6 +10,7 @@ Friend Class AsyncFileCls
     Private WithEvents BGWrite As New System.ComponentModel.BackgroundWorker
     Private WithEvents TWrite As New Timer
     Private WithEvents _Form As Form
+    Private CloseAfterWrite As Boolean
     Sub New(ByVal NewForm As Form)
         _Form = NewForm
         TWrite.Interval = 1000
@@ -25,9 +26,15 @@ Friend Class AsyncFileCls
         If BGWrite.IsBusy = False Then StartWrite()
     End Sub
     Private Sub _Form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles _Form.FormClosing
-        If BGWrite.IsBusy = True Then Exit Sub
+        If BGWrite.IsBusy = True Then
+            e.Cancel = True
+            CloseAfterWrite = True
+            Exit Sub
+        End If
         ' An enabled timer means a change is still waiting to be saved.
         If TWrite.Enabled = True Then
+            e.Cancel = True
+            CloseAfterWrite = True
             StartWrite()
         End If
     End Sub
@@ -49,6 +56,8 @@ Friend Class AsyncFileCls
     Private Sub BGRead_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BGRead.RunWorkerCompleted
         RaiseEvent ReadComplete()
         IsBusy = False
+        ' The tab still opens with what was read, and the failure is reported.
+        If e.Error IsNot Nothing Then Throw New InvalidOperationException("Reading files failed.", e.Error)
 
     End Sub
     Private Sub BGWrite_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BGWrite.DoWork
@@ -56,8 +65,17 @@ Friend Class AsyncFileCls
         RaiseEvent WriteFiles()
     End Sub
     Private Sub BGWrite_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BGWrite.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            CloseAfterWrite = False
+            If TWrite.Enabled = False Then IsBusy = False
+            Throw New InvalidOperationException("Writing files failed.", e.Error)
+        End If
         RaiseEvent WriteComplete()
-        IsBusy = False
+        If TWrite.Enabled = False Then IsBusy = False
+        If CloseAfterWrite = True Then
+            CloseAfterWrite = False
+            _Form.Close()
+        End If
 
     End Sub
 End Class
