@@ -14,6 +14,7 @@ Friend Class AutoActionCls
     Private WithEvents AutoWeb As FXBrowser
     Private WithEvents AutoLst As New ListBox
     Private WithEvents AutoTmr As New Timer
+    Private ListFont As Drawing.Font
     Private Sub AddAutoLoginBorder()
         Dim bounds As Drawing.Rectangle = GeckoMod.AbsoluteRect(AutoElm.Form)
         Dim script As String = String.Format("<div id='pp_frm_bdr' style='z-index:1000;position:absolute;pointer-events:none;top:{0}px;left:{1}px;Width:{2}px;height:{3}px;border:2px dashed {4}'></div>", bounds.Top, bounds.Left, bounds.Width, bounds.Height, "slategray")
@@ -21,7 +22,7 @@ Friend Class AutoActionCls
     End Sub
     Private Function AutoFillMatches() As Boolean
         Try
-            Return AutoSel.Pass.Ident.Equals(NewFill.Pass.Ident) And SecurityMod.Decrypt(AutoSel.Pass.Value).Equals(SecurityMod.Decrypt(NewFill.Pass.Value))
+            Return AutoSel.User.Value.Equals(NewFill.User.Value) And AutoSel.Pass.Ident.Equals(NewFill.Pass.Ident) And SecurityMod.Decrypt(AutoSel.Pass.Value).Equals(SecurityMod.Decrypt(NewFill.Pass.Value))
         Catch
             Return False
         End Try
@@ -236,11 +237,11 @@ Friend Class AutoActionCls
         On Error Resume Next
         AutoSel = AutoLst.SelectedItem
         If AutoElm.Type = "password" Then
-            GeckoMod.SendText(GeckoMod.XPath(AutoElm.Form, $"//input[@name='{AutoSel.Pass.Ident}']"), SecurityMod.Decrypt(AutoSel.Pass.Value))
-            GeckoMod.DOMInput(GeckoMod.XPath(AutoElm.Form, $"//input[@name='{AutoSel.User.Ident}']")).Value = AutoSel.User.Value
+            GeckoMod.SendText(GeckoMod.XPath(AutoElm.Form, $".//input[@name='{AutoSel.Pass.Ident}']"), SecurityMod.Decrypt(AutoSel.Pass.Value))
+            GeckoMod.DOMInput(GeckoMod.XPath(AutoElm.Form, $".//input[@name='{AutoSel.User.Ident}']")).Value = AutoSel.User.Value
         Else
-            GeckoMod.SendText(GeckoMod.XPath(AutoElm.Form, $"//input[@name='{AutoSel.User.Ident}']"), AutoSel.User.Value)
-            GeckoMod.DOMInput(GeckoMod.XPath(AutoElm.Form, $"//input[@name='{AutoSel.Pass.Ident}']")).Value = SecurityMod.Decrypt(AutoSel.Pass.Value)
+            GeckoMod.SendText(GeckoMod.XPath(AutoElm.Form, $".//input[@name='{AutoSel.User.Ident}']"), AutoSel.User.Value)
+            GeckoMod.DOMInput(GeckoMod.XPath(AutoElm.Form, $".//input[@name='{AutoSel.Pass.Ident}']")).Value = SecurityMod.Decrypt(AutoSel.Pass.Value)
         End If
         AutoLst.Hide()
     End Sub
@@ -248,8 +249,8 @@ Friend Class AutoActionCls
         On Error Resume Next
         For Each Form As GeckoFormElement In AutoWeb.Document.Forms
             If Auto.Action = GeckoMod.Domain(Form) Then
-                Dim FoundUser As Boolean
-                Dim FoundPass As Boolean
+                Dim FoundUser As Boolean = False
+                Dim FoundPass As Boolean = False
                 For Each input As GeckoInputElement In AutoAction.Inputs(Form)
                     If Auto.User.Ident = input.Name Then
                         FoundUser = True
@@ -379,7 +380,10 @@ Friend Class AutoActionCls
     Private Sub SetListPosition()
         Dim FontSize As Single = Val(DirectCast(AutoElm, GeckoHtmlElement).ComputedStyle.GetPropertyValue("font-size")) * 72 / 96
         Dim FontFamily As String = DirectCast(AutoElm, GeckoHtmlElement).ComputedStyle.GetPropertyValue("font-family").Split(",".ToArray)(0)
-        AutoLst.Font = New Drawing.Font(FontFamily, FontSize)
+        Dim OldFont As Drawing.Font = ListFont
+        ListFont = New Drawing.Font(FontFamily, FontSize)
+        AutoLst.Font = ListFont
+        OldFont?.Dispose()
         With DirectCast(AutoWeb.Document, GeckoDomDocument).ActiveElement.ClientRects(0)
             AutoLst.Left = .Left
             AutoLst.Width = .Width
