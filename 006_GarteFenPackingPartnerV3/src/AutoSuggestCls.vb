@@ -29,14 +29,15 @@ Friend Class AutoSuggestCls
 		On Error Resume Next
 
 		Dim Ptr As Integer = TextBox.SelectionStart
-		Dim Start As Integer = TextBox.Text.LastIndexOfAny(DELIM, Ptr)
+		Dim Start As Integer = 0
+		If Ptr > 0 Then Start = TextBox.Text.LastIndexOfAny(DELIM, Ptr - 1) + 1
 
 		Dim Name As String = TextBox.Text.Substring(Start, Ptr - Start)
-		Dim Dot As Integer = TextBox.Text.LastIndexOf(".", Ptr)
+		Dim Dot As Integer = Name.LastIndexOf("."c)
 		Dim AfterDot As Boolean = Dot >= 0
 
 		If AfterDot = True Then
-			AutoWord = TextBox.Text.Substring(Dot + 1, Ptr - Dot - 1)
+			AutoWord = Name.Substring(Dot + 1)
 		Else
 			AutoWord = Name
 		End If
@@ -137,7 +138,7 @@ Friend Class AutoSuggestCls
 
 		' Tab would move focus before KeyDown fires, so it is caught here. Cancel makes Leave take
 		' focus back.
-		If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Tab Then
+		If (e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Tab) AndAlso AutoBox.Visible Then
 			Cancel = True
 			AutoBox.Keydown(New KeyEventArgs(e.KeyData))
 		End If
