@@ -58,7 +58,10 @@ Friend Class AutofillDlg
         Dim NewList As New List(Of AutoEditStruct)
         For Each Login In AutoFills
             ' Ticked rows are removed even when the current filter hides them.
-            If Not Login.Checked Then NewList.Add(Login)
+            If Not Login.Checked Then
+                Login.Index = NewList.Count
+                NewList.Add(Login)
+            End If
         Next
         If AutoFills.Count > NewList.Count Then
             AutoFills = NewList
