@@ -74,6 +74,7 @@ errorhandler:
   Friend Sub CheckLastBackup()
     If IsBackingUp Then Exit Sub
     IsBackingUp = True
+    Try
     Dim folder As String = BackupFolder
 
     If CheckBackupValid(folder) Then
@@ -82,16 +83,18 @@ errorhandler:
       folder &= Today.ToString("ddd")
 
       Dim modified As Date = IO.Directory.GetLastWriteTime(folder)
-      ' Only the hour is compared, not the date. A folder last written at 10:15 last Monday counts
-      ' as current at 10:40 this Monday, so no backup starts.
-      If modified.Hour <> Now.Hour Then
+      ' The date and the hour are compared. A folder last written at 10:15 today counts as current
+      ' at 10:40 today, so no backup starts.
+      If modified.Date <> Today OrElse modified.Hour <> Now.Hour Then
         StartBackup(folder)
       End If
       ' Shows the time read before StartBackup, so it reflects the previous backup, not the one
       ' just launched.
       ShowLastBackup(modified)
     End If
+    Finally
     IsBackingUp = False
+    End Try
   End Sub
 
 
