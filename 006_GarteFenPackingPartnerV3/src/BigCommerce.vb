@@ -193,7 +193,8 @@ DoneError:
                     Else
                         Resp = Sender.GetData(APIV3Path + "catalog/products/" + CStr(ProdId) + "/images")
                         ' Only the first image of the product is used.
-                        .Image = FromJson(Resp)("data")(0)("url_thumbnail")
+                        Dim ImgData As Object = FromJson(Resp)("data")
+                        If ImgData.Count > 0 Then .Image = ImgData(0)("url_thumbnail")
                         If .Image > "" Then Sender.Cache.SetData(CStr(ProdId), New String() {.Image})
                     End If
                     .Cost = It("price_inc_tax")
