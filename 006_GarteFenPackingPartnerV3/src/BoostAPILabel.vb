@@ -14,8 +14,8 @@ Module BoostAPILabel
     End Sub
 
     Public Sub CreateBoostLabel(ByRef Rec As RecordStruct)
-        ' With Resume Next in the handler, a failing step is logged and the next line still runs,
-        ' so the remaining fields are still added and the request is still sent.
+        ' A failing step is logged and kept as the label error, and the rest of the request
+        ' is skipped.
         On Error GoTo ErrorHandler
         ' The builder is shared by the whole module, so it is cleared first to keep fields from an
         ' earlier order out of this request.
@@ -66,7 +66,7 @@ Module BoostAPILabel
         Exit Sub
 ErrorHandler:
         WriteError("CreateBoostLabel")
-        Resume Next
+        Rec.Carrier.LabelError = Err.Description
     End Sub
 
     Private Function GetCourierID(Service As String) As Integer
