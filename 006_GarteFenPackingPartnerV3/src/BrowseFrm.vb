@@ -286,7 +286,7 @@ Public Class BrowseFrm : Inherits TabForm
     End Sub
 
     Private Sub LoadRecentPages()
-        For Each Url In Ini.Str("Browser", "Recent", "").Split(vbCr)
+        For Each Url In Ini.Str("Browser", "Recent", "").Split(vbCr).Reverse()
             Try
                 ' An entry without a tab, including the single empty string from an empty setting,
                 ' throws on Page(1) and is skipped by the empty Catch.
