@@ -10,11 +10,17 @@ Module CEFSupport
         Try
             ' Matches an element whose own text equals Find exactly, then takes its enclosing
             ' cell. No match or any error returns -1.
-            Dim TD As CSBrowser.CSElement = Table.queryXPath(String.Format("descendant::*[text()='{0}']", Find)).closest("td,th")
+            Dim TD As CSBrowser.CSElement = Table.queryXPath(String.Format("descendant::*[text()={0}]", XPathLiteral(Find))).closest("td,th")
             Return CSBrowser.Utilities.CSTableCell(TD).cellIndex
         Catch
             Return -1
         End Try
+    End Function
+
+    Private Function XPathLiteral(Value As String) As String
+        If Not Value.Contains("'") Then Return "'" & Value & "'"
+        If Not Value.Contains("""") Then Return """" & Value & """"
+        Return "concat('" & Value.Replace("'", "',""'"",'") & "')"
     End Function
 
     Public Function Decrypt(Text As String) As String
