@@ -196,6 +196,7 @@ Public Class CEFTabFrm
       SelectBtn.Enabled = ActiveWeb.CanSelect
       SalesBtn.Enabled = ActiveWeb.CanCollect
       MoreBtn.Enabled = True
+      CarrierBtn.Enabled = True
       QueueMen.Enabled = ActiveWeb.CanQueue
       CollectMen.Enabled = ActiveWeb.CanCollect
       DespatchMen.Enabled = ActiveWeb.CanDespatch
