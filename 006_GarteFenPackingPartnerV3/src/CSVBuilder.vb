@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports System.Text
 
 ''' <summary>
@@ -27,7 +28,7 @@ Public Class CSVBuilder
     End Sub
     Public Sub AddColumn(Value As String)
         ColIndex += 1
-        ReDim Preserve Columns(ColIndex)
+        If ColIndex > Columns.GetUpperBound(0) Then ReDim Preserve Columns(ColIndex)
         Columns(ColIndex) = Value
         Rows(RowIndex) = Columns
     End Sub
@@ -54,15 +55,19 @@ Public Class CSVBuilder
         Get
             With New StringBuilder
                 If Headers.Count Then
-                    .Append($"{ColumnEnd}{Join(Headers.ToArray, ColumnJoin)}{ColumnEnd}{LineEnd}")
+                    .Append($"{ColumnEnd}{Join(QuoteValues(Headers), ColumnJoin)}{ColumnEnd}{LineEnd}")
                 End If
                 For Each Row As String() In Rows
-                    .Append($"{ColumnEnd}{Join(Row, ColumnJoin)}{ColumnEnd}{LineEnd}")
+                    .Append($"{ColumnEnd}{Join(QuoteValues(Row), ColumnJoin)}{ColumnEnd}{LineEnd}")
                 Next Row
                 ' Removes the LineEnd appended after the last line.
-                .Length -= LineEnd.Length
+                If .Length > 0 Then .Length -= LineEnd.Length
                 Return .ToString
             End With
         End Get
     End Property
+    Private Function QuoteValues(Items As String()) As String()
+        ' Quotes are doubled only inside quoted fields.
+        Return Items.Select(Function(Item) If(Item Is Nothing OrElse ColumnEnd <> """", Item, Item.Replace("""", """"""))).ToArray
+    End Function
 End Class
