@@ -12,6 +12,7 @@ Friend Class CSVImportDlg
     Private MapCount As Integer
     Private ColCount As Integer
     Private SaleIndex As Integer
+    Private ColFont As Font
 
     <Serializable()>
     Private Structure ImportStruct
@@ -62,6 +63,11 @@ Friend Class CSVImportDlg
         LblImport.Text = String.Format("Import {0} row{1} from file", Input.Count, Plural(Input.Count, "s"))
         CreateImportDropDown()
         ShowActiveTemplate()
+    End Sub
+
+    Private Sub CSVImportDlg_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        If ColFont IsNot Nothing Then ColFont.Dispose()
+        ColFont = Nothing
     End Sub
 
 #Region "Show dialog"
@@ -185,7 +191,7 @@ Friend Class CSVImportDlg
                 If SkipFirst Then
                     SkipFirst = False
                 Else
-                    If Line.Cols(SaleIndex) <> SaleID Then
+                    If SaleIndex < Line.Cols.Count AndAlso Line.Cols(SaleIndex) <> SaleID Then
                         If SaleID > "" Then
                             ' The previous record is stored only once a non-empty SaleID has been
                             ' seen. The last record is stored after the loop.
@@ -257,6 +263,7 @@ Friend Class CSVImportDlg
                     If Template.ColumnMap.Count = Active.ColumnMap.Count Then
                         Active = Template
                         Me.FileName = FileName
+                        ResetActiveTemplate()
                     Else
                         Msg.Show(String.Format("{0} has {1} columns, the loaded file needs {2}",
                                                FileName, Template.ColumnMap.Count, ColCount), "", "", ExtMsgBox.MsgButtons.OKOnly,
@@ -327,7 +334,8 @@ Friend Class CSVImportDlg
         Col.AutoSize = False
         Col.Width = 102
         Col.Height = 28
-        Col.Font = New Font(Font, FontStyle.Bold)
+        If ColFont Is Nothing Then ColFont = New Font(Font, FontStyle.Bold)
+        Col.Font = ColFont
         Col.TextAlign = ContentAlignment.MiddleLeft
         Col.DropDown = DropDown
         If FieldRef.Contains(Value) Then
@@ -585,7 +593,9 @@ Friend Class CSVImportDlg
 #End Region
 
     Private Sub btFile_Click(sender As Object, e As EventArgs) Handles btFile.Click
-        OpenCSVFile()
+        If OpenCSVFile() Then
+            LblImport.Text = String.Format("Import {0} row{1} from file", Input.Count, Plural(Input.Count, "s"))
+        End If
     End Sub
 
 #Region "Import template"
