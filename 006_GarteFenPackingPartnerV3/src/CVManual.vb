@@ -491,6 +491,7 @@ Public Class CVBrowser
         Select Case Msg.Show(Plural("{0} Record{1}  queued, what would you like to do now?", Collect.Records.Length, "s"), "", "Collect|Cancel", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
             Case ExtMsgBox.MsgResult.Button1
                 SetTrailState(Collect.Records, TrailStateEnum.Queued, TrailFlagsEnum.None)
+                Collect.QueueNext = TickActionEnum.None
                 CollectSales()
         End Select
         Collect.QueueNext = TickActionEnum.None
@@ -556,10 +557,10 @@ Public Class CVBrowser
 
     Private Sub ShowSaleStatus()
         ' Any non-negative QueueNext means a queue run is continuing from the previous page. The
-        ' new page is selected, then queued.
+        ' carried action is applied to the new page, then ticked sales are queued.
         If CInt(Collect.QueueNext) > -1 Then
+            GetSaleStatus(Collect.QueueNext)
             Collect.QueueNext = TickActionEnum.Queue
-            GetSaleStatus(TickActionEnum.Select)
             QueueCollect()
         Else
             GetSaleStatus(TickActionEnum.Paint)
