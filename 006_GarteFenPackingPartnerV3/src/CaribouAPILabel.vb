@@ -41,7 +41,7 @@ Module CaribouAPILabel
         AddField("customsValue", Rec.Invoice.Total)
         DemandReq.Header = "Accept: application/json"
         DemandReq.Header = "Content-Type: application/x-www-form-urlencoded"
-        DemandReq.Header = $"Authorization: Basic {ToBase64UTF($"{Token}:{Token}")}"
+        DemandReq.Header = $"Authorization: Basic {ToBase64UTF($"{Account}:{Token}")}"
         ' The trailing "&" left by AddField is trimmed before posting.
         Dim Res As String = DemandReq.PostData(EndPoint, Text.ToString.TrimEnd("&"c))
         ' Error text is taken from validation_failed first, then from an "error" value, then from
