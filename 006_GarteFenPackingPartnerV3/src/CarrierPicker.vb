@@ -222,6 +222,8 @@ Friend Class CarrierPicker
 
     Private Sub txService_DrawItem(sender As Object, e As DrawItemEventArgs) Handles txService.DrawItem
 
+        If e.Index < 0 Then Return
+
         Dim vOption As String = txService.Items(e.Index).ToString
 
         e.DrawBackground()
@@ -480,12 +482,12 @@ Friend Class CarrierPicker
     End Sub
 
     ''' <summary>
-    ''' The "Royal Mail" export looks up services under the key "RoyalMail". Every other export uses
-    ''' the account text as the courier name.
+    ''' The "Royal Mail" and "2D Label" exports look up services under the key "RoyalMail". Every
+    ''' other export uses the account text as the courier name.
     ''' </summary>
     Private Function CourierName() As String
 
-        If cbExport.Text = "Royal Mail" Then
+        If cbExport.Text = "Royal Mail" OrElse cbExport.Text = "2D Label" Then
 
             Return "RoyalMail"
 
