@@ -28,7 +28,7 @@ Module CarrierQuickPresets
     If FileExists(QuickFile) Then
       Presets = ReadSerial(QuickFile)
       ' Sorted on load so the combo box and menu list presets in sort order.
-      Array.Sort(Presets)
+      If Presets IsNot Nothing Then Array.Sort(Presets)
     End If
 
     ' A missing file or a Nothing result leaves an empty array, so Length and the loops still
