@@ -80,7 +80,7 @@ Friend Class CarrierSettingsDlg
         ' Only a user toggle acts; code that sets Checked leaves the metrics alone.
         If ChkMetrics.Focused Then
             If ChkMetrics.Checked Then
-                SetMetrics(PresetCarrier)
+                If cbPresets.SelectedIndex >= 0 Then SetMetrics(PresetCarrier)
             Else
                 SetMetrics(_Carrier)
             End If
