@@ -145,40 +145,44 @@ Class ChannelAdvisor : Implements DVChannel
         AdminAuth.DeveloperKey = Ext.Str("CDK")
         AdminAuth.Password = Ext.Str("CPW")
         Dim AdminService As New CA_Admin.AdminServiceSoapClient
-        Dim Response = AdminService.GetAuthorizationList(AdminAuth, LocalID)
-        If Response.Status = CA_Admin.ResultStatus.Success Then
-            ' A non-zero length converts to True. An empty list falls through to requesting
-            ' access.
-            If Response.ResultData IsNot Nothing AndAlso Response.ResultData.Length Then
-                For Each R As CA_Admin.AuthorizationResponse In Response.ResultData
-                    If R.LocalID = LocalID Then
-                        Select Case R.Status
-                            ' There is no Exit For here, so later entries with the same LocalID
-                            ' are still checked.
-                            Case "Disabled"
-                                Msg.Show("API access for GarteFen Software has been disabled.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
-                            Case "Pending"
-                                Msg.Show("Please go to the Message Centre and allow API access for GarteFen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
-                                Exit For
-                            Case "Enabled"
-                                AccountID = R.AccountID
-                                Return True
-                            Case Else
-                                Msg.Show("Unknown error getting API acccess your account, please try again.\nIf this problem continues, please contact Gartefen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
-                        End Select
-                    End If
-                Next
-            Else
-                ' CInt throws if LocalID is not numeric.
-                If AdminService.RequestAccess(AdminAuth, CInt(LocalID)).Status = CA_Admin.ResultStatus.Success Then
-                    Msg.Show("Please go to the Message Centre and allow API access for GarteFen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+        Try
+            Dim Response = AdminService.GetAuthorizationList(AdminAuth, LocalID)
+            If Response.Status = CA_Admin.ResultStatus.Success Then
+                ' A non-zero length converts to True. An empty list falls through to requesting
+                ' access.
+                If Response.ResultData IsNot Nothing AndAlso Response.ResultData.Length Then
+                    For Each R As CA_Admin.AuthorizationResponse In Response.ResultData
+                        If R.LocalID = LocalID Then
+                            Select Case R.Status
+                                ' There is no Exit For here, so later entries with the same LocalID
+                                ' are still checked.
+                                Case "Disabled"
+                                    Msg.Show("API access for GarteFen Software has been disabled.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+                                Case "Pending"
+                                    Msg.Show("Please go to the Message Centre and allow API access for GarteFen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+                                    Exit For
+                                Case "Enabled"
+                                    AccountID = R.AccountID
+                                    Return True
+                                Case Else
+                                    Msg.Show("Unknown error getting API acccess your account, please try again.\nIf this problem continues, please contact Gartefen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+                            End Select
+                        End If
+                    Next
                 Else
-                    Msg.Show("Unable to get API access from ChannelAdvisor, please try again\nIf this problem continues, please contact Gartefen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+                    ' CInt throws if LocalID is not numeric.
+                    If AdminService.RequestAccess(AdminAuth, CInt(LocalID)).Status = CA_Admin.ResultStatus.Success Then
+                        Msg.Show("Please go to the Message Centre and allow API access for GarteFen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+                    Else
+                        Msg.Show("Unable to get API access from ChannelAdvisor, please try again\nIf this problem continues, please contact Gartefen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+                    End If
                 End If
+            Else
+                Msg.Show("Unable to contact ChannelAdvisor, please try again shortly.\nIf this problem continues, please contact Gartefen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
             End If
-        Else
-            Msg.Show("Unable to contact ChannelAdvisor, please try again shortly.\nIf this problem continues, please contact Gartefen Software.", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
-        End If
+        Finally
+            AdminService.Close()
+        End Try
     End Function
 
     Public Function GetChannel(Collect As CollectCls, Web As DVBrowser) As Boolean Implements DVChannel.GetChannel
@@ -201,7 +205,7 @@ Class ChannelAdvisor : Implements DVChannel
                 Case "UK"
                     Currency = "GBP"
                 Case "AUD"
-                    Currency = "AUS"
+                    Currency = "AUD"
                 Case Else
                     Currency = "USD"
             End Select
@@ -387,7 +391,7 @@ Class ChannelAdvisor : Implements DVChannel
                         .GiftMessage = Line.GiftMessage
                         .GiftOption = Line.GiftWrapLevel
 
-                        Sender.Record.Invoice.SubTotal += .Total
+                        Sender.Records(RecordIndex).Invoice.SubTotal += .Total
 
                         'Get Item Code/Variation/Height/Width/Depth/Image
                         GetItemDetails(Sender, Sender.Records(RecordIndex).Invoice.Items(Idx))
@@ -456,7 +460,7 @@ Class ChannelAdvisor : Implements DVChannel
             With Response.ResultData(0)
                 ' Success, or a message saying no fulfillments are eligible, confirms the update.
                 ' Anything else fails it.
-                If .Success Or .Message.Contains("no fulfillments eligible") Then
+                If .Success OrElse .Message.Contains("no fulfillments eligible") Then
                     Sender.NavState = DVManual.StateEnum.Confirmed
                 Else
                     Sender.NavState = DVManual.StateEnum.Failed
