@@ -35,11 +35,12 @@ Module ClicknDropAPI
                             Dim PageCount As Integer = PDFObject.PageCount
                             For i As Integer = 1 To PageCount
                                 ' Each page overwrites Document, so it ends with the last page
-                                ' name. A failed page leaves a message, but later pages still run
-                                ' and can replace it.
+                                ' name. A failed page leaves a message and stops the remaining
+                                ' pages.
                                 Record.Carrier.Document = $"{Record.MatchID}_cn_{i:000}"
                                 If Not SaveCarrierDoc(PDFImageMod.GetImage(PDFObject, i, PageSize), Record.Carrier.Document) Then
                                     Record.Carrier.Document = $"Failed to save document {i} from PDF"
+                                    Exit For
                                 End If
                             Next
                         End Using
@@ -223,6 +224,8 @@ Module ClicknDropAPI
             Json.AddPair("key", "Batch")
             Json.AddPair("value", Batch)
             If Rec.Carrier.Notes1 > "" Then
+                Json.CloseBrace()
+                Json.OpenBrace()
                 Json.AddPair("key", "Note")
                 Json.AddPair("value", Rec.Carrier.Notes1)
             End If
