@@ -65,7 +65,7 @@ Public Module ClicknDropLabel
                 Data.AppendFormat(",{0},""{1}"",{2},{3},{4},{5},{6},{7}", Record.MatchID, Record.BuyerNotes1.ShipNote("").MaxLength(25, True), Record.Carrier.Weight.fWgt("0.000"), Record.Carrier.FormatName, FmtCode, Itm.Cost.fDec2, Weight.fWgt("0.000"), Itm.Quantity)
                 Data.AppendFormat(",""{0}"",""{1}"",""{2}"",{3},{4},{5},{6}", ItemId(Itm), Itm.HSCode, Itm.HSName.MaxLength(50, True), Itm.Origin, Record.Invoice.Carriage.fDec2, Record.Invoice.Total.fDec2, Record.Invoice.Currency)
                 ' The date column is left blank for a send date of today or earlier.
-                Data.AppendFormat(",{0},{1},{2},{3},{4},{5},{6}", If(Send <= Today, "", Send.ToString("dd/MM/yyyy hh: mm:ss")), Record.Carrier.Account, YesNo(Record.Carrier.FormatCode, "S"), YesNo(Record.Carrier.FormatCode, "E"), YesNo(Record.Carrier.FormatCode, "M"), YesNo(Record.Carrier.FormatCode, "G"), Loss(Record.Carrier.FormatClass))
+                Data.AppendFormat(",{0},{1},{2},{3},{4},{5},{6}", If(Send <= Today, "", Send.ToString("dd/MM/yyyy HH:mm:ss")), Record.Carrier.Account, YesNo(Record.Carrier.FormatCode, "S"), YesNo(Record.Carrier.FormatCode, "E"), YesNo(Record.Carrier.FormatCode, "M"), YesNo(Record.Carrier.FormatCode, "G"), Loss(Record.Carrier.FormatClass))
                 If ExportV2 Then Data.AppendFormat(",""{0}"",""{1}"",""{2:000} {3}"",{4}", Source, Record.Carrier.Notes1, Itm.Index + 1, Itm.SKU, Record.Invoice.IOSSNumber)
                 Data.AppendLine()
             End If
@@ -279,7 +279,7 @@ Public Module ClicknDropLabel
     End Sub
     Private Sub QueueBatchLabel(Record As RecordStruct)
 
-        Dim Size As Integer = CInt(Record.Invoice.Items.Count)
+        Dim Size As Integer = CInt(Record.Invoice.Items.Count(Function(I) I.Total >= 0))
         ' A batch never exceeds 50 item rows, and a record is never split across files.
         If BatchCount + Size > 50 Then
             WriteBatchFile()
