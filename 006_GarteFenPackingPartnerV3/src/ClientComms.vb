@@ -136,8 +136,9 @@ Friend Module ClientComms
 	End Sub
 	Public Function GetRecordPackingStatus(ByRef Records As RecordStruct()) As Boolean
 		Dim _Response As String = ""
-		' Reading FromTime here moves the checkpoint forward even if the request fails.
-		If AccountAPI.GetResponse(AccountAPI.APIJson("GetPackingStatus", True) & JsonPair("from", FromTime, False) & "}}", _Response) Then
+		' Reading FromTime here moves the checkpoint forward; it is put back if the request fails.
+		Dim _From = FromTime
+		If AccountAPI.GetResponse(AccountAPI.APIJson("GetPackingStatus", True) & JsonPair("from", _From, False) & "}}", _Response) Then
 			Try
 				Dim _Update = New List(Of RecordStruct)
 				Dim _Orders = FromJson(_Response)("orders")
@@ -158,9 +159,11 @@ Friend Module ClientComms
 				Return _Update.Count
 			Catch ex As Exception
 				LoggingMod.WriteCatch(ex, "")
+				Ini.Str("Client", "FromTime") = _From
 				Return False
 			End Try
 		End If
+		Ini.Str("Client", "FromTime") = _From
 	End Function
 	Public Sub MoveLabelsFromShared()
 		Dim _SharedLabelFolder = $"{ClientApps.ClientSharedPath}Labels\"
@@ -243,7 +246,7 @@ Friend Module ClientComms
 		' A note equal to our own sent note is treated as an echo. The new-note flag is raised
 		' only when the text differs from the last note received.
 		If Item("note") <> _Digest.SendNote Then
-			NewClientNote = Item("note") <> _Digest.FromNote
+			NewClientNote = NewClientNote OrElse Item("note") <> _Digest.FromNote
 			_Digest.FromNote = Item("note")
 			_Digest.NoteTime = APIDate(Item("note_time"))
 		End If
