@@ -21,12 +21,12 @@ Public Class ClientDlg
     End Property
 
     ''' <summary>
-    ''' The getter reads the table's Enabled state, which the setter never changes; only TextBox
-    ''' children are switched.
+    ''' The getter reports whether every TextBox child is enabled; only TextBox children are
+    ''' switched.
     ''' </summary>
     Public Property TextEditable() As Boolean
         Get
-            Return fpControls.Enabled
+            Return fpControls.Controls.OfType(Of TextBox).All(Function(t) t.Enabled)
         End Get
         Set(ByVal value As Boolean)
             For Each ctl As TextBox In fpControls.Controls.OfType(Of TextBox)
