@@ -42,7 +42,7 @@ Public Module ClientPresetMod
 
     Friend Sub SaveClientPreset(Name As String, Carrier As CarrierStruct)
         ' Dictionary.Add throws if the name is already present.
-        Presets.Add(Name, Carrier)
+        ClientPresets.Add(Name, Carrier)
         WriteClientPresets()
     End Sub
 
