@@ -284,9 +284,9 @@ Module ClientSharing
             .Picker = Item("user")
          End If
          ' A note that differs from the one sent came from the client. NewClientNote is set only
-         ' when it also differs from the last client note, and is cleared otherwise.
+         ' when it also differs from the last client note, and is left as it was otherwise.
          If Item("note") <> .SendNote Then
-            NewClientNote = Item("note") <> .FromNote
+            If Item("note") <> .FromNote Then NewClientNote = True
             .FromNote = Item("note")
             .NoteTime = APIDate(Item("note_time"))
          End If
