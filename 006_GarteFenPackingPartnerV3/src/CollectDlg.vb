@@ -52,6 +52,11 @@ Friend Class CollectDlg
 
             Channel.CollectRecord(Web)
 
+            If Web.NavState = DVManual.StateEnum.LoggedOut Then
+                DialogResult = DialogResult.Ignore
+                Return
+            End If
+
             For Each record In Web.Records
 
                 ' Any DialogResult other than None is non-zero, so a cancel, retry or logout stops
@@ -429,7 +434,7 @@ Friend Class CollectDlg
 
         lbProgress.Text = MaxText($"{Completed} of {Count} from {Collect.SellerId}", 300)
 
-        pBar.Value = (Completed / Count) * 100
+        If Count > 0 Then pBar.Value = (Completed / Count) * 100
 
         TaskBar.Update(pBar)
 
