@@ -284,6 +284,7 @@ Public Class CollectErrorDlg
             ' This needs the base page loaded by LoadBrowser in Load before it can set the body.
             wbErrors.Document.Body.InnerHtml = .ToString
         End With
+        Checked = 0
         ShowCaption()
         ' Rebuilding the rows leaves them all unchecked, so the select-all box is cleared to
         ' match.
@@ -352,8 +353,10 @@ Public Class CollectErrorDlg
 
     Private Sub btDefaults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
                                     Handles btDefaults.Click
-        If NonModal.ShowSettingsModal("tpSettings", "Collect") = Windows.Forms.DialogResult.OK Then _
+        If NonModal.ShowSettingsModal("tpSettings", "Collect") = Windows.Forms.DialogResult.OK Then
             RedoAllPrepare()
+            ShowErrorView()
+        End If
     End Sub
 
     Private Sub btHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
