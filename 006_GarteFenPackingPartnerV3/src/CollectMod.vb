@@ -249,8 +249,8 @@ Partial Public Module CollectMod
                 Rec.Invoice.Discount = Round(Rec.Invoice.Discount * Multiplier)
                 Rec.Invoice.Charge = Round(Rec.Invoice.Charge * Multiplier)
                 OtherVAT = VAT.Tax(Rec.Invoice.Carriage, TaxRate)
-                OtherVAT -= VAT.Tax(Rec.Invoice.Charge, TaxRate)
-                OtherVAT += VAT.Tax(Rec.Invoice.Discount, TaxRate)
+                OtherVAT -= VAT.Tax(Rec.Invoice.Discount, TaxRate)
+                OtherVAT += VAT.Tax(Rec.Invoice.Charge, TaxRate)
             ElseIf Not VATExcluded And Not VATInternational And Not VATSameEEC Then
                 Rec.Invoice.Carriage = Round2(Rec.Invoice.Carriage / Multiplier)
                 Rec.Invoice.Discount = Round2(Rec.Invoice.Discount / Multiplier)
@@ -342,7 +342,7 @@ Partial Public Module CollectMod
             Rec.SaleID = TrimAll(Rec.SaleID)
         End If
         ' An address needs at least two CRLF-separated lines.
-        If Split(Rec.Delivery.Address, vbCrLf).Length < 2 Then Critical = "No valid address"
+        If Split(Rec.Delivery.Address, vbCrLf).Length < 2 Then Critical &= ", No valid address"
         If Rec.Invoice.Items.Length = 0 Then Critical &= ", No invoice items"
         If Rec.Invoice.Currency = "" Then
             Critical &= ", No currency"
@@ -735,10 +735,10 @@ L_Error:
                 Case "C" : Item.Code = Group
                 Case "L" : Item.Location = Group
                 Case "T" : Item.TaxRate = Nval(Group)
-                ' Per-unit figures are scaled by quantity. K 1.5 at quantity 2 gives 3, and G 0.5
-                ' at quantity 2 gives 1000.
+                ' Per-unit figures are scaled by quantity. K 1.5 at quantity 2 gives 3, and G 500
+                ' at quantity 2 gives 1.
                 Case "K" : Item.Weight = Nval(Group * Item.Quantity)
-                Case "G" : Item.Weight = Nval(Group * 1000 * Item.Quantity)
+                Case "G" : Item.Weight = Nval(Group / 1000 * Item.Quantity)
                 Case "P" : Item.Package = Group
                 Case "W" : Item.Width = Group
                 Case "H" : Item.Height = Group
