@@ -213,7 +213,7 @@ Friend Class ColourPicker
     End Sub
 
     Public Sub Swatch_Leave(ByVal Sender As Object, ByVal e As EventArgs)
-        Sender.BorderStyle = BorderStyle.None
+        If CType(Sender, Control).BackColor <> _Colour Then Sender.BorderStyle = BorderStyle.None
     End Sub
 
     Private Sub TblSwatch_ControlAdded(ByVal sender As Object, ByVal e As ControlEventArgs) Handles TblSwatch.ControlAdded
