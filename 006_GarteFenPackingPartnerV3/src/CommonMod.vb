@@ -194,7 +194,7 @@ Public Module CommonMod
     Gbl.ShowFilter = Ini("Options", "ShowFilter", True)
     Gbl.VATActive = Ini.Int("VAT", "Rate") > 0
     Gbl.Combine = Ini.Int("Collect", "Combine", 4)
-    Gbl.Group = (Ini("Collect", "Group") And Not Gbl.Combine)
+    Gbl.Group = (Ini("Collect", "Group") And Not Combine())
     Gbl.Priority = PriorityList()
     Gbl.SyncUser = Ini.Str("Sync", "Name", StrConv(My.Computer.Name, VbStrConv.ProperCase))
     ' Writes the default back so the computer-derived name stays fixed once it has been chosen.
@@ -291,7 +291,7 @@ L0:
     Dim Result As String = ""
 
     For Each Item As String In List
-      Result &= Item & ", "
+      If Item > "" Then Result &= Item & ", "
     Next Item
     Return TrimList(Result.Replace(", , ", ""))
   End Function
