@@ -694,7 +694,7 @@ Class CompileCls
             End If
           End If
 
-          If InScope And Jumpable Then
+          If InScope And (Jumpable Or Text.StartsWith("end function") Or Text.StartsWith("end property")) Then
             Jumpable = False
             Methname = ""
           End If
@@ -733,7 +733,7 @@ Class CompileCls
               If Line.Contains("(") Then
                 NewCode.Add(Declarations & Declares(Text, Line))
               Else
-                NewCode.Add(Declarations & "Value")
+                NewCode.Add(Declarations & "Value,")
               End If
             Case "return"
 
