@@ -119,7 +119,7 @@ Module ConfirmLists
                             R.Index, R.Luid, R.TrailID, Fmt.ShortAddress(R.Delivery.Address))
             SB.Append(RecordMod.ToLinks(R))
             ' HtmlText encodes quotes, so the note stays inside the single-quoted value attribute.
-            SB.AppendFormat("<br>{0}</td><td>{1}</td><td>{2}</td><td style='vertical-align:middle'><input type=text value='{3}'</td></tr>",
+            SB.AppendFormat("<br>{0}</td><td>{1}</td><td>{2}</td><td style='vertical-align:middle'><input type=text value='{3}'></td></tr>",
                             HtmlText(R.ShipMethod), DateList(R),
                             ItemList(R.Invoice.Items, "{Title}"),
                             HtmlText(IIf(FromNote, R.Status.Packing.FromNote, R.Status.Packing.SendNote)))
@@ -134,7 +134,7 @@ Module ConfirmLists
         Cursor.Current = Cursors.WaitCursor
         Dim SB As New System.Text.StringBuilder
         SB.AppendFormat("<table style='width:100%;{0}'>" &
-                        "<thead id=header><th width=24px></th><th id='Delivery Address'></th><<th width=50% id='Products'></th><th id='Email'></th></thead><tbody id=rows>", TopMargin)
+                        "<thead id=header><th width=24px></th><th id='Delivery Address'></th><th width=50% id='Products'></th><th id='Email'></th></thead><tbody id=rows>", TopMargin)
         For Each R In Records
             SB.AppendFormat("<tr name=selrow valign=top id={0}><td style='text-align:center'><input type=checkbox checked name=check id={1} trailid={2}></td>" &
                             "<td>{3}</td>",
