@@ -111,47 +111,51 @@ Public Module CredentialMod
     ''' Export current credentials to an external file
     ''' </summary>
     Friend Sub ExportCredentials()
-        On Error Resume Next
+        Try
+            Using SaveDlg = New SaveFileDialog
+                With SaveDlg
+                    .InitialDirectory = SpecialDirectories.Desktop
+                    .DefaultExt = "ppc.xml"
+                    .Filter = "Credentials Transfer Files|*.ppc.xml"
+                    If NonModal.ShowCentre(SaveDlg) = DialogResult.OK Then
+                        Dim Transfer As New ExportRecordsMod.CredentialTransfer
 
-        Using SaveDlg = New SaveFileDialog
-            With SaveDlg
-                .InitialDirectory = SpecialDirectories.Desktop
-                .DefaultExt = "ppc.xml"
-                .Filter = "Credentials Transfer Files|*.ppc.xml"
-                If NonModal.ShowCentre(SaveDlg) = DialogResult.OK Then
-                    Dim Transfer As New ExportRecordsMod.CredentialTransfer
+                        Transfer.Credentials = CredentialArray()
 
-                    Transfer.Credentials = CredentialArray()
-
-                    XMLMod.WriteXML(.FileName, Transfer)
-                End If
-            End With
-        End Using
+                        XMLMod.WriteXML(.FileName, Transfer)
+                    End If
+                End With
+            End Using
+        Catch ex As Exception
+            Msg.Show("Credentials could not be exported: " & ex.Message, "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+        End Try
     End Sub
 
     ''' <summary>
     ''' Import credentials to internal format 
     ''' </summary>
     Friend Sub ImportCredentials()
-        On Error Resume Next
+        Try
+            Using OpenDlg = New OpenFileDialog
+                With OpenDlg
+                    .InitialDirectory = SpecialDirectories.Desktop
+                    .DefaultExt = "ppc.xml"
+                    .Filter = "Credentials Transfer Files|*.ppc.xml"
+                    If NonModal.ShowCentre(OpenDlg) = DialogResult.OK Then
+                        Dim Transfer As New ExportRecordsMod.CredentialTransfer
+                        Dim Temp = CType(Transfer, Object)
 
-        Using OpenDlg = New OpenFileDialog
-            With OpenDlg
-                .InitialDirectory = SpecialDirectories.Desktop
-                .DefaultExt = "ppc.xml"
-                .Filter = "Credentials Transfer Files|*.ppc.xml"
-                If NonModal.ShowCentre(OpenDlg) = DialogResult.OK Then
-                    Dim Transfer As New ExportRecordsMod.CredentialTransfer
-                    Dim Temp = CType(Transfer, Object)
+                        XMLMod.ReadXML(.FileName, Temp)
 
-                    XMLMod.ReadXML(.FileName, Temp)
+                        Transfer = CType(Temp, ExportRecordsMod.CredentialTransfer)
 
-                    Transfer = CType(Temp, ExportRecordsMod.CredentialTransfer)
-
-                    MergeCredentials(Transfer.Credentials)
-                End If
-            End With
-        End Using
+                        MergeCredentials(Transfer.Credentials)
+                    End If
+                End With
+            End Using
+        Catch ex As Exception
+            Msg.Show("Credentials could not be imported: " & ex.Message, "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+        End Try
     End Sub
 
     ''' <summary>
