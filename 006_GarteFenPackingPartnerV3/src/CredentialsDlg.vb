@@ -89,6 +89,7 @@ Friend Class CredentialsDlg
         ' OrdName is the active ID up to its first dot. Its prefix picks the sign-in flow that
         ' replaces the tokens of the existing section.
         OrdName = Creds.ActiveID.Split("."c).First
+        KeyList = ""
 
         If OrdName.StartsWith("AmazonMWS") Then
             CreateAmazonCredentials()
@@ -124,7 +125,7 @@ Friend Class CredentialsDlg
         Creds.StoreSettings()
         OrdName = Creds.ActiveID.Split("."c).First
         Res = Ini.Str(OrdName, "Account", "")
-        If Res >= "" Then
+        If Res > "" Then
             ' Only the part before "_" is matched, so "ShopifyAPI_2" uses the Shopify check.
             Select Case OrdName.Split("_"c).First
                 Case "AmazonMWS" : GetChannel(Of Amazon).CheckCredentials(OrdName, False)
