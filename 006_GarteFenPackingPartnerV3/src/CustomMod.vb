@@ -23,10 +23,15 @@ Public Module CustomMod
 	End Sub
 
 	Private Sub BGProcess_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BGProcess.DoWork
-		While Queue.Count
-			MainFrm.StatusGlobal = $"Downloading custom: {Length - Queue.Count} of {Length}"
-			DownloadCustom(Queue.Dequeue)
-		End While : MainFrm.StatusGlobal = ""
+		Dim Cust As CustomStruct
+		Do
+			SyncLock Queue
+				If Queue.Count = 0 Then Exit Do
+				MainFrm.StatusGlobal = $"Downloading custom: {Length - Queue.Count} of {Length}"
+				Cust = Queue.Dequeue
+			End SyncLock
+			DownloadCustom(Cust)
+		Loop : MainFrm.StatusGlobal = ""
 	End Sub
 
 	Friend Sub BGProcessCustomQueue()
@@ -76,7 +81,9 @@ Public Module CustomMod
 
 		' Return the custom JSON according to the channel
 		Select Case Cust.Channel
-			Case "amazon" : Return ReadText(IO.Directory.GetFiles(Cust.Folder, "*.json")(0))
+			Case "amazon"
+				Dim Files = IO.Directory.GetFiles(Cust.Folder, "*.json")
+				If Files.Length > 0 Then Return ReadText(Files(0))
 			Case "ebay", "etsy", "shopify", "wix", "woocommerce" : Return Cust.Json
 		End Select
 
@@ -147,7 +154,9 @@ Public Module CustomMod
 		If Item.Custom > "" Then
 			Dim Cust = Struct(Item)
 			If FileMod.FolderClear(Cust.Folder) Then
-				If Not Queue.Contains(Cust) Then Queue.Enqueue(Cust)
+				SyncLock Queue
+					If Not Queue.Contains(Cust) Then Queue.Enqueue(Cust)
+				End SyncLock
 			End If
 		End If
 
