@@ -20,7 +20,7 @@ Friend Module DHLParcelAPILabel
 
     ''' <summary>
     ''' Cred is the active account. Because CredStruct is a Structure, Cred = Creds(Acc) copies it,
-    ''' so Token, JobDate and JobNumber set later on Cred are not stored back into Creds.
+    ''' so Token, JobDate and JobNumber set later on Cred are written back into Creds explicitly.
     ''' </summary>
     Dim Cred As New CredStruct
 
@@ -48,7 +48,7 @@ Friend Module DHLParcelAPILabel
 
     Public Sub CreateDHLParcelLabel(ByRef Rec As RecordMod.RecordStruct)
 
-        On Error Resume Next
+        On Error GoTo LabelFail
 
         Dim JobError As String = ""
         If GetJobNumber(Rec.Carrier, JobError) Then
@@ -176,6 +176,10 @@ Friend Module DHLParcelAPILabel
             End If
         End If
 
+        Exit Sub
+LabelFail:
+        Rec.Carrier.LabelError = Err.Description
+
     End Sub
 
     Private Function GetAuthToken() As Boolean
@@ -190,6 +194,7 @@ Friend Module DHLParcelAPILabel
         Dim Resp = DemandLabel.DemandReq.GetData($"{EndAuth}?username={Cred.User.EncodeUrl}&password={Cred.Pass.EncodeUrl}")
 
         Cred.Token = Resp.JsonValue("authenticationToken")
+        Creds(Cred.Account) = Cred
         Return Cred.Token > ""
 
     End Function
@@ -207,6 +212,7 @@ Friend Module DHLParcelAPILabel
             If Creds.ContainsKey(Acc) Then
                 Cred = Creds(Acc)
             Else
+                Cred = New CredStruct
                 Cred.Account = Acc
                 Cred.User = Ini.Str(Section, "User", "")
                 Cred.Pass = Ini.Enc(Section, "Pass", "")
@@ -249,6 +255,7 @@ Friend Module DHLParcelAPILabel
                 If Resp.Contains("collectionJobNumber") Then
                     Cred.JobNumber = Resp.JsonValue("collectionJobNumber")
                     Cred.JobDate = Carrier.SendDate
+                    Creds(Cred.Account) = Cred
                 Else
                     Dim JSON2 = Resp.SplitLines.Last.FromJson
                     ' The error text is the first value of the first entry in the third top-level
