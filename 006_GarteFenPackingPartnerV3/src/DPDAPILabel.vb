@@ -15,8 +15,7 @@ Friend Module DPDAPILabel
 	Dim EndLabel As String = "https://api.dpd.co.uk/shipping/shipment/{bc}/label/"
 	
 	Friend Sub CreateDPDLabel(ByRef Rec As RecordStruct)
-		' Any error is logged and execution resumes at the statement after the one that failed, so
-		' later steps still run and LabelError may stay unset.
+		' Any error is logged and recorded in LabelError, and no later steps run.
 		On Error GoTo EH
 		
 		If GetSessionLogin() Then
@@ -63,8 +62,9 @@ Friend Module DPDAPILabel
 		Exit Sub
 		
 EH:
+		Rec.Carrier.LabelError = "Creating label from DPD: " & Err.Description
 		WriteError("CreateDPDLabel")
-		Resume Next
+		Exit Sub
 	End Sub
 	
 	''' <summary>
