@@ -18,8 +18,8 @@ Friend Module DPDLocalAPILabel
 	''' an API error or save failure. Every other path returns Nothing.
 	''' </summary>
 	Friend Function CreateDPDLocalLabel(ByRef Rec As RecordStruct)
-		' A failing statement is skipped and the next one runs.
-		On Error Resume Next
+		' A failing statement jumps to the handler, which records the error.
+		On Error GoTo LabelFailed
 		Dim rply As String
 		
 		If GetSessionLogin() Then
@@ -61,6 +61,9 @@ Friend Module DPDLocalAPILabel
 		Else
 			Rec.Carrier.LabelError = "Getting Session Token"
 		End If
+		Exit Function
+LabelFailed:
+		Rec.Carrier.LabelError = Err.Description
 	End Function
 	
 	Private Function GetSessionLogin() As Boolean
