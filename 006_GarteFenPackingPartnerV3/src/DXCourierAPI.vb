@@ -10,8 +10,7 @@ Module DXCourierAPI
   ''' Create a DX courier label
   ''' </summary>
   Public Sub CreateDXCourierLabel(ByRef Rec As RecordStruct)
-    ' Any runtime error is logged and execution resumes at the next statement. A failing step
-    ' therefore leaves the record partly filled instead of ending the label.
+    ' Any runtime error is logged and ends the label with a label error.
     On Error GoTo ErrorHandler
 
     ' An empty token means StartDXCourierLabels found no settings section or got no key back. In
@@ -120,7 +119,7 @@ Module DXCourierAPI
     Exit Sub
 ErrorHandler:
     WriteError("")
-    Resume Next
+    Rec.Carrier.LabelError = "Error creating DX courier label"
   End Sub
 
   ''' <summary>
@@ -199,9 +198,10 @@ ErrorHandler:
     JSON &= "}"
 
     Try
-      ' The reply is not examined. If PostData does not throw, the tracking number and label are
-      ' cleared and True is returned.
+      ' An error reply returns False. Otherwise the tracking number and label are cleared and True
+      ' is returned.
       Dim Result As String = DemandLabel.DemandReq.PostData(String.Format("{0}Consignment/CancelItem", EndPoint), JSON)
+      If Result.StartsWith("Error") Then Return False
       Rec.Carrier.TrackNo = ""
       DemandLabel.ClearCarrierLabel(Rec)
       Return True
