@@ -9,7 +9,7 @@ Public Class DatePickerDlg
     ''' <summary>
     ''' CustomFormat only applies when the format set is Custom; other formats ignore it.
     ''' </summary>
-    Public WriteOnly Property DateFormat(Optional ByVal Custom As String = "dd/MM/yyyy hh:mm") As Windows.Forms.DateTimePickerFormat
+    Public WriteOnly Property DateFormat(Optional ByVal Custom As String = "dd/MM/yyyy HH:mm") As Windows.Forms.DateTimePickerFormat
         Set(ByVal value As System.Windows.Forms.DateTimePickerFormat)
             Me.DatePicker.Format = value
             Me.DatePicker.CustomFormat = Custom
