@@ -138,7 +138,7 @@ Module DebugView
                 ' Only 100 elements are listed; for 250 items the last line reads "#First 100 of
                 ' 250 ...".
                 If I > 99 Then SB.AppendLine(RefKey($"#First 100 of {Count} ...", Ind + 1)) : Exit For
-                If IsPrintable(Item) Then
+                If Item Is Nothing OrElse IsPrintable(Item) Then
                     SB.AppendLine(RefKey($"{I}", Ind + 1) & RefVal(Item))
                 Else
                     ReflectObject(Item, SB, Ind)
