@@ -338,10 +338,10 @@ Public Module DemandLabel
             ' Clear label from mail pile - it can't be printed again
             '------------------------------------------------------------
             Try
-                ' Every PNG in PrintFolder whose name starts with MatchID is deleted, which covers
-                ' all pages of the label. Failures to delete are ignored, so the label is still
-                ' cleared from the record.
-                For Each PhotoFile As String In Directory.GetFiles(PrintFolder, $"{Rec.MatchID}*.png")
+                ' Every PNG in PrintFolder named MatchID, "_" and more is deleted: all pages of the
+                ' label and documents, but not a split parcel's ("-2_001"). Failures to delete
+                ' are ignored, so the label is still cleared from the record.
+                For Each PhotoFile As String In Directory.GetFiles(PrintFolder, $"{Rec.MatchID}_*.png")
                     File.Delete(PhotoFile)
                 Next
             Catch
