@@ -257,6 +257,7 @@ halt: WriteError()
                 End If
             End With
         Next
+        btFilters.DropDownItems.Clear()
         For Each Carrier In ApiAccounts
             btFilters.DropDownItems.Add(Carrier)
         Next
@@ -297,10 +298,11 @@ halt: WriteError()
 
     ''' <summary>
     ''' Returns True to keep the dialog open. That happens when credit is short or the server
-    ''' deduction fails. Records is already compacted to the checked rows before the credit checks
-    ''' run.
+    ''' deduction fails. Records is compacted to the checked rows before the credit checks run, and
+    ''' is put back as it was when the dialog stays open.
     ''' </summary>
     Private Function GetSelectedRecords() As Boolean
+        Dim Original = DirectCast(Records.Clone, RecordStruct())
         Dim Q = -1
         For Each Row As HTMLTableRow In MSRows.rows
             If Row.Query("input").MSInput.checked Then
@@ -329,15 +331,18 @@ halt: WriteError()
         Next
         If NoCredit(Label2D, DemandLabels.RoyalMail.TotalCount) Then
             Msg.Show($"You have {DemandLabels.RoyalMail.TotalCount} credits, not enough to create {Label2D} 2D RM labels")
+            Records = Original
             Return True
         End If
         If NoCredit(APIn, DemandLabels.Carriers.TotalCount) Then
             Msg.Show($"You have {DemandLabels.Carriers.TotalCount} credits, not enough to create {APIn} API labels")
+            Records = Original
             Return True
         End If
         If Label2D > 0 Or APIn > 0 Then
             If DeductLabelCounts(Label2D, APIn) = False Then
                 Msg.Show($"Unable to get available label counts from server")
+                Records = Original
                 Return True
             End If
         End If
