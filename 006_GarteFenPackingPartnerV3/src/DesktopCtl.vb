@@ -33,7 +33,7 @@ Partial Class DesktopCtl
             Busy = True
             TmrCollect.Enabled = False
             RaiseEvent Collect()
-            TmrCollect.Enabled = ChkEnabled.Enabled
+            TmrCollect.Enabled = ChkEnabled.Checked
             SetNextFrom(Now.AddMinutes(-Overlap))
             SetNextStart(Now.AddMinutes(Interval))
             Busy = False
