@@ -234,7 +234,7 @@ EarlyExit:
     Private Sub ShowProgress()
         lbProgress.Text = Completed & " of " & Despatch.Updates.Length & "  from " & Despatch.SellerId
 
-        pBar.Value = (Completed / Despatch.Updates.Length) * 100
+        pBar.Value = If(Despatch.Updates.Length = 0, 0, CInt((Completed / Despatch.Updates.Length) * 100))
 
         TaskBar.Update(pBar)
 
