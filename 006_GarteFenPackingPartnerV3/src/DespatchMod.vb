@@ -189,9 +189,9 @@ Public Module DespatchMod
                      ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default,
                      ExtMsgBox.MsgBeeps.Asterisk, "", "")
           End If
-          Update_End(Despatch)
         End If
       End If
+      Update_End(Despatch)
     End If
 
     Return Result
@@ -401,6 +401,7 @@ Public Module DespatchMod
           SA.Updates(Pos).Index = Pos
         End If
         SA.Updates(Pos) = Up
+        SA.Updates(Pos).Index = Pos
       Next
       Return True
     End If
