@@ -168,7 +168,7 @@ L0:
 	Public Sub UpdateRecord(Sender As DespatcherCls) Implements DVChannel.UpdateRecord
 		If Sender.Document.QueryXPath("//div[text()='Update Successful !']") IsNot Nothing Then
 			Sender.NavState = DVManual.StateEnum.Confirmed
-		ElseIf Sender.Document.QueryXPath("//select[@name='ordStatus']").textContent.StartsWith(Sender.Update.ChangeTo) Then
+		ElseIf Sender.Document.QueryXPath("//select[@name='ordStatus']/option[@selected or (position()=1 and not(../option[@selected]))]").textContent.StartsWith(Sender.Update.ChangeTo) Then
 			Sender.NavState = DVManual.StateEnum.Confirmed
 		Else
 			' The status note is written only when there is a tracking ID.
