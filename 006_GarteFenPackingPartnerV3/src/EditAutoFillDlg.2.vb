@@ -50,12 +50,13 @@ Public Class EditAutoFillDlg
     Private Sub CMPass_Click(sender As Object, e As EventArgs) Handles CMPass.Click
         If LVAuto.SelectedItems.Count = 0 Then Exit Sub
         Dim Auto As AutoAction.AutoFillStruct = SelectedItem.Tag
-        Clipboard.SetText(Word(Auto))
+        Dim Text As String = Word(Auto)
+        If Not String.IsNullOrEmpty(Text) Then Clipboard.SetText(Text)
     End Sub
 
     Private Sub CMUser_Click(sender As Object, e As EventArgs) Handles CMUser.Click
         If LVAuto.SelectedItems.Count = 0 Then Exit Sub
-        Clipboard.SetText(SelectedItem.SubItems(1).Text)
+        If Not String.IsNullOrEmpty(SelectedItem.SubItems(1).Text) Then Clipboard.SetText(SelectedItem.SubItems(1).Text)
     End Sub
 
     Private Sub DlgEditAuto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
