@@ -35,7 +35,7 @@ Partial Friend Class EditAutofillDlg
         Dim Keeping As New List(Of AutoEditStruct)
         For Each Entry In AutoFills
             If Not Entry.Checked Then
-                Keeping.Add(Entry)
+                Keeping.Add(New AutoEditStruct With { .Autofill = Entry.Autofill, .Index = Keeping.Count, .Checked = False })
             End If
         Next
         ' Equal counts mean no row was ticked.
