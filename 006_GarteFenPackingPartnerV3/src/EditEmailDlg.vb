@@ -125,6 +125,7 @@ Friend Class EditEmailDlg
             Dim FileName As String = TempFolder & Now.ToFileTimeUtc & ".png"
             Image.Save(FileName)
             ExecCommand("insertimage", FileName)
+            Image.Dispose()
         End If
     End Sub
 
@@ -177,6 +178,9 @@ Friend Class EditEmailDlg
         If ActiveTable() IsNot Nothing Then
             mnInsertTable.Enabled = False
             mnTableEdit.Enabled = True
+            mnRows.Enabled = False
+            mnCols.Enabled = False
+            mnCells.Enabled = False
         Else
             mnInsertTable.Enabled = True
             mnTableEdit.Enabled = False
@@ -381,6 +385,7 @@ Friend Class EditEmailDlg
             End If
             EndUndo()
         End If
+        Dlg.Dispose()
     End Sub
 
     Public Sub EndUndo()
@@ -457,8 +462,8 @@ Friend Class EditEmailDlg
         Dim RowEl As HTMLTableRow = ParentRow()
         BeginUndo()
         ' Below is a Boolean, and True converts to -1 in Visual Basic, so subtracting it adds one.
-        ' For example, rowIndex 2 inserts at 2 for above and at 3 for below.
-        Dim NewRowEl As HTMLTableRow = RowEl.parentElement.insertRow(RowEl.rowIndex - Below)
+        ' For example, sectionRowIndex 2 inserts at 2 for above and at 3 for below.
+        Dim NewRowEl As HTMLTableRow = RowEl.parentElement.insertRow(RowEl.sectionRowIndex - Below)
         For Each Cell As IHTMLTableCell In RowEl.cells
             ' Each new cell copies the colSpan of the cell above it, so the new row spans the same
             ' columns.
@@ -573,6 +578,10 @@ Friend Class EditEmailDlg
         BeginUndo()
         Dim Cell As HTMLTableCell = ParentCell()
         Dim Cell2 As HTMLTableCell = NextSibling(Cell, 1)
+        If Cell2 Is Nothing Then
+            EndUndo()
+            Exit Sub
+        End If
         Cell.innerHTML &= Cell2.innerHTML
         ' The spans are added so the row width stays the same. For example, spans 1 and 2 become
         ' one cell spanning 3.
@@ -718,7 +727,9 @@ Friend Class EditEmailDlg
     End Function
 
     Private Function QuerySize() As Integer
-        Dim Value As Integer = Doc.queryCommandValue("FontSize")
+        Dim Query As Object = Doc.queryCommandValue("FontSize")
+        If IsDBNull(Query) Then Query = Nothing
+        Dim Value As Integer = Query
         Return Value
     End Function
 
@@ -737,18 +748,18 @@ Friend Class EditEmailDlg
         ' Only rows in the section holding the caret's row are changed. Rows in other sections of
         ' the same table are left as they are.
         Dim Body As HTMLTableSection = ParentRow.parentElement
-        ' The cell ending at this right edge is deleted whole, whatever its colSpan. A cell
-        ' spanning past the edge loses one column instead.
+        ' A single-column cell ending at this right edge is deleted. A wider cell that ends at or
+        ' spans past the edge loses one column instead.
         Dim ColIdx As Integer = ColIndex(ParentCell)
         BeginUndo()
         For Each Row As HTMLTableRow In Body.rows
             Dim Idx As Integer = 0
             For Each Cell As HTMLTableCell In Row.cells
                 Idx += Cell.colSpan
-                If Idx = ColIdx Then
+                If Idx = ColIdx And Cell.colSpan = 1 Then
                     Row.deleteCell(Cell.cellIndex)
                     Exit For
-                ElseIf Idx > ColIdx Then
+                ElseIf Idx >= ColIdx Then
                     Cell.colSpan -= 1
                     Exit For
                 End If
