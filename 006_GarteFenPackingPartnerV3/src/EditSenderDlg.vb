@@ -61,7 +61,7 @@ Public Class EditSenderDlg
     End Sub
 
     Private Sub EditSenderDlg_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        On Error Resume Next
+        On Error GoTo SaveFailed
 
         ' Only OK writes anything, so Cancel leaves both the ini values and the signature file
         ' unchanged, even after Clear or Browse.
@@ -86,6 +86,11 @@ Public Class EditSenderDlg
                 pnImage.BackgroundImage.Save(SignatureImage, System.Drawing.Imaging.ImageFormat.Png)
             End If
         End If
+        Exit Sub
+
+SaveFailed:
+        MessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        e.Cancel = True
 
     End Sub
 
