@@ -110,6 +110,7 @@ Friend Class EmailDlg
             ' this path, so the file must stay in place.
             Dim Path As String = TempFolder & Now.ToFileTimeUtc & ".png"
             Img.Save(Path)
+            Img.Dispose()
             ExecCommand("insertimage", Path)
         End If
 
@@ -172,6 +173,9 @@ Friend Class EmailDlg
         If ActiveTable() IsNot Nothing Then
             mnInsertTable.Enabled = False
             mnTableEdit.Enabled = True
+            mnRows.Enabled = False
+            mnCols.Enabled = False
+            mnCells.Enabled = False
         Else
             mnInsertTable.Enabled = True
             mnTableEdit.Enabled = False
@@ -401,6 +405,8 @@ Friend Class EmailDlg
 
         End If
 
+        Dlg.Dispose()
+
     End Sub
 
     Public Sub EndUndo()
@@ -501,7 +507,7 @@ Friend Class EmailDlg
         BeginUndo()
         ' Below is a Boolean, and in VB True is -1. Subtracting it adds 1, so for row 3 "below"
         ' inserts at 4 and "above" (False, 0) inserts at 3.
-        Dim n As mshtml.HTMLTableRow = CObj(row.parentElement).insertRow(CType(row, mshtml.DispHTMLTableRow).rowIndex - Below)
+        Dim n As mshtml.HTMLTableRow = CObj(row.parentElement).insertRow(CType(row, mshtml.DispHTMLTableRow).sectionRowIndex - Below)
 
         For Each c As mshtml.IHTMLTableCell In CType(row, mshtml.DispHTMLTableRow).cells
             ' Each new cell copies the colSpan of the cell above, so the new row covers the same
@@ -630,6 +636,7 @@ Friend Class EmailDlg
 
         Dim Next_Sibling As mshtml.HTMLTableCell
         Next_Sibling = CType(NextSibling(Cell, 1), mshtml.HTMLTableCell)
+        If Next_Sibling Is Nothing Then EndUndo() : Exit Sub
 
         CType(Cell, mshtml.DispHTMLTableCell).innerHTML &= CType(Next_Sibling, mshtml.DispHTMLTableCell).innerHTML
         ' The spans are added so the merged cell still covers both columns before the sibling is
@@ -771,7 +778,8 @@ Friend Class EmailDlg
     End Function
 
     Private Function QuerySize() As Integer
-        Return CInt(Doc.queryCommandValue("FontSize"))
+        Dim Value As Object = Doc.queryCommandValue("FontSize")
+        Return If(IsDBNull(Value), 0, CInt(Value))
     End Function
 
     Private Function QueryState(Name As String) As Boolean
@@ -798,12 +806,12 @@ Friend Class EmailDlg
                 For Each C As mshtml.HTMLTableCell In R.cells
                     i += CType(C, mshtml.DispHTMLTableCell).colSpan
 
-                    ' The cell that ends at idx is deleted whatever its span. A cell that runs
-                    ' past idx loses one column instead.
-                    If i = idx Then
+                    ' A single-column cell that ends at idx is deleted. A wider cell that ends at
+                    ' or runs past idx loses one column instead.
+                    If i = idx AndAlso CType(C, mshtml.DispHTMLTableCell).colSpan = 1 Then
                         R.deleteCell(CType(C, mshtml.DispHTMLTableCell).cellIndex)
                         Exit For
-                    ElseIf i > idx Then
+                    ElseIf i >= idx Then
                         CType(C, mshtml.DispHTMLTableCell).colSpan -= 1
                         Exit For
                     End If
