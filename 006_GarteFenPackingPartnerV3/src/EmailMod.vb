@@ -57,6 +57,8 @@ Module EmailMod
     Private MailQ As New Threading.Thread(AddressOf ProcessQueue)
     Private Abort As Boolean
     Private Reset As Boolean   'True if already processing queue and more emails queued
+    Private ServerLock As New Object
+    Private IndexLock As New Object
 
     Private ReadOnly Property MailMan As Chilkat.MailMan       'Kept in a static local so it retains the connection (otherwise it will be closed after SendMail)
         Get
@@ -75,7 +77,7 @@ Module EmailMod
         If Ini("Email", "SendMax", False) Then
             ' SendNext is stored as a UTC file time. The default of 0 means the first check always
             ' passes.
-            If Now > DateTime.FromFileTimeUtc(Ini.Lng("Email", "SendNext", 0)) Then
+            If DateTime.UtcNow > DateTime.FromFileTimeUtc(Ini.Lng("Email", "SendNext", 0)) Then
                 Ini.Lng("Email", "SendNext") = (Now.AddHours(1)).ToFileTimeUtc  'prevent other threads running
                 BGStartQueue()
             End If
@@ -104,12 +106,14 @@ Module EmailMod
         If AppClosing Then Exit Sub
         Dim Img As Bitmap = My.Resources.mail_server_off
         Dim Txt As String = "Mail server error"
-        If OpenServer() Then
-            Img = My.Resources.mail_server_OK
-            Txt = "Mail server connected"
-            ' The connection is only tested here, not kept open.
-            CloseServer()
-        End If
+        SyncLock ServerLock
+            If OpenServer() Then
+                Img = My.Resources.mail_server_OK
+                Txt = "Mail server connected"
+                ' The connection is only tested here, not kept open.
+                CloseServer()
+            End If
+        End SyncLock
         MainFrm.TryInvoke(Sub()
                               If MainFrm.IsDisposed Then Exit Sub
                               MainFrm.btEmail.Image = Img
@@ -160,14 +164,17 @@ Module EmailMod
     End Sub
 
     Friend Sub AddMailIndex(ByVal Path As String, ByVal Mail As Email)
-        Dim Index As Integer = Extend(MailIndex)
-        With MailIndex(Index)
-            .Path = Path
-            .Email = Mail.GetToAddr(0)
-            .Name = Mail.GetToName(0)
-            .Subject = Mail.Subject
-            .DateTime = Mail.EmailDate
-        End With
+        Dim Index As Integer
+        SyncLock IndexLock
+            Index = Extend(MailIndex)
+            With MailIndex(Index)
+                .Path = Path
+                .Email = Mail.GetToAddr(0)
+                .Name = Mail.GetToName(0)
+                .Subject = Mail.Subject
+                .DateTime = Mail.EmailDate
+            End With
+        End SyncLock
     End Sub
 
     Friend Sub DeleteMailIndex(ByVal Path As String)
@@ -175,20 +182,24 @@ Module EmailMod
         ' If no entry matches, Index ends one past the last entry, nothing shifts and the array
         ' keeps its size. For example, with 3 entries and a match at 1, one shift leaves I = 2 and
         ' Resize(…, 1) keeps 2 entries. Only the first match is removed.
-        For Index = 0 To UBound(MailIndex)
-            If MailIndex(Index).Path = Path Then Exit For
-        Next
-        For I = Index To UBound(MailIndex) - 1
-            MailIndex(I) = MailIndex(I + 1)
-        Next
-        Resize(MailIndex, I - 1)
+        SyncLock IndexLock
+            For Index = 0 To UBound(MailIndex)
+                If MailIndex(Index).Path = Path Then Exit For
+            Next
+            For I = Index To UBound(MailIndex) - 1
+                MailIndex(I) = MailIndex(I + 1)
+            Next
+            Resize(MailIndex, I - 1)
+        End SyncLock
     End Sub
 
     Friend Sub MoveMailIndex(ByVal FromPath As String, ByVal ToPath As String, ByVal Status As String)
-        For I = 0 To MailIndex.Length - 1
-            ' Only the first entry with that path is updated.
-            If MailIndex(I).Path = FromPath Then MailIndex(I).Path = ToPath : MailIndex(I).Status = Status : Exit For
-        Next
+        SyncLock IndexLock
+            For I = 0 To MailIndex.Length - 1
+                ' Only the first entry with that path is updated.
+                If MailIndex(I).Path = FromPath Then MailIndex(I).Path = ToPath : MailIndex(I).Status = Status : Exit For
+            Next
+        End SyncLock
     End Sub
 
     Friend Function GetMailIndex(ByVal Folder As String) As MailIndexStruct()
@@ -202,7 +213,7 @@ Module EmailMod
     End Function
 
     Private Function OpenServer() As Boolean
-        Dim NewLogin As New LoginStruct        'Reconnect if the Settings hashcode has changed
+        Dim NewLogin As New LoginStruct        'Reconnect if the Settings have changed
         With NewLogin
             .Host = Ini.Str("Email", "Host", "")
             .Port = Ini.Int("Email", "Port", 465)
@@ -211,9 +222,9 @@ Module EmailMod
             .Ssl = Ini("Email", "SSL", False)
             .TLS = Ini("Email", "StartTLS", False)
         End With
-        ' A changed settings hash closes the old connection and stores the new login first, so the
+        ' Changed settings close the old connection and store the new login first, so the
         ' IsSmtpConnected check below falls through and reconnects with the new values.
-        If NewLogin.GetHashCode <> Login.GetHashCode Then CloseServer() : Login = NewLogin
+        If Not NewLogin.Equals(Login) Then CloseServer() : Login = NewLogin
         ' An open connection is reused without reapplying settings.
         If MailMan.IsSmtpConnected Then Return MailMan.IsSmtpConnected
         MailMan.UnlockComponent(Ext.Str("CE"))
@@ -283,7 +294,7 @@ Module EmailMod
 
     Friend Sub QueueEmails(ByVal Records() As RecordStruct, ByVal Template As String, ByVal SendDate As Date)
         Dim Reply As String = Ini.Str("Email", "Reply", "")         'Check if Reply-To address is set
-        Dim Test As String = Ini.Str("Email", "Test", "")           'Check if Test mode enabled
+        Dim Test As Boolean = Ini("Email", "Test", True)            'Check if Test mode enabled
         If Test And Reply = "" Then
             Msg.Show("To send test emails, please enter a Reply address in email options")
             Exit Sub
@@ -479,19 +490,22 @@ Module EmailMod
                               MainFrm.btEmail.Image = My.Resources.mail_busy
                               MainFrm.btEmail.Text = "Sending emails"
                           End Sub)
+        SyncLock ServerLock
         If OpenServer() Then
 newloop:
             Sent = 0
             Reset = False
             Dim Ordinal As String() = GetFileNames(QueueFolder, "*.eml")
             Dim Limit As Integer = Ini.Int("Email", "SendMax", 0)
-            ' Caps each pass at SendMax files. For example, with 50 queued and SendMax 20, only
-            ' the first 20 are handled. A limit of 0 means no cap.
-            If Ordinal.Length > Limit And Limit > 0 Then Resize(Ordinal, Limit - 1)
+            ' Caps each pass at SendMax due files. For example, with 50 due and SendMax 20, only
+            ' the first 20 due are sent. A limit of 0 means no cap.
+            Dim Due As Integer = 0
             For Each File In Ordinal
                 LoadEmail(Mail, QueueFolder & File)
                 ' Mails dated in the future stay in the queue for a later pass.
                 If Mail.EmailDate <= Now() Then
+                    If Limit > 0 And Due >= Limit Then Exit For
+                    Due += 1
                     Dim FileDest As String
                     If SendMail(Mail) Then                          'Send mail and move from Queue to Sent or Failed folder
                         FileDest = SentFolder & File
@@ -515,6 +529,7 @@ newloop:
             Next
             CloseServer()
         End If
+        End SyncLock
         MainFrm.TryInvoke(Sub()
                               SaveMailIndex()
                               EnableMail()
