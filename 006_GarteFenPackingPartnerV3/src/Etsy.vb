@@ -121,7 +121,7 @@ Friend Class Etsy
               If wLast.Item("is_gift_wrapped") Then
                 .GiftOption &= " Wrap"
               End If
-              .GiftOption = .GiftOption.TrimEnd
+              .GiftOption = .GiftOption.Trim
               .GiftMessage = wLast.Item("gift_message")
             End With
             MapItems(.Items(wInd), ENGLISH, wTran.Item("product").Item("product_identifier"))
@@ -172,13 +172,13 @@ Error_Handler:
   End Sub
 
   Private Function FromUTC(Value As Long) As Date
-    ' The extra hour depends on whether Now is in daylight saving time, not the order date. The
-    ' same Value converts differently in summer and winter.
-    If Now.IsDaylightSavingTime() Then
-      ' Value is whole seconds and is multiplied by 10,000,000 to get ticks.
-      Return Date.FromFileTimeUtc(Epoch + (Value * 10000000)).AddHours(1)
+    ' The extra hour depends on whether the order date itself falls in daylight saving time.
+    ' Value is whole seconds and is multiplied by 10,000,000 to get ticks.
+    Dim wDate As Date = Date.FromFileTimeUtc(Epoch + (Value * 10000000))
+    If wDate.ToLocalTime.IsDaylightSavingTime() Then
+      Return wDate.AddHours(1)
     Else
-      Return Date.FromFileTimeUtc(Epoch + (Value * 10000000))
+      Return wDate
     End If
   End Function
 
