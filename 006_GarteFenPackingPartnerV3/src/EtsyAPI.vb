@@ -121,10 +121,8 @@ Friend Class EtsyAPI : Implements DVChannel
 					Next Row
 					Dim IOSSValue As Decimal = CDec(Obj("total_tax_cost")("amount")) / 100
 					Dim Country As String = Obj("country_iso")
-					' The IOSS fields are set only for non-US destinations with tax that rounds to
-					' a non-zero Long. CLng rounds half to even, so 0.40 and 0.50 give 0 and set
-					' nothing, while 1.50 gives 2.
-					If CLng(IOSSValue) And (Country <> "US") Then
+					' The IOSS fields are set only for non-US destinations with non-zero tax.
+					If IOSSValue <> 0 And (Country <> "US") Then
 						Select Case Country
 							Case "AU"
 								.IOSSType = "ABN"
@@ -187,9 +185,9 @@ L0:
 		WriteText(Cust.Folder & "custom.json", Cust.Json)
 	End Sub
 	Private Function FromUTC(Value As Long) As Date
-		If Now.IsDaylightSavingTime Then
+		If Date.FromFileTimeUtc(Epoch + (Value * 10000000)).ToLocalTime.IsDaylightSavingTime Then
 			' Seconds times 10,000,000 gives 100-nanosecond ticks, e.g. 60 s is 600,000,000, added
-			' onto Epoch. The extra hour depends on the current time, not on the order's date.
+			' onto Epoch. The extra hour depends on the order's date.
 			FromUTC = Date.FromFileTimeUtc(Epoch + (Value * 10000000)).AddHours(1)
 		Else
 			FromUTC = Date.FromFileTimeUtc(Epoch + (Value * 10000000))
