@@ -80,8 +80,9 @@ Module EvriAPILabel
         End If
         Exit Sub
 L0:
+        Rec.Carrier.LabelError = Err.Description
         WriteError("CreateEvriLabel")
-        Resume Next
+        Exit Sub
     End Sub
 
     Private Function SaveLabel(Data As String, TrackId As String, Name As String) As Boolean
