@@ -24,9 +24,11 @@ Public Module ExportMod
     End Function
 
     Private Function EnsureExtension(File As String, Ext As String) As String
-        ' An extension is added only when the name has none. The ".." replacement stops "orders."
-        ' + ".csv" from becoming "orders..csv".
-        If ExtensionPart(File) > "" Then Return File Else Return Replace(File & Ext, "..", ".") 'Add required file extension...
+        ' An extension is added only when the name has none. A name ending in "." takes it without
+        ' its dot, so "orders." + ".csv" gives "orders.csv", not "orders..csv".
+        If ExtensionPart(File) > "" Then Return File
+        If File.EndsWith(".") AndAlso Ext.StartsWith(".") Then Return File & Ext.Substring(1)
+        Return File & Ext 'Add required file extension...
     End Function
 
     Private Sub EscapeItems(ByRef Items() As RecordMod.ItemStruct)
@@ -113,7 +115,7 @@ Public Module ExportMod
                     ' Characters above 127 are written as numeric character references.
                     Case Is > ChrW(127)
                         'Convert all non-ANSI characters...
-                        Escaped &= "&#" & Asc(C) & ";"
+                        Escaped &= "&#" & AscW(C) & ";"
                     Case Else : Escaped &= C
                 End Select
             Next
@@ -349,7 +351,7 @@ Repeat:
                                 ItDisc = Round2(CDec(CSng(Item.Cost / Item.Quantity) * Rate))
                                 ' Per-unit cost 10 at rate 0.1 gives 1.00 here. The last item
                                 ' takes Discount minus the running total, divided by its quantity.
-                                DiscTot += ItDisc
+                                DiscTot += ItDisc * Item.Quantity
                             End If
 
                             'Discounted item cost vat (Gbx)
