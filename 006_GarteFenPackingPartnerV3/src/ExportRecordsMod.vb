@@ -52,7 +52,8 @@ Public Module ExportRecordsMod
                                    ByVal Ext As String) As String
     If FileMod.ExtensionPart(File) > "" Then Return File
     ' "out." with ".csv" gives "out.csv" rather than "out..csv".
-    Return Replace(File & Ext, "..", ".")
+    If File.EndsWith(".") AndAlso Ext.StartsWith(".") Then Return File & Ext.Substring(1)
+    Return File & Ext
   End Function
 
   Friend Sub ExportRecordsToFile(ByVal Records() As RecordMod.RecordStruct)
