@@ -217,7 +217,7 @@ Module Formatting
 	End Function
 	Public Function IndentHTML(Text As String, Optional WrapAttributes As Boolean = False) As String
 		Try
-			Return Execute($"name=html_beautify(name,{Options})", Text)
+			Return Execute($"name=html_beautify(name,{If(WrapAttributes, Options.Replace("}", ",'wrap-attributes':'force'}"), Options)})", Text)
 		Catch ex As Exception
 			Return Text
 		End Try
