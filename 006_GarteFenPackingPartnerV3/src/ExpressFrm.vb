@@ -131,7 +131,9 @@ Public Class ExpressFrm
         btDownload.Text = String.Format("{0} Waiting", NextCount)
         btDownload.ToolTipText = btDownload.Text
 
-        If Result > CheckResult.None Then
+        If e.Error IsNot Nothing Then
+            WriteCatch(e.Error)
+        ElseIf Result > CheckResult.None Then
             If Result = CheckResult.Retrieved Then
                 ' Only timer-driven retrievals raise a notification; user-started ones do not.
                 If Not UserStart Then ShowNotification()
@@ -187,7 +189,10 @@ Public Class ExpressFrm
         ' The first two items, mnDownload and its separator, are fixed; everything after them is
         ' rebuilt from WaitCounts on each opening.
         While btDownload.DropDownItems.Count > 2
+            Dim Old As ToolStripItem = btDownload.DropDownItems(2)
             btDownload.DropDownItems.RemoveAt(2)
+            If Old.Image IsNot Nothing Then Old.Image.Dispose()
+            Old.Dispose()
         End While
         For Each Count As CountStruct In WaitCounts
             Dim Mnu As ToolStripMenuItem = btDownload.DropDownItems.Add(Count.Name)
@@ -349,6 +354,8 @@ Public Class ExpressFrm
         Select Case Mode
             Case ViewModeEnum.Ready
                 TsMenu.CheckedItem = mnReady
+            Case ViewModeEnum.Errors
+                TsMenu.CheckedItem = mnErrors
             Case ViewModeEnum.Processing
                 TsMenu.CheckedItem = mnProcess
             Case ViewModeEnum.Shipped
@@ -489,11 +496,11 @@ Public Class ExpressFrm
                 Convert.StartConversions()
                 ImportExpress()
                 DownloadExpress()
+                Convert.FinishConversions()
 
                 If Retrieved Then
                     LastCount = Retrieved
                     LastCollect = Now
-                    Convert.FinishConversions()
                     Retrieved = 0
                     Res = True
                 End If
@@ -811,7 +818,9 @@ Public Class ExpressFrm
     ''' </summary>
     Private Function CustomImage(ByVal Name As String) As Image
         Try
-            Return Image.FromFile(ResourceFolder & Name & ".png")
+            Using Img As Image = Image.FromFile(ResourceFolder & Name & ".png")
+                Return New Bitmap(Img)
+            End Using
         Catch ex As Exception
             Return My.Resources.cart
         End Try
@@ -1111,8 +1120,8 @@ Err:
                         ShowViewChange()
                         SaveExpressRecords()
                     End If
-                    Convert.FinishConversions()
                 End If
+                Convert.FinishConversions()
             End If
 
             FinishAction()
@@ -1254,7 +1263,7 @@ Err:
             Account.Channel = Item("site")
             Account.Account = Item("seller_id")
             Account.Enabled = (Item("status") = "enabled")
-            Account.Download = Enabled.Contains(Account.Name)
+            Account.Download = Enabled.Split("|"c).Contains(Account.Name)
             Express.ExpressAccounts.Add(Account)
         Next
         Express.ExpressAccounts.Sort()
@@ -1295,12 +1304,12 @@ Err:
         Dim Head As String = ""
 
         ExtensionMod.Clear(WaitCounts)
+        NextCount = 0
         If GetExpress(JsonReq("get_sales_counts"), Head, Res) Then
             Dim Index As Integer = 0
             Dim Json As Object = (FromJson(Res)("accounts"))
             ' Json.Count - 1 is the upper bound, giving one slot per account.
             ExtensionMod.Resize(WaitCounts, Json.Count - 1)
-            NextCount = 0
             For Each Item As Object In CType(Json, System.Collections.IEnumerable)
                 With WaitCounts(Index)
                     .Name = Express.ChannelName(Item("platform_id")) & " - " & Item("seller_id")
@@ -1728,6 +1737,7 @@ Err:
                         End If
                         Prg.IncValue()
                     Next
+                    Convert.FinishConversions()
 
                     SaveExpressRecords()
                     BrowseTab.TrailChanged()
