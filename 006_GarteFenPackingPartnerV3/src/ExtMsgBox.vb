@@ -36,7 +36,7 @@ Public Class ExtMsgBox
         Accept4 = 1024
         Cancel1 = 2048
         Cancel2 = 4096
-        Cancel3 = 8196
+        Cancel3 = 8192
         Cancel4 = 16384
         OK = OKOnly
     End Enum
@@ -86,6 +86,7 @@ Public Class ExtMsgBox
         ' only when the user ticks the checkbox.
         Dim result As MsgResult = Ini.Int("AutoAction", AutoAction)
         If result > 0 Then
+            HelpTopic = ""
             Return result
         End If
         Using box As New MessageDlg
