@@ -71,7 +71,7 @@ Public Class FeaturesDlg
             For Each Row As mshtml.HTMLTableRow In FeatureRows.rows
                 ' Only visible rows are checked, so rows the text filter hid stay hidden.
                 If Row.cells.length > 1 And Row.style.display = "" Then
-                    If MSInput(Query(Row, "input")).checked Then
+                    If Not MSInput(Query(Row, "input")).checked Then
                         Row.style.display = "none"
                     End If
                 End If
