@@ -17,6 +17,7 @@ Friend Module FedexAPILabel
 		Dim Line As String() = Fmt.Carrierlines(Rec.Delivery.Address)
 		
 		Dim rply As String
+		Dim MasterTid As String = ""
 		' One SOAP request and one label per parcel, numbered from 1.
 		For d As Integer = 1 To Rec.Carrier.NumParcels
 		
@@ -164,11 +165,11 @@ Friend Module FedexAPILabel
 				XML.AddTag("ImageType", "PNG")
 				XML.AddTag("LabelStockType", "PAPER_4X6")
 				XML.CloseBranch()
-				' Rec.Carrier.TrackNo here is whatever the previous parcel's successful save left.
+				' MasterTid holds the tracking number returned for the first parcel.
 				If d > 1 Then
 					' Fedex require Master Tracking Number for each subsequent label which is the first in the batch
 					XML.OpenBranch("MasterTrackingId")
-					XML.AddTag("TrackingNumber", Rec.Carrier.TrackNo)
+					XML.AddTag("TrackingNumber", MasterTid)
 					XML.CloseBranch()
 				End If
 				XML.AddTag("PackageCount", Rec.Carrier.NumParcels)
@@ -224,6 +225,7 @@ Friend Module FedexAPILabel
 			End If
 
 			Dim tid As String = Mid(rply, "<TrackingNumber>", "</TrackingNumber>")
+			If d = 1 Then MasterTid = tid
 			' Label name example: MatchID "M1" with d = 3 gives "M1_003". The name is overwritten
 			' on each parcel.
 			Rec.Carrier.Label = $"{Rec.MatchID}_{d:000}"
