@@ -199,7 +199,7 @@ Public Class FilterDlg
     ' TITLE=... and keeps any spaces in the title.
     RuleItems = RuleRest.Split({" "c}, 2 - CInt(RuleRest.Contains("COLOUR")))
     For Each RuleItem As String In RuleItems
-      RuleType = RuleItem.Split("=")
+      RuleType = RuleItem.Split({"="c}, 2)
 
       Select Case RuleType(0)
         Case "TYPE"
@@ -271,7 +271,7 @@ Public Class FilterDlg
   Private Sub ShowSelectedRule()
     If RuleList.SelectedIndex >= 0 Then
       UpBtn.Enabled = (RuleList.SelectedIndex > 0)
-      DownBtn.Enabled = (RuleList.SelectedIndex < RuleList.ItemCount)
+      DownBtn.Enabled = (RuleList.SelectedIndex < RuleList.ItemCount - 1)
       DuplicateBtn.Enabled = True
       RemoveBtn.Enabled = True
       opCompare.Enabled = True
