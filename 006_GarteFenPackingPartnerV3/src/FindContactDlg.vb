@@ -67,7 +67,7 @@ Public Class FindContactDlg
                 If FindContact(Rec, Find, Lines) Then
                     ' Matching is on the displayed address text, so an address found in many
                     ' records is listed once.
-                    If lvFound.FindItemWithText(Lines) Is Nothing Then
+                    If lvFound.FindItemWithText(Lines, False, 0, False) Is Nothing Then
                         ExtensionMod.Resize(Customer, Found, False)
                         ExtensionMod.Resize(Delivery, Found, False)
                         ' Customer and Delivery are filled at the same index, so one Tag selects
