@@ -223,10 +223,10 @@ ErrorHandler:
             Exit Sub
         End If
 
-        ' If no option value matches, the selection is left as it is and the form is still
+        ' If no option text matches, the selection is left as it is and the form is still
         ' submitted.
         For ItemNo As Integer = 0 To Status.options.Count - 1
-            If Status.options.item(ItemNo).value = Sender.Update.ChangeTo Then
+            If Status.options.item(ItemNo).text = Sender.Update.ChangeTo Then
                 Status.selectedIndex = ItemNo
                 Exit For
             End If
