@@ -29,6 +29,7 @@ Module FolderSync
 
         If Not Running.Waiting Then
             If CheckSyncValid() Then
+                Running.Waiting = True
                 Task.Run(Sub() SyncFolders())
             Else
                 EndFolderSync()
@@ -364,7 +365,7 @@ Err_:
             Delete = CType(Remove, DeleteStruct)
         End If
         RemoveFromArchive(Delete.Luid.SplitBar)
-        RemoveFromTrail(Delete.Luid.SplitBar)
+        RemoveFromTrail(Delete.TrailID.SplitBar)
 
     End Sub
 
