@@ -46,7 +46,14 @@ Module FontCache
             If "MS Gothic|MS Outlook|MT Extra".Contains(f.Name) Then Continue For
             Dim fs As FontStruct
             fs.Name = f.Name
-            Using f1 As New Font(f.Name, 12)
+            Dim style As FontStyle = FontStyle.Regular
+            For Each s As FontStyle In {FontStyle.Regular, FontStyle.Bold, FontStyle.Italic, FontStyle.Bold Or FontStyle.Italic}
+                If f.IsStyleAvailable(s) Then
+                    style = s
+                    Exit For
+                End If
+            Next
+            Using f1 As New Font(f.Name, 12, style)
                 Dim sizI As Size = TextRenderer.MeasureText("i", f1)
                 Dim sizS As Size = TextRenderer.MeasureText(" ", f1)
                 Dim sizAT As Size = TextRenderer.MeasureText("@", f1)
