@@ -103,7 +103,7 @@ Friend Class FontSelectDlg
             chBold.Checked = newFont.Bold
             chItalic.Checked = newFont.Italic
             chUline.Checked = newFont.Underline
-            cbSize.Text = CInt(newFont.Size)
+            cbSize.Text = CStr(newFont.Size)
             lbSample.Font = newFont
             Loading = False
         End Set
