@@ -129,9 +129,22 @@ Friend Class Fruugo : Implements DVChannel
                 Dim Doc As New XmlDocument
                 Doc.LoadXml(Xml)
 
-                ' Only the first order in the download is read, because the download starts at
-                ' this record's sale date.
+                ' The download starts at this record's sale date, so the order whose ID matches
+                ' this record's sale ID is read. Without a sale ID the first order is read.
                 Dim Order As XmlNode = Doc.DocumentElement.FirstChild
+                If .SaleID > "" Then
+                    Order = Nothing
+                    For Each Node As XmlNode In Doc.DocumentElement.ChildNodes
+                        If (Node.Item("o:customerOrderId") IsNot Nothing AndAlso
+                            Node.Item("o:customerOrderId").InnerText = .SaleID) OrElse
+                           (Node.Item("o:orderId") IsNot Nothing AndAlso
+                            Node.Item("o:orderId").InnerText = .SaleID) Then
+                            Order = Node
+                            Exit For
+                        End If
+                    Next
+                    If Order Is Nothing Then Exit Sub
+                End If
                 .Delivery = GetDelivery(Order.Item("o:shippingAddress"))
                 .BuyerID = .Delivery.Name
                 .SaleID = Order.Item("o:customerOrderId").InnerText
@@ -173,14 +186,14 @@ Friend Class Fruugo : Implements DVChannel
                         .Total += Child.Item("o:totalPriceInclVat").InnerText.ToCur
                     Next
 
-                    .Carriage = CDec(Order.Item("o:shippingCostInclVAT").InnerText)
+                    .Carriage = Order.Item("o:shippingCostInclVAT").InnerText.ToCur
                     .IOSSNumber = Order.Item("o:fruugoTaxID").InnerText
 
                     GetIOSSValue(Sender.Record)
                 End With
 
                 ' Confirm this order
-                If Order.Item("o:orderStatus").InnerText = "PENDING" Then ConfirmOrder(Sender)
+                If Confirm AndAlso Order.Item("o:orderStatus").InnerText = "PENDING" Then ConfirmOrder(Sender)
             End If
         End With
 
@@ -302,9 +315,8 @@ Friend Class Fruugo : Implements DVChannel
                 ' columns are shifted one to the right: sale ID in column 2, date in column 3,
                 ' link in column 8.
                 .Record.SaleID = Check.QueryXPath("ancestor::tr/td[2]").textContent
-                ' This parses with the machine's current culture, unlike the en-GB parses used
-                ' elsewhere.
-                .Record.SaleDate = DateTime.Parse(Check.QueryXPath("ancestor::tr/td[3]").textContent)
+                ' The page gives the date in day-first form, hence the en-GB parse.
+                .Record.SaleDate = Check.QueryXPath("ancestor::tr/td[3]").textContent.ToDate("en-GB")
                 .Record.SaleURL = Globals.DVAnchor(Check.QueryXPath("ancestor::tr/td[8]/a")).href
             End With
         Next
