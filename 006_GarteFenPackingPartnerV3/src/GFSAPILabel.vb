@@ -103,13 +103,6 @@ Module GFSAPILabel
             XML.AddTag("CountryCode", Rec.Delivery.ISO2)
             XML.CloseBranch()
         End If
-        XML.OpenBranch("ContactAddress")
-        XML.AddTag("Street", Address(1))
-        XML.AddTag("District", Address(2))
-        XML.AddTag("Town", Address(3))
-        XML.AddTag("Postcode", Address(5))
-        XML.AddTag("CountryCode", Rec.Delivery.ISO2)
-        XML.CloseBranch()
         XML.OpenBranch("ContactPerson")
         XML.AddTag("PersonName", Rec.Delivery.Name)
         XML.AddTag("Phone", Rec.Delivery.Phone)
@@ -285,6 +278,7 @@ L0:
                 Next
             End If
         End If
+        Exit Function
 L0:
         WriteError("CreateGFSManifest")
         Resume Next
