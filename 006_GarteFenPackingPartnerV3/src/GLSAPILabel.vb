@@ -9,9 +9,9 @@ Module GLSAPILabel
 
     Friend Sub CreateGLSLabel(ByRef Rec As RecordStruct)
 
-        ' Any runtime error here, including one raised inside GetGLSLabel, skips to the next
-        ' statement, so a failed step still lets the request go out with whatever was built.
-        On Error Resume Next
+        ' Any runtime error here, including one raised inside GetGLSLabel, jumps to Failed, which
+        ' stores the error as the label error.
+        On Error GoTo Failed
 
     ' The session is kept in the module and reused by every label until StartGLSLabels clears it.
     If GetSessionID() = False Then
@@ -213,6 +213,10 @@ Module GLSAPILabel
     Else
       Rec.Carrier.LabelError = Mid(Received, "<faultcode>", "<")
     End If
+    Exit Sub
+
+Failed:
+    Rec.Carrier.LabelError = Err.Description
 
   End Sub
 
@@ -225,6 +229,7 @@ Module GLSAPILabel
       ' One file name per record, whatever the parcel count.
       Rec.Carrier.Label = String.Format("{0}_001", Rec.MatchID)
 
+      Err.Clear()
       If SaveLabel(Mid(Received, "<ns1:labels>", "</ns1:labels>"), Rec.Carrier.Label) Then
 
         Received = GLSConsignId(Id)
