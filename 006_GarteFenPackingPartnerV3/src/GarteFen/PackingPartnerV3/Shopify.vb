@@ -400,7 +400,8 @@ Catch_Err:
             For Each Image As Dictionary(Of String, Object) In Images
                 If Image("position") = 1 Then Return Image("src")
             Next
-            Return Images(0)("src")
+            If Images.Count Then Return Images(0)("src")
+            Return ""
         Else
             Return ""
         End If
