@@ -39,11 +39,24 @@ Class GeckoPageDlg
         If Me.DialogResult = Windows.Forms.DialogResult.OK Then
             With Settings
                 ' Converts millimetres back to inches. CDbl uses the current culture and throws on
-                ' empty or non-numeric text.
-                .SetMarginLeftAttribute(CDbl(Me.LeftTxt.Text) / 25.4)
-                .SetMarginRightAttribute(CDbl(Me.RightTxt.Text) / 25.4)
-                .SetMarginTopAttribute(CDbl(Me.TopTxt.Text) / 25.4)
-                .SetMarginBottomAttribute(CDbl(Me.BottomTxt.Text) / 25.4)
+                ' empty or non-numeric text, in which case the dialog stays open and nothing is written.
+                Dim marginLeft, marginRight, marginTop, marginBottom As Double
+                Try
+                    marginLeft = CDbl(Me.LeftTxt.Text)
+                    marginRight = CDbl(Me.RightTxt.Text)
+                    marginTop = CDbl(Me.TopTxt.Text)
+                    marginBottom = CDbl(Me.BottomTxt.Text)
+                Catch ex As InvalidCastException
+                    e.Cancel = True
+                    Exit Sub
+                Catch ex As OverflowException
+                    e.Cancel = True
+                    Exit Sub
+                End Try
+                .SetMarginLeftAttribute(marginLeft / 25.4)
+                .SetMarginRightAttribute(marginRight / 25.4)
+                .SetMarginTopAttribute(marginTop / 25.4)
+                .SetMarginBottomAttribute(marginBottom / 25.4)
 
                 Dim s As New nsAString
                 s.SetData(HeadLeftTxt.Text)
