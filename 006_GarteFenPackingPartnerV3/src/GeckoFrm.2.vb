@@ -591,11 +591,11 @@ Partial Public Class GeckoFrm
 
         Dim XPath As String = "descendant::*[contains("
         If Match Then
-            XPath &= $"text(),'{Find}')]"
+            XPath &= $"text(),{XPathLiteral(Find)})]"
         Else
             ' translate lowercases only A to Z, so an ASCII search like "Order" also matches
             ' "ORDER". Accented capitals are not folded.
-            XPath &= $"translate(text(),'A-Z','a-z'),'{Find.ToLower}')]"
+            XPath &= $"translate(text(),'ABCDEFGHIJKLMNOPQRSTUVWXYZ','abcdefghijklmnopqrstuvwxyz'),{XPathLiteral(Find.ToLower)})]"
         End If
 
         Dim Comp = If(Match, StringComparison.Ordinal, StringComparison.OrdinalIgnoreCase)
@@ -627,6 +627,15 @@ Partial Public Class GeckoFrm
         FindNodes.AddRange(XPathAll(Body, "descendant::hi"))
 
     End Sub
+
+    ''' <summary>
+    ''' Builds an XPath string literal for any text, using concat when it holds both quote kinds.
+    ''' </summary>
+    Private Function XPathLiteral(Text As String) As String
+        If Not Text.Contains("'") Then Return $"'{Text}'"
+        If Not Text.Contains("""") Then Return $"""{Text}"""
+        Return "concat('" & Text.Replace("'", "',""'"",'") & "')"
+    End Function
 
     Private Sub FindNextBtn_Click(sender As Object, e As EventArgs) Handles FindNextBtn.Click
         If FXActive Then
