@@ -643,7 +643,7 @@ GetLoop:
                 Else
                     ' Text that is not a URL goes to the configured search template with {1}
                     ' replaced. A leading "?" is stripped, so "?shoes" searches for "shoes".
-                    FXWeb.Navigate(Ini.Str("browser", "SearchUrl", "").Replace("{1}", Url.TrimStart("?"c)))
+                    FXWeb.Navigate(Ini.Str("browser", "SearchUrl", "").Replace("{1}", Uri.EscapeDataString(Url.TrimStart("?"c))))
                 End If
                 DevPanel.BringToFront()
                 MainFrm.Status(Me) = "Gecko"
