@@ -394,7 +394,7 @@ Partial Public Class GeckoFrm
       Parent.RemoveChild(ActiveElement)
       ' Selects the new element when the inserted markup ends with an element, otherwise falls
       ' back to the parent.
-      If BeforeNode.NodeType = NodeType.Element Then
+      If BeforeNode IsNot Nothing AndAlso BeforeNode.NodeType = NodeType.Element Then
         ChangeActiveElement(BeforeNode)
       Else
         ChangeActiveElement(Parent)
