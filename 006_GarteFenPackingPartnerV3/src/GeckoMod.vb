@@ -65,7 +65,7 @@ Public Module GeckoMod
         While Current IsNot Nothing
             ' TagName is upper case for HTML elements, so cells arrive as TD or TH. The climb
             ' starts at the matched element itself.
-            If "TDTH".Contains(Current.TagName) Then
+            If Current.TagName = "TD" OrElse Current.TagName = "TH" Then
                 Return GetValue(Of Integer)(Current, "cellIndex")
             Else
                 Current = Current.Parent
@@ -309,6 +309,7 @@ Public Module GeckoMod
     End Function
 
     Public Function LastElement(Element As GeckoHtmlElement) As GeckoHtmlElement
+        If Element.LastChild Is Nothing Then Return Element
         Dim Child As GeckoNode = Element.LastChild
         Do
             If Child.NodeType = NodeType.Element Then
@@ -327,6 +328,7 @@ Public Module GeckoMod
         WaitLoading(Browser, State)
     End Sub
     Public Function NextElement(Element As GeckoHtmlElement) As GeckoHtmlElement
+        If Element.NextSibling Is Nothing Then Return Element
         Dim Child As GeckoNode = Element.NextSibling
         Do
             If Child.NodeType = NodeType.Element Then
@@ -346,6 +348,7 @@ Public Module GeckoMod
         AllowDialogs = Not Prevent
     End Sub
     Public Function PreviousElement(Element As GeckoHtmlElement) As GeckoHtmlElement
+        If Element.PreviousSibling Is Nothing Then Return Element
         Dim Child As GeckoNode = Element.PreviousSibling
         Do
             If Child.NodeType = NodeType.Element Then
@@ -357,6 +360,7 @@ Public Module GeckoMod
         Return Element
     End Function
     Public Function PreviousElement(Element As GeckoElement) As GeckoElement
+        If Element.PreviousSibling Is Nothing Then Return Element
         Dim Child As GeckoNode = Element.PreviousSibling
         Do
             If Child.NodeType = NodeType.Element Then
@@ -445,6 +449,7 @@ Public Module GeckoMod
     End Sub
     Friend Function Source(Document As GeckoDocument) As String
         On Error Resume Next
+        If DirectCast(Document, GeckoDomDocument).Doctype Is Nothing Then Return DirectCast(Document.DocumentElement, GeckoHtmlElement).OuterHtml
         Dim Result As String = $"<!doctype {DirectCast(Document, GeckoDomDocument).Doctype.Name}>" & vbLf
         Dim Child As GeckoNode = DirectCast(Document, GeckoDomDocument).Doctype.NextSibling
         ' Comments between the doctype and the html element are copied, so the rebuilt source
@@ -453,8 +458,10 @@ Public Module GeckoMod
             If Child.NodeName = "#comment" Then
                 Result &= $"<!--{Child.TextContent}-->" & vbLf
                 Child = Child.NextSibling
-            ElseIf Child.NodeName = "HTML" Then
+            ElseIf Child.NodeType = NodeType.Element Then
                 Exit Do
+            Else
+                Child = Child.NextSibling
             End If
         Loop
         Result &= DirectCast(Child, GeckoHtmlElement).OuterHtml
@@ -470,13 +477,14 @@ Public Module GeckoMod
         Return Element.Style.GetPropertyValue(Name)
     End Function
     Public Sub SubmitWait(Form As DOM.GeckoFormElement)
+        Dim Window As GeckoWindow = DirectCast(Form.OwnerDocument, GeckoDomDocument).DefaultView
         Form.Submit()
         Dim Wait As New WaitingCls With {.TimeOut = 20}
         While Wait.Pause(1)
             ' DoEvents lets the browser on the UI thread process the submission while this loop
-            ' waits. The loop ends when Pause returns False or the document reports complete.
+            ' waits. The loop ends when Pause returns False or the window's new document reports complete.
             Application.DoEvents()
-            If DirectCast(Form.OwnerDocument, GeckoDomDocument).ReadyState = "complete" Then Exit While
+            If Window.Document IsNot Nothing AndAlso Not Window.Document.Equals(Form.OwnerDocument) AndAlso Window.Document.ReadyState = "complete" Then Exit While
         End While
     End Sub
     Friend Function ToArray(Headers As System.Net.WebHeaderCollection) As String()
