@@ -161,6 +161,7 @@ Public Class GeckoPrint
       SaveUserPrintSettings()
       DialogResult = DialogResult.OK
     Catch ex As Exception
+      Msg.Show(ex.Message)
     End Try
   End Sub
 
