@@ -121,6 +121,7 @@ Public Class HForm
         For Each frm As HForm In Application.OpenForms.OfType(Of HForm).Reverse
             If (frm.HelpPath > "") Then
                 ShowHelpView(frm.HelpPath & Topic)
+                Exit Sub
             End If
         Next
 
