@@ -474,7 +474,7 @@ Friend Class HTMLList
       Item.Data = Data
       ' A new structure is stored, so Checked becomes False.
       Items(Index) = Item
-      Rows(Index).FirstChild.InnerHtml = Html
+      Rows(Index).Children(Rows(Index).Children.Count - 1).InnerHtml = Html
     End If
   End Sub
 
