@@ -84,7 +84,8 @@ Friend Class HTMLOptions
 
             Case "colour"
                 Using ColourDialog As New ColorDialog
-                    ColourDialog.Color = Color.FromName(CObj(Obj).value)
+                    Try : ColourDialog.Color = ColorTranslator.FromHtml(CObj(Obj).value)
+                    Catch : ColourDialog.Color = Color.Empty : End Try
 
                     If ColourDialog.ShowCentre = DialogResult.OK Then
                         CObj(Obj).value = ColourDialog.Color.ToHtml
@@ -355,11 +356,11 @@ Friend Class HTMLOptions
             Dim Element As HtmlElement = HTDoc.ActiveElement
 
             ' Starts at the parent; if no TR is found before BODY, Nothing is returned.
-            Do
+            Do While Element.TagName <> "BODY"
                 Element = Element.Parent
                 If Element.TagName = "TR" Then Return Element
 
-            Loop While Element.TagName <> "BODY"
+            Loop
             Return Nothing
         End Get
     End Property
@@ -506,7 +507,7 @@ Friend Class HTMLOptions
 
                         ElseIf Val.StartsWith("t:") Then
                             Value = If(Value > "", Value, Val.Substring(2))
-                            Html.AppendFormat("<input name=v style='float:right' type=checkbox checked='{0}'>", Value)
+                            Html.AppendFormat("<input name=v style='float:right' type=checkbox {0}>", If(Value.Equals("False", StringComparison.OrdinalIgnoreCase), "", "checked"))
 
                         ElseIf Val.StartsWith("d:") Then
                             Html.AppendFormat("<input name=v disabled style=width:100% value='{0}'>", Value)
