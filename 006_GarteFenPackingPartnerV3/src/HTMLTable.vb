@@ -72,7 +72,11 @@ Friend Class HTMLTable
             End If
         End Get
         Set(Text As String)
-            MSActive.innerText = Text
+            If MSActive.tagName = "INPUT" Then
+                MSActive.value = Text
+            Else
+                MSActive.innerText = Text
+            End If
             RaiseEvent ValueChanged(RowIndex, ColIndex, Text)
         End Set
     End Property
@@ -230,6 +234,7 @@ Friend Class HTMLTable
             VScroll.Value = 0
             If Value >= 0 Then
                 ScrollTo(Value)
+                VScroll.Value = Math.Min(Value, VScroll.Maximum)
                 SRow = 0
                 SCol = 0
             Else
@@ -256,7 +261,7 @@ Friend Class HTMLTable
 
     Friend Property Enabled As Boolean
         Get
-            Return Not MSDoc.body.disabled
+            Return Not MSRows.disabled
         End Get
         Set(ByVal Value As Boolean)
             If Value Then
@@ -497,7 +502,7 @@ Friend Class HTMLTable
     End Sub
 
     Public Sub RefreshActiveRow()
-        Row(ActiveRow).outerHTML = GetRow(ActiveRow)
+        Row(ActiveRow - VScroll.Value).outerHTML = GetRow(ActiveRow)
         SetRowColor(Row(HighRow - VScroll.Value), Visual.HighColor)
     End Sub
 
@@ -573,6 +578,7 @@ Friend Class HTMLTable
         For B = VScroll.Maximum To 0 Step -1
             If MSRows.offsetHeight > ScrollHeight Then
                 MSRows.removeChild(MSRows.firstChild)
+                A += 1
                 Exit For
             Else
                 MSRows.insertAdjacentHTML("afterBegin", GetRow(B))
