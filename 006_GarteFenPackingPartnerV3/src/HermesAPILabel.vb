@@ -150,7 +150,8 @@ Module HermesAPILabel
         Exit Sub
 L0:
         WriteError("")
-        Resume Next
+        Rec.Carrier.LabelError = "Error creating label for Hermes"
+        Exit Sub
     End Sub
 
     ''' <summary>
