@@ -154,6 +154,7 @@ Friend Class HighlightCls
         If Row Is Nothing Then Row = CurrentRow()
 
         If Row Is Nothing Then
+            Highlight(True)
             SelectedRow = Nothing
         Else
             If Scroll Then CType(Row, DispHTMLTableRow).scrollIntoView(True)
