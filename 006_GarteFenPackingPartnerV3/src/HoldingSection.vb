@@ -98,7 +98,7 @@ Module HoldingSection
         For Each i In SectionList
             If i.Name = Name Then
                 ' Points at the icon file saved by UpdateHoldingMenus.
-                Return "<img style='margin-top:2px' src='" & CacheFolder & "section_" & i.Name & "' title='" & i.Description & "'>"
+                Return "<img style='margin-top:2px' src='" & Net.WebUtility.HtmlEncode(CacheFolder & "section_" & i.Name) & "' title='" & Net.WebUtility.HtmlEncode(i.Description) & "'>"
             End If
         Next
         ' An unknown name shows no icon.
@@ -129,7 +129,11 @@ Module HoldingSection
         For i As Integer = 0 To SectionList.UBound
             With SectionList(i)
                 .Image = HoldIcon(.Color.FromHtml)
-                .Image.Save(CacheFolder & "section_" & .Name.ToLower)
+                Try
+                    .Image.Save(CacheFolder & "section_" & .Name.ToLower)
+                Catch ex As Exception
+                    ' A name that cannot be used as a file name leaves no cached icon.
+                End Try
             End With
 
         Next
