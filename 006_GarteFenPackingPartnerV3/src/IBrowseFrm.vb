@@ -322,9 +322,9 @@ Public Class IBrowseFrm
         If NewTab Or Tabs.TabPages.Count = 0 Then
             Dim Form As New GeckoFrm
 
-            ' A file-time name is normally unique, so NavigateTab finds no matching tab and adds a
+            ' A GUID name is unique, so NavigateTab finds no matching tab and adds a
             ' new one.
-            Form.Name = Now.ToFileTime
+            Form.Name = Guid.NewGuid().ToString("N")
             NavigateTab(Form, Url)
         Else
             ' Without NewTab, the URL opens in the selected tab.
@@ -521,13 +521,17 @@ Public Class IBrowseFrm
     Private Sub Tabs_TabPaintBackground(sender As Object, e As MdiTabControl.TabControl.TabPaintEventArgs) Handles Tabs.TabPaintBackground
         If e.Selected Then
             e.Graphics.FillRectangle(Brushes.WhiteSmoke, e.Graphics.ClipBounds)
-            e.Graphics.DrawLine(New Pen(Brushes.Orange, 3), 0, 1, e.TabWidth, 1)
+            Using TopPen As New Pen(Brushes.Orange, 3)
+                e.Graphics.DrawLine(TopPen, 0, 1, e.TabWidth, 1)
+            End Using
             ' Handled stops the default tab background from being drawn over the custom fill and
             ' coloured top line.
             e.Handled = True
         ElseIf e.Hot Then
             e.Graphics.FillRectangle(Brushes.WhiteSmoke, e.Graphics.ClipBounds)
-            e.Graphics.DrawLine(New Pen(Brushes.SteelBlue, 3), 0, 1, e.TabWidth, 1)
+            Using TopPen As New Pen(Brushes.SteelBlue, 3)
+                e.Graphics.DrawLine(TopPen, 0, 1, e.TabWidth, 1)
+            End Using
             e.Handled = True
         End If
     End Sub
