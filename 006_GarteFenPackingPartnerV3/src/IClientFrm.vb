@@ -14,6 +14,7 @@ Public Class IClientFrm
     Private PackingStatusFile As String = $"{UploadFolder}packingstatus.json"
     Private PrintedFile As String = ""
     Private CurrentRecord As RecordMod.RecordStruct
+    Private SharedCopyTask As Task
 
     Private DefaultFormColors As ClientDialogColors
     Private DefaultClientColors As ClientDialogColors
@@ -33,13 +34,14 @@ Public Class IClientFrm
     End Sub
 
     Private Sub BGSaveFilesToShared()
-        Task.Run(
+        Dim Record As RecordMod.RecordStruct = CurrentRecord
+        SharedCopyTask = Task.Run(
         Sub()
             SaveStoredToShared()
             Dim ClientLabelsFolder As String = $"{ClientSharedPath}Labels\"
             ' When the folder cannot be created, nothing is copied.
             If CreateFolder(ClientLabelsFolder) Then
-                With CurrentRecord
+                With Record
                     ' Label and document indexes run from 1. Both go to the same folder, so equal
                     ' file names share one destination path.
                     For idx As Integer = 1 To .Carrier.LabelCount
@@ -361,6 +363,8 @@ Public Class IClientFrm
             If DemandLabel.PrintClientLabel(CurrentRecord) Then
                 LblProgress.Text = "Saving label status..."
                 UpdatePackingStatus()
+            Else
+                ShowClientMessage("Print Error", "", False)
             End If
         Else
             ShowClientMessage("Label Error", "Cannot extract shared label", False)
@@ -619,6 +623,7 @@ Public Class IClientFrm
         Else
             ShowCreateDialog()
         End If
+        If SharedCopyTask IsNot Nothing Then Task.WaitAny(SharedCopyTask)
         BGDeleteClientLabels()
         LblProgress.SendToBack()
     End Sub
