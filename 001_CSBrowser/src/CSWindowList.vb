@@ -8,9 +8,8 @@ Public Class CSWindowList
     Inherits CSScript
     Implements IEnumerable(Of CSWindow)
     Friend Overloads Function GetDOMList(ByVal Script As String) As CSWindowList
-        ' Val turns non-numeric text into 0, which passes the check, so only a negative length
-        ' returns Nothing.
-        If Val(Eval(String.Format("{0};{1}.length", Script, [JSRef]))) >= 0 Then Return Me
+        ' A failed read returns Nothing.
+        If Val(If(Eval(String.Format("{0};{1}.length", Script, [JSRef])), -1)) >= 0 Then Return Me
         Return Nothing
     End Function
     Public Function GetEnumerator() As IEnumerator(Of CSWindow) Implements IEnumerable(Of CSWindow).GetEnumerator
