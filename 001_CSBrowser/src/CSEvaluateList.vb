@@ -15,12 +15,12 @@ Public Class CSEvaluateList
   End Function
 
   ''' <summary>
-  ''' Script must produce a snapshot result type, since only those have snapshotLength. A negative
-  ''' value gives Nothing.
+  ''' Script must produce a snapshot result type, since only those have snapshotLength. A failed
+  ''' read gives Nothing.
   ''' </summary>
   Friend Function GetSnapshot(ByVal Script As String) As CSEvaluateList
 
-    Select Case Val(Eval(String.Format("{0};{1}.snapshotLength", Script, JSRef)))
+    Select Case Val(If(Eval(String.Format("{0};{1}.snapshotLength", Script, JSRef)), -1))
       Case Is >= 0
         Return Me
       Case Else
