@@ -9,8 +9,8 @@ Public Class CSNodeList
     Implements IEnumerable(Of CSNode)
     Friend Overloads Function GetDOMList(ByVal Script As String) As CSNodeList
         ' Runs Script first, then reads the length of JSRef. An empty list with length 0 still
-        ' returns Me.
-        If [Int](String.Format("{0};{1}.length", Script, [JSRef])) >= 0 Then Return Me
+        ' returns Me; a failed read returns Nothing.
+        If Val(If(Eval(String.Format("{0};{1}.length", Script, [JSRef])), -1)) >= 0 Then Return Me
         Return Nothing
     End Function
     Public Function GetEnumerator() As IEnumerator(Of CSNode) Implements IEnumerable(Of CSNode).GetEnumerator
