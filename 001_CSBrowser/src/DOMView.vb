@@ -452,8 +452,8 @@ Public Class CSVoiceList
     End Function
     Friend Function GetVoiceList(ByVal Script As String) As CSVoiceList
         ' The assigning script and the length read run as one evaluation; the list is returned
-        ' when the length parses to zero or more.
-        Return If(Val(Eval(String.Format("{0};{1}.length", Script, JSRef))) >= 0, Me, Nothing)
+        ' when the length is zero or more, and a failed read gives Nothing.
+        Return If(Val(If(Eval(String.Format("{0};{1}.length", Script, JSRef)), -1)) >= 0, Me, Nothing)
     End Function
 
     Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
