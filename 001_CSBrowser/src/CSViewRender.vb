@@ -38,7 +38,9 @@ Friend Class CSViewRender
         ' unselected items are repainted flat in the menu colour.
         If e.Item.Selected Then
             e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
-            e.Graphics.FillPath(ViewHoverBrush, MenuPath(e.Item.Size))
+            Using Path As GraphicsPath = MenuPath(e.Item.Size)
+                e.Graphics.FillPath(ViewHoverBrush, Path)
+            End Using
         Else
             e.Item.BackColor = ViewMenuColor
             MyBase.OnRenderMenuItemBackground(e)
@@ -50,10 +52,13 @@ Friend Class CSViewRender
         ' outside the border path, and the widened path is then stroked so the outline covers the
         ' clipped edge.
         If TypeOf e.ToolStrip Is ToolStripDropDownMenu And e.ToolStrip.HasChildren Then
-            Dim Path As GraphicsPath = BorderPath(e.ToolStrip.Size)
-            e.ToolStrip.Region = New Region(Path)
-            Path.Widen(AutoBorderPen)
-            e.Graphics.DrawPath(AutoBorderPen, Path)
+            Using Path As GraphicsPath = BorderPath(e.ToolStrip.Size)
+                Dim OldRegion As Region = e.ToolStrip.Region
+                e.ToolStrip.Region = New Region(Path)
+                If OldRegion IsNot Nothing Then OldRegion.Dispose()
+                Path.Widen(AutoBorderPen)
+                e.Graphics.DrawPath(AutoBorderPen, Path)
+            End Using
         ElseIf Not e.ToolStrip.Text = "Tabs" Then
             MyBase.OnRenderToolStripBorder(e)
         End If
