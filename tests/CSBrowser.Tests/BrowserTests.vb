@@ -385,9 +385,10 @@ Public Class BrowserTests
                                       Handler.OnBeforeResourceLoad(Web, Web.GetBrowser, Web.GetBrowser.MainFrame, Sent, Nothing)
                                       Return "[1,2]"
                                   End Function
-                    Assert.Equal("[1,2]", Frm.View.FetchText("https://api.example/orders", "POST", {"X-Token: abc"}, "{""id"":1}"))
+                    Assert.Equal("[1,2]", Frm.View.FetchText("https://api.example/orders", "POST", {"X-Token: abc", "X-Since: 10:30"}, "{""id"":1}"))
                     Assert.Equal("POST", Sent.Method)
                     Assert.Equal("abc", Sent.GetHeaderByName("X-Token"))
+                    Assert.Equal("10:30", Sent.GetHeaderByName("X-Since"))
                     Assert.Equal(UrlRequestFlags.AllowStoredCredentials, Sent.Flags)
                     Assert.Equal("{""id"":1}", Encoding.UTF8.GetString(Sent.PostData.Elements(0).Bytes))
                 End Using
