@@ -132,6 +132,10 @@ Public Class BrowserTests
                     Dim Kept = Frm.Downloads.Items.OfType(Of DownloadBtn).Last
                     Frm.Downloads.Items("BtnClose").PerformClick()
                     Assert.Same(Kept, Frm.Downloads.Items.OfType(Of DownloadBtn).Single)
+                    Dim Unsized As New DownloadItem With {.Id = 11, .OriginalUrl = "https://files.example/feed.csv", .FullPath = Path.Combine(Path.GetTempPath, "feed.csv"), .ReceivedBytes = 512, .IsInProgress = True, .StartTime = Now.AddSeconds(-1)}
+                    Handler.OnDownloadUpdated(Web, Web.GetBrowser, Unsized, Callback)
+                    Handler.OnDownloadUpdated(Web, Web.GetBrowser, Unsized, Callback)
+                    Assert.Equal($"feed.csv{vbLf}0.5 / 0.0 Kb - ", Frm.Downloads.Items.OfType(Of DownloadBtn).Last.Text)
                 End Using
             End Sub)
     End Sub
