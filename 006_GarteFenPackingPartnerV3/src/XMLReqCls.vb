@@ -78,9 +78,9 @@ Friend Class XMLReqCls
     Dim Values() As String = {}
     For Each Line As String In Headers
       ' Each line is split at its first colon only, so values containing colons stay whole. A line
-      ' without a colon throws.
+      ' without a colon is skipped.
       Values = Split(Line, ":", 2)
-      ExecScript(Browser.Window, "PP_XR.setRequestHeader('" & JsText(Values(0).Trim) & "','" & JsText(Values(1).Trim) & "')")
+      If Values.Length > 1 Then ExecScript(Browser.Window, "PP_XR.setRequestHeader('" & JsText(Values(0).Trim) & "','" & JsText(Values(1).Trim) & "')")
     Next
   End Sub
   Private Function WaitBlob() As String
