@@ -99,6 +99,7 @@ Partial Class TSTextBox
         Me.AcceptsReturn = True
         Me.AcceptsTab = True
         Me.ForeColor = System.Drawing.Color.Gray
+        Me.TextBox.ContextMenuStrip = Me.cMenu
         Me.cMenu.ResumeLayout(False)
 
     End Sub
