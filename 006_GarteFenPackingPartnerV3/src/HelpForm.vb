@@ -255,6 +255,7 @@ Public Class HelpForm
         For Each HelpForm As HelpForm In Application.OpenForms.OfType(Of HelpForm).Reverse
             If HelpForm.HelpPath > "" Then
                 Call HelpMod.ShowHelpView(HelpForm.HelpPath & Topic)
+                Exit Sub
             End If
         Next
 
