@@ -37,8 +37,9 @@ Public Class TSTextBox
             Return _prompt
         End Get
         Set(value As String)
+            Dim Showing As Boolean = Not Focused AndAlso Text = ""
             _prompt = value
-            If Not Focused Then Text = value
+            If Showing Then MyBase.Text = value : ForeColor = Drawing.Color.Gray
         End Set
     End Property
 
