@@ -22,10 +22,12 @@ Public Class InputBox
          Return _Prompt
       End Get
       Set(value As String)
+         Dim Showing As Boolean = Not Focused AndAlso (Text = "" OrElse Text = _Prompt)
          _Prompt = value
-         ' The prompt replaces the text only while unfocused.
-         If Not Focused Then
+         ' The prompt replaces the text only while unfocused and holding no typed text.
+         If Showing Then
             Text = value
+            ForeColor = Color.Gray
          End If
       End Set
    End Property
