@@ -201,4 +201,31 @@ Public Class EditorTests
                End Sub)
     End Sub
 
+    ' X1: Enter after a lone "do" closes the block with Loop; two spaces before an operator become
+    ' one and the operator is spaced.
+    <Fact>
+    Public Sub EnterClosesDoAndSpacesOperator()
+        UI.Run(Sub()
+                   Dim Ed = VBEditor("module m" & vbLf & "sub main()" & vbLf & vbLf & "end sub" & vbLf & "end module")
+                   Ed.GotoLine(3)
+                   Ed.rText.Focus()
+                   UI.Type(Ed.rText, "q1  =1" & vbCr & "do" & vbCr)
+                   UI.Pump()
+                   Assert.Equal({vbTab & vbTab & "q1 = 1", vbTab & vbTab & "Do", vbTab & vbTab & vbTab, vbTab & vbTab & "Loop"}, Ed.rText.Lines.Skip(2).Take(4))
+               End Sub)
+    End Sub
+
+    ' X3: sorting a script with a one-line property keeps the members and the closing line after
+    ' it.
+    <Fact>
+    Public Sub SortKeepsOneLineProperty()
+        UI.Run(Sub()
+                   Dim Ed = VBEditor("module m" & vbLf & "property p as integer" & vbLf & "sub b()" & vbLf & "end sub" & vbLf & "sub a()" & vbLf & "end sub" & vbLf & "end module")
+                   Ed.SortScript()
+                   Dim Text As String = Ed.rText.Text
+                   Assert.True(Text.IndexOf("Sub a()") < Text.IndexOf("Sub b()") And Text.IndexOf("Sub b()") < Text.IndexOf("Property p As Integer"))
+                   Assert.Contains("End Module", Text)
+               End Sub)
+    End Sub
+
 End Class
