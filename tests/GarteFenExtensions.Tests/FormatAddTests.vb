@@ -73,4 +73,15 @@ Public Class FormatAddTests
                      Fmt.CarrierLines(Lines("John Smith", "12 High Street", "London", "SW1A 1AA", "UNITED KINGDOM")))
     End Sub
 
+    ' X7: a Norwegian town line gets its postcode in front, a Canadian address in Nunavut its own
+    ' province code, and collapsing drops the home country line.
+    <Fact>
+    Public Sub NorwayNunavutAndHomeCountry()
+        Dim Fmt As New FormatAdd
+        Assert.Equal(Lines("Ola Nordmann", "Karl Johans Gate 1", "0150 Oslo", "NORWAY"),
+                     Fmt.FormatAddress(Lines("ola nordmann", "karl johans gate 1", "oslo 0150", "Norway")))
+        Assert.EndsWith(Lines("IQALUIT NU X0A 0H0", "CANADA"), Fmt.FormatAddress(Lines("john smith", "1 main st", "iqaluit nunavut x0a 0h0", "Canada")))
+        Assert.Equal(Lines("John", "1 High St", "Oxford", "OX1 1AA"), Fmt.CollapseAddress(Fmt.FormatAddress(Lines("john", "1 high st", "oxford ox1 1aa", "uk"))))
+    End Sub
+
 End Class
