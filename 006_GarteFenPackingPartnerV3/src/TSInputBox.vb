@@ -266,6 +266,7 @@ Public Class TSInputBox
         ' strip out and raises SizeChanged anew, so it is set only when it differs.
         If Me.Height <> 26 Then Me.Height = 26
         Dim r As New Rectangle(0, 0, Me.Width - 1, 26)
+        If Path IsNot Nothing Then Path.Dispose()
         Path = BorderPath(r)
 
     End Sub
