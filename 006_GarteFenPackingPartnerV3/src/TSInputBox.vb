@@ -133,11 +133,13 @@ Public Class TSInputBox
             Return Me._prompt
         End Get
         Set(ByVal NewPrompt As String)
+            Dim Showing As Boolean = TextBox.Text = "" OrElse TextBox.Text = Me._prompt
             Me._prompt = NewPrompt
             ' Mono raises TextChanged when Nothing replaces empty text (.NET does not), so equal
-            ' text is left alone.
-            If Not Me.Focused AndAlso TextBox.Text <> NewPrompt Then
+            ' text is left alone. Typed text is kept.
+            If Not Me.Focused AndAlso Showing AndAlso TextBox.Text <> NewPrompt Then
                 TextBox.Text = NewPrompt
+                Me.ForeColor = Color.Gray
             End If
         End Set
     End Property
