@@ -61,7 +61,7 @@ Public Class InputBox
       ForeColor = Visual.ForeColor
       SelectAll()
       Typing.Stop()
-      Focusing = True
+      Focusing = Control.MouseButtons <> System.Windows.Forms.MouseButtons.None
    End Sub
 
    Private Sub InputBox_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
