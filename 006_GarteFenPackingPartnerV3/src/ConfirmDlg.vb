@@ -805,7 +805,7 @@ ErrorHandler:
     End Sub
 
     Private Sub txFilter_GotFocus(sender As Object, e As EventArgs) Handles TxtFilter.GotFocus
-        TxtFilter.Tag = "focus"
+        TxtFilter.Tag = If(Control.MouseButtons <> System.Windows.Forms.MouseButtons.None, "focus", "")
         TxtFilter.SelectAll()
 
     End Sub
