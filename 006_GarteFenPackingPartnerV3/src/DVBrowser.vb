@@ -349,6 +349,7 @@ Public Class DVBrowser
 
             Case ExtMsgBox.MsgResult.Button1
                 SetTrailState(Collect.Records, TrailStateEnum.Queued)
+                Collect.QueueNext = TickActionEnum.None
                 CollectSales()
 
             Case Else
@@ -429,10 +430,11 @@ Public Class DVBrowser
 
     Private Sub ShowSaleStatus()
 
-        ' During a queue run each newly loaded page is selected in full and then queued.
+        ' During a queue run the carried action is applied to each newly loaded page, then
+        ' ticked sales are queued.
         If CInt(Collect.QueueNext) > -1 Then
+            GetSaleStatus(Collect.QueueNext)
             Collect.QueueNext = TickActionEnum.Queue
-            GetSaleStatus(TickActionEnum.Select)
             QueueCollect()
         Else
             GetSaleStatus(TickActionEnum.Paint)
