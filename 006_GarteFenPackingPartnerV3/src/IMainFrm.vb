@@ -289,8 +289,8 @@ Public Class IMainFrm
     End Function
 
     ''' <summary>
-    ''' The interval is 900000 ms, 15 minutes: the backup check compares only the hour of the last
-    ''' backup, so it runs again within each hour.
+    ''' The interval is 900000 ms, 15 minutes: the backup check compares the date and hour of the
+    ''' last backup, so it runs again within each hour.
     ''' </summary>
     Private Sub tEvents_Tick(sender As Object, e As EventArgs) Handles tEvents.Tick
         CheckLastBackup()
