@@ -12,8 +12,8 @@ Module HuxloeAPILabel
   ''' This carrier consolidates all orders for the same customer into one parcel
   ''' </summary>
   Public Sub CreateHuxloeLabel(ByRef Rec As RecordStruct)
-    ' Errors are logged and execution resumes at the next statement. Once the label file name is
-    ' set, the tracking number is set only if saving succeeds.
+    ' Errors are logged and kept as the label error, and the rest is skipped. Once the label file
+    ' name is set, the tracking number is set only if saving succeeds.
     On Error GoTo ErrorHandler
 
     ' Lines(0) to Lines(4) are read. Here index 3 is the city and index 4 is the state, unlike DX.
@@ -102,7 +102,7 @@ Module HuxloeAPILabel
     Exit Sub
 ErrorHandler:
     WriteError("CreateHuxloeLabel")
-    Resume Next
+    Rec.Carrier.LabelError = Err.Description
   End Sub
 
 
