@@ -2,8 +2,8 @@ Imports System.IO
 
 Module AmazonSFPLabel
   Public Sub CreateAmazonSFPLabel(ByRef Rec As RecordStruct)
-    ' Any error is logged, and execution resumes at the statement after the failing one. The
-    ' remaining steps, including the closing pause, still run.
+    ' Any error is logged and kept as the label error, and the remaining steps are skipped except
+    ' the closing pause.
     On Error GoTo L0
 
     ' get the tokens
@@ -129,7 +129,8 @@ Module AmazonSFPLabel
 
 L0:
     WriteError("CreateAmazonLabel")
-    Resume Next
+    Rec.Carrier.LabelError = Err.Description
+    Throttle.Pause(1D)
   End Sub
 
   Private Function LabelError(Svc As String, Result As String, Json As String) As String
