@@ -115,7 +115,7 @@ Friend Module OneWorldAPILabel
 
 ErrorHandler:
         WriteError()
-        Resume Next
+        Rec.Carrier.LabelError = Err.Description
 
     End Sub
 
