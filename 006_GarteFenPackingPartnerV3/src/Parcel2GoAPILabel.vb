@@ -117,7 +117,7 @@ Friend Module Parcel2GoAPILabel
 
         Exit Sub
 Local_Error:
-        WriteError("") : Resume Next
+        WriteError("") : Rec.Carrier.LabelError = Err.Description
 
     End Sub
 
