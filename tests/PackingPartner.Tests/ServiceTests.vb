@@ -74,6 +74,19 @@ Public Class ServiceTests
     Assert.Equal("Channel", Sales(1).Channel)
   End Sub
 
+  ' A row shorter than the position of the sale id column continues the sale before it.
+  <Fact>
+  Public Sub ImportTakesARowShorterThanTheSaleIdColumn()
+    Dim File = Path.Combine(Work, "short.csv")
+    IO.File.WriteAllText(File, "Sku,Qty,SaleID" & vbCrLf & "SKU1,2,S1" & vbCrLf & "SKU2,1" & vbCrLf)
+    Using Account = AccountService(), Reply As New Answers
+      Reply.File(File).Button(2).Window(Of CSVImportDlg)(Sub(Dlg) Dlg.BtnContinue.PerformClick())
+      ImportRecords.ImportSalesFromCSV()
+    End Using
+    Assert.Equal({"S1"}, ImportRecords.ImportRecs.Select(Function(s) s.SaleID))
+    Assert.Equal({"SKU1", "SKU2"}, ImportRecords.ImportRecs(0).Invoice.Items.Select(Function(i) i.SKU))
+  End Sub
+
   ' Past the usage check, the import's confirm dialog opens (its list blank here) and OK transfers
   ' the sales to Collected.
   <Fact>
