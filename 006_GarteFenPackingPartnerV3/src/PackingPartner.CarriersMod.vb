@@ -158,7 +158,7 @@ Partial Public Module CarrierMod
                                 Data.AppendFormat("{0},{1},{2},{3},{4},{5},{6},{7},{8}", Nam, Add(1), Add(2), Add(3), Add(4), Add(5), CnDExc(Add(5), Add(6)), ShipPhone(Rec.Delivery), Rec.Delivery.Email)
                                 Data.AppendFormat(",{0},""{1}"",{2},{3},{4},{5},{6},{7}", Initial(Rec.Luid), MaxLength(ShipNote(Rec.BuyerNotes1), 25, False), fWgt(.Weight, "0.000"), .FormatName, Svc, fDec2(Item.Cost), fWgt(Wgt, "0.000"), Item.Quantity)
                                 Data.AppendFormat(",""{0}"",""{1}"",""{2}"",{3},{4},{5},{6}", ClicknDropAPI.ItemId(Item), Item.HSCode, MaxLength(Item.HSName, 50, False), Item.Origin, fDec2(Rec.Invoice.Carriage), fDec2(Rec.Invoice.Total), Rec.Invoice.Currency)
-                                Data.AppendFormat(",{0},{1},{2},{3},{4},{5},{6}", If(CE.SendDate <= Today, "", CE.SendDate.ToString("dd/MM/yyyy hh: mm:ss")), .Account, CnDYN(.FormatCode, "S"), CnDYN(.FormatCode, "E"), CnDYN(.FormatCode, "M"), CnDYN(.FormatCode, "G"), CnDLoss(.FormatClass))
+                                Data.AppendFormat(",{0},{1},{2},{3},{4},{5},{6}", If(CE.SendDate <= Today, "", CE.SendDate.ToString("dd/MM/yyyy HH:mm:ss")), .Account, CnDYN(.FormatCode, "S"), CnDYN(.FormatCode, "E"), CnDYN(.FormatCode, "M"), CnDYN(.FormatCode, "G"), CnDLoss(.FormatClass))
                                 Data.AppendFormat(",""{0}"",""{1}"",""{2:000} {3}"",{4}", "", .Notes1, Item.Index + 1, Item.SKU, Rec.Invoice.IOSSNumber)
                                 Data.AppendLine()
                                 Count += 1
