@@ -192,6 +192,7 @@ Public Class CarrierTests
         Assert.Equal({"Y", "Y", "N", "750", "001 W1"},
                      {"Obtain a signature", "Email notification", "SMS notification", "Consequential loss", "Identifier (SKU)"}.Select(Column))
         Assert.StartsWith(Today.AddDays(1).ToString("dd/MM/yyyy "), Column("Planned despatch date"))
+        Assert.Equal(Today.AddDays(1).ToString("dd/MM/yyyy HH:mm:ss"), Column("Planned despatch date"))
     End Sub
 
     ' L2: the carrier settings dialog shows the orders' carrier ("(mixed)" where they differ), a
