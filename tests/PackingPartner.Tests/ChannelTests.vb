@@ -215,6 +215,8 @@ Public Class ChannelTests
       Item.MapItems("Test Channel", "P-9", "TEA-GRN", "L:A3 K:0.5 P:0.05")
       Assert.Equal({"TEA-GRN", "P-9", "A3"}, {Item.SKU, Item.Code, Item.Location})
       Assert.Equal({1D, 0.05D}, {Item.Weight, Item.Package})
+      Item.MapItems("Test Channel", "P-9", "TEA-GRN", "L:A3 G:250")
+      Assert.Equal(0.5D, Item.Weight)
     Finally
       Ini.DeleteSection("Test Channel Collect")
     End Try
