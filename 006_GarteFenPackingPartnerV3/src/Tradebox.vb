@@ -55,7 +55,7 @@ Module Tradebox
                 SCode = CommonMod.Round2((Rec.Invoice.Discount - DiscTot) / Item.Quantity)
               Else
                 SCode = CommonMod.Round2(CSng(Item.Cost / Item.Quantity) * DiscPC)
-                DiscTot += SCode
+                DiscTot += SCode * Item.Quantity
               End If
               FileData.Append(CStr(Item.Cost - SCode) & vbTab)
             Else
