@@ -198,7 +198,10 @@ Public Class IExpressFrm
         ' The first two items, Download All and its separator, are fixed. The account items after
         ' them are rebuilt on each opening.
         Do While btDownload.DropDownItems.Count > 2
+            Dim Old As ToolStripItem = btDownload.DropDownItems(2)
             btDownload.DropDownItems.RemoveAt(2)
+            If Old.Image IsNot Nothing Then Old.Image.Dispose()
+            Old.Dispose()
         Loop
         For Each Custom In Counts
             With CType(btDownload.DropDownItems.Add(Custom.Name), ToolStripMenuItem)
@@ -794,7 +797,9 @@ Public Class IExpressFrm
     Private Function CustomImage(ByVal Name As String) As Image
 
         Try
-            Return Image.FromFile(ResourceFolder & Name & ".png")
+            Using Img As Image = Image.FromFile(ResourceFolder & Name & ".png")
+                Return New Bitmap(Img)
+            End Using
         Catch ex As Exception
             Return My.Resources.cart
         End Try
@@ -1173,7 +1178,7 @@ Public Class IExpressFrm
             Account.Channel = Item("site")
             Account.Account = Item("seller_id")
             Account.Enabled = Item("status") = "enabled"
-            Account.Download = Active.Contains(Account.Name)
+            Account.Download = Active.Split("|"c).Contains(Account.Name)
             ExpressAccounts.Add(Account)
         Next
 
@@ -1283,6 +1288,7 @@ Public Class IExpressFrm
                 Dim Excluded As String = ""
                 If GetRecords(StuffA, Excluded) Then
                     ConfirmCollected(BatchID, Excluded)
+                    Convert.FinishConversions()
                     Return True
                 End If
             Else
@@ -1849,6 +1855,7 @@ Public Class IExpressFrm
                     End If
                     Prg.IncValue()
                 Next
+                Convert.FinishConversions()
                 BrowseTab.TrailChanged()
             End If
         Else
