@@ -77,7 +77,7 @@ Public Class ExtMsgBox
 
         ' A stored answer above zero returns at once and the dialog is never shown.
         Dim res As MsgResult = Reg.Read("AutoAction", AutoAction, 0)
-        If res > 0 Then Return res
+        If res > 0 Then HelpTopic = "" : Return res
 
         Dim lbNo As Integer
         Dim bLeft As Integer
