@@ -366,8 +366,8 @@ Public Class CarrierTests
     End Sub
 
     ' Label file naming: a split parcel's label images are named from its MatchID ("{Luid}-2_001");
-    ' the label made for it is restored on a rerun instead of being bought again, and clearing it
-    ' removes its images.
+    ' the label made for it is restored on a rerun instead of being bought again, clearing the
+    ' whole despatch's label leaves them, and clearing its own removes them.
     <Fact>
     Public Sub LabelsAreNamedForTheParcelAndNotBoughtTwice()
         Using Hosts As New HostServer
@@ -386,6 +386,12 @@ Public Class CarrierTests
             CreateLabel(Again)
             Assert.Single(CnD.Orders)
             Assert.Equal({Rec.Carrier.Label, Rec.Carrier.TrackNo}, {Again.Carrier.Label, Again.Carrier.TrackNo})
+
+            Dim Whole = Rec
+            Whole.Status.ParcelID = 0
+            Whole.Carrier.Label = $"{Whole.MatchID}_001"
+            DemandLabel.ClearCarrierLabel(Whole)
+            Assert.True(File.Exists($"{PrintFolder()}{Rec.Luid}-2_001.png"))
 
             DemandLabel.ClearStoredLabel(Again)
             DemandLabel.ClearCarrierLabel(Again)
