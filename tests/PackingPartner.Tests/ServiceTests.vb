@@ -337,6 +337,19 @@ Public Class ServiceTests
     Assert.Equal("Silver or Gold subscription required to send emails", MainFrm.btEmail.Text)
   End Sub
 
+  ' Test mode: with no choice saved, the email options show test mode on, and the mails go to the
+  ' reply address instead of the customers.
+  <Fact>
+  Public Sub WithNoTestModeSavedMailsGoToTheReplyAddress()
+    Using Server As New SmtpHost.SmtpServer("shop@example.com", "pw")
+      MailSettings(Server, "pw")
+      Ini.DeleteValue("Email", "Test")
+      EmailMod.QueueEmails({Sale("T1", "A")}, MailTemplate("Trial"), Now)
+      MailsIn(EmailMod.SentFolder, "Your order T1")
+      Assert.Equal({"help@example.com"}, Server.Messages.SelectMany(Function(m) m.Recipients))
+    End Using
+  End Sub
+
   ' Who gets a mail: sales without a valid address, addresses on the excluded list and, with the
   ' option on, Amazon's relay addresses get none; a mail the server refuses is kept in the failed
   ' folder with the server's reason, the others go out.
