@@ -207,9 +207,9 @@ Public Class ServiceTests
     Dim Lines = File.ReadAllLines(Written).Select(Function(l) l.Split(ControlChars.Tab)).ToArray
     Assert.Equal(2, Lines.Length)
     Assert.Contains("Item A (disc=0.25)", Lines(0))
-    Assert.Contains("Item B (disc=0.88)", Lines(1))
+    Assert.Contains("Item B (disc=0.75)", Lines(1))
     Assert.Contains("4.25", Lines(0))
-    Assert.Contains("3.62", Lines(1))
+    Assert.Contains("3.75", Lines(1))
     Assert.DoesNotContain("3.5", Lines(0))
     Assert.Contains("3.5", Lines(1))
   End Sub
