@@ -281,7 +281,7 @@ Friend Class FilterRuleDlg
         ' That is 3 parts with COLOUR and 2 without.
         Dim elem() As String = others.Split(New Char() {" "c}, If(others.Contains("COLOUR"), 3, 2))
         For Each info As String In elem
-            pair2 = info.Split("=")
+            pair2 = info.Split(New Char() {"="c}, 2)
             Select Case pair2.First
                 Case "TYPE"
                     If pair2.Last = "Menu" Then
