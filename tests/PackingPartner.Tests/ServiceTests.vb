@@ -466,6 +466,21 @@ Public Class ServiceTests
     File.Delete(Path.Combine(Gbl.LocalSystem, "other.user"))
   End Sub
 
+  ' A delete that another PC synced (its .remove file) takes the deleted sales off this PC's trail
+  ' by their trail ids.
+  <Fact>
+  Public Sub SyncedRemoveTakesTheSalesOffTheTrail()
+    Dim Rec = Sale("R1", "S")
+    Rec.Luid = "0005R1"
+    Rec.Status.TrailState = TrailMod.TrailStateEnum.Collected
+    TrailMod.SetTrailStatus(Rec.Status, Rec.TrailID)
+    Assert.NotEqual(TickActionEnum.None, TrailMod.TickStatus(Rec.TrailID))
+    Dim Remove = Path.Combine(Work, "1.remove")
+    FileMod.WriteSerial(Remove, New FolderSync.DeleteStruct With {.Luid = Rec.Luid, .TrailID = Rec.TrailID, .Origin = FolderSync.DeleteEnum.Archive})
+    FolderSync.MergeRemoveFile(Remove)
+    Assert.Equal(TickActionEnum.None, TrailMod.TickStatus(Rec.TrailID))
+  End Sub
+
 #End Region
 
 #Region "S7 backup"
