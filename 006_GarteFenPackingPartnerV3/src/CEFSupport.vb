@@ -17,7 +17,10 @@ Module CEFSupport
         End Try
     End Function
 
-    Private Function XPathLiteral(Value As String) As String
+    ''' <summary>
+    ''' Builds an XPath string literal for any text, using concat when it holds both quote kinds.
+    ''' </summary>
+    Friend Function XPathLiteral(Value As String) As String
         If Not Value.Contains("'") Then Return "'" & Value & "'"
         If Not Value.Contains("""") Then Return """" & Value & """"
         Return "concat('" & Value.Replace("'", "',""'"",'") & "')"

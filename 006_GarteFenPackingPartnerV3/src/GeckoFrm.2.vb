@@ -628,15 +628,6 @@ Partial Public Class GeckoFrm
 
     End Sub
 
-    ''' <summary>
-    ''' Builds an XPath string literal for any text, using concat when it holds both quote kinds.
-    ''' </summary>
-    Private Function XPathLiteral(Text As String) As String
-        If Not Text.Contains("'") Then Return $"'{Text}'"
-        If Not Text.Contains("""") Then Return $"""{Text}"""
-        Return "concat('" & Text.Replace("'", "',""'"",'") & "')"
-    End Function
-
     Private Sub FindNextBtn_Click(sender As Object, e As EventArgs) Handles FindNextBtn.Click
         If FXActive Then
             FXFindNext()
