@@ -23,14 +23,6 @@ Public Module ExportMod
         Return Ini("Abacus", "Enabled", False)
     End Function
 
-    Private Function EnsureExtension(File As String, Ext As String) As String
-        ' An extension is added only when the name has none. A name ending in "." takes it without
-        ' its dot, so "orders." + ".csv" gives "orders.csv", not "orders..csv".
-        If ExtensionPart(File) > "" Then Return File
-        If File.EndsWith(".") AndAlso Ext.StartsWith(".") Then Return File & Ext.Substring(1)
-        Return File & Ext 'Add required file extension...
-    End Function
-
     Private Sub EscapeItems(ByRef Items() As RecordMod.ItemStruct)
         For Each Item In Items
             ' Changes are written through Items(Item.Index), so each Index must match the
