@@ -185,12 +185,13 @@ L0:
 		WriteText(Cust.Folder & "custom.json", Cust.Json)
 	End Sub
 	Private Function FromUTC(Value As Long) As Date
-		If Date.FromFileTimeUtc(Epoch + (Value * 10000000)).ToLocalTime.IsDaylightSavingTime Then
-			' Seconds times 10,000,000 gives 100-nanosecond ticks, e.g. 60 s is 600,000,000, added
-			' onto Epoch. The extra hour depends on the order's date.
-			FromUTC = Date.FromFileTimeUtc(Epoch + (Value * 10000000)).AddHours(1)
+		' Seconds times 10,000,000 gives 100-nanosecond ticks, e.g. 60 s is 600,000,000, added
+		' onto Epoch. The extra hour depends on the order's date.
+		Dim wDate As Date = Date.FromFileTimeUtc(Epoch + (Value * 10000000))
+		If wDate.ToLocalTime.IsDaylightSavingTime Then
+			FromUTC = wDate.AddHours(1)
 		Else
-			FromUTC = Date.FromFileTimeUtc(Epoch + (Value * 10000000))
+			FromUTC = wDate
 		End If
 	End Function
 	Function GetChannel(Collect As CollectCls, Web As DVBrowser) As Boolean Implements DVChannel.GetChannel
