@@ -920,8 +920,7 @@ Public Class CSStyle
     ''' value leaves the existing declaration unchanged.
     ''' </summary>
     Public Sub setProperty(name As String, value As String, Optional priority As String = "")
-        Dim v As String = If(value, "").Replace("\", "\\").Replace("'", "\'")
-        Exec($".setProperty('{name}','{v}','{priority}')")
+        Exec($".setProperty('{name}',{ToJson(If(value, ""))},'{priority}')")
     End Sub
     Public Property size As String
         Get
