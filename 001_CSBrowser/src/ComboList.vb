@@ -6,8 +6,8 @@ Class ComboList
     Public Sub New()
         ' GetComboBoxInfo needs cbSize set to the structure size before it fills the rest.
         Info.cbSize = Marshal.SizeOf(Info)
-        ' Reading Handle creates the native window, so the list handle is read here and again whenever the window is recreated.
-        GetComboBoxInfo(Handle, Info)
+        ' Creating the native window reads the list handle (OnHandleCreated), as every re-creation does.
+        CreateHandle()
     End Sub
     Protected Overrides Sub OnHandleCreated(e As EventArgs)
         MyBase.OnHandleCreated(e)
