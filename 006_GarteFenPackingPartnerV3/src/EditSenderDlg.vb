@@ -89,7 +89,7 @@ Public Class EditSenderDlg
         Exit Sub
 
 SaveFailed:
-        MessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Msg.Show(Err.Description)
         e.Cancel = True
 
     End Sub
