@@ -360,7 +360,7 @@ Partial Public Class ILayoutFrm
       Select Case Temp
         Case "1px"
           BorderWidth = BorderWidthEnum.Bdr1px
-        Case "0.5mm"
+        Case "0.5mm", ".5mm"
           BorderWidth = BorderWidthEnum.BdrHalf
         Case "1mm"
           BorderWidth = BorderWidthEnum.Bdr1mm
