@@ -194,7 +194,8 @@ SetText(e.ClickedItem.Text)
 End Sub
 
 Private Sub LoadLayout(ByVal FileName As String)
-' Any failing step is skipped and the rest of the load still runs, including the hash at the end.
+' If the layout file cannot be read the load stops; any other failing step is skipped and the rest
+' of the load still runs, including the hash at the end.
 On Error Resume Next
 ' When called from recent list FileName (.pl3 or .pt3) is fully qualified
 Loading = True
@@ -203,7 +204,13 @@ Dim L As LayoutStruct
 If FileName = "" Then
     L = DefaultLayout()
 Else
+    Err.Clear()
     L = GetLayout(FileName)
+    If Err.Number <> 0 Then
+        Msg.Show(Err.Description, "", "", ExtMsgBox.MsgButtons.OK, ExtMsgBox.MsgIcons.None, ExtMsgBox.MsgBeeps.Default, "", "")
+        Loading = False
+        Exit Sub
+    End If
     ' A .pl3 keeps its file name and title and goes on the recent list; a pt3 is loaded with both
     ' cleared, so it is not tied to a file.
     If FileName.ToLower.EndsWith(".pl3") Then
