@@ -304,7 +304,7 @@ Partial Public Class ILayoutFrm
             End If
         Else
             'Paste text
-            CType(SelectRng(), IHTMLTxtRange).pasteHTML(Clipboard.GetText)
+            CType(SelectRng(), IHTMLTxtRange).text = Clipboard.GetText
         End If
 
         EndUndo()
@@ -420,6 +420,7 @@ Partial Public Class ILayoutFrm
         On Error Resume Next
         ' Z-indexes are updated before the document HTML is captured into the layout.
         UpdateZIndex(0)
+        SaveTableStyles()
         Dim Res As Boolean
         Dim src As String
         Dim Layout As New LayoutMod.LayoutStruct
@@ -475,7 +476,7 @@ Partial Public Class ILayoutFrm
                     If Template Then
                         'Saving a template
                         Dialog.FileName = "*.pt3"
-                        Dialog.FilterIndex = 1
+                        Dialog.FilterIndex = 2
                         Dialog.InitialDirectory = FileMod.TemplateFolder
                     Else
                         Dialog.FileName = "*.pl3"
@@ -491,6 +492,7 @@ Partial Public Class ILayoutFrm
                             'A template may not contain any printer settings
                             .Settings = Nothing
                             WriteSerial(FileMod.TemplateFolder & FileTitle(Dialog.FileName) & ".pt3", Layout)
+                            .Settings = Settings
                         Else
                             ' The .pl3 extension is added when the chosen name doesn't already
                             ' match it.
@@ -563,7 +565,7 @@ Partial Public Class ILayoutFrm
                 Dim Span As HTMLSpanElement = MSDoc.createElement("span")
                 InsertStyle(Span.style, Selector, Value)
                 ' Only the plain text of the range goes into the span.
-                Span.innerHTML = TxtRng.text
+                Span.innerText = TxtRng.text
 
                 'Paste the new span into place
                 TxtRng.pasteHTML(Span.outerHTML)
