@@ -53,9 +53,9 @@ Partial Public Class ILayoutFrm : Inherits HForm
     Public Sub SetStateImage(ByVal Elm As IHTMLElement2)
         On Error Resume Next
 
-        ' Each state icon takes a 20 px slot, so the 80 px strip holds four icons. pt.X counts the
+        ' Each state icon takes a 20 px slot, so the 100 px strip holds five icons. pt.X counts the
         ' slots used.
-        Dim Bmp = New Bitmap(80, 20)
+        Dim Bmp = New Bitmap(100, 20)
         Dim Gr = Graphics.FromImage(Bmp)
         Dim pt = New Point(0, 0)
         Dim b = Elm.getAttribute("barcode").ToString()
@@ -103,7 +103,9 @@ Partial Public Class ILayoutFrm : Inherits HForm
 
                     If (n > 0) Then
                         Gr.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-                        Gr.DrawString(n, New Font("Segoe UI", 9, FontStyle.Bold), Brushes.Black, 2, 1)
+                        Using fnt = New Font("Segoe UI", 9, FontStyle.Bold)
+                            Gr.DrawString(n, fnt, Brushes.Black, pt.X + 2, 1)
+                        End Using
                     End If
 
                     pt.X = pt.X + 20
@@ -127,6 +129,9 @@ Partial Public Class ILayoutFrm : Inherits HForm
         Else
             Elm.runtimeStyle.backgroundImage = ""
         End If
+
+        Gr.Dispose()
+        Bmp.Dispose()
     End Sub
 
     Private Sub SetFramesImage()
