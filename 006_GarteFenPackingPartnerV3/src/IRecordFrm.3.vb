@@ -351,6 +351,7 @@ Partial Public Class IRecordFrm
         ' Items and captions keep their state between openings, so every one the branches below
         ' may change is reset first.
         cmCopyShortcut.Visible = False
+        cmCopyShortcut.Enabled = True
         cmCopyEmail.Visible = False
         cmCopyName.Visible = False
         cmCopyPostcode.Visible = False
@@ -824,9 +825,13 @@ Partial Public Class IRecordFrm
         If ActiveElm.tagName = "IMG" Then
             If IsLabelImage() Then
                 ' Label images are read from PrintFolder, named by the element id plus ".png".
-                Clipboard.SetImage(Image.FromFile(PrintFolder & ActiveElm.id & ".png"))
+                Using img As Image = Image.FromFile(PrintFolder & ActiveElm.id & ".png")
+                    Clipboard.SetImage(img)
+                End Using
             Else
-                Clipboard.SetImage(Image.FromFile(ImagePath(CObj(ActiveElm).src)))
+                Using img As Image = Image.FromFile(ImagePath(CObj(ActiveElm).src))
+                    Clipboard.SetImage(img)
+                End Using
             End If
         ElseIf MSDoc.selection.type = "Text" Then
             Clipboard.SetText(MSDoc.selection.createRange.Text)
