@@ -234,10 +234,11 @@ Partial Public Class IRecordFrm
       Next F
       If Checked Then
         ' The range runs from TopIndex to ElmIndex inclusive. For example, an anchor of 3 and a
-        ' click on 7 covers rows 3 to 7: checking adds 4, while clearing subtracts 5.
+        ' click on 7 covers rows 3 to 7: row 3 was counted by its own click, so checking adds 4
+        ' and clearing subtracts 4.
         CheckCount += ElmIndex - TopIndex
       Else
-        CheckCount -= ElmIndex - TopIndex + 1
+        CheckCount -= ElmIndex - TopIndex
       End If
       UpdateViewRows()
     Else
