@@ -339,7 +339,7 @@ Public Class IReportFrm
         ' Output current report as a CSV or XML file
         On Error Resume Next
         Using SFD As New SaveFileDialog
-            SFD.InitialDirectory = Ini.Str("Export", "Folder", SpecialDirectories.MyDocuments)
+            SFD.InitialDirectory = Ini.Str("Reports", "Folder", SpecialDirectories.MyDocuments)
             SFD.Filter = "Save as CSV|*.csv|Save as XML|*.xml"
             SFD.FilterIndex = Ini.Int("Reports", "FileType", 1)
             If ShowCentre(SFD) = DialogResult.OK Then
@@ -365,6 +365,7 @@ Public Class IReportFrm
     End Sub
 
     Private Sub FilterReport()
+        If TBody Is Nothing OrElse TFoot Is Nothing Then Exit Sub
         FilterRows(TBody, txFilter.Text, btInvert.Checked)
         ' Recalculate totals
         For Each TD As HTMLTableCell In TFoot.cells
@@ -471,7 +472,7 @@ Public Class IReportFrm
         High.Highlight(True)
         Dim Html As String
         Dim Fnt = Ini.Str("List", "Font", "10pt Arial")
-        Html = "<html unselectable=on><head><style type='text/css' media='all'>body,td,th,div{font:{font}}body{margin:0;padding:0}table{width:100%;border-collapse:collapse}tr{vertical-align:top}td{;border:1px solid black;padding:1px}.tc{text-align:center}.tt{border:none;text-align:right}.tn{border:none}.tr{text-align:right}.pr{padding-right:3px}.igm{font-weight:bold}.ito{font-weight:bold}.ivo{color:darkred}</style></head><body style='style='pointer-events:none;{margin}'><div id=frame><div id=title style='text-align:center;font-weight:bold'>{title}</div>".Replace("{font}", Fnt).Replace("{title}", lbInfo.Text) &
+        Html = "<html unselectable=on><head><style type='text/css' media='all'>body,td,th,div{font:{font}}body{margin:0;padding:0}table{width:100%;border-collapse:collapse}tr{vertical-align:top}td{;border:1px solid black;padding:1px}.tc{text-align:center}.tt{border:none;text-align:right}.tn{border:none}.tr{text-align:right}.pr{padding-right:3px}.igm{font-weight:bold}.ito{font-weight:bold}.ivo{color:darkred}</style></head><body style='pointer-events:none'><div id=frame><div id=title style='text-align:center;font-weight:bold'>{title}</div>".Replace("{font}", Fnt).Replace("{title}", lbInfo.Text) &
             wbView.Document.Body.OuterHtml.Replace("row""", "row"" style=display:none") &
             "</html>"
         High.Highlight(False)
@@ -600,6 +601,7 @@ Public Class IReportFrm
         Txt.AppendLine()
 
         ' Total line
+        Last = TFoot.cells.length - 1
         For Each TD As HTMLTableCell In TFoot.cells
             Val = ColSpan(TD.colSpan)
             Val &= TD.innerText.Replace(vbCrLf, ", ").Replace("""", """""")
@@ -698,6 +700,7 @@ Public Class IReportFrm
 
     Private Sub SortByColumn(Index As Integer)
         ' Sort the rows by the column indicated, adjust the sort header and sort direction
+        If TBody Is Nothing OrElse CurrentReport Is Nothing Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         Dim Max = TBody.rows.length - 1
         Dim Rows(Max) As String
