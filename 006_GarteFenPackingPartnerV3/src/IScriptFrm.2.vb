@@ -283,7 +283,7 @@ Partial Class IScriptFrm
 
     ''' <summary>
     ''' Rebuilt on every opening so that library files added since are listed. Entries show the name
-    ''' up to the first dot, and the click handler appends ".vb" again.
+    ''' without its extension, and the click handler appends ".vb" again.
     ''' </summary>
     Private Sub btView_DropDownOpening(sender As Object, e As EventArgs) Handles btView.DropDownOpening
         btView.DropDownItems.Clear()
@@ -291,7 +291,7 @@ Partial Class IScriptFrm
         Dim Files() As String = GetFileNames(LibFolder, "*.vb", "")
         Array.Sort(Files)
         For Each file In Files
-            btView.DropDownItems.Add(file.Split("."c).First, My.Resources.CodeView)
+            btView.DropDownItems.Add(IO.Path.GetFileNameWithoutExtension(file), My.Resources.CodeView)
         Next
         btView.DropDownItems.Add(New ToolStripSeparator)
         btView.DropDownItems.Add("Dashboard", My.Resources.DashView)
@@ -546,7 +546,7 @@ Partial Class IScriptFrm
             End Using
         End If
 
-        If QueryExportScript() Then
+        If File <> "" AndAlso QueryExportScript() Then
             Ini.Write("Script", "Import Folder", FileMod.FolderPart(File, True))
 
             LoadScript(File)
