@@ -223,8 +223,8 @@ Partial Friend Class IScriptFrm
 
     ' The patterns are checked against lowercased lines. TestA finds "sub"/"function" declarations
     ' and TestB finds "... name as ..." declarations. LineNo is 1-based to match GetCodeSource.
-    Dim TestA As String = $"[fs]u* {Word}(*)*"
-    Dim TestB As String = $"* {Word} as *"
+    Dim TestA As String = $"[fs]u* {Word.ToLower}(*)*"
+    Dim TestB As String = $"* {Word.ToLower} as *"
     Dim LineNo As Integer = 1
 
     For Each Str As String In Compiler.Lines
@@ -852,7 +852,7 @@ Partial Friend Class IScriptFrm
 
     ' Autosave writes to .bak copies and never to the script files themselves.
     SaveMainScript(ScriptFolder() & "script.bak")
-    SaveLibScript(LibPath & ".bak")
+    If LibPath > "" Then SaveLibScript(LibPath & ".bak")
 
   End Sub
 
