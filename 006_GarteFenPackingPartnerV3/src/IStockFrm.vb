@@ -241,6 +241,7 @@ Partial Public Class IStockFrm
             Map.SellerId = Dlg.cbSellerId.Text
             Map.ListSKU = Dlg.cbListSKU.Text
             Map.ListId = Dlg.cbListId.Text
+            Map.Deduct = Dlg.udDeduct.Value
             Return True
         End Using
     End Function
@@ -569,6 +570,9 @@ Partial Public Class IStockFrm
             tProducts.SetSortColumn(Column, False)
             StockSort = Column
         End If
+
+        ' Follow the loaded product to its new position before indexes are renumbered
+        If EditIndex >= 0 Then EditIndex = Array.FindIndex(StockData, Function(P) P.Product.Index = EditIndex)
 
         ' Update product indexes 
         SetStockIndex()
