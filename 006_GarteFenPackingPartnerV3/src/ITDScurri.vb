@@ -194,6 +194,8 @@ ErrorHandler:
       End Using
     Catch ex As Exception
       WriteCatch(ex, "")
+      Label = $"Failed to read label PDF: {ex.Message}"
+      Return False
     End Try
 
   End Function
