@@ -27,7 +27,10 @@ Friend Class ImageDownload
                 If Src.ToLower.EndsWith(".webp") Then
                     TryConvertWebP(TempFile)
                 End If
-                SaveProductImage(System.Drawing.Image.FromFile(TempFile), Path)
+                Using Img As Image = System.Drawing.Image.FromFile(TempFile)
+                    SaveProductImage(Img, Path)
+                End Using
+                DeleteFile(TempFile)
             Catch ex As Exception
                 ' On failure the target is deleted so no partial image is left at Path.
                 DeleteFile(Path)
