@@ -78,7 +78,9 @@ Friend Class ImportCSVDlg
         Dim Col As Integer = ColumnIndex
 
         ActiveColumn = Nothing
+        Dim Removed As Control = fColumns.Controls(Col)
         fColumns.Controls.RemoveAt(Col)
+        Removed.Dispose()
 
         ' When the last column was removed, selection steps back to the new last one. It becomes
         ' -1 when none remain.
@@ -165,6 +167,7 @@ Friend Class ImportCSVDlg
         ' Add always appends, so the panel is then moved to Index. Passing the current Count
         ' leaves it at the end.
         fColumns.Controls.SetChildIndex(pColumn, Index)
+        pColumn.Caption = Caption(Index)
 
     End Sub
 
@@ -172,7 +175,12 @@ Friend Class ImportCSVDlg
 
         ActiveColumn = Nothing
         ' Clear raises ControlRemoved for each column, which unhooks its handlers.
+        Dim Old(fColumns.Controls.Count - 1) As Control
+        fColumns.Controls.CopyTo(Old, 0)
         fColumns.Controls.Clear()
+        For Each c As Control In Old
+            c.Dispose()
+        Next
 
         fColumns.SuspendLayout()
 
