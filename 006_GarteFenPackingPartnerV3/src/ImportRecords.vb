@@ -311,10 +311,10 @@ Module ImportRecords
             Case "Cat"
                 Item.Category = Value
             Case "Chg"
-                ' Value is converted implicitly rather than through Nval, so a non-numeric or
-                ' empty string throws InvalidCastException. Item charges accumulate, but a later
-                ' invoice-level Charge column replaces the sum.
-                Invoice.Charge += Value
+                ' Value is converted through Nval, so a non-numeric or empty string adds zero.
+                ' Item charges accumulate, but a later invoice-level Charge column replaces the
+                ' sum.
+                Invoice.Charge += Nval(Value)
             Case "Code"
                 Item.Code = Value
             Case "Cmt"
@@ -328,7 +328,7 @@ Module ImportRecords
             Case "Dsc"
                 ' Same as Chg: item discounts add up, and an invoice-level Discount column read
                 ' later replaces them.
-                Invoice.Discount += Value
+                Invoice.Discount += Nval(Value)
             Case "GiftMsg"
                 Item.GiftMessage = Value
             Case "GiftOpt"
@@ -372,11 +372,12 @@ Module ImportRecords
         End Select
     End Sub
     Private Function TaxRate(ByVal Value As String) As Decimal
-        Dim Rate As Decimal = Round2(Nval(Value))
+        Dim Rate As Decimal = Nval(Value)
 
-        ' Values below 1 are read as fractions, so 0.2 becomes 20. Rounding happens before
-        ' scaling, so a fractional rate keeps only whole-percent precision.
+        ' Values below 1 are read as fractions, so 0.2 becomes 20. Rounding happens after
+        ' scaling, so a fractional rate keeps its decimal places.
         If Rate < 1 Then Rate *= 100
+        Rate = Round2(Rate)
 
         Return Rate
     End Function
