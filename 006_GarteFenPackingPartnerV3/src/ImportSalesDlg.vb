@@ -178,13 +178,13 @@ Friend Class ImportSalesDlg
             Case "Cat" : Item.Category = Value
             ' Chg and Dsc add up across item rows, so each row adds to the order's charge or
             ' discount.
-            Case "Chg" : Invoice.Charge += Value
+            Case "Chg" : Invoice.Charge += Nval(Value)
             Case "Code" : Item.Code = Value
             Case "Cmt" : Item.Comment = Value
             Case "Cnd" : Item.Condition = Value
             Case "Cost" : Item.Cost = Nval(Value)
             Case "Custom" : Item.Custom = Value
-            Case "Dsc" : Invoice.Discount += Value
+            Case "Dsc" : Invoice.Discount += Nval(Value)
             Case "GiftMsg" : Item.GiftMessage = Value
             Case "GiftOpt" : Item.GiftOption = Value
             Case "Img" : Item.Image = Value
@@ -245,7 +245,7 @@ Friend Class ImportSalesDlg
 
     Private Function GetDate(ByVal Value As String) As Date
         'OADates may be converted to a different DateFormat
-        If Value Like "#*#.#*#" Then
+        If Value Like "#*#.#*#" AndAlso Not Value Like "*.*.*" Then
             Return Date.FromOADate(Value)
         Else : Return Value.ToDate(dIndex, mIndex, yIndex)
         End If
@@ -343,8 +343,8 @@ Friend Class ImportSalesDlg
         mIndex = DateFormat.IndexOf("m")
         yIndex = DateFormat.IndexOf("y")
 
-        ' EndsWith is case-sensitive, so a ".XML" file takes the CSV path.
-        If FileName.EndsWith(".xml") Then ImportXML() Else ImportCSV()
+        ' The extension test ignores case, so a ".XML" file takes the XML path.
+        If FileName.EndsWith(".xml", StringComparison.OrdinalIgnoreCase) Then ImportXML() Else ImportCSV()
     End Sub
 
     Private Sub ImportFromScript()
@@ -365,6 +365,8 @@ Friend Class ImportSalesDlg
             Next
 
             FinishImport()
+        Else
+            DialogResult = Windows.Forms.DialogResult.Abort
         End If
     End Sub
 
@@ -392,7 +394,9 @@ Friend Class ImportSalesDlg
         XDoc.Load(FileName)
         Dim Records As Xml.XmlNodeList = XDoc.GetElementsByTagName(XmlName("XRecord"))
 
-        If Not InitImport(Records.Count) Then Exit Sub
+        If Not InitImport(Records.Count) Then
+            DialogResult = Windows.Forms.DialogResult.Abort : Exit Sub
+        End If
 
         For Each Order As Xml.XmlElement In Records
             Dim Record As RecordMod.RecordStruct = XMLRecord(Order)
@@ -519,11 +523,11 @@ Friend Class ImportSalesDlg
     End Sub
 
     Private Function TaxRate(ByVal Value As String) As Decimal
-        Dim Rate As Decimal = Round2(Nval(Value))
+        Dim Rate As Decimal = Nval(Value)
         ' Values below 1 are taken as fractions and scaled to percent, so 0.2 becomes 20 and 20
         ' stays 20.
-        If Rate >= 1 Then Return Rate
-        Return Rate * 100
+        If Rate >= 1 Then Return Round2(Rate)
+        Return Round2(Rate * 100)
     End Function
 
     Private Sub XMLItems(ByVal Order As Xml.XmlElement, ByRef Invoice As RecordMod.InvoiceStruct)
