@@ -25,12 +25,14 @@ Public Class IniCls
             If Section.Account = Existing.Account Then
                 Section.Name = Existing.Name
                 Sections(Existing.Index) = Section
+                Changed = True
                 Return
             End If
         Next
         Section.Name = Credentials.OrdinalName(Section.Name.Split("_"c).First)
         Section.Index = Sections.Count
         Sections.Add(Section)
+        Changed = True
     End Sub
 
     Default Public Property [Bool](Section As String, Name As String,
@@ -117,7 +119,7 @@ L0:
             End Try
         End Get
         Set(Value As Decimal)
-            Write(Section, Name, CStr(Value))
+            Write(Section, Name, Value.ToString(Globalization.CultureInfo.InvariantCulture))
         End Set
     End Property
 
@@ -459,6 +461,7 @@ L0:
     Public Sub StoreSettings()
         Dim Lines = ToString()
         WriteText(RevFile, Lines)
+        StoredChanged = Changed
     End Sub
 
     Public Property Str(Section As String, Name As String, Optional DefValue As String = "") As String
