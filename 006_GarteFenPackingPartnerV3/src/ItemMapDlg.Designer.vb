@@ -53,11 +53,11 @@ Partial Class ItemMapDlg
         Me.TableEx1.Controls.Add(Me.Label4, 4, 0)
         Me.TableEx1.Controls.Add(Me.cbChannel, 0, 1)
         Me.TableEx1.Controls.Add(Me.Label3, 3, 0)
-        Me.TableEx1.Controls.Add(Me.cbListId, 2, 1)
+        Me.TableEx1.Controls.Add(Me.cbListId, 3, 1)
         Me.TableEx1.Controls.Add(Me.Label2, 2, 0)
         Me.TableEx1.Controls.Add(Me.Label1, 1, 0)
-        Me.TableEx1.Controls.Add(Me.cbListSKU, 1, 1)
-        Me.TableEx1.Controls.Add(Me.cbSellerId, 0, 1)
+        Me.TableEx1.Controls.Add(Me.cbListSKU, 2, 1)
+        Me.TableEx1.Controls.Add(Me.cbSellerId, 1, 1)
         Me.TableEx1.Controls.Add(Me.LblText, 0, 0)
         Me.TableEx1.Controls.Add(Me.udDeduct, 4, 1)
         Me.TableEx1.Dock = System.Windows.Forms.DockStyle.Top
@@ -192,7 +192,7 @@ Partial Class ItemMapDlg
         Me.TableEx2.ColumnCount = 2
         Me.TableEx2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableEx2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
-        Me.TableEx2.Controls.Add(Me.btCancel, 0, 0)
+        Me.TableEx2.Controls.Add(Me.btCancel, 1, 0)
         Me.TableEx2.Controls.Add(Me.btSelect, 0, 0)
         Me.TableEx2.Location = New System.Drawing.Point(389, 76)
         Me.TableEx2.Margin = New System.Windows.Forms.Padding(0)
