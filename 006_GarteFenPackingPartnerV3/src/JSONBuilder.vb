@@ -63,7 +63,7 @@ Public Class JSONBuilder
         ElseIf TypeOf Value Is Char Then
             Return Value.ToString.QuoteD
         Else
-            Return Value
+            Return System.Convert.ToString(Value, System.Globalization.CultureInfo.InvariantCulture)
         End If
     End Function
 
