@@ -94,11 +94,12 @@ Partial Public Class LayoutFrm
         Dim CurFile As String = ""
 
         If RecentList.Contains(File) Then
-            'We don't need to modify the list at all. Just re-Queue everything up to the one selected.
-            Do
+            'Re-Queue every other entry in its current order, then put the one selected at the newest end.
+            For i As Integer = 1 To RecentList.Count
                 CurFile = RecentList.Dequeue()
-                RecentList.Enqueue(CurFile)
-            Loop Until CurFile = File
+                If CurFile <> File Then RecentList.Enqueue(CurFile)
+            Next
+            RecentList.Enqueue(File)
         Else
             RecentList.Enqueue(File)
             ' Reaching six entries here drops the oldest, so the list keeps the five most recent
