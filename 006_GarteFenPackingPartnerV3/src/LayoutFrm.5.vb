@@ -274,7 +274,7 @@ Partial Public Class LayoutFrm
             ' returns the enum default 0, which is Bdr1px.
             Select Case ActiveStyle().borderWidth
                 Case "1px" : Return BorderWidthEnum.Bdr1px
-                Case "0.5mm" : Return BorderWidthEnum.BdrHalf
+                Case "0.5mm", ".5mm" : Return BorderWidthEnum.BdrHalf
                 Case "1mm" : Return BorderWidthEnum.Bdr1mm
                 Case "2mm" : Return BorderWidthEnum.Bdr2mm
                 Case "3mm" : Return BorderWidthEnum.Bdr3mm
@@ -666,7 +666,7 @@ Partial Public Class LayoutFrm
     Public Sub ClearFormat()
         For Each el In SelectedFrames
             ' Remove any HTML within the innerText
-            el.innerHTML = el.innerText.Replace(vbCrLf, "<br>")
+            el.innerHTML = System.Net.WebUtility.HtmlEncode(el.innerText).Replace(vbCrLf, "<br>")
         Next
     End Sub
 
