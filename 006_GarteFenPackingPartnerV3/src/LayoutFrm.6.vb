@@ -175,10 +175,11 @@ Partial Public Class LayoutFrm : Inherits TabForm
     Dim El As IHTMLElement
     ' The paper's last child is kept and every repeat is inserted before Label, so the repeats
     ' never replace the editable label.
-    For Each El In Paper.children
-      If El Is Paper.LastChild Then Exit For
+    Do
+      El = Paper.children(0)
+      If El Is Nothing OrElse El Is Paper.LastChild Then Exit Do
       Paper.removeChild(El)
-    Next
+    Loop
 
     Dim ML = MarginLeft
     Dim MT = MarginTop
