@@ -291,7 +291,7 @@ Partial Public Class LayoutFrm
 		Get
 			If MSDoc.selection.type = "Control" Then
 				If IsActiveTable Then
-					Return CObj(ActiveTable).CurrentStyle
+					Return CObj(ActiveTable).style
 				Else
 					Return ActiveFrame.style
 				End If
