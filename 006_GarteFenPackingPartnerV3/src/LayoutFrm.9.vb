@@ -353,13 +353,15 @@ Partial Public Class LayoutFrm
     Private Sub SetTabOrder(Optional MoveFocus As Boolean = False)
         'Set frames tab index so first frame is the one at the top left of the page
         Dim Ordered As String() = {}
+        Dim Index As Integer = -1
         For Each Frame As IHTMLElement In dEdit.ChildElements
+            Index += 1
             If "DIVIMG".Contains(Frame.tagName) Then
-                ' Sort key is top (4 digits), left (4 digits), then the frame's 1-based count (3
-                ' digits), so a plain string sort orders frames by row, then column. For example,
-                ' the third frame at top 12, left 340 gives "00120340003". Negative offsets are
+                ' Sort key is top (4 digits), left (4 digits), then the frame's 0-based child index
+                ' (3 digits), so a plain string sort orders frames by row, then column. For example,
+                ' the child at index 2 at top 12, left 340 gives "00120340002". Negative offsets are
                 ' clamped to 0 to keep the fixed width.
-                Ordered.Add(String.Format("{0:0000}{1:0000}{2:000}", Math.Max(Frame.offsetTop, 0), Math.Max(Frame.offsetLeft, 0), Ordered.Length + 1))
+                Ordered.Add(String.Format("{0:0000}{1:0000}{2:000}", Math.Max(Frame.offsetTop, 0), Math.Max(Frame.offsetLeft, 0), Index))
             End If
         Next
         Array.Sort(Ordered)
@@ -367,8 +369,7 @@ Partial Public Class LayoutFrm
         'for Each int in sorted list
         For Each Item In Ordered
             J += 1
-            ' Characters 8 to 10 hold the count written into the key, which is used as the child
-            ' index.
+            ' Characters 8 to 10 hold the child index written into the key.
             Dim I = Val(Item.Substring(8, 3))
             dEdit.children(I).tabindex = J
         Next
