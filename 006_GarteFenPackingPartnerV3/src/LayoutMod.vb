@@ -156,7 +156,7 @@ Module LayoutMod
             .Discount = Int(Rnd() * 2)
             .Total = .SubTotal + .Carriage + .Charge - .Discount
             .TaxRate = 20
-            .TaxValue = Math.Round((.Total) - (.Total / ((1 / .TaxRate) * 100)), 2)
+            .TaxValue = Math.Round((.Total) - (.Total / (1 + .TaxRate / 100)), 2)
             .Currency = "GBP"
             Return Invoice
         End With
@@ -210,6 +210,7 @@ Module LayoutMod
     Private Function ExtractFields(Fields As HTMLDivElement, Images() As Image) As String
         Dim I As Integer = 0
         Dim Stamp As Long = Now.ToFileTime
+        Dim Removed As New List(Of IHTMLElement)
         For Each Elem As IHTMLElement In Fields.children
             If "BRIMGDIV".Contains(Elem.tagName) Then
                 If Elem.tagName = "IMG" AndAlso Elem.getAttribute("src", 0).StartsWith("file") Then
@@ -224,8 +225,11 @@ Module LayoutMod
                     WriteImage(Images, Elem.getAttribute("image", 0), I)
                 End If
             Else
-                RemoveNode(Elem, True)
+                Removed.Add(Elem)
             End If
+        Next
+        For Each Elem As IHTMLElement In Removed
+            RemoveNode(Elem, True)
         Next
         Return Fields.innerHTML
     End Function
@@ -243,6 +247,12 @@ Module LayoutMod
         If CompareMod.[Like](Field.innerText, "#* x *") Then
             For Each Code In SplitLines(Field.innerText)
                 SplitCode = Split(Code, " x ", 2)
+                If SplitCode.Length < 2 Then
+                    If Code.Trim > "" Then
+                        NewHTML &= "<span style=""font-family:" & Font & """>!" & Code.Trim.Replace(" ", "_").Replace("#", "") & "!</span><br>"
+                    End If
+                    Continue For
+                End If
                 ' The code is wrapped in "!" markers, spaces become underscores and "#" is removed
                 ' before setting the font.
                 NewHTML &= SplitCode(0) & " x <span style=""font-family:" & Font & """>!"
@@ -378,9 +388,9 @@ Module LayoutMod
     Friend Sub ReplaceBarcode(Field As IHTMLElement)
         ' A script handler returning True replaces the built-in rendering.
         If Not (ScriptEvents.Print_ReplaceBarcode(Field)) Then
-            ' Schemes beginning with "code" are drawn as images. Any other value is treated as a
-            ' barcode font name.
-            If GetStr(Field, "barcode").StartsWith("code") Then
+            ' Schemes beginning with "code", and PDF417, are drawn as images. Any other value is
+            ' treated as a barcode font name.
+            If GetStr(Field, "barcode").StartsWith("code") OrElse GetStr(Field, "barcode") = "PDF417" Then
                 GetImageBarcode(Field, False)
             Else
                 GetFontBarcode(Field)

@@ -202,6 +202,25 @@ Public Class LayoutTests
     End Using
   End Sub
 
+  ' Y2: a barcode font frame over an item list sets each line's code in the font, the quantity
+  ' before " x " left as text; a line without one is a code too (it once stopped the print).
+  <Fact>
+  Public Sub FontBarcodeFrameSetsEachCodeInTheFont()
+    Dim Style As New Mock(Of IHTMLStyle)
+    Style.SetupAllProperties()
+    Dim Frame As New Mock(Of IHTMLElement)
+    Frame.SetupAllProperties()
+    Frame.Setup(Function(f) f.getAttribute(It.IsAny(Of String), It.IsAny(Of Integer))).Returns(DBNull.Value)
+    Frame.Setup(Function(f) f.getAttribute("barcode", It.IsAny(Of Integer))).Returns("3 of 9 Wide")
+    Frame.Setup(Function(f) f.style).Returns(Style.Object)
+    Frame.Object.innerText = "2 x AB 1" & vbCrLf & "CD2"
+
+    LayoutMod.ReplaceBarcode(Frame.Object)
+
+    Assert.Equal("2 x <span style=""font-family:'3 of 9 Wide'"">!AB_1!</span><br>" &
+                 "<span style=""font-family:'3 of 9 Wide'"">!CD2!</span><br>", Frame.Object.innerHTML)
+  End Sub
+
   ' Y3: the product sales report totals each product's sales within the dates and currency
   ' asked for, from the weekly archive files.
   <Fact>
