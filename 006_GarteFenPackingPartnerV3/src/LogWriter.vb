@@ -13,7 +13,9 @@ Friend Class LogWriter
     Private WithEvents LogTimer As Timer
 
     Sub AddLogItem(Text As String)
-        LogQueue.Enqueue(LogText(Text))
+        SyncLock LogQueue
+            LogQueue.Enqueue(LogText(Text))
+        End SyncLock
     End Sub
 
     Private Sub AddLogMarker(Text As String)
@@ -44,6 +46,7 @@ Friend Class LogWriter
     End Sub
 
     Private Sub WriteLogQueue()
+        SyncLock LogQueue
         If LogQueue.Count Then
             With New StringBuilder
                 Do
@@ -55,6 +58,7 @@ Friend Class LogWriter
                 AppendText(File, .ToString)
             End With
         End If
+        End SyncLock
     End Sub
 
 End Class
