@@ -588,7 +588,7 @@ Partial Friend Class LookupDlg
                     ' Numbers are zero-padded so that text order follows numeric order. For
                     ' example, Package 3.5 becomes "00003.500", which sorts before 12.5 as
                     ' "00012.500".
-                    Case 6 : Order(Index) = Item.Weight.fKgs("0.000")
+                    Case 6 : Order(Index) = Item.Weight.ToString("00000.000")
                     Case 7 : Order(Index) = Item.Package.ToString("00000.000")
                     ' The "000000" format rounds to whole units, so 12.4 becomes "000012".
                     Case 8 : Order(Index) = Item.Width.ToString("000000")
