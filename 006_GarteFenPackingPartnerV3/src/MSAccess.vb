@@ -45,8 +45,8 @@ Public Class MSAccess
 
     Public Function OpenDB(ByVal Path As String, Optional ByVal Username As String = "Admin", Optional ByVal Password As String = "") As Boolean
         Try
-            ' Backslashes in the path are doubled before it is placed in the connection string.
-            Dim ConnectText = String.Format(ConnectString, Path.Replace("\", "\\"), Username, Password)
+            ' The path is placed in the connection string as given.
+            Dim ConnectText = String.Format(ConnectString, Path, Username, Password)
 
             Connection = New OdbcConnection(ConnectText)
             Connection.Open()
