@@ -65,8 +65,9 @@ Public Class MSAccessCls
           DR.Close()
           Return Vals
         Catch
-          ' The default structure has Headers and Rows set to Nothing, not to empty lists.
-          Return New ResultStruct
+          ' Read errors are passed on to the caller rather than returning a structure whose
+          ' Headers and Rows are Nothing.
+          Throw
         End Try
       End Using
     End Using
