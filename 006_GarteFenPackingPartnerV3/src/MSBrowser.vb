@@ -59,7 +59,9 @@ Friend Class MSBrowser
     End Sub
     Private Sub MSBrowser_MouseOver(e As HtmlElementEventArgs) Handles Me.MouseOver
         If e.ToElement.TagName = "IFRAME" Then
-            HTBody = e.ToElement.Document.Body
+            For Each Frame As HtmlWindow In e.ToElement.Document.Window.Frames
+                If Frame.WindowFrameElement = e.ToElement Then HTBody = Frame.Document.Body
+            Next
         Else
             HTBody = Document.Body
         End If
@@ -252,7 +254,9 @@ Friend Class MSBrowser
             SHWeb.ExecWB(63, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DONTPROMPTUSER, value, IntPtr.Zero)
         End Set
         Get
-            Return SHWeb.QueryStatusWB(SHDocVw.OLECMDID.OLECMDID_OPTICAL_ZOOM)
+            Dim Result As Object = Nothing
+            SHWeb.ExecWB(SHDocVw.OLECMDID.OLECMDID_OPTICAL_ZOOM, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DONTPROMPTUSER, Nothing, Result)
+            Return CInt(Result)
         End Get
     End Property
 End Class
