@@ -689,7 +689,7 @@ Public Module MSHTMLMod
 
 	<System.Runtime.CompilerServices.Extension()>
 	Public Function Visible(Row As HTMLTableRow) As Boolean
-		Return If(Row.style IsNot Nothing, Row.style.display > "", False)
+		Return If(Row.style IsNot Nothing, Row.style.display <> "none", False)
 	End Function
 	<System.Runtime.CompilerServices.Extension()>
 	Public Function Width(Rect As IHTMLRect) As Integer
