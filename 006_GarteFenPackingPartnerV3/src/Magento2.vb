@@ -244,6 +244,8 @@ Err:
     If CustomOptions IsNot Nothing Then
       For Each CustomOption In CustomOptions
         Dim Url As String = $"{Server}/rest/default/V1/products/{Item("sku")}/options/{CustomOption("option_id")}"
+        OAuth.Request = Url
+        Sender.Headers = {"Accept:application/json", $"Authorization:{OAuth.Authorization}"}
         Dim Response As String = Sender.GetData(Url)
         Dim FieldOptions As Dictionary(Of String, Object) = FromJson(Response)
         Dim Fields = FieldOptions("values")
