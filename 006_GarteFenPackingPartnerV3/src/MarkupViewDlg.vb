@@ -3,6 +3,7 @@ Imports System.Windows.Forms
 Public Class MarkupViewDlg
     Private Filters As New List(Of RecViewMod.FilterStruct)
     Private Lines As New List(Of String)
+    Private Filtering As Boolean
     Private Filename As String
 
     Public Property Folding As Boolean
@@ -126,7 +127,10 @@ Public Class MarkupViewDlg
                 Text = Text & s
             Next
         End If
+            ' The filtered text is not read back into Lines, so the next filter still has every block.
+            Filtering = True
             View.Text(ScintillaNET.Lexer.Null) = Text
+            Filtering = False
     End Sub
 
     Private Sub FindBox_TypingStopped() Handles TxtSearch.TypingStopped
@@ -140,6 +144,7 @@ Public Class MarkupViewDlg
     Private Sub GetFilterBlocks()
         Dim Block As String
 
+        Lines.Clear()
         Block = ""
         For Each l In View.Lines
             If l.Text > "" Then
@@ -153,6 +158,9 @@ Public Class MarkupViewDlg
                 End If
             End If
         Next
+        If Block > "" Then
+            Lines.Add( Block )
+        End If
     End Sub
 
     Private Sub LoadFile()
@@ -236,7 +244,7 @@ Public Class MarkupViewDlg
     End Sub
 
     Private Sub View_TextChanged(sender As Object, e As EventArgs) Handles View.TextChanged
-        if View.Lexer = ScintillaNET.Lexer.Verilog then
+        if View.Lexer = ScintillaNET.Lexer.Verilog AndAlso Not Filtering then
             GetFilterBlocks
         End if
     End Sub
