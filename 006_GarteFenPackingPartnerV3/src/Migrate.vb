@@ -33,6 +33,7 @@ Module Migrate
   End Function
 
   Friend Sub CheckPackageImport()
+    Dim Failed As Boolean = False
     On Error GoTo Handler
 
     If FileExists(ImportPath) Then
@@ -56,7 +57,13 @@ Module Migrate
 
           Using PkgStream As Stream = PkgPart.GetStream
             Data.Resize(CInt(PkgStream.Length - 1), False)
-            PkgStream.Read(Data, 0, Data.Length)
+            Dim Offset As Integer = 0
+            Dim BytesRead As Integer
+            Do While Offset < Data.Length
+              BytesRead = PkgStream.Read(Data, Offset, Data.Length - Offset)
+              If BytesRead = 0 Then Exit Do
+              Offset += BytesRead
+            Loop
             File.WriteAllBytes(FilePath, Data)
           End Using
 
@@ -68,6 +75,8 @@ Module Migrate
         SplashFixFinish()
       End Using
 
+      If Failed Then Exit Sub
+
       LocaliseImport(False)
       DeleteFile(ImportPath)
       Msg.Show("Migration package import complete.\nPlease setup Backup, Sync and Express on this PC", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
@@ -77,6 +86,7 @@ Module Migrate
 
 Handler:
     WriteError("")
+    Failed = True
     Resume Next
   End Sub
 
