@@ -54,6 +54,7 @@ Module MngDevices
         With Ren.WebDoc
             UserName = .activeElement.parentElement.parentElement.firstElementChild.textContent
             DVInput(.getElementById("name")).value = UserName
+            UserName = LoginKey(UserName)
             DVInput(.getElementById("pass")).value = ""
             DVInput(.getElementById("conf")).value = ""
             ShowUpdate(True)
@@ -132,7 +133,7 @@ Msg:
         Dim User As ClientApps.LoginStruct
         With Ren.WebDoc
             With DVTableRow(.activeElement.closest("tr"))
-                User.User = .cells(0).textContent
+                User.User = LoginKey(.cells(0).textContent)
                 User.Name = .cells(0).textContent
                 User.Hash = .cells(1).textContent
             End With
@@ -222,7 +223,7 @@ Msg:
         Script.Clear()
         Script.Append("<table><thead><th width=410>Name</th><th>Key</th><th class=bc width=80>Remove</th><th class=bc width=80>Edit</th></thead><tbody>")
         For Each Login As ClientApps.LoginStruct In Logins
-            Script.AppendFormat("<tr name=user><td>{0}</td><td>{1}</td><td class=bc><input type=checkbox id=remove {2}></td><td><input id=edit type=button value='Edit'></td><tr>", Login.Name, Login.Hash, If(Login.Remove, "checked", ""))
+            Script.AppendFormat("<tr name=user><td>{0}</td><td>{1}</td><td class=bc><input type=checkbox id=remove {2}></td><td><input id=edit type=button value='Edit'></td></tr>", Login.Name, Login.Hash, If(Login.Remove, "checked", ""))
         Next
         Script.Append("</tbody></table>")
         Ren.WebDoc.getElementById("users").innerHTML = Script.ToString()
@@ -268,6 +269,13 @@ Msg:
             ShowError("Error saving client logins")
         End If
     End Sub
+
+    Private Function LoginKey(Name As String) As String
+        For Each Login As ClientApps.LoginStruct In Logins
+            If Login.Name = Name Then Return Login.User
+        Next
+        Return Name
+    End Function
 
     Private Sub UpdateUser(User As ClientApps.LoginStruct)
         For i = 0 To Logins.Count - 1
