@@ -56,8 +56,8 @@ Friend Module AutoAction
     End Sub
     Friend Function HashCode(ByVal Items As AutoItemStruct()) As Integer
         For Each Item In Items
-            ' The Or-combination ignores item order. No items gives 0. Item hashes 1 and 2 give 3.
-            HashCode = HashCode Or Item.Value.GetHashCode
+            ' The rotate-and-Xor combination depends on item order. No items gives 0.
+            HashCode = ((HashCode << 5) Xor (HashCode >> 27)) Xor Item.Value.GetHashCode
         Next
     End Function
 
@@ -79,11 +79,11 @@ Friend Module AutoAction
                 For b = a To UBound(AutoLogins) - 1
                     AutoLogins(b) = AutoLogins(b + 1)
                 Next
+                ' After the shift, the last slot holds a duplicate, so the upper bound drops by one.
+                Resize(AutoLogins, UBound(AutoLogins) - 1, False)
                 Exit For
             End If
         Next
-        ' After the shift, the last slot holds a duplicate, so the upper bound drops by one.
-        Resize(AutoLogins, UBound(AutoLogins) - 1, False)
 
         WriteJSON(AutoLoginFile, AutoLogins)
     End Sub
