@@ -6,7 +6,7 @@ Module MyHermesAPILabel
   Private EndLabel As String = "https://api.myhermes.co.uk/api/labels/{bc}/?format=THERMAL"
 
   Friend Function CreateMyHermesLabel(ByRef Rec As RecordStruct) As Boolean
-    On Error Resume Next
+    On Error GoTo LabelFail
     Dim L() As String = Fmt.Carrierlines(Rec.Delivery.Address)
     Dim Post As New JSONBuilder
 
@@ -84,6 +84,9 @@ Module MyHermesAPILabel
         Return False
       End If
     End If
+LabelFail:
+    Rec.Carrier.LabelError = Err.Description
+    Return False
   End Function
 
   Friend Sub StartMyHermesLabels()
