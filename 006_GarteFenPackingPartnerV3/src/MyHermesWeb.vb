@@ -58,11 +58,11 @@ Friend Class MyHermesWeb
 					' Address parts 1 to 5 are written. Element 0 is not.
 					Address = Fmt.CarrierLines(rec.Delivery.Address)
 					C.AppendFormat("""{0}"",""{1}"",""{2}"",""{3}"",""{4}"",""{5}"",""{6}""," _
-						& "", Address(1), Address(2), Address(3), Address(4), Address(5), rec.Delivery.FirstName, rec.Delivery.LastName)
+						& "", CsvQuote(Address(1)), CsvQuote(Address(2)), CsvQuote(Address(3)), CsvQuote(Address(4)), CsvQuote(Address(5)), CsvQuote(rec.Delivery.FirstName), CsvQuote(rec.Delivery.LastName))
 					C.AppendFormat("""{0}"",""{1}"",""{2}"",""{3}""," _
 						& "", rec.Delivery.Email, If(rec.Carrier.FormatCode = "Postable", "p", rec.Carrier.Weight), rec.Carrier.Service, rec.Carrier.FormatName)
 					C.AppendFormat("""{0}"",""{1}"",""{2}"",""{3}"",""{4}"",""""," _
-						& """{5}""", ShipRef(rec), rec.Carrier.Account, rec.Invoice.Total, ShipPhone(rec.Delivery, False), MaxLength(ShipNote(rec.BuyerNotes1, ""), 255, False), rec.Carrier.FormatCode)
+						& """{5}""", ShipRef(rec), rec.Carrier.Account, rec.Invoice.Total, ShipPhone(rec.Delivery, False), CsvQuote(MaxLength(ShipNote(rec.BuyerNotes1, ""), 255, False)), rec.Carrier.FormatCode)
 					C.AppendLine()
 
 					Count += 1
@@ -70,6 +70,10 @@ Friend Class MyHermesWeb
 			End If
 		Next
 		If Count Then If ExportCarrierFile(CE, C, False) Then Return Count
+	End Function
+
+	Private Shared Function CsvQuote(Value As Object) As String
+		Return Convert.ToString(Value).Replace("""", """""")
 	End Function
 
 	Friend Function Filename() As String Implements CarrierMod.ICarrier.Filename
