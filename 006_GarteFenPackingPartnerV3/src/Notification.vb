@@ -97,10 +97,10 @@ Public Module NotificationMod
             Ini.Str("System", Code, "") = Href
 
             AddNotifyItem(Code, Text, String.Format("<a href='{0}' id=View>{1}</a><br>{2}",
-                                                    Item.GetAttribute("href"), Item.InnerText.Trim, Note), 3, AddressOf RecentClicked)
+                                                    Item.GetAttribute("href"), Item.InnerText.Trim, Note), 3, RecentHandler(Code))
           Else
             AddNotifyItem(Code, Text, String.Format("<a href='{0}' id=View>{1}</a><br>{2}",
-                                                    Item.GetAttribute("href"), Item.InnerText.Trim, Note), 0, AddressOf RecentClicked)
+                                                    Item.GetAttribute("href"), Item.InnerText.Trim, Note), 0, RecentHandler(Code))
           End If
         End If
       Next
@@ -126,8 +126,14 @@ Handler:
     End If
 
     Ini.Str("System", "RecentView", "") = Ini.Str("System", "RecentPost", "")
-    RemoveNotifyFlag("Recent")
   End Sub
+
+  Private Function RecentHandler(ByVal Name As String) As EventHandler
+    Return Sub(Sender As Object, e As EventArgs)
+             RecentClicked(Sender, DirectCast(e, NotifyEventArgs))
+             RemoveNotifyFlag(Name)
+           End Sub
+  End Function
 
   Public Sub RemoveNotifyFlag(ByVal Name As String)
     Dim Cnt As Integer
