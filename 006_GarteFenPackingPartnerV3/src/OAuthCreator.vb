@@ -49,7 +49,7 @@ Public Class OAuthCreator
             ' happens before oauth_signature is added, so the signature is never part of its own
             ' input.
             SignList.AddRange(AuthList)
-            SignList.Sort()
+            SignList.Sort(StringComparer.Ordinal)
 
             ' The base string is the method, then the encoded path, then the encoded parameter
             ' string, joined by "&".
