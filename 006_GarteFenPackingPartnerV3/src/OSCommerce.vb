@@ -485,8 +485,8 @@ Friend Class OSCommerce2 : Implements FXChannel
                 Next
 
                 ' "Order Total:" sets Total and Currency. A label starting with "Discount"
-                ' sets the discount amount and its name. Every other row, the sub-total row
-                ' included, sets Carriage and ShipMethod, and the last one read wins.
+                ' sets the discount amount and its name. The sub-total row is skipped. Every
+                ' other row sets Carriage and ShipMethod, and the last one read wins.
                 For Each tr In XPathAll(Sender.Document, "//td[starts-with(text(),'Sub-Total:')]/../../tr")
 
                     Dim text = XPath(tr, "td[1]").TextContent.TrimEnd
@@ -495,6 +495,8 @@ Friend Class OSCommerce2 : Implements FXChannel
 
                         GetTotal(XPath(tr, "td[2]").TextContent,
                             .Total, .Currency)
+
+                    ElseIf text.StartsWith("Sub-Total:") Then
 
                     ElseIf text.StartsWith("Discount") Then
 
