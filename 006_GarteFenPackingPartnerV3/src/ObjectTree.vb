@@ -141,7 +141,7 @@ Class ObjectTree : Inherits TreeView
 
     Private Sub ObjectTree_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles Me.NodeMouseDoubleClick
         If e.Node.Tag Is Nothing Then Exit Sub
-        Dim Handled As Integer = DemandLabel.FailedLabels
+        Dim Handled As Boolean = False
         RaiseEvent NodeDoubleClick(e.Node.Tag, Handled)
         If Handled = True Then Exit Sub
         ' Children are loaded once; a node that already has children is not listed again.
