@@ -263,9 +263,7 @@ L1:
     End Sub
 
     Public Sub UpdateStart(Despatch As DespatchCls) Implements DVChannel.UpdateStart
-        Dim Section As String = Credentials.SectionName("OnBuyAPI", Despatch.SellerId)
-
-        If CheckCredentials(Section, True) Then
+        If CheckCredentials(Despatch.SellerId) Then
             Despatch.Type = DVManual.TypeEnum.API
             Despatch.Headers = {$"Authorization: {AuthKey}", "Content-Type: application/json"}
         Else
