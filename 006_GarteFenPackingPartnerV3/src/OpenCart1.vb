@@ -172,7 +172,7 @@ Friend Class OpenCart1
           Sender.Record.ShipMethod = XPath(Table, "tbody[@id='totals'][2]/tr/td").TextContent.TrimAll
           .Carriage = XPath(Table, "tbody[@id='totals'][2]/tr/td[2]").TextContent.ToCur
           ' Total and Currency both come from the Total cell text.
-          GetTotal(CellAfter(Table, "Total"), .Total, .Currency)
+          GetTotal(XPath(Table, "descendant::td[starts-with(normalize-space(text()),'Total:')]/following-sibling::td").TextContent.TrimAll, .Total, .Currency)
           .TaxRate = VAT.StdRate
         End With
       End If
