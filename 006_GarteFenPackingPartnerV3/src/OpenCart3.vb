@@ -325,6 +325,9 @@ Local_Error:
             Sender.NavState = DVManual.StateEnum.Confirmed : Exit Sub
         End If
         SelectByText(Sta, Sender.Update.ChangeTo)
+        If Sta.SelectedItem.text <> Sender.Update.ChangeTo Then
+            Sender.NavState = DVManual.StateEnum.Failed : Exit Sub
+        End If
         If Sender.Update.Carrier.TrackNo > "" Then
             Sender.document.QueryXPath("//textarea[@id='input-comment']").textContent = $"Tracking ID: {Sender.Update.Carrier.TrackNo}"
         End If
@@ -336,7 +339,7 @@ Local_Error:
         Sender.NavState = DVManual.StateEnum.Timer
         Exit Sub
 Local_Error:
-        WriteError("") : Resume Next
+        WriteError("") : Sender.NavState = DVManual.StateEnum.Failed
 
     End Sub
 
