@@ -88,7 +88,7 @@ Class OptionLayout : Inherits TableLayoutPanel
             Case "NumericUpDown"
                 Ctl.BorderStyle = BorderStyle.None
                 Padding = New Padding(5, 8, 5, 5)
-            Case "ListBox", "Treeview", "ListView"
+            Case "ListBox", "TreeView", "ListView"
                 Ctl.BorderStyle = BorderStyle.None
             Case "OptionCheckBox", "CheckBox"
                 Padding = New Padding(3, 2, 4, 2)
