@@ -15,8 +15,9 @@ Class OptionTabControl : Inherits TabControl
         ' Listen for operating system messages
         MyBase.WndProc(m)
         If Me.DesignMode = False And m.Msg = &HF Then ' WM_PAINT
-            Dim g = Me.CreateGraphics
-            g.Clear(Color.WhiteSmoke)
+            Using g = Me.CreateGraphics
+                g.Clear(Color.WhiteSmoke)
+            End Using
         End If
 
     End Sub
