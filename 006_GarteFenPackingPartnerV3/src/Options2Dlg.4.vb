@@ -157,7 +157,8 @@ Partial Friend Class Options2Dlg
                 ' starts with it.
                 If Vals2 > "" Then
                     For Each Val As String In Split(Vals2, "|")
-                        Lb.SetItemChecked(Lb.FindString(Val), True)
+                        Dim Found As Integer = Lb.FindString(Val)
+                        If Found >= 0 Then Lb.SetItemChecked(Found, True)
                     Next
                 End If
             ElseIf TypeOf Ctl Is ListBox Then
@@ -349,7 +350,7 @@ Partial Friend Class Options2Dlg
     Private Sub TxtVATNo_TextChanged(sender As Object, e As EventArgs) Handles TxtVATNo.TextChanged
         ' Only typing by the user rewrites the list. When the text is set by code, the box is not
         ' focused and the list stays untouched.
-        If TxtVATNo.Focused Then
+        If TxtVATNo.Focused AndAlso LstVATNos.SelectedIndex >= 0 Then
             Dim ISO As String = LstVATNos.Text.Split(":"c)(0).Trim
             Dim idx As Integer = LstVATNos.SelectedIndex
             ' The entry is removed and reinserted at the same index so the list order and the
