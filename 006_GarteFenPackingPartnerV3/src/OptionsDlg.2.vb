@@ -119,7 +119,7 @@ Partial Friend Class OptionsDlg
 
     Private Sub btEditQueue_Click(sender As Object, e As EventArgs) Handles btEditQueue.Click, Email_Schedule.DoubleClick
         On Error Resume Next
-        If Email_Schedule.Items.Count = 0 Then Return
+        If Email_Schedule.SelectedIndex < 0 Then Return
         Dim S As String = Email_Schedule.SelectedItem
         Using dlg As New ScheduleDlg
             dlg.Schedule = S
@@ -318,7 +318,7 @@ Partial Friend Class OptionsDlg
         Dim path As String = String.Format("{0}invoice.pdf", TempFolder)
         CreatePDFInvoice(DummyRecord(), path)
         pbPreview.Image = PDFImage(path)
-        btOpenPDF.Enabled = True
+        btOpenPDF.Enabled = (Err.Number = 0)
         Cursor.Current = Cursors.Default
     End Sub
 
