@@ -150,7 +150,7 @@ Partial Friend Class OptionsDlg : Inherits GarteFen.HelpViewer.HForm
 
 		If TypeOf Ctl Is TextBox Then
 			Value = Ctl.Text
-		ElseIf TypeOf Ctl Is CheckBox Then
+		ElseIf TypeOf Ctl Is CheckBox OrElse TypeOf Ctl Is RadioButton Then
 			Value = Ctl.Checked
 		ElseIf TypeOf Ctl Is ComboBox Then
 			Value = Ctl.SelectedIndex
@@ -511,11 +511,15 @@ Partial Friend Class OptionsDlg : Inherits GarteFen.HelpViewer.HForm
 
 			ElseIf TypeOf Ctl Is CheckedListBox Then
 				With CType(Ctl, CheckedListBox)
+					For iItem As Integer = 0 To .Items.Count - 1
+						.SetItemChecked(iItem, False)
+					Next
 					Value = Ini.Str(Part(0), Part(1), Ctl.Tag)
 					If Value > "" Then
 						Values = Split(Value, "|")
 						For Each Item As String In Values
-							.SetItemChecked(.FindString(Item), True)
+							Dim iFound As Integer = .FindStringExact(Item)
+							If iFound >= 0 Then .SetItemChecked(iFound, True)
 						Next
 					End If
 				End With
