@@ -22,6 +22,7 @@ Public Class OrderFrm
             OrderRecs(i).Index = i
         Next
 
+        Order.Index = 0
         SaveOrder(Order, 0)
         ChangeViewMenu(ViewModeEnum.Ready)
     End Sub
@@ -655,6 +656,7 @@ Public Class OrderFrm
             If Err Then
                 If ShowErrorDialog(tr.Records, "Manual order issues") = DialogResult.Cancel Then
                     FinishConversions()
+                    Me.Enabled = True
                     Exit Sub
                 End If
             End If
