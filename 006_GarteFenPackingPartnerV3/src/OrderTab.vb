@@ -383,7 +383,7 @@ Public Class OrderTab
                 End If
             Next
 
-            If Index > -1 Then ExtensionMod.Resize(OrderRecs, Index, False)
+            ExtensionMod.Resize(OrderRecs, Index, False)
         End If
     End Sub
 
@@ -616,6 +616,7 @@ Public Class OrderTab
                 ' on.
                 If ShowErrorDialog(Deliv.Records, "Manual order issues") = DialogResult.Cancel Then
                     FinishConversions()
+                    Enabled = True
                     Exit Sub
                 End If
             End If
