@@ -31,12 +31,12 @@ Module OrdersMod
             ' than the sale date.
             If Order.Status.TrailDate.IsBlank Then
                 If Order.SaleDate < Order.EditDate Then
-                    Return "Edited" & Format(Order.EditDate, " dd-MMM hh:mm")
+                    Return "Edited" & Format(Order.EditDate, " dd-MMM HH:mm")
                 Else
-                    Return StatusName(Order.Status.TrailState) & Format(Order.EditDate, " dd-MMM hh:mm")
+                    Return StatusName(Order.Status.TrailState) & Format(Order.EditDate, " dd-MMM HH:mm")
                 End If
             Else
-                Return StatusName(Order.Status.TrailState) & Format(Order.Status.TrailDate, " dd-MMM hh:mm")
+                Return StatusName(Order.Status.TrailState) & Format(Order.Status.TrailDate, " dd-MMM HH:mm")
             End If
 
         End Function
