@@ -37,15 +37,20 @@ Public Module PDFImageMod
                 ' RenderDPI.
                 bmp = New Bitmap(Rect.Width, Rect.Height)
                 Using gr As Graphics = Graphics.FromImage(bmp)
+                    Dim hdc As IntPtr = IntPtr.Zero
                     Try
                         PDF.RenderPage(IntPtr.Zero)
-                        PDF.DrawPageHDC(gr.GetHdc)
+                        hdc = gr.GetHdc
+                        PDF.DrawPageHDC(hdc)
                     Catch ex As Exception
                         WriteCatch(ex, Page)
+                        If hdc <> IntPtr.Zero Then gr.ReleaseHdc(hdc)
+                        hdc = IntPtr.Zero
+                        bmp.Dispose()
                         Return Nothing
                     End Try
                     ' The device context must be released before Using disposes the Graphics.
-                    gr.ReleaseHdc()
+                    gr.ReleaseHdc(hdc)
                     Return bmp
                 End Using
             Else
