@@ -12,8 +12,8 @@ Module Passport
 
     Public Sub CreatePassportLabel(ByRef Rec As RecordMod.RecordStruct)
 
-        ' A failing statement is logged by WriteError, and Resume Next continues at the following
-        ' line, so later steps can run on partial data.
+        ' A failing statement is logged by WriteError and reported through LabelError, and no
+        ' later step runs.
         On Error GoTo ErrorHandler
 
         ' Token stays empty until StartPassportLabels reads it, and then no request is sent.
@@ -156,6 +156,9 @@ Module Passport
 
                         Rec.Carrier.TrackNo = TrackId
 
+                    Else
+                        Rec.Carrier.Label = ""
+                        Rec.Carrier.LabelError = "Unable to save label file"
                     End If
 
                 Else
@@ -179,7 +182,8 @@ ErrorHandler:
 
         WriteError()
 
-        Resume Next
+        Rec.Carrier.LabelError = Err.Description
+        If Rec.Carrier.LabelError = "" Then Rec.Carrier.LabelError = "Unable to create label"
 
     End Sub
 
