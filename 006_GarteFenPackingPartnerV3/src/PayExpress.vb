@@ -83,7 +83,9 @@ Friend Module PayExpress
     Ren.Navigate("login.html")
 
     ' Any result but OK falls through and returns False, the default.
-    If Ren.ShowDialog = DialogResult.OK Then
+    Dim Result = Ren.ShowDialog
+    Ren.Dispose()
+    If Result = DialogResult.OK Then
       NonModal.ShowSettingsAfterSubscribe()
       Return True
     End If
