@@ -152,7 +152,7 @@ Err_Handler:
 
     Public Sub GetLastPage(Collect As CollectCls, Web As DVBrowser) Implements DVChannel.GetLastPage
         ' This is the last page when the list item holding the next arrow has the disabled class.
-        Collect.LastPage = Web.document.QueryXPath("//i[@class='icon-angle-right']/../..[@class='disabled']") IsNot Nothing
+        Collect.LastPage = Web.document.QueryXPath("//i[@class='icon-angle-right']/../parent::*[@class='disabled']") IsNot Nothing
     End Sub
 
     Public Sub GetSales(Sales As SaleDataCls, Web As DVBrowser) Implements DVChannel.GetSales
