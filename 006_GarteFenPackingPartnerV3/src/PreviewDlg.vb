@@ -151,7 +151,9 @@ Public Class PreviewDlg
                 wbView.Navigate(wbView.Url)
             Case Keys.F6
 
-                Dim src As String = ActiveFrame.GetAttribute("src")
+                Dim frame As HtmlElement = ActiveFrame
+                If frame Is Nothing Then Exit Sub
+                Dim src As String = frame.GetAttribute("src")
                 ShowHTMLSourceView(ReadText(FileMod.PrintFolder & src))
         End Select
     End Sub
