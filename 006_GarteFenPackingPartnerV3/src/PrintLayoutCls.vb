@@ -588,7 +588,7 @@ ErrorHandler:
         ' is added.
         Dim NewCount As Decimal = ItemCount(Invoice.Items)
         Dim NewWeight As Decimal = Invoice.Weight
-        Dim NewAmount As Decimal = Invoice.Total
+        Dim NewAmount As Decimal = Invoice.SubTotal * ItemDisc
 
         For Each Pair In Items
             Titles &= $"{Pair.Value.Count} x {Pair.Key}<br>"
@@ -640,7 +640,8 @@ ErrorHandler:
                                     .Replace("{top}", 0) _
                                     .Replace("{src}", ToUrl(Url)) _
                                     .Replace("{sig}", "") _
-                                    .Replace("{name}", "")
+                                    .Replace("{name}", "") _
+                                    .Replace("{title}", "")
 
             Else
                 ' The offset grows with the number of document lines, e.g. 20 lines gives 6.9.
@@ -932,7 +933,8 @@ ErrorHandler:
 
     Private Sub ShowTotals(ByVal Tbl As mshtml.HTMLTable, ByVal Complete As Boolean)
 
-        For Each TotalRow As HTMLTableRow In Tbl.tFoot.rows
+        For RowIndex As Integer = Tbl.tFoot.rows.length - 1 To 0 Step -1
+            Dim TotalRow As HTMLTableRow = CType(Tbl.tFoot.rows.item(RowIndex), HTMLTableRow)
 
             If TotalRow.id = "spacer" Then
                 ' do nothing

@@ -164,6 +164,18 @@ Public Class LayoutTests
     End Try
   End Sub
 
+  ' Y2: a CN22 names the first five items; the rest are "Other Items", valued at what is left of
+  ' the declared (discounted) item value, shipping not counted.
+  <Fact>
+  Public Sub CustomsOtherItemsTakeTheRestOfTheDeclaredValue()
+    Dim Rec = Sale("S200", Today, "GBP", Item("A", 1, 10D), Item("B", 1, 10D), Item("C", 1, 10D), Item("D", 1, 10D), Item("E", 1, 10D), Item("F", 1, 10D))
+    Rec.Invoice.Total += 3.5D
+    Dim Args As Object() = {Rec.Invoice, False, 0D, 1D, "", "", ""}
+    GetType(PrintLayoutCls).GetMethod("GetCNItems", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(New PrintLayoutCls, Args)
+    Assert.EndsWith("1 x Other Items", CStr(Args(4)))
+    Assert.EndsWith("<br>" & fDec2(10D), CStr(Args(6)))
+  End Sub
+
   ' Y2: a barcode frame becomes a background image of the frame's text, drawn at twice the
   ' frame's size into the temp folder; a 1D code stretches over the frame with autofit, a 2D code
   ' is always shown whole.
