@@ -81,7 +81,7 @@ Public Class PrintListCls
                      ".ito{font-weight:bold}" &
                      ".ivo{color:darkred}" &
                      "</style></head>" &
-                     "<body style='style='pointer-events:none;{margin}'><div id=frame>" &
+                     "<body style='pointer-events:none;{margin}'><div id=frame>" &
                      "<div id=title style='text-align:center;font-weight:bold'>{title}</div>").Replace("{font}", ListFont))
 
         s.AppendLine("<table id=table style=width: 100%;background-color:white><!--ROWS-->")
@@ -135,7 +135,7 @@ Public Class PrintListCls
                      ".ito{font-weight:bold}" &
                      ".ivo{color:darkred}" &
                      "</style></head>" &
-                     "<body style='style='pointer-events:none;{margin}'><div id=frame>" &
+                     "<body style='pointer-events:none;{margin}'><div id=frame>" &
                      "<div id=title style='text-align:center;font-weight:bold'>{title}</div>").Replace("{font}", ListFont))
 
         DList.AppendLine("<table id=table style='background-color:white'><!--ROWS-->")
@@ -364,7 +364,7 @@ Public Class PrintListCls
                 Case "Quantity"
                     Items(i).SortText = Format(Items(i).Quantity, "f6").PadLeft(13, "0"c)
                 Case "Value"
-                    Items(i).SortText = Items(i).Total
+                    Items(i).SortText = Format(Items(i).Total, "f6").PadLeft(13, "0"c)
                 Case "Script"
                     Items(i).SortText = Print_SortPickingRow(Items(i))
             End Select
@@ -389,7 +389,7 @@ Public Class PrintListCls
                      ".ito{font-weight:bold}" &
                      ".ivo{color:darkred}" &
                      "</style></head>" &
-                     "<body style='style='pointer-events:none;{margin}'><div id=frame>" &
+                     "<body style='pointer-events:none;{margin}'><div id=frame>" &
                      "<div id=title style='text-align:center;font-weight:bold'>{title}</div>").Replace("{font}", ListFont))
 
         DList.AppendLine("<table id=table style='background-color:white'><!--ROWS-->")
@@ -480,7 +480,7 @@ Public Class PrintListCls
                      ".ito{font-weight:bold}" &
                      ".ivo{color:darkred}" &
                      "</style></head>" &
-                     "<body style='style='pointer-events:none;{margin}'><div id=frame>" &
+                     "<body style='pointer-events:none;{margin}'><div id=frame>" &
                      "<div id=title style='text-align:center;font-weight:bold'>{title}</div>").Replace("{font}", ListFont))
 
         DList.Append("<table style='border-collapse:collapse;margin-bottom:5pt'>" &
@@ -585,7 +585,7 @@ Public Class PrintListCls
         Dim PageBody As New StringBuilder 'content for next page
         Dim RowsReplaced As Boolean = False
 
-        For Each Section As HTMLTableSection In Table.children
+        For Each Section As HTMLTableSection In CType(Table.children, IEnumerable).Cast(Of Object)().ToList()
             'remove previously printed rows
             If Section.style.display = "" Then
                 Section.removeNode(True)
