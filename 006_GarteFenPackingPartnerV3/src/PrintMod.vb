@@ -107,7 +107,7 @@ Public Module PrintMod
               ".ivo{color:darkred}" & _
              "</style>" & _
              "</head>" & _
-             "<body style='style='pointer-events:none;{margin}'>" & _
+             "<body style='pointer-events:none;{margin}'>" & _
              "<div id=frame>" & _
              "<div id=title style='text-align:center;font-weight:bold'>{title}</div>"
 
@@ -338,11 +338,15 @@ Public Module PrintMod
         Dim pageFields As String = ""
         ' Each element with id "pagefield" is copied out and removed, so it ends up only in the
         ' pagefields div added below.
+        Dim PageNodes As New System.Collections.Generic.List(Of IHTMLElement)
         For Each e As IHTMLElement In Doc.getElementById("fields").children
             If e.id = "pagefield" Then
                 pageFields &= e.outerHTML
-                RemoveNode(e, True)
+                PageNodes.Add(e)
             End If
+        Next
+        For Each e As IHTMLElement In PageNodes
+            RemoveNode(e, True)
         Next
         Dim Field As IHTMLElement = Doc.getElementById("label")
         ' The new div takes the #label element's top and left style strings as they stand, so page
