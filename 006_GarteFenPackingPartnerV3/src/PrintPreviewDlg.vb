@@ -112,7 +112,10 @@ Partial Friend Class PrintPreviewDlg
     End Sub
     Private Sub ShowPageNumber()
         ' The total shown is PrgPages.Maximum, so it must equal the page count.
-        lbPage.Text = "page " & ActiveFrame.Id & " of " & PrgPages.Maximum
+        Dim Frame As HtmlElement = ActiveFrame
+        If Frame Is Nothing AndAlso Iframes IsNot Nothing AndAlso Iframes.Count > 0 Then Frame = Iframes(Iframes.Count - 1)
+        If Frame Is Nothing Then Return
+        lbPage.Text = "page " & Frame.Id & " of " & PrgPages.Maximum
     End Sub
     Private Sub tBar_Resize(sender As Object, e As EventArgs) Handles tStrip.Resize
         ' This spacer's width is half of what is left after 300 pixels for the other items, which
