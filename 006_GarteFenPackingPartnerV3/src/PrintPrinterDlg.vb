@@ -25,6 +25,11 @@ Friend Class PrintPrinterDlg
     ' Polling the print queue after a fixed interval
     Private WithEvents PrintTimer As New Timer
 
+    ' Releases the global memory handles returned by PrinterSettings
+    <DllImport("kernel32.dll")>
+    Private Shared Function GlobalFree(hMem As IntPtr) As IntPtr
+    End Function
+
     ''' <summary>
     ''' This only sets a flag; the dialog closes when PrintComplete reports the cancel.
     ''' </summary>
@@ -69,6 +74,11 @@ Friend Class PrintPrinterDlg
 
                        ' Tidy up IE background settings
                        .ResetIEPrint()
+                       ' Mono's PrinterSettings gives no handles, so kernel32 is called only for real ones.
+                       If .PrintObj.DevMode <> IntPtr.Zero Then GlobalFree(.PrintObj.DevMode)
+                       If .PrintObj.DevNames <> IntPtr.Zero Then GlobalFree(.PrintObj.DevNames)
+                       .PrintObj.DevMode = IntPtr.Zero
+                       .PrintObj.DevNames = IntPtr.Zero
                    End With
                End Sub)
 
@@ -112,6 +122,17 @@ Friend Class PrintPrinterDlg
         ' Stopping the timer prevents a tick from reading the queue or the bar after the form
         ' closes.
         PrintTimer.Stop()
+        If PrintQueue IsNot Nothing Then
+            PrintQueue.Dispose()
+            PrintQueue = Nothing
+        End If
+
+    End Sub
+
+    Private Sub PrintPrinterDlg_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+
+        PrintServer.Dispose()
+        PrintWeb.Dispose()
 
     End Sub
 
@@ -159,10 +180,23 @@ L0:
 
     Private Sub PrintPrinterDlg_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
 
+        If PrintWeb.ReadyState <> WebBrowserReadyState.Complete OrElse PrintWeb.Document Is Nothing Then
+            ' Wait until the browser has loaded its document
+            AddHandler PrintWeb.DocumentCompleted, AddressOf PrintWeb_DocumentCompleted
+            Exit Sub
+        End If
+
         ' Start the print hook job
         Me.CommandTarget.Exec(Interop.CGID_MSHTML, 27, 2, TemplateFile(), Nothing)
         ' The timer starts after the print command is issued and then polls every 500 ms.
         PrintTimer.Start()
+
+    End Sub
+
+    Private Sub PrintWeb_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs)
+
+        RemoveHandler PrintWeb.DocumentCompleted, AddressOf PrintWeb_DocumentCompleted
+        PrintPrinterDlg_Shown(Me, EventArgs.Empty)
 
     End Sub
 
@@ -179,13 +213,18 @@ L0:
 
         Dim pjListX As PrintSystemJobInfo
 
-        For Each pjListX In PrintQueue.GetPrintJobInfoCollection
-            ' Only the first queued job with this document name is reported.
-            If pjListX.Name = "Packing Partner" Then
-                SetProgValue(pjListX.NumberOfPagesPrinted)
-                Exit For
-            End If
-        Next
+        Using jobs As PrintJobInfoCollection = PrintQueue.GetPrintJobInfoCollection
+            For Each pjListX In jobs
+                ' Only the first queued job with this document name is reported.
+                If pjListX.Name = "Packing Partner" Then
+                    SetProgValue(pjListX.NumberOfPagesPrinted)
+                    Exit For
+                End If
+            Next
+            For Each pjListX In jobs
+                pjListX.Dispose()
+            Next
+        End Using
 
     End Sub
 
@@ -200,6 +239,7 @@ L0:
 
         ' Print with background enabled
         IEBackground = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup\", "Print_Background", "no")
+        If IEBackground Is Nothing Then IEBackground = "no"
         Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup\", "Print_Background", "yes")
 
     End Sub

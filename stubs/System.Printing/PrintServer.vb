@@ -42,7 +42,7 @@ Public Class PrintQueue
 End Class
 
 Public Class PrintJobInfoCollection
-    Implements IEnumerable(Of PrintSystemJobInfo)
+    Implements IEnumerable(Of PrintSystemJobInfo), IDisposable
 
     Private ReadOnly Jobs As New List(Of PrintSystemJobInfo)
 
@@ -54,14 +54,21 @@ Public Class PrintJobInfoCollection
         Return Jobs.GetEnumerator
     End Function
 
+    Public Sub Dispose() Implements IDisposable.Dispose
+    End Sub
+
 End Class
 
 Public Class PrintSystemJobInfo
+    Implements IDisposable
 
     Private Sub New()
     End Sub
 
     Public ReadOnly Property Name As String
     Public ReadOnly Property NumberOfPagesPrinted As Integer
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+    End Sub
 
 End Class
