@@ -71,9 +71,13 @@ Public Class PrintReportCls
         On Error Resume Next
 
         Inserted = False
+        Dim Rows As New Collections.Generic.List(Of HTMLTableRow)
+        For Each Item As HTMLTableRow In TBody.rows
+            Rows.Add(Item)
+        Next
         ' Visible rows were printed on the previous page and are removed before measuring. Hidden
         ' rows are added until one no longer fits, and that row starts the next page.
-        For Each Row As HTMLTableRow In TBody.rows
+        For Each Row As HTMLTableRow In Rows
             If CType(Row, DispHTMLTableRow).style.display = "" Then
                 CType(Row, DispHTMLTableRow).removeNode(True)
             ElseIf ShowRow(Row) Then
