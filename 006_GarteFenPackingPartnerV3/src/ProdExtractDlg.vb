@@ -55,7 +55,7 @@ Friend Class ProdExtractDlg
                     If Item.Image > "" Then .Image = Item.Image
                 End If
             End With
-            LblCaption.Text = String.Format("Found {0} new items", Index - Length)
+            LblCaption.Text = String.Format("Found {0} new items", Lookup.Length - Length)
         End If
     End Sub
     Private Sub AddProduct(Item As ItemStruct)
