@@ -63,6 +63,7 @@ Friend Class ProductDlg
             pid.Length = Products.Length
             If pid.ShowImport = Windows.Forms.DialogResult.OK Then
                 Products = pid.Products.Clone
+                SortCol = 0
                 DisplayProducts(1)
             End If
         End Using
@@ -79,6 +80,7 @@ Friend Class ProductDlg
             ped.Length = Products.Length
             If ped.ShowDialog = DialogResult.OK Then
                 Products = ped.Products.Clone
+                SortCol = 0
                 DisplayProducts(1)
             End If
         End Using
@@ -323,9 +325,9 @@ Friend Class ProductDlg
 
     Private Sub tView_ValueChanged(Index As Integer, Column As Integer, Value As String) Handles tView.ValueChanged
         ChangeValue(Products(Working(Index)), Column, Value)
-        If Column = 14 Then
+        If Column = 12 Then
             With Products(Working(Index))
-                PrevSibling(tView.ActiveCell.parentElement, 13).outerHTML = ItemTitleCell(.Title, .Image)
+                PrevSibling(tView.ActiveCell.parentElement, 11).outerHTML = ItemTitleCell(.Title, .Image)
             End With
         End If
     End Sub
@@ -355,7 +357,7 @@ Friend Class ProductDlg
                     Case 5 : Order(i) = Format(Prod.SaleValue, "00000.000")
                     Case 6 : Order(i) = Format(Prod.TaxRate, "00")
                     Case 7 : Order(i) = Format(Prod.Weight, "000.000")
-                    Case 8 : Order(i) = Format(Prod.Package, "0.000")
+                    Case 8 : Order(i) = Format(Prod.Package, "000.000")
                     Case 9 : Order(i) = Format(Prod.Width, "000")
                     Case 10 : Order(i) = Format(Prod.Depth, "000")
                     Case 11 : Order(i) = Format(Prod.Height, "000")
