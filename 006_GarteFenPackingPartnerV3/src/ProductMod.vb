@@ -53,6 +53,7 @@ Public Module ProductMod
     End Structure
 
     Friend ProductData As ProductStruct() = New ProductStruct() {}
+    Private ReadOnly SaveLock As New Object
     ''' <summary>
     ''' Built once when the module is first used; later changes to ProductFolder are not picked up.
     ''' </summary>
@@ -124,11 +125,14 @@ Public Module ProductMod
 
         ' An empty catalogue deletes the file instead of writing it, so the next load starts from
         ' the empty array.
-        If ProductData.Length Then
-            WriteSerial(ProductFile, ProductData)
-        Else
-            DeleteFile(ProductFile)
-        End If
+        SyncLock SaveLock
+            Dim Data As ProductStruct() = ProductData
+            If Data.Length Then
+                WriteSerial(ProductFile, Data)
+            Else
+                DeleteFile(ProductFile)
+            End If
+        End SyncLock
 
     End Sub
 
