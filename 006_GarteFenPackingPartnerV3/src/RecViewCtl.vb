@@ -153,7 +153,7 @@ Friend Class RecViewCtl
 
   Private Sub HTBody_MouseDown(sender As Object, e As HtmlElementEventArgs) Handles HTBody.MouseDown
     ActiveElm = wbView.Document.Window.DomWindow.event.srcElement
-    ActiveRow.style.background = RowColor(ActiveRow.id)
+    If ActiveRow IsNot Nothing Then ActiveRow.style.background = RowColor(ActiveRow.id)
     Dim HTElm As IHTMLElement = ActiveElm
     Do
       If HTElm Is Nothing Then Return
@@ -278,11 +278,13 @@ Friend Class RecViewCtl
 
   Private Function ScrollEnd() As Integer
     MSView.innerHTML = ""
-    For i = vsBar.Maximum To vsBar.Minimum Step -1
-      If MSView.offsetHeight > wbView.Height then exit for
-      AddRowStart(Working(i))
-    Next
-    MSView.scrollIntoView(False)
+    If Working.Length Then
+      For i = vsBar.Maximum To vsBar.Minimum Step -1
+        If MSView.offsetHeight > wbView.Height then exit for
+        AddRowStart(Working(i))
+      Next
+      MSView.scrollIntoView(False)
+    End If
     Return vsBar.Maximum
   End Function
 
@@ -320,7 +322,12 @@ Friend Class RecViewCtl
     Filters.Clear()
     GetWorking()
     ResetScroll()
-    If Start Then vsBar.Value = ScrollStart() Else HighIndex = UBound(Records) : vsBar.Value = ScrollEnd()
+    If Start Then
+      vsBar.Value = ScrollStart()
+    Else
+      If Working.Length Then HighIndex = Working(UBound(Working)).ViewIndex
+      vsBar.Value = ScrollEnd()
+    End If
   End Sub
 
   Private Sub SelectAllFiltered(Check As Boolean)
@@ -357,7 +364,9 @@ Friend Class RecViewCtl
   End Sub
 
   Private Sub ShowCheckState()
-    Select Case Selected
+    Dim WorkSel As Integer
+    For Each Rec In Working : WorkSel -= CInt(Rec.Selected) : Next
+    Select Case WorkSel
       Case 0 : ' None
         cbAll.CheckState = CheckState.Unchecked
       Case Is < Working.Length
@@ -417,6 +426,9 @@ Friend Class RecViewCtl
 
   Public Sub UpdateView()
     GetWorking()
+    ' The range and count follow the new Working; the position and highlight stay.
+    vsBar.Maximum = Math.Max(UBound(Working), 0)
+    Filtered = Working.Length
     ShowWorking(-1)
   End Sub
 
