@@ -14,6 +14,7 @@ Partial Public Class RecordFrm
         ' Every item is hidden first, and the branches below show only those that apply. A newly
         ' added menu item stays hidden unless some branch makes it visible.
         For Each Item As ToolStripItem In cmView.Items : Item.Visible = False : Next
+        cmCopyShortcut.Enabled = True
 
         cmCopy.Visible = True
         ' The filter caption doubles as its visibility flag. The filter item is shown at the end
@@ -270,9 +271,9 @@ Partial Public Class RecordFrm
                                     .Status = State
                                     If State < PackingStateEnum.Picked Then
                                         ' In a single-line If, both statements after the colon are
-                                        ' conditional, so both notes are cleared only when
-                                        ' resending. This happens only for states below Picked.
-                                        If Dlg.chOpt2.Checked Then .FromNote = "" : .SendNote = ""
+                                        ' conditional, so both notes are cleared only when clearing
+                                        ' packing notes is ticked. This happens only for states below Picked.
+                                        If Dlg.chOpt1.Checked Then .FromNote = "" : .SendNote = ""
                                     End If
                                 End With
                             Next
@@ -538,9 +539,13 @@ Partial Public Class RecordFrm
             If IsLabelImage() Then
                 ' Label images are read from PrintFolder as the element id plus ".png".
                 ' Image.FromFile throws if that file is missing.
-                Clipboard.SetImage(Image.FromFile(PrintFolder & ActiveElm.id & ".png"))
+                Using Img As Image = Image.FromFile(PrintFolder & ActiveElm.id & ".png")
+                    Clipboard.SetImage(Img)
+                End Using
             Else
-                Clipboard.SetImage(Image.FromFile(ImagePath(ActiveElm.src)))
+                Using Img As Image = Image.FromFile(ImagePath(ActiveElm.src))
+                    Clipboard.SetImage(Img)
+                End Using
             End If
         ElseIf MSDoc.selection.type = "Text" Then
             Clipboard.SetText(MSDoc.selection.createRange.Text.ToString.Trim)
