@@ -289,10 +289,13 @@ L0:
 #Region " Recover Search "
     Public Sub RecoverSearch()
         'RECOVERS RECORDS DISPLAYED IN SEARCH VIEW
-        On Error Resume Next
+        On Error GoTo L0
         'RECOVER CURRENT RECORDS TO PREVENT DUPLICATES
         CreateOldFile(CurrFile, False)
-        Dim CurrRecs() As RecordStruct = ReadRecords(CurrFile)
+        ' A current file that can't be read (ReadRecords logs why) would be written over with the
+        ' recovered records alone.
+        Dim CurrRecs() As RecordStruct = Nothing
+        If Not ReadRecords(CurrFile, CurrRecs) AndAlso FileExists(CurrFile) Then Exit Sub
         'GET GUUIDS OF CURRENT RECORDS
         Dim AllGuids As New List(Of String)
         For Each Record As RecordStruct In CurrRecs
@@ -317,8 +320,11 @@ L0:
         SetViewIndex(CurrRecs)
         CombineAndIndexRecords(CurrRecs)
         ClientSharing.QueuePackingRecords(CurrRecs)
-        WriteRecords(CurrFile, CurrRecs)
+        If Not WriteRecords(CurrFile, CurrRecs) Then Exit Sub
         Msg.Show("Completed", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+        Exit Sub
+L0:
+        WriteError("")
     End Sub
 #End Region
 End Class
