@@ -169,7 +169,9 @@ Module RecordTags
             Tag.BackColor = Col
 
             Dim FillImage As New Bitmap(20, 20)
-            Graphics.FromImage(FillImage).Clear(Col)
+            Using G = Graphics.FromImage(FillImage)
+                G.Clear(Col)
+            End Using
             RecordTab.cmTags.DropDownItems.Add(RecTag.Name, FillImage).ToolTipText = RecTag.Desc
             RecordTab.mnTags.DropDownItems.Add(RecTag.Name, FillImage).ToolTipText = RecTag.Desc
         Next
