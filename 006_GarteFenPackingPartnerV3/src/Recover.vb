@@ -212,6 +212,7 @@ Module Recover
 				NewRecords.Remove(_I)
 				NewRecords.Insert(_R, _I)
 				SetIndex(NewRecords)
+				CreateNewIndex()
 			End If
 		End If
 	End Sub
@@ -229,7 +230,7 @@ Module Recover
 
 	Public Function RecoveryFiles(Source As String) As FileInfo()
 
-		Dim _Fn() = {".records", ".update", ".remove"}
+		Dim _Fn() = {".records", ".update", ".remove", ".split", ".local", ".express"}
 		Return FileIO.FileSystem.GetDirectoryInfo(Source).GetFiles("*", SearchOption.AllDirectories).
 			Where(Function(f) _Fn.Contains(f.Extension)).
 			ToArray

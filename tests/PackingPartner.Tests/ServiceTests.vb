@@ -578,6 +578,31 @@ Public Class ServiceTests
     Assert.Single(Current.Where(Function(r) r.SaleID = "RC2"))
   End Sub
 
+  ' A split in the sync folder replaces its sale with the parts, and later copies of the sales
+  ' after it still find their own records.
+  <Fact>
+  Public Sub CurrentRecoveryReplaysSplitsFromTheSyncFiles()
+    PumpUntil(Function() Not RecordTab.IsBusy, 10)
+    Dim First = Sale("RS1", "A", "B"), Second = Sale("RS2", "C")
+    First.Status.TrailState = TrailMod.TrailStateEnum.Collected
+    Second.Status.TrailState = TrailMod.TrailStateEnum.Collected
+    Dim Part = First
+    Part.Guid = Guid.NewGuid.ToString("N")
+    Dim Files = {Gbl.LocalArchive & $"{Now.ToFileTimeUtc}_PC1.records", Gbl.LocalSplit & $"{Now.ToFileTimeUtc}_PC1.split"}
+    WriteRecords(Files(0), Indexed(First, Second))
+    WriteRecords(Files(1), Indexed(First, Part))
+    File.SetLastWriteTime(Files(0), Now.AddMinutes(-2))
+    File.SetLastWriteTime(Files(1), Now.AddMinutes(-1))
+    Second.ShipMethod = "Express"
+    WriteRecords(Gbl.LocalArchive & $"{Now.ToFileTimeUtc + 1}_PC1.records", Indexed(Second))
+    Using Reply As New Answers
+      Recover.QueryRecoverCurrent()
+    End Using
+    Dim Current = ReadRecords(CurrFile)
+    Assert.Equal(2, Current.Count(Function(r) r.SaleID = "RS1"))
+    Assert.Equal("Express", Current.Single(Function(r) r.SaleID = "RS2").ShipMethod)
+  End Sub
+
 #End Region
 
 #Region "S8 conversions"
