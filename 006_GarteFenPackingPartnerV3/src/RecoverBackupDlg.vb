@@ -35,11 +35,10 @@ Friend Class RecoverBackupDlg
         Dim Count As Integer = Selected()
         Dim MustLoad As Boolean = False
         If Msg.Show($"Restore {Count} files from backup from {BoxDay.Text}?\nPlease note: Any errors created cannot be undone", "", "", ExtMsgBox.MsgButtons.YesNo, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "") = ExtMsgBox.MsgResult.Button1 Then
-            Dim Root As String = $"{Path.DirectorySeparatorChar}{BoxDay.Text.Substring(0, 3)}{Path.DirectorySeparatorChar}"
             With Me
                 For Each File In FileList
                     If File.Checked Then
-                        Count += (CopyFile(File.Info.FullName, $"{AppFolder}\{File.Info.FullName.Right(Root)}"))
+                        Count += (CopyFile(File.Info.FullName, $"{AppFolder}\{File.Info.FullName.Substring(SrcFolder.Length + 5)}"))
                         If File.Info.Name = "settings.ini" Then
                             MustLoad = True
                         End If
