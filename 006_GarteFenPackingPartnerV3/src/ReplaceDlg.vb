@@ -247,7 +247,8 @@ Public Class ReplaceDlg
 
         ' An empty or Nothing item text leaves Rule empty. The panels are then disabled and all
         ' fields are cleared.
-        If RuleList.SelectedItem.Text > "" Then Rule = RuleList.SelectedItem.Text.Replace("IF ", "")
+        If RuleList.SelectedItem.Text > "" Then Rule = RuleList.SelectedItem.Text
+        If Rule.StartsWith("IF ", StringComparison.Ordinal) Then Rule = Rule.Substring(3)
 
         If Rule > "" Then
             Replacement = Rule.Mid(" INSERT ", " CSS")
@@ -336,7 +337,7 @@ Public Class ReplaceDlg
             Rule = String.Format("IF {0} {1} '{2}'", cbField1.Text, cbTest1.Text.ToUpper, Matching.RepAndOr(txText1.Text))
         End If
 
-        If cbMode.SelectedIndex > 0 Then
+        If Rule > "" AndAlso cbMode.SelectedIndex > 0 Then
             Rule &= String.Format(" {0} {1} {2} '{3}'", cbMode.Text, cbField2.Text, cbTest2.Text.ToUpper, Matching.RepAndOr(txText2.Text))
         End If
 
