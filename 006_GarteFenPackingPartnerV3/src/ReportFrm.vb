@@ -265,7 +265,7 @@ Public Class ReportFrm
             '* Load dialogue from options
             '*
             With Save
-                .InitialDirectory = Ini.Str("Export", "Folder", SpecialDirectories.MyDocuments)
+                .InitialDirectory = Ini.Str("Reports", "Folder", SpecialDirectories.MyDocuments)
                 .Filter = "Save as CSV|*.csv|Save as XML|*.xml"
                 .FilterIndex = Ini.Int("Reports", "FileType", 1)
                 If ShowCentre(Save) = Windows.Forms.DialogResult.OK Then
@@ -466,7 +466,7 @@ Public Class ReportFrm
             ".igm{font-weight:bold}" & _
             ".ito{font-weight:bold}" & _
             ".ivo{color:darkred}" & _
-            "</style></head><body style='style='pointer-events:none;{margin}'>" & _
+            "</style></head><body style='pointer-events:none;{margin}'>" & _
             "<div id=frame><div id=title style='text-align:center;font-weight:bold'>{title}</div>") _
             .Replace("{font}", css).Replace("{title}", lbInfo.Text) & _
             wbView.Document.Body.OuterHtml.Replace("row""", "row"" style=display:none") & "</html>"
@@ -621,7 +621,7 @@ Public Class ReportFrm
                 ColCount = Row.cells.length - 1
                 For Each Col As HTMLTableCell In Row.cells
                     CSpan = ColSpan(Col.colSpan)
-                    CSpan &= Col.innerText.Replace(vbNewLine, ", ")
+                    CSpan &= Col.innerText.Replace(vbNewLine, ", ").Replace(Chr(34), Chr(34) & Chr(34))
                     Select Case True
                         Case Col.cellIndex = 0 : Html.Append(Chr(34) & CSpan & Chr(34) & "," & Chr(34))
                         Case Col.cellIndex = ColCount : Html.Append(CSpan & Chr(34))
@@ -634,9 +634,10 @@ Public Class ReportFrm
         '* Add the footer
         '*
         Html.AppendLine()
+        ColCount = TFoot.cells.length - 1
         For Each Col As HTMLTableCell In TFoot.cells
             CSpan = ColSpan(Col.colSpan)
-            CSpan &= Col.innerText.Replace(vbNewLine, ", ")
+            CSpan &= Col.innerText.Replace(vbNewLine, ", ").Replace(Chr(34), Chr(34) & Chr(34))
             Select Case True
                 Case Col.cellIndex = 0 : Html.Append(Chr(34) & CSpan & Chr(34) & "," & Chr(34))
                 Case Col.cellIndex = ColCount : Html.Append(CSpan & Chr(34))
