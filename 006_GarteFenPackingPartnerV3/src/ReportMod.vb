@@ -254,7 +254,7 @@ PROC_ERR:
         On Error Resume Next
 
         Select Case Column
-            Case 0, 1, 2 : SortProductSales = Text
+            Case 0, 1, 2, 3 : SortProductSales = Text
             ' Padding lets numbers sort as text, e.g. "12.50" becomes "0000012.50". Text of 10 or
             ' more characters is left unpadded.
             Case Else : SortProductSales = Text.PadLeft(10, "0"c)
