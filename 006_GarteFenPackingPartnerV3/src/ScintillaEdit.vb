@@ -361,6 +361,7 @@ Friend Class ScintillaEdit
 
     Private Sub ScintillaEdit_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         TextTimer.Stop()
+        SaveTimer.Stop()
     End Sub
 
     Private Sub ScintillaEdit_DwellStart(sender As Object, e As DwellEventArgs) Handles Me.DwellStart
@@ -1144,7 +1145,7 @@ Friend Class ScintillaEdit
 
         ' Counts non-blank characters from the caret back to the start, including the character at
         ' the caret. CharCount counts the blanks met before the first of them.
-        For A As Integer = Me.CurrentPosition To 0 Step -1
+        For A As Integer = Math.Min(Me.CurrentPosition, MyBase.Text.Length - 1) To 0 Step -1
             If WhiteSpace.Contains(MyBase.Text.Chars(A)) Then
                 If SpaceCount = 0 Then
                     CharCount += 1
@@ -1154,7 +1155,7 @@ Friend Class ScintillaEdit
             End If
         Next
 
-        Dim Text As String = ""
+        Dim Text As String = Me.Text
         Select Case Me.Lexer
             Case 4, 5
                 Text = Formatting.IndentHTML(Me.Text, WrapAttributes)
@@ -1596,7 +1597,7 @@ Friend Class ScintillaEdit
     End Function
 
     Private Sub MoveCaret(Direct As Integer)
-        If Me.HisIndex > 0 And Me.HisIndex < UBound(HisCache) Then
+        If Me.HisIndex + Direct >= 0 And Me.HisIndex + Direct <= UBound(HisCache) Then
             Me.HisIndex += Direct
             ' HisMoving stops the line change this jump causes from being added to the history
             ' again.
