@@ -77,7 +77,7 @@ Module ScintillaMod
 	Public Function XYPoint(lParam As UInt32) As Point
 
 		' The low 16 bits hold x and the high 16 bits hold y, so &H00C80064 gives (100, 200).
-		Dim Pt As New Point(CShort(lParam And UInt16.MaxValue), CShort((lParam >> 16) And UInt16.MaxValue))
+		Dim Pt As New Point(BitConverter.ToInt16(BitConverter.GetBytes(CUShort(lParam And UInt16.MaxValue)), 0), BitConverter.ToInt16(BitConverter.GetBytes(CUShort((lParam >> 16) And UInt16.MaxValue)), 0))
 		Return CType(Pt, Point)
 	End Function
 End Module
