@@ -256,10 +256,10 @@ Class ScriptAutoCls
       Return True
     Else
       For Each Extn In Extensions
-        If Extn.VarName.Equals(Name, StringComparison.OrdinalIgnoreCase) AndAlso TypeMatches(Info.Name, Extn.BaseType) Then
+        If Extn.VarName.Equals(Name, StringComparison.OrdinalIgnoreCase) AndAlso TypeMatches(CastInfo(Info).Name, Extn.BaseType) Then
           Info = Type.GetType(Extn.ReturnType)
           Name = Extn.VarName
-          Return True
+          Return Info IsNot Nothing
         End If
       Next
     End If
@@ -477,6 +477,7 @@ Class ScriptAutoCls
           Root = CastInfo(Member.First)
         Else
           GetExtension(SName, Root)
+          If Root Is Nothing Then Exit For
         End If
         ' Set when an array member is indexed, such as "Items(0)", so the next part is looked up
         ' on the element type.
