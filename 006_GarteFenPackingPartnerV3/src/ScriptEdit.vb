@@ -169,7 +169,7 @@ Friend Class ScriptEdit
         cbJump.Items.Clear()
         ' Line is a Structure reused across lines; a routine's Start and Name wait here until its
         ' matching "end" line sets Finish and Ret.Add stores a copy.
-        Dim Line As New JumpList
+        Dim Line As New JumpList, Block As New JumpList
         Dim Ret As New List(Of JumpList)
         Dim sLine As String = ""
 
@@ -198,12 +198,15 @@ Friend Class ScriptEdit
                             }
                             Ret.Add(Temp)
                         ElseIf Value2 = "structure " Or Value2 = "enum " Then
-                            Line.Start = lnNumber
-                            Line.Name = String.Concat(" ", Value.Substring(Value2.Length), " [", Value2.Trim, "]")
+                            Block.Start = lnNumber
+                            Block.Name = String.Concat(" ", Value.Substring(Value2.Length), " [", Value2.Trim, "]")
                         Else
                             Line.Start = lnNumber
                             Line.Name = String.Concat(ChrW(&HA0), Value.Substring(Value2.Length))
                         End If
+                    ElseIf sLine.StartsWith(String.Format("end {0}", Value2.TrimEnd)) AndAlso (Value2 = "structure " Or Value2 = "enum ") Then
+                        Block.Finish = lnNumber
+                        Ret.Add(Block)
                     ElseIf sLine.StartsWith(String.Format("end {0}", Value2.TrimEnd)) Then
                         Line.Finish = lnNumber
                         Ret.Add(Line)
