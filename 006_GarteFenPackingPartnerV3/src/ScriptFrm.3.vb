@@ -59,7 +59,8 @@ Partial Class ScriptFrm
 	End Function
 
 	''' <summary>
-	''' Returns True once the save dialog is confirmed, False when it is cancelled.
+	''' Returns True once the save dialog is confirmed and the script is written, False when it is
+	''' cancelled or the write fails.
 	''' </summary>
 	Private Function ExportScript() As Boolean
 		On Error Resume Next
@@ -69,8 +70,7 @@ Partial Class ScriptFrm
 			Dlg.InitialDirectory = Ini.Str("Script", "Export Folder", FileIO.SpecialDirectories.MyDocuments)
 			If NonModal.ShowCentre(Dlg) = DialogResult.OK Then
 				Ini.Str("Script", "Export Folder", "") = FolderPart(Dlg.FileName, True)
-				SaveMainScript(Dlg.FileName)
-				Return True
+				Return SaveMainScript(Dlg.FileName)
 			End If
 		End Using
 	End Function
@@ -97,9 +97,14 @@ Partial Class ScriptFrm
 				Case LowLine.StartsWith("imports ")
 					' The second whitespace-separated word is taken as a file name inside
 					' LibFolder.
-					Dim LibCode = ReadText(LibFolder & Line.Split()(1))
-					GetLibCode(LibCode, List)
-					List.Add(LibCode)
+					Dim LibCode = ReadText(LibFolder & Line.Trim.Split()(1))
+					If Not List.Contains(LibCode) Then
+						Dim Pos = List.Count
+						List.Add(LibCode)
+						GetLibCode(LibCode, List)
+						List.RemoveAt(Pos)
+						List.Add(LibCode)
+					End If
 				Case LowLine.StartsWith("module ") Or LowLine.StartsWith("class ")
 					Exit Sub
 			End Select
@@ -518,7 +523,7 @@ Partial Class ScriptFrm
 		End If
 	End Sub
 
-	Sub SaveMainScript(Optional ExportPath As String = "")
+	Function SaveMainScript(Optional ExportPath As String = "") As Boolean
 		Script.Code = SciMain.Text(Lexer.Null)
 		Script.Breaks = SciMain.BreakLines
 		Script.Images = ScriptAssets.AssetImages
@@ -530,9 +535,9 @@ Partial Class ScriptFrm
 		ElseIf SciMain.Modified Then
 			AddCodeHistory(HistoryName, SciMain.Text(Lexer.Null))
 		End If
-		WriteScript(ExportPath, Script)
+		SaveMainScript = WriteScript(ExportPath, Script)
 		SciMain.ClearModified()
-	End Sub
+	End Function
 
 	Private Sub SaveScript()
 		Select Case ActiveView

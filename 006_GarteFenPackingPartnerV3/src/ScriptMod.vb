@@ -392,24 +392,24 @@ ErrorHandler:
 		Resume Next
 	End Sub
 
-	Friend Sub WriteScript(ByVal File As String, ByRef Script As ScriptStruct)
+	Friend Function WriteScript(ByVal File As String, ByRef Script As ScriptStruct) As Boolean
 		Script.Keys.Resize(Script.Images.UBound, True)
 		For Index As Integer = 0 To Script.Images.UBound
 			Script.Keys(Index) = Script.Images(Index).Tag
 		Next
 		If File = "" Then
-			WriteSerial(ScriptPath, Script)
+			WriteScript = WriteSerial(ScriptPath, Script)
 		Else
 			' Writing a .bak copy leaves Filename unchanged, so later saves still go to the real
 			' file.
 			If File.EndsWith(".bak") Then
-				WriteSerial(File, Script)
+				WriteScript = WriteSerial(File, Script)
 			Else
-				WriteSerial(File, Script)
+				WriteScript = WriteSerial(File, Script)
 				Script.Filename = File
 			End If
 		End If
-	End Sub
+	End Function
 
 	Friend Function ValidPropertyName(ByVal Name As String) As String
 		Dim Result As String = ""
