@@ -341,7 +341,7 @@ Partial Friend Class ScriptFrm
         btLive.Enabled = Not btPause.Checked
         Ini("Script", "Paused") = btPause.Checked
 
-        ShowRunState(ScriptStateEnum.Paused)
+        ShowRunState(If(btPause.Checked, ScriptStateEnum.Paused, ScriptStateEnum.Stopped))
     End Sub
 
     Public WriteOnly Property StatusText As String
