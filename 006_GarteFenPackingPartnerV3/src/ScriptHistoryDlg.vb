@@ -43,7 +43,7 @@ Friend Class ScriptHistoryDlg
         Part = IO.Path.GetFileNameWithoutExtension(File)
         Ext = IO.Path.GetExtension(File)
 
-        For Each f In FileMod.GetFileNames(FileMod.ScriptHistoryFolder, String.Format("{0}_*{1}", Part, Ext), "").Reverse
+        For Each f In FileMod.GetFileNames(FileMod.ScriptHistoryFolder, String.Format("{0}_*{1}", Part, Ext), "").OrderByDescending(Function(n) IO.File.GetLastWriteTime(FileMod.ScriptHistoryFolder & n))
             ' Strips the "Part_" prefix and the extension, so f must be a bare file name:
             ' "Pack_7.vb" keeps 9-4-3-1 = 1 character, "7".
             LstFiles.Items.Add(f.Substring(Part.Length + 1, f.Length - Part.Length - Ext.Length - 1))
