@@ -67,7 +67,7 @@ Friend Module ScriptSort
                     Modeling = False
                 End If
 
-            ElseIf IsDefine(Line, Defline) Then
+            ElseIf Not Defining AndAlso IsDefine(Line, Defline) Then
                 'Found another define!
                 ClosingTag = Defline
                 ' Blocks of this kind are written in place, unsorted, until a line that starts
@@ -101,7 +101,11 @@ Friend Module ScriptSort
                         DefBuffer = ""
                     End If
                     Current.Code &= Line & vbCrLf
-                    Defining = True
+                    If Trimmed.Split().Contains("MustOverride") Then
+                        List.Add(Current)
+                    Else
+                        Defining = True
+                    End If
                 Else
                     If IsComment(Trimmed) Then
                         ' Comments and attributes wait here for the next routine or the next
@@ -117,7 +121,7 @@ Friend Module ScriptSort
                             Code.AppendLine(M.Code)
                         Next
                         Code.AppendLine()
-                        Code.AppendLine(Line)
+                        AddLine(Line, DefBuffer)
                         List.Clear()
                     Else
                         AddLine(Line, DefBuffer)
@@ -125,6 +129,7 @@ Friend Module ScriptSort
                 End If
             End If
         Next
+        Code.Append(DefBuffer)
 
         'LIMITATION - item in scope can STILL become disordered
         'because comments yielded by interface items may bleed
@@ -153,14 +158,14 @@ Friend Module ScriptSort
 
     '''<summary> Examine the given Line and return it's definition </summary>
     Private Function LineDef(Line As String) As String
-        ' ''' lines are skipped. Other lines lose their leading apostrophes, so commented-out code
-        ' still yields its keyword.
-        If Not Line.StartsWith("'''") Then
+        ' Comment lines are skipped, so keywords in comments or commented-out code yield nothing.
+        If Not Line.StartsWith("'") Then
             For Each Store As String In Line.TrimStart("'"c).Split()
                 If KeyWords.Contains(Store) Then
                     'Differentiate between variable and methods
                     If Store = "Property" Then
-                        If CompareMod.Like(Line, "*(*)*") Then Return Store
+                        Dim AsAt As Integer = Line.IndexOf(" As ")
+                        If CompareMod.Like(Line, "*(*)*") AndAlso (AsAt < 0 OrElse Line.IndexOf("("c) < AsAt) Then Return Store
                     Else
                         Return Store
                     End If
