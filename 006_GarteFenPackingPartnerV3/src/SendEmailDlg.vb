@@ -46,8 +46,10 @@ Friend Class SendEmailDlg : Inherits HelpForm
         ' selected rows leave 2.
         Dim i As Integer = -1
         Dim id As Integer
+        Dim Bad As Boolean
 
         For Each row As HTMLTableRow In MSRows.rows
+            Bad = False
             id = row.id
 
             If MSHTMLMod.Selected(row) Then
@@ -61,7 +63,11 @@ Friend Class SendEmailDlg : Inherits HelpForm
                 If Address <> rec.Customer.Email Then
                     rec.Status.Email = Address
                 End If
-                Records(i) = rec
+                If Bad Then
+                    i -= 1
+                Else
+                    Records(i) = rec
+                End If
             End If
         Next
 
@@ -69,6 +75,7 @@ Friend Class SendEmailDlg : Inherits HelpForm
         Return (i >= 0)
 L0:
         WriteError("")
+        Bad = True
         Resume Next
     End Function
 
