@@ -294,17 +294,17 @@ Friend Class Settings
         Dim S = ActiveID.Split("."c)(0)
 
         For Each R As HtmlElement In wbView.Document.GetElementsByTagName("tr")
-            If R.Id IsNot Nothing AndAlso R.Id.StartsWith(S) Then
+            If R.Id IsNot Nothing AndAlso (R.Id = S OrElse R.Id.StartsWith(S & ".")) Then
                 R.DomElement.removeNode(True)
             End If
         Next
 
-        ' Removes the first line starting with the section id, plus the tab-indented setting lines
-        ' after it, so a later ShowSettings does not rebuild the section.
+        ' Removes the line whose name before "=" is the section id, plus the tab-indented setting
+        ' lines after it, so a later ShowSettings does not rebuild the section.
         For I = 0 To ez.Count - 1
-            If ez(I).StartsWith(S) Then
+            If ez(I).Split("="c)(0) = S Then
                 ez.RemoveAt(I)
-                Do While ez(I).StartsWith(Chr(9))
+                Do While I < ez.Count AndAlso ez(I).StartsWith(Chr(9))
                     ez.RemoveAt(I)
                 Loop : Exit For
             End If
@@ -444,7 +444,7 @@ Friend Class Settings
                             Str.AppendFormat("<input name=v style='width:calc(100% - 18px);border-right:none' value='{0}'><input style='width:18px' type=button name=folder value=...>", VL)
                         ElseIf V.StartsWith("t:") Then 'CHECKBOX
                             VL = If(VL > "", VL, V.Substring(2))
-                            Str.AppendFormat("<input name=v style='float:right' type=checkbox checked='{0}'>", VL)
+                            Str.AppendFormat("<input name=v style='float:right' type=checkbox {0}>", If(VL.Equals("False", StringComparison.OrdinalIgnoreCase), "", "checked"))
                         ElseIf V.StartsWith("d:") Then 'DISABLED
                             Str.AppendFormat("<input name=v disabled style=width:100% value='{0}'>", VL)
                         ElseIf V.Contains(":") Then 'DROPDOWN WITH OPTIONS LIST 
@@ -473,7 +473,7 @@ Friend Class Settings
                     R = A(0)
                     T = If(A(1) = "", A(0), A(1))
                     Str.AppendFormat("<tr id='{0}' unselectable=true><td colspan=2 class=head>{1}", R, T)
-                    If ShowAccount Then Str.Append(ChrW(160) & "-" & ChrW(160) & "%account%")
+                    If ShowAccount Then Str.Replace("%account%", "").Append(ChrW(160) & "-" & ChrW(160) & "%account%")
                     Str.Append("</td></tr>")
                 Else
                     R = A(0) : T = ""
