@@ -43,7 +43,7 @@ Partial Class SettingsDlg
 
     Private Sub btDown_Click(sender As Object, e As EventArgs) Handles btDown.Click
         ' The last item cannot move further down.
-        If Collect_Priority.SelectedIndex < Collect_Priority.Items.Count - 1 Then
+        If Collect_Priority.SelectedIndex >= 0 AndAlso Collect_Priority.SelectedIndex < Collect_Priority.Items.Count - 1 Then
             Dim sSelection As String = CStr(Collect_Priority.SelectedItem)
             Dim ix As Integer = Collect_Priority.SelectedIndex
             ' The item is removed and reinserted one place lower. For example, with A, B, C and A
