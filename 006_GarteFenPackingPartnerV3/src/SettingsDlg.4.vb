@@ -8,7 +8,7 @@ Partial Friend Class SettingsDlg
         BtnEditQueue.Click
 
         ' An empty schedule list has nothing to edit.
-        If Email_Schedule.Items.Count = 0 Then Exit Sub
+        If Email_Schedule.Items.Count = 0 OrElse Email_Schedule.SelectedIndex = -1 Then Exit Sub
 
         Using Dlg As New ScheduleDlg() With {.Schedule = Email_Schedule.SelectedItem}
             If Dlg.ShowDialog() = DialogResult.OK Then
@@ -146,7 +146,7 @@ Partial Friend Class SettingsDlg
         tpCollect.VerticalScroll.Value = tpCollect.VerticalScroll.Maximum
         ' Setting the index here does not fill TxtVATNo, because the SelectedIndexChanged handler
         ' ignores changes while the list is not focused.
-        If LstVATNos.SelectedIndex = -1 Then LstVATNos.SelectedIndex = 0
+        If LstVATNos.SelectedIndex = -1 AndAlso LstVATNos.Items.Count > 0 Then LstVATNos.SelectedIndex = 0
         TxtVATNo.Focus()
     End Sub
 
@@ -356,7 +356,7 @@ Partial Friend Class SettingsDlg
             GetOption = Ctl.value
         ElseIf TypeOf Ctl Is ScintillaEdit Then
             GetOption = Ctl.Text
-        ElseIf TypeOf Ctl Is ListBox Then
+        ElseIf TypeOf Ctl Is ListBox AndAlso Not TypeOf Ctl Is CheckedListBox Then
             For Each Item In Ctl.items
                 GetOption &= Item
             Next
