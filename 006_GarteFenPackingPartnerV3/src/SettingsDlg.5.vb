@@ -41,7 +41,8 @@ Partial Friend Class SettingsDlg
                 ' Empty or missing lists add nothing.
                 If List > "" Then
                     For Each Val As String In Split(List, "|")
-                        CtlL.SetItemChecked(CtlL.FindString(Val), True)
+                        Dim Idx As Integer = CtlL.FindString(Val)
+                        If Idx >= 0 Then CtlL.SetItemChecked(Idx, True)
                     Next
                 End If
             ElseIf TypeOf Ctl Is ListBox Then
@@ -181,7 +182,7 @@ Partial Friend Class SettingsDlg
 
         'Load signature image
         If FileExists(SignatureImage) Then
-            pnImage.BackgroundImage = Image.FromFile(SignatureImage)
+            pnImage.BackgroundImage.Load(SignatureImage)
         Else
             pnImage.BackgroundImage = Nothing
         End If
@@ -397,7 +398,7 @@ Partial Friend Class SettingsDlg
     Private Sub TxtVATNo_TextChanged(sender As Object, e As EventArgs) Handles TxtVATNo.TextChanged
         ' Only typing in the box rewrites the list. Text set by code while the box is not focused
         ' leaves the list alone.
-        If TxtVATNo.Focused Then
+        If TxtVATNo.Focused AndAlso LstVATNos.SelectedIndex >= 0 Then
             Dim ISO = LstVATNos.Text.Split(":")(0).Trim
             Dim Index = LstVATNos.SelectedIndex
             ' The item is replaced at the same index so the list order and the selection are kept.
