@@ -175,7 +175,7 @@ Public Class ShipRulesDlg : Inherits HelpForm
       AboveBtn.Enabled = True
     End If
     BelowBtn.Enabled = RuleList.ItemCount
-    MatchBtn.Enabled = RuleList.ItemCount > 1
+    MatchBtn.Enabled = RuleList.ItemCount > 0
     ShowBtn.Enabled = RuleList.SelectedIndex >= 0
   End Sub
 
@@ -544,7 +544,10 @@ L0:
       Dlg.DefaultExt = "rules"
       Dlg.AddExtension = True
       If ShowCentre(Dlg) <> DialogResult.OK Then Exit Sub
-      WriteText(Dlg.FileName, CurrentRules())
+      If Not WriteText(Dlg.FileName, CurrentRules()) Then
+        Msg.Show("The shipping rules could not be exported.", "", "", ExtMsgBox.MsgButtons.OKOnly,
+                 ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
+      End If
     End Using
   End Sub
 
