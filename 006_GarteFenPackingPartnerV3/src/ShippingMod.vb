@@ -184,7 +184,7 @@ Public Module ShippingMod
 
 	Private Sub AddMailSortCode(ByRef Rec As RecordStruct, Iso As String)
 		Select Case Iso
-			Case "GB", "GY", "JE"
+			Case "GB", "GG", "JE"
 				Rec.ShipSort = ShipSort(Rec.Delivery.PostCode)
 			Case Else
 		End Select
