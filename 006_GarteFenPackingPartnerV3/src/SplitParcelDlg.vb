@@ -57,6 +57,7 @@ Friend Class SplitParcelDlg
                 Item.Total = Item.Cost * Qty
                 Split.Invoice.Items(Index) = Item
                 Split.Invoice.SubTotal += Item.Total
+                Split.Carrier.Weight += Item.Weight * Qty
             End If
             items += 1
         Next
@@ -109,8 +110,8 @@ Friend Class SplitParcelDlg
                     UpdateInvoiceTotals(Split.Invoice)
                     SplitList.Add(Split)
                 Loop Until Sorted.Count = 0
-                ShowSplitParcels()
             End If
+            ShowSplitParcels()
         Else
             Msg.Show("Please select the auto weight", "", "", ExtMsgBox.MsgButtons.OKOnly, ExtMsgBox.MsgIcons.Default, ExtMsgBox.MsgBeeps.Asterisk, "", "")
         End If
@@ -194,12 +195,16 @@ Friend Class SplitParcelDlg
         Dim ItemIndex = MSDoc.activeElement.getAttribute("itm", 0).ToString.ToInt()
 
         With SplitList(SplitIndex).Invoice
+            Dim Removed = .Items(ItemIndex)
             IncrementItem(.Items(ItemIndex))
             .Items.Remove(ItemIndex)
             ' After a removal the items or parcels are reindexed, since the redrawn buttons carry
             ' positions.
             If .Items.Count Then
                 RecordMod.SetIndex(.Items)
+                .SubTotal -= Removed.Total
+                UpdateInvoiceTotals(SplitList(SplitIndex).Invoice)
+                SplitList(SplitIndex).Carrier.Weight -= Removed.Weight * Removed.Quantity
             Else
                 SplitList.Remove(SplitIndex)
                 SplitList.SetIndex()
