@@ -97,12 +97,19 @@ Friend Class SplitRecordDlg
         With Splits(ndxSplit).Invoice
             'increment original quantity
             IncrementItems(.Items(ndxItem).Key, .Items(ndxItem).Quantity)
+            .SubTotal -= .Items(ndxItem).Total
 
             'validate
             .Items.Remove(ndxItem)
             ' A nonzero count is treated as True.
             If .Items.Count Then
                 .Items.SetIndex()
+                'portion charges
+                Dim dPorPortion As Decimal = .SubTotal / Record.Invoice.SubTotal
+                .Discount = Record.Invoice.Discount * dPorPortion
+                .Charge = Record.Invoice.Charge * dPorPortion
+                .Carriage = Record.Invoice.Carriage * dPorPortion
+                .Total = Record.Invoice.Total * dPorPortion
             Else
                 'remove whole split if no remaining items
                 Splits.Remove(ndxSplit)
