@@ -30,7 +30,7 @@ Public Module StockMod
     End With
 
   End Sub
-  Public Sub DeductBundleItems(Bundles() As BundleMapStruct)
+  Public Sub DeductBundleItems(Bundles() As BundleMapStruct, Optional Multiplier As Decimal = 1)
     If Bundles Is Nothing Then Exit Sub
     ' For Each yields copies of the structures, so changes go through StockData(Index) instead of
     ' Stock.
@@ -41,8 +41,8 @@ Public Module StockMod
           With StockData(Stock.Product.Index)
             ' Deduct is text and is converted to a number here; nested bundles are then followed
             ' recursively to any depth.
-            .Quantity -= Bundle.Deduct
-            DeductBundleItems(.Bundles)
+            .Quantity -= Multiplier * CDec(Bundle.Deduct)
+            DeductBundleItems(.Bundles, Multiplier * CDec(Bundle.Deduct))
           End With
         End If
       Next
@@ -64,10 +64,10 @@ Public Module StockMod
           ' found.
           Dim ListFull As String = String.Format("{0}|{1}|{2}|{3}", Channel, SellerId, Item.ListSKU, Item.ListId)
           With StockData(Stock.Product.Index)
-            'Evaluate bundles in this bundle and deduct'
-            DeductBundleItems(.Bundles)
             For Each Deduct As ItemMapStruct In Stock.Listings
               If ListFull = Deduct.ToMatch Then
+                'Evaluate bundles in this bundle and deduct'
+                DeductBundleItems(.Bundles, Item.Quantity * Deduct.Deduct)
                 ' Example: Deduct 2 and Item.Quantity 3 remove 6 units.
                 DeductStockQuantity(StockData(Stock.Product.Index), Item.Quantity * Deduct.Deduct)
                 Exit Sub
@@ -75,6 +75,7 @@ Public Module StockMod
             Next
             ' No full match, so this channel or seller gets its own listing with Deduct 1.
             AddListing(StockData(Stock.Product.Index), Channel, SellerId, Item.ListSKU, Item.ListId)
+            DeductBundleItems(.Bundles, Item.Quantity)
             .Quantity -= Item.Quantity
           End With
           Exit Sub
