@@ -97,7 +97,7 @@ Module StoredMetrics
 
     For Each Item In Items
       If Gbl.MatchSKU Then
-        If Item.SKU > "" Then ItemList.Add(String.Format("{0}:{1}", Item.Quantity, Item.SKU))
+        If Item.SKU > "" Then ItemList.Add(String.Format("{0}:{1}", Item.Quantity, Item.SKU)) Else Return ""
       Else
         ItemList.Add(String.Format("{0}:{1}", Item.Quantity, Item.FullLocal))
       End If
@@ -132,7 +132,7 @@ Module StoredMetrics
       End If
     End If
 
-    UpdateStoredMetrics(Data)
+    If Data.Match > "" Then UpdateStoredMetrics(Data)
   End Sub
 
   Public Sub LoadStoredMetrics()

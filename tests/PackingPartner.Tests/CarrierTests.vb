@@ -241,7 +241,7 @@ Public Class CarrierTests
         Assert.Equal(300D, ParcelMetrics.MetricPresets.Single(Function(p) p.Name = "Box A").Metrics.Depth)
         Assert.Equal({2.5D, 100D, 200D, 300D}, {Rec.Carrier.Weight, Rec.Carrier.Height, Rec.Carrier.Width, Rec.Carrier.Depth})
 
-        Dim Stored = Gbl.UseStored
+        Dim Stored = Gbl.UseStored, BySKU = Gbl.MatchSKU
         Try
             StoredMetrics.KeepStoredMetrics(Rec)
             Dim Later = Parcel("8002", "Other Carrier", "1")
@@ -255,8 +255,16 @@ Public Class CarrierTests
             Other.Invoice.Items(0).Quantity = 3
             ShippingMod.AddShipping(Other)
             Assert.Equal(1.2D, Other.Carrier.Weight)
+            ' Matched by SKU, an order with an item that has none is not the order of its SKU items.
+            Gbl.MatchSKU = True
+            StoredMetrics.KeepStoredMetrics(Rec)
+            Dim Mixed = Parcel("8004", "Other Carrier", "1")
+            Mixed.Invoice.Items = {Mixed.Invoice.Items(0), New ItemStruct With {.Title = "Gift card", .Quantity = 1}}
+            ShippingMod.AddShipping(Mixed)
+            Assert.Equal(1.2D, Mixed.Carrier.Weight)
         Finally
             Gbl.UseStored = Stored
+            Gbl.MatchSKU = BySKU
         End Try
     End Sub
 
