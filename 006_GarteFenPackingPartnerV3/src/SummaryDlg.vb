@@ -76,8 +76,8 @@ Friend Class SummaryDlg
     End Sub
 
     Private Sub btRows_DropDownOpening(sender As Object, e As System.EventArgs) Handles btRows.DropDownOpening
-        mnRowUp.Enabled = High.SelectedRow.PrevSibling(1) IsNot Nothing
-        mnRowDown.Enabled = High.SelectedRow.NextSibling(1) IsNot Nothing
+        mnRowUp.Enabled = High.SelectedRow IsNot Nothing AndAlso High.SelectedRow.PrevSibling(1) IsNot Nothing
+        mnRowDown.Enabled = High.SelectedRow IsNot Nothing AndAlso High.SelectedRow.NextSibling(1) IsNot Nothing
         mnRowDelete.Enabled = High.SelectedRow IsNot Nothing
     End Sub
 
