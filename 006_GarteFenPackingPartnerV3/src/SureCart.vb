@@ -55,7 +55,7 @@ Friend Class SureCart
 
         Using Client As New HTTPReqCls
 
-            AuthHeader = $"Authorization:Bearer: {Ini.Enc(Section, "Token", "")}"
+            AuthHeader = $"Authorization:Bearer {Ini.Enc(Section, "Token", "")}"
             Client.Header = AuthHeader
 
             Dim Response = Client.GetData("https://api.surecart.com/v1/orders/-")

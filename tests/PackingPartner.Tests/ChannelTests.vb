@@ -309,6 +309,11 @@ Public Class ChannelTests
     Assert.Equal(Name, Credentials.SectionName("ShopifyAPI", "leafshop"))
     Ini.DeleteSection(Name)
     Ini.SaveSettings()
+    ' SureCart's check sends the saved token as a bearer token.
+    Hosts.Add("api.surecart.com", Function(r) New HostReply(If(r.Headers("Authorization") = "Bearer sc_1", "{""code"":""order.not_found""}", "{}")))
+    Ini.Enc("SureCartAPI_1", "Token") = "sc_1"
+    Assert.Equal({"The SuperCart credentials are valid."}, Answering(Sub() GetChannel(Of SureCart).CheckCredentials("SureCartAPI_1", False)))
+    Ini.DeleteSection("SureCartAPI_1")
   End Sub
 
 End Class
