@@ -44,6 +44,7 @@ Friend Class SyntaxEditDlg
                         DialogResult = DialogResult.OK
                         Exit Sub
                     Case ExtMsgBox.MsgResult.No
+                        Exit Sub
                     Case Else
                         Exit Sub
                 End Select
@@ -109,7 +110,7 @@ Friend Class SyntaxEditDlg
 
     Public Property ViewOnly As Boolean
         Get
-            Return BtnSave.Visible
+            Return SHEdit.ViewOnly
         End Get
         Set(value As Boolean)
             BtnApply.Visible = Not value
