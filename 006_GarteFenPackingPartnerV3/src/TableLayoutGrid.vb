@@ -38,7 +38,7 @@ Friend Class TableLayoutGrid
 #End Region
 
 #Region "Events"
-    Private Sub tlGrid_ControlAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.ControlEventArgs)
+    Private Sub tlGrid_ControlAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.ControlEventArgs) Handles tlGrid.ControlAdded
         AddHandler e.Control.Click, AddressOf Me.tlGrid_MouseClick
     End Sub
 
@@ -60,7 +60,7 @@ Friend Class TableLayoutGrid
         Next
     End Sub
 
-    Private Sub vsExpress_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub vsExpress_ValueChanged(sender As Object, e As EventArgs) Handles vsGrid.ValueChanged
         tlGrid.Top = -vsGrid.Value
     End Sub
 
