@@ -3,10 +3,12 @@ Imports GarteFen.Extensions
 
 Friend Class TagRulesDlg
     Private ActiveTag As ToolStripButton
+    Private BoldFont As Font
 
 #Region "Initialisation"
 
     Private Sub TagRuleDlg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If BoldFont Is Nothing Then BoldFont = New Font(Me.Font, FontStyle.Bold)
         'load the tag list
         RecordTags.CreateTagButtons(tTags)
         'load the field list
@@ -88,7 +90,7 @@ Friend Class TagRulesDlg
     Private Sub TSTags_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles tTags.ItemClicked
         If ActiveTag IsNot Nothing Then ActiveTag.Font = Me.Font
         ActiveTag = e.ClickedItem
-        ActiveTag.Font = New Font(Me.Font, FontStyle.Bold)
+        ActiveTag.Font = BoldFont
         BuildRule()
     End Sub
 
@@ -102,7 +104,7 @@ Friend Class TagRulesDlg
         ' Nothing.
         For Each btn As ToolStripButton In tTags.Items.OfType(Of ToolStripButton)
             If btn.Text = Text Then
-                btn.Font = New Font(Me.Font, FontStyle.Bold)
+                btn.Font = BoldFont
                 ActiveTag = btn
             Else
                 btn.Font = Me.Font
