@@ -392,7 +392,7 @@ L0:
         Exit Sub
 L0:
         WriteError("")
-        Resume Next
+        Sender.NavState = DVManual.StateEnum.Failed
     End Sub
 
     Public Sub UpdateStart(Despatch As DespatchCls) Implements DVChannel.UpdateStart
