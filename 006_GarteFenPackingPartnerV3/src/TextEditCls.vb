@@ -84,6 +84,7 @@ Friend Class TextEditCls
     End If
   End Sub
   Private Sub GetCaretWord(Value As String, CaretPos As Integer)
+    CaretWord = New CaretWordStruct
     If (Value > "") Then
       ' Only spaces separate words. With "the quik fox" and caret 6, the last space before is at 3
       ' and the next at 8, which gives Start 4, Length 4 and the word "quik".
@@ -97,8 +98,7 @@ Friend Class TextEditCls
       If (WordEnd = -1) Then
         WordEnd = Value.Length
       End If
-      ' When no word is under the caret, or the value is empty, CaretWord keeps its previous
-      ' values.
+      ' When no word is under the caret, or the value is empty, CaretWord stays empty.
       If (WordEnd - WordStart > 0) Then
         CaretWord.Caret = CaretPos
         CaretWord.Start = WordStart
