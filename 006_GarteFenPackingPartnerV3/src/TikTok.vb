@@ -234,7 +234,7 @@ Err_:
 			Return DateTime.Parse(Value)
 
 		ElseIf VParts.First = "Today" Then
-			Return DateTime.Parse(VParts.Last)
+			Return DateTime.Parse(Value.Substring(VParts.First.Length))
 
 		ElseIf VParts.Last = "ago" Then
 			' Only "hour…" units are read as hours; any other unit counts as minutes.
@@ -248,7 +248,7 @@ Err_:
 			For D As Integer = 1 To 7
 				Dim DT As DateTime = Today.AddDays(-D)
 				If DT.ToString("dddd") = VParts.First Then
-					DT = DateTime.Parse(VParts.Last)
+					DT = DateTime.Parse(Value.Substring(VParts.First.Length))
 					Return DT.AddDays(-D)
 				End If
 			Next

@@ -93,6 +93,10 @@ Public Class ChannelTests
     Assert.Equal({"No sales selected, select all on this page?", "No sales selected, select all on this page?"},
                  Answering(Sub() Web.StartCollectSales(), 1, 2))
     Assert.False(PageLoaded("https://sellercentral.amazon.co.uk/orders-v3/ref=xx_myo_dnav_xx?page=1").CanCollect)
+    ' TikTok's order list dates this week's sales by day and 12-hour time.
+    Dim Tik = GetChannel(Of TikTok)()
+    Assert.Equal(Today.AddHours(20.5), Tik.GetDate("Today 8:30 PM"))
+    Assert.Equal(Today.AddDays(-2).AddHours(8.5), Tik.GetDate(Today.AddDays(-2).ToString("dddd") & " 8:30 AM"))
   End Sub
 
   ' Every channel the program has is offered to each page, the script channel last; the older
