@@ -79,7 +79,11 @@ Module Tradebox
             PayType = Rec.Invoice.PayType
             FileData.AppendLine(Notes & vbTab & vbTab & PayType & vbTab & Rec.ShipMethod)
           Next
-          If Cancel.Check Then Exit Sub
+          If Cancel.Check Then
+            Cursor.Current = Cursors.Default
+            RecordTab.FinishAction()
+            Exit Sub
+          End If
         Next
         Cursor.Current = Cursors.Default
         ExportText(BaseFolder & Records(0).Channel & "_" & CStr(Now.ToFileTimeUtc) & ".csv", FileData.ToString, False)
