@@ -45,7 +45,7 @@ Public Module TrailMod
         ''' </summary>
         Public ReadOnly Property Title As String
             Get
-                Return Name & " " & Format(ColDate, "dd MMM hh:mm ") & [User] & If(Flags.IsSet(TrailFlagsEnum.Holding), vbLf & "(Holding)", "")
+                Return Name & " " & Format(ColDate, "dd MMM HH:mm ") & [User] & If(Flags.IsSet(TrailFlagsEnum.Holding), vbLf & "(Holding)", "")
             End Get
         End Property
         Public ReadOnly Property Name As String
