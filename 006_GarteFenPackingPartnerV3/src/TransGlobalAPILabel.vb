@@ -165,13 +165,13 @@ Module TransGlobalAPILabel
             ' LabelNo is never incremented, so any saved label is named {MatchID}_001.
             Dim LabelNo As Integer = 1
 
-            ' Of the Labels array, only entries with LabelSize "Thermal" are saved. Other sizes
+            ' Of the Labels array, only entries with LabelSize "Normal" are saved. Other sizes
             ' are skipped.
             Dim Jd As Dictionary(Of String, Object) = Response.FromJson
 
             For Each Jo In CType(Jd("Labels"), Object)
 
-                If Jo("LabelSize") = "Thermal" Then
+                If Jo("LabelSize") = "Normal" Then
 
                     Rec.Carrier.Label = $"{Rec.MatchID}_{LabelNo:000}"
 
