@@ -89,14 +89,15 @@ Public Class TranslateDlg
 
         Dim TranslateCount As Integer = -1
         Dim CurrentRow As Integer = tView.VScroll.Value
+        Dim CurrentIndex As Integer = Working(CurrentRow).Index
 
         ' Kept entries are packed to the front and renumbered from 0. If the scrolled-to row
-        ' survives, CurrentRow follows it to its new position.
+        ' survives, CurrentIndex follows it to its new index.
         ReDim Working(UBound(Translates))
         For Each t In Translates
             If Not t.Checked Then
                 TranslateCount += 1
-                If t.Index = CurrentRow Then CurrentRow = TranslateCount
+                If t.Index = CurrentIndex Then CurrentIndex = TranslateCount
                 Working(TranslateCount) = t
                 Working(TranslateCount).Index = TranslateCount
             End If
@@ -109,6 +110,19 @@ Public Class TranslateDlg
         For Each t In Working
             Translates(t.Index) = t
         Next t
+
+        ' Working is rebuilt with the filter that is still shown, and CurrentRow follows the
+        ' scrolled-to entry to its filtered position.
+        Dim SearchString As String = LikeText(txFilter.Text)
+        TranslateCount = -1
+        For Each t In Translates
+            If CompareMod.Like(t.ToSearch, SearchString) Xor btInvert.Checked Then
+                TranslateCount += 1
+                If t.Index = CurrentIndex Then CurrentRow = TranslateCount
+                Working(TranslateCount) = t
+            End If
+        Next t
+        ExtensionMod.Resize(Working, TranslateCount, False)
 
         tView.Display(UBound(Working), CurrentRow, -1)
         ShowCaption()

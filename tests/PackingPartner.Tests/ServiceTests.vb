@@ -661,6 +661,24 @@ Public Class ServiceTests
     End Using
   End Sub
 
+  ' The kept translations (Edit translations): deleting the ticked ones of a filtered list leaves
+  ' the filter's rows on show.
+  <Fact>
+  Public Sub DeletedTranslationsKeepTheFilter()
+    Using Dlg As New TranslateDlg
+      Dlg.Translates = {New Convert.TranslateStruct With {.Index = 0, .Native = "Tasse", .Lang = "fr", .Local = "Cup"},
+                        New Convert.TranslateStruct With {.Index = 1, .Native = "Teller", .Lang = "de", .Local = "Plate"},
+                        New Convert.TranslateStruct With {.Index = 2, .Native = "Tasse bleue", .Lang = "fr", .Local = "Blue cup"}}
+      Dlg.Show()
+      Dlg.txFilter.Text = "Tasse"
+      GetType(TranslateDlg).GetMethod("FilterTranslations", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Dlg, Nothing)
+      ' Shown sorted by the native text, so "Tasse" is first.
+      Dlg.Translates(0).Checked = True
+      GetType(TranslateDlg).GetMethod("DeleteTranslations", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Dlg, Nothing)
+      Assert.Equal("2 translations, 1 filtered, 0 selected", Dlg.lbCaption.Text)
+    End Using
+  End Sub
+
 #End Region
 
 #Region "S9 updates and custom images"
