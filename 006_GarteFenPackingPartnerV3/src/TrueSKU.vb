@@ -36,8 +36,8 @@ Module TrueSKU
 
                 Dim Response = Http.PostData(SalesEndPoint, Content)
 
-                ' An upload counts as accepted when "ok" appears anywhere in the response text.
-                If Response.Contains("ok") Then
+                ' An upload counts as accepted when "ok" appears as a whole word in the response text.
+                If System.Text.RegularExpressions.Regex.IsMatch(Response, "\bok\b") Then
                     DeleteFile(FileName)
                     UploadError = False
                     LogWriter.AddLogItem("Upload sucessful" & vbLf & Response)
