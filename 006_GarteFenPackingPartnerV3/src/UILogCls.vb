@@ -25,15 +25,15 @@ Friend Class UILogCls
         End Get
     End Property
     Private Function GetControl(ByVal Hwnd As IntPtr) As Control
-        ' Control.FromHandle returns Nothing for windows that have no managed control, so the last
-        ' control found is used instead.
+        ' Control.FromHandle returns Nothing for windows that have no managed control, so nothing
+        ' is returned for them.
         Static LastControl As Control
         Dim Ctl = Control.FromHandle(Hwnd)
 
         If Ctl IsNot Nothing Then
             LastControl = Ctl
         Else
-            Ctl = LastControl
+            LastControl = Nothing
         End If
 
         Return Ctl
@@ -85,8 +85,8 @@ Friend Class UILogCls
     End Sub
 
     Public Sub LogShortcut(ByVal Item As ToolStripItem)
-        ' Logged on the thread pool so the shortcut itself is not delayed.
-        Task.Run(Sub() LogToolstripItem(Item))
+        ' Queued to the main form's thread so the shortcut itself is not delayed.
+        MainFrm.BeginInvoke(New MethodInvoker(Sub() LogToolstripItem(Item)))
     End Sub
     Public Sub LogRecordCounts(ByVal Ctl As ToolStrip)
         Dim Entry = "Record counts"
