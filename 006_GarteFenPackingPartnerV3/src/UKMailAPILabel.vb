@@ -16,9 +16,8 @@ Module UKMailAPILabel
     Public Sub CreateUKMailLabel(ByRef Rec As RecordStruct)
         Dim ExtraLines As String()
 
-        ' From here on a failing statement is skipped and the next one runs, so TrackNo and
-        ' LabelError are set only by the lines that complete.
-        On Error Resume Next
+        ' From here on a failing statement ends the label and its message is kept in LabelError.
+        On Error GoTo Failed
 
         ' Fails when login gave no token or no collection number exists, and no consignment is
         ' sent then.
@@ -104,6 +103,9 @@ Module UKMailAPILabel
             ' collection booking did not.
             Rec.Carrier.LabelError = If(Token > "", "Unable to create collection", "Unable to create access token")
         End If
+        Exit Sub
+Failed:
+        Rec.Carrier.LabelError = Err.Description
     End Sub
 
     ''' <summary>
@@ -202,6 +204,8 @@ Module UKMailAPILabel
             End Using
 
             ' One consignment client is created here and reused for every label.
+            If Client IsNot Nothing AndAlso Client.State = CommunicationState.Faulted Then Client.Abort()
+            If Client IsNot Nothing Then Client.Close()
             Client = New UKMConsignmentServiceClient
         End If
     End Sub

@@ -115,6 +115,32 @@ Public Class CarrierTests
         End Using
     End Sub
 
+    ' UKMail: when the next day's collection cannot be booked, no consignment goes on the day
+    ' before's collection and the failure is the label's error.
+    <Fact>
+    Public Sub UKMailLabelFailsWhenTheCollectionCannotBeBooked()
+        Using Hosts As New HostServer
+            Dim UKM As New UKMail, Down = False
+            Hosts.Add("api.ukmail.com", Function(r) If(Down AndAlso r.Text.Contains("BookCollection"), New HostReply("Unavailable", 503, "text/plain"), UKM.Serve(r)))
+            Ini.Str("UKMailAPI_1", "Account") = "K123456"
+            Ini.Str("UKMailAPI_1", "UserName") = "packer"
+            Ini.Enc("UKMailAPI_1", "Password") = "secret"
+            Dim First = Parcel("3101", "API Label", "1"), Second = Parcel("3102", "API Label", "1")
+            First.Carrier.Account = "UKMail"
+            Second.Carrier.Account = "UKMail"
+            First.Carrier.SendDate = Today.AddDays(1)
+            Second.Carrier.SendDate = Today.AddDays(2)
+
+            CreateLabel(First)
+            Assert.Single(UKM.Consignments)
+            Down = True
+            CreateLabel(Second)
+            Assert.Single(UKM.Consignments)
+            Assert.Equal(0, Second.Carrier.LabelCount)
+            Assert.NotEqual("There was an unknown error creating the label", Second.Carrier.LabelError)
+        End Using
+    End Sub
+
     ' L1, XML: a Yodel (NetDespatch) job is booked and its label PDF fetched from the URL the reply
     ' gives; a Northern Ireland postcode makes it an international job with the tariff's NI code.
     <Fact>
