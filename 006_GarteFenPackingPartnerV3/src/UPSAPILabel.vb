@@ -17,7 +17,7 @@ Module UPSAPILabel
         Dim Weight As Decimal
         Dim Track As String
 
-        On Error Resume Next
+        On Error GoTo Failed
 
         ExtraLines = Fmt.Carrierlines(Rec.Delivery.Address)
 
@@ -256,6 +256,11 @@ Module UPSAPILabel
         Else
             Rec.Carrier.LabelError = JsonValue(Track, "message")
         End If
+
+        Exit Sub
+
+Failed:
+        Rec.Carrier.LabelError = Err.Description
     End Sub
 
     ''' <summary>
@@ -268,7 +273,9 @@ Module UPSAPILabel
             Using aImg As New System.Drawing.Bitmap(1200, 800)
 
                 Using anObj = Graphics.FromImage(aImg)
-                    anObj.DrawImage(System.Drawing.Image.FromStream(aMS), 0, 0)
+                    Using aSrc = System.Drawing.Image.FromStream(aMS)
+                        anObj.DrawImage(aSrc, 0, 0)
+                    End Using
 
                     Return SaveCarrierImage(aImg, Label, TrackId)
                 End Using
