@@ -328,7 +328,9 @@ Friend Class TSRender : Inherits ToolStripProfessionalRenderer
 			ElseIf Button.Checked Then
 				' Text-only filter buttons show their own BackColor when checked.
 				If (e.ToolStrip.Text = "Filters") And (Button.DisplayStyle = ToolStripItemDisplayStyle.Text) Then
-					e.Graphics.FillRegion(New SolidBrush(Button.BackColor), Region)
+					Using FillBrush As New SolidBrush(Button.BackColor)
+						e.Graphics.FillRegion(FillBrush, Region)
+					End Using
 				Else
 					e.Graphics.FillRegion(CheckBrush, Region)
 				End If
