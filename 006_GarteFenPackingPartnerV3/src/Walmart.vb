@@ -292,9 +292,11 @@ Warn:       WriteError("")
             Data.CloseBrace
         End With
         Dim Response As String = Sender.PostData($"{EndPoint}/v3/orders/{Sender.Update.SaleID}/shipping", Data.ToString(True))
-        ' INVALID_REQUEST_CONTENT counts as confirmed. Only a response starting with "Error"
-        ' marks the update failed.
-        If Response.Contains("INVALID_REQUEST_CONTENT") Then
+        ' INVALID_REQUEST_CONTENT counts as confirmed. An empty response or one starting with
+        ' "Error" marks the update failed.
+        If String.IsNullOrEmpty(Response) Then
+            Sender.NavState = DVManual.StateEnum.Failed
+        ElseIf Response.Contains("INVALID_REQUEST_CONTENT") Then
             Sender.NavState = DVManual.StateEnum.Confirmed
         ElseIf Response.StartsWith("Error") Then
             Sender.NavState = DVManual.StateEnum.Failed
