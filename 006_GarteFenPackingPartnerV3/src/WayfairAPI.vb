@@ -110,7 +110,7 @@ Friend Class WayfairAPI
 
         ' Only a non-empty section with a working token switches to API collection. Otherwise
         ' collecting is aborted.
-        If Section > "" And CheckCredentials(Section, True) Then
+        If Section > "" AndAlso CheckCredentials(Section, True) Then
             Collect.CallRate = 0.5D
             Collect.Type = FXManual.TypeEnum.API
         Else
