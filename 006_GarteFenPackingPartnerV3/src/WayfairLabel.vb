@@ -9,38 +9,46 @@ Module WayfairLabel
 
     Public Sub CreateWayfairAPILabel(ByRef Rec As RecordMod.RecordStruct)
 
-        ' Failing statements are skipped without logging, so later steps run on whatever values
-        ' remain.
-        On Error Resume Next
+        ' Any failing statement stops the remaining steps; the error is logged and stored on the
+        ' record.
+        Try
 
-        ' Without a token, neither TrackNo nor LabelError is changed.
-        If WayfairGetToken(Rec.SellerID) Then
+            ' Without a token, neither TrackNo nor LabelError is changed.
+            If WayfairGetToken(Rec.SellerID) Then
 
-            ' Placeholders #ORDER#, #DATE# and #ID# are filled from the record. A placeholder
-            ' absent from the template is simply not replaced.
-            Dim Data As String = My.Resources.Wayfair_Register.Replace("#ORDER#", Rec.SaleID.Initial).Replace("#DATE#", Rec.Carrier.SendDate.ToISO1200).Replace("#ID#", Rec.APIData.Initial)
+                ' Placeholders #ORDER#, #DATE# and #ID# are filled from the record. A placeholder
+                ' absent from the template is simply not replaced.
+                Dim Data As String = My.Resources.Wayfair_Register.Replace("#ORDER#", Rec.SaleID.Initial).Replace("#DATE#", Rec.Carrier.SendDate.ToISO1200).Replace("#ID#", Rec.APIData.Initial)
 
-            Dim Res As String = WayfairGetData(Data)
+                Dim Res As String = WayfairGetData(Data)
 
-            If Res.Contains("consolidatedShippingLabel") Then
+                If Res.Contains("consolidatedShippingLabel") Then
 
-                Dim Raw As Byte() = WayfairGetLabel(Res.JsonValue("url"))
+                    Dim Raw As Byte() = WayfairGetLabel(Res.JsonValue("url"))
 
-                Dim tracking As String = Res.JsonValue("trackingNumber")
+                    Dim tracking As String = Res.JsonValue("trackingNumber")
 
-                If SaveLabels(Raw, Rec.MatchID, tracking, Rec.Carrier.Label) Then
+                    If SaveLabels(Raw, Rec.MatchID, tracking, Rec.Carrier.Label) Then
 
-                    Rec.Carrier.TrackNo = tracking
+                        Rec.Carrier.TrackNo = tracking
+
+                    End If
+
+                Else
+
+                    Rec.Carrier.LabelError = Res.JsonValue("message")
 
                 End If
 
-            Else
-
-                Rec.Carrier.LabelError = Res.JsonValue("message")
-
             End If
 
-        End If
+        Catch Ex As Exception
+
+            WriteCatch(Ex)
+
+            Rec.Carrier.LabelError = Ex.Message
+
+        End Try
 
     End Sub
 
