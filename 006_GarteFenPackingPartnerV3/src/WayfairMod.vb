@@ -9,6 +9,7 @@ Module WayfairMod
     Private AuthEndpoint = "https://sso.auth.wayfair.com/oauth/token"
     Private TestEndpoint = "https://sandbox.api.wayfair.com/v1/graphql"
     Private SessionToken = ""
+    Private SessionAccount As String = ""
 
     ''' <summary>
     ''' Test mode posts the query unchanged to the sandbox; live mode form-encodes it first. Test is
@@ -38,11 +39,12 @@ Module WayfairMod
     End Function
 
     ''' <summary>
-    ''' The token is cached for the module's lifetime. Once SessionToken is set, later calls skip
-    ''' the lookup and ignore AccountName. Returns True only when a token is held.
+    ''' The token is cached for the last account used. Later calls for the same AccountName skip
+    ''' the lookup; a different AccountName fetches a new token. Returns True only when a token is held.
     ''' </summary>
     Function WayfairGetToken(AccountName As String) As Boolean
-        If SessionToken = "" Then
+        If SessionToken = "" OrElse SessionAccount <> AccountName Then
+            SessionToken = ""
             Dim SectionName = ""
             For Each Section In Credentials.SectionNames("WayfairAPI")
                 If Ini.Str(Section, "Account") = AccountName Then
@@ -69,6 +71,7 @@ Module WayfairMod
                 DemandReq.Header = "Accept: application/json"
                 Dim Request = DemandReq.PostData(AuthEndpoint, JsonString)
                 SessionToken = JsonValue(Request, "access_token")
+                SessionAccount = AccountName
             End If
         End If
         Return (SessionToken > "")

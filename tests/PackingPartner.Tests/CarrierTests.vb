@@ -171,6 +171,23 @@ Public Class CarrierTests
         End Using
     End Sub
 
+    ' Wayfair: the labels of a second seller's account in the same session take that account's
+    ' own token.
+    <Fact>
+    Public Sub WayfairTokenIsTheSellersOwn()
+        Using Hosts As New HostServer
+            Hosts.Add("sso.auth.wayfair.com", Function(r) New HostReply($"{{""access_token"":""T-{JsonValue(r.Text, "client_id")}""}}"))
+            Ini.Str("WayfairAPI_1", "Account") = "sellerA"
+            Ini.Str("WayfairAPI_1", "ClientID") = "id-a"
+            Ini.Str("WayfairAPI_2", "Account") = "sellerB"
+            Ini.Str("WayfairAPI_2", "ClientID") = "id-b"
+
+            Assert.True(WayfairMod.WayfairGetToken("sellerA"))
+            Assert.True(WayfairMod.WayfairGetToken("sellerB"))
+            Assert.Equal({"id-a", "id-b"}, Hosts.Received.Select(Function(r) JsonValue(r.Text, "client_id")))
+        End Using
+    End Sub
+
     ' L1, split PDF labels: a Click & Drop PDF of labels is split into the label images of the
     ' orders it matches; a customs page goes with the label before it, a label of no open order is
     ' left out.
