@@ -12,9 +12,9 @@ Module WhistlAPILabel
 
     Friend Function CreateWhistlLabel(ByRef Rec As RecordMod.RecordStruct) As Boolean
 
-        ' Any failing statement is skipped and the next one runs, so the function returns
-        ' False unless a label is saved.
-        On Error Resume Next
+        ' Any failing statement jumps to LabelFailed, which stores the error text, so the
+        ' function returns False unless a label is saved.
+        On Error GoTo LabelFailed
 
         If GetAccountLogin(Rec.Carrier) = True Then
 
@@ -155,7 +155,10 @@ Module WhistlAPILabel
         Else
             Rec.Carrier.LabelError = Cred.Message
         End If
+        Exit Function
 
+LabelFailed:
+        Rec.Carrier.LabelError = Err.Description
     End Function
 
     Private Function GetAccountLogin(ByRef Carrier As RecordMod.CarrierStruct) As Boolean
@@ -167,8 +170,8 @@ Module WhistlAPILabel
                 DemandLabel.DemandReq.Header = "Content-Type: text/xml"
 
                 Dim Resp As String = DemandLabel.DemandReq.PostData("https://api.parcelhub.net/1.0/TokenV2",
-                                                    TokenXML.Replace("{u}", Cred.User).
-                                                    Replace("{p}", Cred.Pass))
+                                                    TokenXML.Replace("{u}", System.Security.SecurityElement.Escape(Cred.User)).
+                                                    Replace("{p}", System.Security.SecurityElement.Escape(Cred.Pass)))
 
                 ' A <Message> in the reply means the login failed. Its text stays in
                 ' Cred.Message for the caller to report.
@@ -184,6 +187,8 @@ Module WhistlAPILabel
             ' Returns True only when a non-empty access token was extracted.
             Return (Cred.Token > "")
 
+        Else
+            Cred.Message = "API account section not found."
         End If
     End Function
 
