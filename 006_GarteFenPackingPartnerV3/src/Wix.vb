@@ -96,7 +96,7 @@ Class Wix : Implements DVChannel
                     Dim ItemIndex = .Invoice.Items.Extend
                     With .Invoice.Items(ItemIndex)
                         .Quantity = Item("quantity").ToString.ToDec(3)
-                        .Cost = Item("price").ToString.ToCur
+                        .Cost = Item("price")("amount").ToString.ToCur
                         .Title = $"{Item("productName")("translated").ToString}"
                         .Total = Item("price")("amount").ToString.ToDec(3)
                         .TaxRate = Item("taxDetails")("taxRate")
