@@ -247,7 +247,8 @@ Friend Class WixAPI
             postData &= JsonPair("trackingLink", Sender.Update.Carrier.TrackUrl)
             postData &= "}}}"
             Sender.Headers = {"Content-Type: application/json", $"Authorization: {AccessToken}"}
-            Dim Json As String = Sender.PostData($"https://www.wixapis.com/stores/v2/orders/{OrderId}/fulfillments", postData)
+            Dim Json As String = ""
+            Json = Sender.PostData($"https://www.wixapis.com/stores/v2/orders/{OrderId}/fulfillments", postData)
             ' Any other response, including an empty one after an error, marks the record failed.
             If Json.Contains("ORDER_FULFILLED") Or Json.Contains("QUANTITY_THRESHOLD_VIOLATION") Then
                 Sender.NavState = FXManual.StateEnum.Confirmed
