@@ -215,7 +215,7 @@ Friend Class WooCommerce : Implements DVChannel
                                 Dim Tx As Decimal = Nval(CType(Prod.queryXPath("td[@class='line_tax']"), DVElement).innerText)
                                 .Cost += Tx / .Quantity
                                 .Total += Tx
-                                .TaxRate = VAT.Rate(.Total, .Total + Tx)
+                                .TaxRate = VAT.Rate(.Total - Tx, .Total)
                             End If
                         End With
                         MapItems(.Items(Idx), ENGLISH, Variation, SKU, "")
