@@ -64,7 +64,7 @@ Friend Module WorldOptionsAPI
 
             With Request
                 .RecipientsDetails = New wsRecipient
-                .RecipientsDetails.Company = Rec.Delivery.Name
+                .RecipientsDetails.Company = Rec.Delivery.Company
                 .RecipientsDetails.Name = Rec.Delivery.Name
                 .RecipientsDetails.Address1 = Lines(1)
                 .RecipientsDetails.Address2 = Lines(2)
@@ -172,7 +172,10 @@ Friend Module WorldOptionsAPI
 
                 ' The tracking number is stored only when every label is saved; otherwise
                 ' Label holds the failure text instead of a label name.
-                If SaveLabels(Result.Labels, Rec.MatchID, Track, Rec.Carrier.Label) Then Rec.Carrier.TrackNo = Track
+                If SaveLabels(Result.Labels, Rec.MatchID, Track, Rec.Carrier.Label) Then
+                    Rec.Carrier.TrackNo = Track
+                    CreateWorldOptionsLabel = True
+                End If
 
             Else
 
@@ -230,7 +233,7 @@ Friend Module WorldOptionsAPI
             Case "DXExpressParcel" : Return wsPackageTypes.DXExpress_Parcel
             Case "HermesParcel" : Return wsPackageTypes.Hermes_Parcel
             Case "DSVLTL" : Return wsPackageTypes.DSV_LTL
-            Case "EXFLTL" : Return wsPackageTypes.EXF_FCL
+            Case "EXFLTL" : Return wsPackageTypes.EXF_LTL
             Case "EXFFCL" : Return wsPackageTypes.EXF_FCL
             Case "GlobalTranzLTL" : Return wsPackageTypes.GlobalTranz_LTL
             Case "CitySprintParcel" : Return wsPackageTypes.CitySprint_Parcel
@@ -327,9 +330,14 @@ Friend Module WorldOptionsAPI
     End Sub
 
     Private Function WorldOptionsError() As String
-        ' Assumes Err holds a FaultException(Of ValidationFault) and reports only the first
-        ' validation detail.
-        Return DirectCast(Err.GetException(), ServiceModel.FaultException(Of ValidationFault)).Detail.Details(0).Message
+        ' Reports only the first validation detail when Err holds a
+        ' FaultException(Of ValidationFault); otherwise the exception's own message.
+        Dim ex As Exception = Err.GetException()
+        Try
+            Return DirectCast(ex, ServiceModel.FaultException(Of ValidationFault)).Detail.Details(0).Message
+        Catch
+            Return ex?.Message
+        End Try
     End Function
 
 End Module
