@@ -80,6 +80,7 @@ Public Class XMLBuilder
         Ins = 0
         Text.Length = 0
         Sect.Clear()
+        IsSOAP = False
     End Sub
     '
     Public Function CloseBranch() As XMLBuilder
@@ -126,7 +127,7 @@ Public Class XMLBuilder
         Ins = Text.Length - 1
         For Each item In Attributes
             ' Items take the form name=value, with First as the name and Last as the value.
-            Dim aa As String() = item.Split({"="c})
+            Dim aa As String() = item.Split({"="c}, 2)
             AddAttribute(aa.First, aa.Last)
         Next
         Ind += 1
