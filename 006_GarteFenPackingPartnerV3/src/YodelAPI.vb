@@ -5,9 +5,8 @@ Module YodelAPI
     Dim Pass As String
     Dim Test As Boolean
     Public Sub CreateYodelLabel(ByRef Rec As RecordMod.RecordStruct)
-        ' Any runtime error below moves on to the next statement, so a failed step does not stop
-        ' the booking.
-        On Error Resume Next
+        ' Any runtime error below stops the booking and records a label error.
+        On Error GoTo Failed
         ' Taken once so the job reference and the customs invoice number share the same value.
         Dim Stamp = Now.ToFileTimeUtc
 
@@ -107,7 +106,7 @@ Module YodelAPI
         Xml.CloseBranch()
 
         Xml.AddTag("pieces", Rec.Carrier.Parcels)
-        Xml.AddTag("weight", Rec.Carrier.Weight)
+        Xml.AddTag("weight", Rec.Carrier.Weight.ToKG(2))
         Xml.AddTag("nonDocs")
         Xml.AddAttribute("value", "true")
         Xml.CloseBranch()
@@ -183,6 +182,9 @@ Module YodelAPI
         Else
             Rec.Carrier.LabelError = "Error requesting Yodel shipment"
         End If
+        Exit Sub
+Failed:
+        Rec.Carrier.LabelError = "Error requesting Yodel shipment"
     End Sub
     Private Function CallYodel(XML As String) As String
 
