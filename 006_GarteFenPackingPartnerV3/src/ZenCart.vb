@@ -67,7 +67,7 @@ Friend Class ZenCart
 
 		' This is read once per collection. When it is False, each line's tax rate comes from the
 		' page.
-		UseTaxRate = Ini.Bool("Zen Cart Collect", "UseTaxRate", False)
+		UseTaxRate = Ini.Bool(ENCOLLECT, "UseTaxRate", False)
 		Collect.Type = DVManual.TypeEnum.HTTP
 
 	End Sub
