@@ -228,9 +228,8 @@ Partial Public Class LayoutFrm
         InsertImageFrame(Clipboard.GetImage)
       End If
     Else
-      ' Inside frame text, the clipboard text is inserted through pasteHTML, so any markup it
-      ' contains is parsed as HTML.
-      TextRange.pasteHTML(Clipboard.GetText)
+      ' Inside frame text, the clipboard text is inserted as plain text.
+      TextRange.text = Clipboard.GetText
     End If
     EndUndo()
   End Sub

@@ -258,7 +258,7 @@ Partial Public Class LayoutFrm
                     Dim BookMark = SelRange.getBookmark()
                     Dim Span = CType(MSDoc.createElement("span"), HTMLSpanElement)
                     InsertStyle(Span.style, Selector, Value)
-                    Span.innerHTML = SelRange.text
+                    Span.innerText = SelRange.text
                     SelRange.pasteHTML(Span.outerHTML)
                     Moving = True
                     SelRange.moveToBookmark(BookMark)
