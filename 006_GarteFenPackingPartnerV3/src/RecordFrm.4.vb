@@ -386,12 +386,11 @@ Private Sub ExtendSelected()
     For J As Integer = Cnt To Index : SelectRecord(J, Status) : Next
 
     If Status Then
-      ' When ticking, the range count excludes one record. When unticking, all of it is
-      ' subtracted. For example, a range of 3 to 7 holds 5 records: ticking adds 4 and unticking
-      ' subtracts 5.
+      ' The range count excludes the anchor record, counted by its own click. For example, a
+      ' range of 3 to 7 holds 5 records: ticking adds 4 and unticking subtracts 4.
       CheckCount += (Index - Cnt)
     Else
-      CheckCount -= (Index - Cnt + 1)
+      CheckCount -= (Index - Cnt)
     End If
 
     RefreshViewRows()
