@@ -301,6 +301,7 @@ Public Class ReportFrm
         '*
         '* Filter the listed report
         '*
+        If TBody Is Nothing OrElse TFoot Is Nothing Then Exit Sub
         FilterRows(TBody, txFilter.Text, btInvert.Checked)
         '*
         '* Recalculate for visible values
@@ -787,6 +788,7 @@ EH:     WriteError() : Resume Next
         '*
         '* Sort the report by the user's choice
         '*
+        If TBody Is Nothing OrElse CurrentReport Is Nothing Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         '*
         '* Collect the current order and the sort keys
