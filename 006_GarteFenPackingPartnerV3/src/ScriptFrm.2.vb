@@ -262,9 +262,9 @@ Partial Friend Class ScriptFrm
             btView.DropDownItems.Add(New ToolStripSeparator)
             Array.Sort(aFiles)
             For Each aFile As String In aFiles
-                ' Only the text before the first dot is shown, and a click rebuilds the path as
-                ' LibFolder + text + ".vb". For example, "a.b.vb" would open "a.vb".
-                btView.DropDownItems.Add(aFile.Split("."c).First, My.Resources.CodeView)
+                ' The name is shown without its extension, and a click rebuilds the path as
+                ' LibFolder + text + ".vb".
+                btView.DropDownItems.Add(IO.Path.GetFileNameWithoutExtension(aFile), My.Resources.CodeView)
             Next
         End If
         ' The dashboard is not offered while on a break, since it is not part of the code map.
