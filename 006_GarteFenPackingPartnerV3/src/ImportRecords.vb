@@ -391,7 +391,7 @@ Module ImportRecords
     End Function
     Private Function GetDate(ByVal Value As String) As Date
         ' A value shaped as a decimal number is taken as an OLE Automation date serial.
-        If CompareMod.Like(Value, "#*#.#*#") Then
+        If CompareMod.Like(Value, "#*#.#*#") AndAlso Not CompareMod.Like(Value, "*.*.*") Then
             Return Date.FromOADate(Value)
         ElseIf CompareMod.Like(Value, "####-##-##*") Then
             ' Date.Parse uses the current culture.
