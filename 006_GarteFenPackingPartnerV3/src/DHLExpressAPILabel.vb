@@ -307,6 +307,7 @@ Friend Module DHLExpressAPILabel
 
         Catch ex As Exception
             WriteCatch(ex, "")
+            Label = $"Label Error: Failed to read label PDF: {ex.Message}"
         End Try
 
     End Function
