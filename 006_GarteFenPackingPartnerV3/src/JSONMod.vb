@@ -63,8 +63,8 @@ Public Module JSONMod
 		ElseIf TypeOf Value Is String Then
 			JsonPair &= EscapeJson(CStr(Value)).QuoteD
 		Else
-			' Other values are added as their string form, so 42 gives "x":42.
-			JsonPair &= Value
+			' Other values are added as their invariant string form, so 4.2 gives "x":4.2.
+			JsonPair &= System.Convert.ToString(Value, Globalization.CultureInfo.InvariantCulture)
 		End If
 		JsonPair &= If(Comma, ",", "")
 	End Function
