@@ -1027,8 +1027,8 @@ Public Class IExpressFrm
                     ShowViewChange()
                     SaveExpressRecords()
                 End If
-                Convert.FinishConversions()
             End If
+            Convert.FinishConversions()
         End If
         EnableCollect(True)
 
@@ -1497,8 +1497,8 @@ Public Class IExpressFrm
 
     End Sub
     ''' <summary>
-    ''' Needs an exact match against one list entry. GetExpressAccountList, by contrast, looks for
-    ''' the name anywhere in the setting string.
+    ''' Needs an exact match against one list entry. GetExpressAccountList matches the same way
+    ''' against the split setting string.
     ''' </summary>
     Private Function IsActive(ByVal Title As String) As Boolean
 
@@ -2283,8 +2283,9 @@ Public Class IExpressFrm
         If Status = StatusEnum.Active Then
             Dim JsonString As String = """accounts"":["
             For Each Item In Accounts
-                GetAccountJson(Item, JsonString)
-                JsonString = TrimList(JsonString) & "},"
+                If GetAccountJson(Item, JsonString) Then
+                    JsonString = TrimList(JsonString) & "},"
+                End If
             Next
 
             Dim Data As String = ""
