@@ -2189,9 +2189,7 @@ NoValue:
             For Each Enabled As Express.ExpressAccountStruct In Express.ExpressAccounts
                 If Account = Enabled.Name Then
                     Dim Json As String = "" & Chr(34) & "accounts" & Chr(34) & ":["
-                    GetAccountJson(Account, Json)
-
-                    Json = TrimList(Json) & "},"
+                    If GetAccountJson(Account, Json) Then Json = TrimList(Json) & "},"
 
                     Dim Res As String = ""
                     Dim Head As String = ""
