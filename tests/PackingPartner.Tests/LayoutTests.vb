@@ -95,6 +95,8 @@ Public Class LayoutTests
           GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
             Invoke(Menu, {New ToolStripItemClickedEventArgs(Pick)})
           Report.btReport.PerformClick()
+          ' With no table in the view, inverting the filter has no rows to filter.
+          Report.btInvert.PerformClick()
         End Sub)
       Assert.Empty(Errors)
       Assert.InRange(Resizes, 0, 40)
@@ -107,7 +109,8 @@ Public Class LayoutTests
 
   ' The older screens, which nothing opens, construct and show; a few of ILayoutFrm's joined
   ' handlers run: the per-label tick shows its image, and opening the border menus sets their
-  ' ticks afresh (no frame is active, so no side and no width is ticked).
+  ' ticks afresh (no frame is active, so no side and no width is ticked); the report's invert
+  ' button, before any report, has nothing to filter.
   <Fact>
   Public Sub OlderLayoutAndReportScreensOpenAndRunTheirHandlers()
     Using Layout As New ILayoutFrm, Report As New IReportFrm
@@ -126,6 +129,7 @@ Public Class LayoutTests
           PumpUntil(Function() False, 0.2)
           Layout.mnBdrWidth.HideDropDown()
           Layout.mnBdrStyle.HideDropDown()
+          Report.btInvert.PerformClick()
         End Sub)
       Assert.Empty(Errors)
       Assert.True(Layout.Visible And Report.Visible)

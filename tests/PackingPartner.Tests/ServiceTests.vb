@@ -136,9 +136,10 @@ Public Class ServiceTests
     Assert.Equal({3D, 1D}, ImportRecords.ImportRecs.Select(Function(s) s.Invoice.Items.Single.Quantity))
   End Sub
 
-  ' Import values: dates by the chosen order of day, month and year, ISO dates and spreadsheet day
-  ' numbers as such; thousands and decimal commas; tax rates given as fractions; grams as kilos;
-  ' item charges adding up; missing quantities, totals and costs of items filled in.
+  ' Import values: dates by the chosen order of day, month and year (also with dots), ISO dates and
+  ' spreadsheet day numbers as such; thousands and decimal commas; tax rates given as fractions;
+  ' grams as kilos; item charges adding up, an empty one as none; missing quantities, totals and
+  ' costs of items filled in.
   <Fact>
   Public Sub ImportReadsDatesNumbersAndTotalsByTheirForms()
     Dim Rec As New RecordStruct
@@ -152,6 +153,8 @@ Public Class ServiceTests
     Assert.Equal(New Date(2024, 3, 5, 10, 30, 0), Rec.PaidDate)
     ImportRecords.FillRecord("SendByDate", "45354.25", Rec)
     Assert.Equal(New Date(2024, 3, 3, 6, 0, 0), Rec.SendByDate)
+    ImportRecords.FillRecord("SaleDate", "04.03.2024", Rec)
+    Assert.Equal(New Date(2024, 3, 4), Rec.SaleDate)
 
     ImportRecords.FillRecord("Carriage", "1.234,50", Rec)
     ImportRecords.FillRecord("Discount", "1,250", Rec)
@@ -162,6 +165,7 @@ Public Class ServiceTests
     Dim Invoice As New InvoiceStruct, Item As New ItemStruct
     ImportRecords.FillItem("Chg", "1.5", Invoice, Item)
     ImportRecords.FillItem("Chg", "2", Invoice, Item)
+    ImportRecords.FillItem("Chg", "", Invoice, Item)
     ImportRecords.FillItem("Total", "10", Invoice, Item)
     ImportRecords.FillItem("TaxR", "5", Invoice, Item)
     ImportRecords.StoreItem(Invoice, Item)
