@@ -77,13 +77,14 @@ Partial Public Class ILayoutFrm
   End Sub
   Private Sub AddRecentList(ByVal File As String)
     Dim F As String = ""
-    ' An existing entry is rotated to the back of the queue, so the back always holds the most
-    ' recently used file and no file appears twice.
+    ' An existing entry is moved to the back of the queue, the others keeping their order, so the
+    ' back always holds the most recently used file and no file appears twice.
     If RecentList.Contains(File) Then
-      Do
+      For i As Integer = 1 To RecentList.Count
         F = RecentList.Dequeue
-        RecentList.Enqueue(F)
-      Loop While F <> File
+        If F <> File Then RecentList.Enqueue(F)
+      Next
+      RecentList.Enqueue(File)
     Else
       RecentList.Enqueue(File)
       ' This caps the list at five entries by dropping the oldest as soon as a sixth is added.
