@@ -123,7 +123,7 @@ Partial Public Class ILayoutFrm
 
         For Each Div In SelectedFrames
             ' All markup is dropped except line breaks, which are rebuilt as <br>.
-            Div.innerHTML = Div.innerText.Replace(vbCrLf, "<br>")
+            Div.innerHTML = System.Net.WebUtility.HtmlEncode(Div.innerText).Replace(vbCrLf, "<br>")
         Next
     End Sub
 
