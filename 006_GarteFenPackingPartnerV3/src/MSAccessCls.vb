@@ -32,7 +32,7 @@ Public Class MSAccessCls
   End Property
   Public Function OpenDB(ByVal Path As String, Optional ByVal Username As String = "Admin", Optional ByVal Password As String = "") As Boolean
     Try
-      Connection = New OdbcConnection(String.Format(ConnectString, Path.Replace("\", "\\"), Username, Password))
+      Connection = New OdbcConnection(String.Format(ConnectString, Path, Username, Password))
       Connection.Open()
       Return IsOpen
     Catch ex As Exception
