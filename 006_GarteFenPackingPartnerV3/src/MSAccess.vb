@@ -57,9 +57,8 @@ Public Class MSAccess
     End Function
 
     ''' <summary>
-    ''' Errors from ExecuteReader reach the caller. Errors while reading rows return Nothing
-    ''' instead. Headers are taken from the first row, so a query with no rows returns an empty
-    ''' header list.
+    ''' Errors from ExecuteReader and while reading rows reach the caller. Headers are taken from
+    ''' the first row, so a query with no rows returns an empty header list.
     ''' </summary>
     Public Function QueryDB(ByVal Query As String) As ResultStruct
         Using Command As New OdbcCommand(Query, Connection)
@@ -86,7 +85,7 @@ Public Class MSAccess
 
                     Return QueryResult
                 Catch
-                    Return Nothing
+                    Throw
                 End Try
             End Using
         End Using
