@@ -98,9 +98,9 @@ Module Notification
 
                     If Title<>Ini.Str("System",Who,"") Then
                         Ini.Write("System",Who,Title)
-                        AddNotifyItem(Who,Head,Content,NotifyStatusEnum.Flash,AddressOf RecentClicked)
+                        AddNotifyItem(Who,Head,Content,NotifyStatusEnum.Flash,RecentHandler(Who))
                     Else
-                        AddNotifyItem(Who,Head,Content,NotifyStatusEnum.Green,AddressOf RecentClicked)
+                        AddNotifyItem(Who,Head,Content,NotifyStatusEnum.Green,RecentHandler(Who))
                     End If
                 End If
             Next
@@ -109,8 +109,13 @@ Module Notification
     Private Sub RecentClicked(Sender As Object,e As NotifyEventArgs)
         If e.Id="Remove" Then e.Remove=True Else OpenWebLink(e.Url)
         Ini.Write("System","RecentView",Ini.Str("System","RecentPost",""))
-        RemoveNotifyFlag("Recent")
     End Sub
+    Private Function RecentHandler(Name As String) As EventHandler
+        Return Sub(Sender As Object,e As EventArgs)
+                   RecentClicked(Sender,DirectCast(e,NotifyEventArgs))
+                   RemoveNotifyFlag(Name)
+               End Sub
+    End Function
     Private Sub OpenWebLink(Url As String)
         Dim Target As Uri=Nothing
 
