@@ -260,6 +260,7 @@ Friend Class OpenCart1
           Sender.NavState = FXManual.StateEnum.Confirmed
         Else
           SelectItem(State, .ChangeTo)
+          If SelectedItem(State).Text <> .ChangeTo Then Sender.NavState = FXManual.StateEnum.Failed : Exit Sub
           ' The comment is filled only when a tracking number exists.
           If .Carrier.TrackNo > "" Then _
             XPath(Sender.Document, "//textarea[@name='comment']").TextContent = $"Tracking ID: {.Carrier.TrackNo}"

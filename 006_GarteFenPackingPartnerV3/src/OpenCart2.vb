@@ -267,6 +267,7 @@ Friend Class OpenCart2
             ' entry.
             If GeckoMod.SelectedItem(Status).Text = Sender.Update.ChangeTo Then Sender.NavState = FXManual.StateEnum.Confirmed : Exit Sub
             GeckoMod.SelectItem(Status, Sender.Update.ChangeTo)
+            If GeckoMod.SelectedItem(Status).Text <> Sender.Update.ChangeTo Then Sender.NavState = FXManual.StateEnum.Failed : Exit Sub
 
             If Sender.Update.Carrier.TrackNo > "" Then
                 GeckoMod.XPath(Sender.Document, "//textarea[@id='input-comment']").TextContent = $"Tracking ID: {Sender.Update.Carrier.TrackNo}"
