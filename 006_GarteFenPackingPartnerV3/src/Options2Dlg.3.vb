@@ -146,7 +146,7 @@ Partial Friend Class Options2Dlg
     Private Sub BtnEditQueue_Click(sender As Object, e As EventArgs) Handles BtnEditQueue.Click, Email_Schedule.DoubleClick
         On Error Resume Next
 
-        If Email_Schedule.Items.Count = 0 Then Exit Sub
+        If Email_Schedule.SelectedIndex < 0 Then Exit Sub
 
         Using qDlg As New ScheduleDlg
             qDlg.Schedule = CType(Email_Schedule.SelectedItem, String)
@@ -312,7 +312,7 @@ Partial Friend Class Options2Dlg
         CreatePDFInvoice(DummyRecord(), iFile)
         pbPreview.Image = PDFImage(iFile)
         ' Enabled only after a preview has written invoice.pdf, the path btOpenPDF opens.
-        btOpenPDF.Enabled = True
+        btOpenPDF.Enabled = (Err.Number = 0)
         Cursor.Current = Cursors.Default
     End Sub
 
