@@ -147,7 +147,7 @@ Public Class IOrderFrm
                 OrderRecs(Crossed) = Order
             End If
         Next
-        If Crossed > -1 Then ExtensionMod.Resize(OrderRecs, Crossed, False)
+        ExtensionMod.Resize(OrderRecs, Crossed, False)
     End Sub
 
     Private Sub RemoveOrders()
@@ -210,6 +210,7 @@ Public Class IOrderFrm
                 If Failed Then
                     If ShowErrorDialog(.Records, "Manual order issues") = DialogResult.Cancel Then
                         FinishConversions()
+                        Enabled = True
                         Exit Sub
                     End If
                 End If
