@@ -107,6 +107,8 @@ Friend Module Parcel2GoAPILabel
                         ' OrderLineId becomes the tracking ID only once the image is saved.
                         If SaveLabel(Data.Mid("[""", """]"), OrderLineId, Rec.Carrier.Label) Then
                             Rec.Carrier.TrackNo = OrderLineId
+                        Else
+                            Rec.Carrier.LabelError = "Error saving label from Parcel2Go"
                         End If
                     End If
                 End If

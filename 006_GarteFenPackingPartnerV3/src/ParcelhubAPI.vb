@@ -147,6 +147,8 @@ Module ParcelhubAPI
                 Dim Tracker As String = XMLValue(RequestResult, "CourierTrackingNumber")
                 If SaveLabel(XMLValue(RequestResult, "LabelData"), Tracker, Rec.Carrier.Label) Then
                     Rec.Carrier.TrackNo = Tracker
+                Else
+                    Rec.Carrier.LabelError = "Error saving label from Parcelhub"
                 End If
             End If
         Else
