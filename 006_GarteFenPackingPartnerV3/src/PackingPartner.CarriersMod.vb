@@ -200,7 +200,7 @@ Partial Public Module CarrierMod
                         With Rec.Carrier
                             Dim Add = Fmt.CarrierLines(Rec.Delivery.Address)
 
-                            Data.AppendFormat("{0}||1|{2}|{3}|{4}|{5}|{6}|{7}|", ShipRef(Rec), .Account, Add(0), Add(1), Add(2), Add(3), Add(4), Add(5))
+                            Data.AppendFormat("{0}|1|{1}|{2}|{3}|{4}|{5}|{6}|{7}|", ShipRef(Rec), .Account, Add(0), Add(1), Add(2), Add(3), Add(4), Add(5))
                             Data.AppendFormat("{0}||{1}|{2}|{3}|", ShipNote(Rec.BuyerNotes1), .Parcels, .Service, Rec.Delivery.ISO2)
                             Data.AppendFormat("{0}||||||||{1}|||||{2}|{3}||||||", .Weight, ShipPhone(Rec.Delivery), Rec.Delivery.Email, Rec.Delivery.Mobile)
                             Data.AppendLine()
@@ -565,7 +565,7 @@ Partial Public Module CarrierMod
     End Function
 
     Private Function NetDespatchInt(Service As String) As Boolean
-        Return "MP1E|MP5E|IE1E".Contains(Service)
+        Return Array.IndexOf("MP1E|MP5E|IE1E".Split("|"c), Service) >= 0
     End Function
 
     Public Function NextWeekDay(NumberDays As Integer) As Date
