@@ -72,7 +72,7 @@ Friend Class MyHermesWeb
 		If Count Then If ExportCarrierFile(CE, C, False) Then Return Count
 	End Function
 
-	Private Shared Function CsvQuote(Value As Object) As String
+	Friend Shared Function CsvQuote(Value As Object) As String
 		Return Convert.ToString(Value).Replace("""", """""")
 	End Function
 

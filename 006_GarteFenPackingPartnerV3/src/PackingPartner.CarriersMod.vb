@@ -300,8 +300,8 @@ Partial Public Module CarrierMod
                     If CE.SaveAll OrElse Not Rec.Carrier.Saved Then
                         Add = Fmt.CarrierLines(Rec.Delivery.Address)
                         Data.AppendFormat("""{0}"",""{1}"",""{2}"",""{3}"",""{4}""," &
-                                          """{5}"",""{6}"",", Add(1), Add(2), Add(3), Add(4), Add(5),
-                                          Rec.Delivery.FirstName, Rec.Delivery.LastName)
+                                          """{5}"",""{6}"",", MyHermesWeb.CsvQuote(Add(1)), MyHermesWeb.CsvQuote(Add(2)), MyHermesWeb.CsvQuote(Add(3)), MyHermesWeb.CsvQuote(Add(4)), MyHermesWeb.CsvQuote(Add(5)),
+                                          MyHermesWeb.CsvQuote(Rec.Delivery.FirstName), MyHermesWeb.CsvQuote(Rec.Delivery.LastName))
                         Data.AppendFormat("""{0}"",""{1}"",""{2}"",""{3}"",",
                                           Rec.Delivery.Email,
                                           If(Rec.Carrier.FormatCode = "Postable", "p", Rec.Carrier.Weight),
@@ -309,7 +309,7 @@ Partial Public Module CarrierMod
                         Data.AppendFormat("""{0}"",""{1}"",""{2}"",""{3}"",""{4}"",""""," &
                                           """{5}""",
                                           ShipRef(Rec), Rec.Carrier.Account, Rec.Invoice.Total,
-                                          ShipPhone(Rec.Delivery), MaxLength(ShipNote(Rec.BuyerNotes1), 255, False),
+                                          ShipPhone(Rec.Delivery), MyHermesWeb.CsvQuote(MaxLength(ShipNote(Rec.BuyerNotes1), 255, False)),
                                           Rec.Carrier.FormatCode)
                         Data.AppendLine()
                         Count += 1
