@@ -238,6 +238,21 @@ Public Class CarrierTests
         Assert.Equal(Today.AddDays(1).ToString("dd/MM/yyyy HH:mm:ss"), Column("Planned despatch date"))
     End Sub
 
+    ' L2: the DPD export's row follows its header: job type 1, then the account as customer code.
+    <Fact>
+    Public Sub DPDExportPutsTheAccountUnderCustomerCode()
+        Dim Rec = Parcel("6002", "DPD", "12")
+        Rec.Carrier.Account = "ACC1"
+        Dim FileName = CarrierFolder() & "dpd.csv"
+        File.Delete(FileName)
+
+        CarrierMod.ExportCarrier({Rec}, 1)
+        GetType(CarrierMod).GetMethod("ExportDPD", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        Dim Lines = File.ReadAllLines(FileName)
+        Dim Head = Lines(0).Split("|"c), Row = Lines(1).Split("|"c)
+        Assert.Equal({"1", "ACC1", "Ann Smith", "AB1 2CD"}, {"Job Type", "Customer Code", "Name", "Postcode"}.Select(Function(Name) Row(Array.IndexOf(Head, Name))))
+    End Sub
+
     ' L2: the carrier settings dialog shows the orders' carrier ("(mixed)" where they differ), a
     ' preset chosen fills its fields, and its presets are kept, sorted, when it closes.
     <Fact>
