@@ -40,7 +40,7 @@ Partial Friend Class OptionsDlg
   End Sub
   Private Sub TxtVATNo_TextChanged(sender As Object, e As EventArgs) Handles TxtVATNo.TextChanged
     ' Only typing by the user edits the list, so text set from code leaves the items unchanged.
-    If TxtVATNo.Focused Then
+    If TxtVATNo.Focused AndAlso LstVATNos.SelectedIndex >= 0 Then
       Dim VATCountry = LstVATNos.Text.Split(":")(0).Trim,
         i = LstVATNos.SelectedIndex
       ' Replacing the item at the same index refreshes its displayed text; the selection is then
