@@ -608,7 +608,7 @@ Public Class PrintListCls
 
                 'remove printed items within tbodies and replace items not fitting
                 If rTBodys.length Then
-                    For Each TBody In rTBodys
+                    For Each TBody In CType(rTBodys, IEnumerable).Cast(Of Object)().ToList()
                         If TBody.style.display = "" Then
                             RemoveNode(TBody, True)
                         ElseIf Not ShowRow(TBody) Then 'remove on test print
