@@ -128,7 +128,9 @@ Partial Friend Class PrintPreviewDlg
             Case Keys.F5
                 wbPrint.Navigate(wbPrint.Url)
             Case Keys.F6
-                Dim ActivePath = ActiveFrame.GetAttribute("src")
+                Dim Frame As HtmlElement = ActiveFrame
+                If Frame Is Nothing Then Exit Sub
+                Dim ActivePath = Frame.GetAttribute("src")
                 ShowHTMLSourceView(ReadText(PrintFolder & ActivePath))
         End Select
     End Sub
