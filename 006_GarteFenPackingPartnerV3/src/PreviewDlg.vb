@@ -44,7 +44,10 @@ Public Class PreviewDlg
 
     Private Sub ShowPageNumber()
         ' PrgPages.Maximum is shown as the page total, so it must equal the number of frames.
-        lbPage.Text = "page " & ActiveFrame.Id & " of " & PrgPages.Maximum
+        Dim Frame As HtmlElement = ActiveFrame
+        If Frame Is Nothing AndAlso Iframes IsNot Nothing AndAlso Iframes.Count > 0 Then Frame = Iframes(Iframes.Count - 1)
+        If Frame Is Nothing Then Return
+        lbPage.Text = "page " & Frame.Id & " of " & PrgPages.Maximum
     End Sub
 
     Private FrameHeight As Integer
