@@ -131,6 +131,7 @@ Partial Friend Class LookupDlg
 
             ' Display extracted lookup
 
+            SortCol = -1
             DisplayLookup(1)
         End If
     End Sub
