@@ -402,9 +402,9 @@ Friend Class RecordView
       If Start Then
          vsBar.Value = ScrollStart()
       Else
-         ' This is set before ScrollEnd builds the rows, so that the last record's row gets the
-         ' highlight.
-         HighIndex = ExtensionMod.UBound(Records)
+         ' This is set before ScrollEnd builds the rows, so that the last shown record's row gets
+         ' the highlight.
+         If Working.Length Then HighIndex = Working(ExtensionMod.UBound(Working)).ViewIndex
          vsBar.Value = ScrollEnd()
       End If
 
@@ -433,11 +433,13 @@ Friend Class RecordView
    End Sub
 
    ''' <summary>
-   ''' The whole-list selection count is compared with the number of shown rows. For example, 2
-   ''' selected out of 5 shown gives Indeterminate.
+   ''' The shown rows' selection count is compared with their number. For example, 2 selected
+   ''' out of 5 shown gives Indeterminate.
    ''' </summary>
    Private Sub ShowCheckState()
-      Select Case Selected
+      Dim WorkSel As Integer
+      For Each Rec As RecordMod.RecordStruct In Working : WorkSel -= Rec.Selected : Next
+      Select Case WorkSel
          Case 0
             cbAll.CheckState = CheckState.Unchecked
          Case Is < Working.Length
@@ -517,6 +519,9 @@ Friend Class RecordView
 
    Friend Sub UpdateView()
       GetWorking()
+      ' The range and count follow the new Working; the position and highlight stay.
+      vsBar.Maximum = Math.Max(ExtensionMod.UBound(Working), 0)
+      Filtered = Working.Length
       ShowWorking()
    End Sub
 
