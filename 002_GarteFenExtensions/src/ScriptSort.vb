@@ -47,7 +47,7 @@ Friend Module ScriptSort
                     Code.AppendLine(ls)
                     If Line.StartsWith("End " & Block) Then [Declare] = False
 
-                ElseIf IsDefine(ls, Def) Then
+                ElseIf Not Method AndAlso IsDefine(ls, Def) Then
                     Block = Def
                     AddLine(ls, Comment)
                     [Declare] = True
@@ -68,8 +68,12 @@ Friend Module ScriptSort
                         Comment = ""
                     End If
                     Edit.Code &= ls & vbCrLf
-                    Method = True
-                    PropHead = (Def = "Property")
+                    If Line.Split(" "c).Contains("MustOverride") Then
+                        Methods.Add(Edit)
+                    Else
+                        Method = True
+                        PropHead = (Def = "Property")
+                    End If
 
                 ElseIf IsComment(Line) Then
                     Comment &= ls & vbCrLf
@@ -86,7 +90,7 @@ Friend Module ScriptSort
                     ' AppendLine when no methods were collected.
                     Code.Length -= 2
                     Code.AppendLine()
-                    Code.AppendLine(ls)
+                    AddLine(ls, Comment)
                     Methods.Clear()
 
                 Else
@@ -102,6 +106,7 @@ Friend Module ScriptSort
                 Code.AppendLine(ls)
             End If
         Next
+        Code.Append(Comment)
         ' Each pass turns three line breaks into two; four breaks need two passes.
         Do
             L = Code.Length
@@ -180,6 +185,8 @@ Friend Module ScriptSort
 
     Private Function LineDef(ByVal Line As String) As String
         On Error Resume Next
+        ' Comment lines yield nothing, so a keyword in a comment starts no block.
+        If Line.StartsWith("'") Then Return ""
         For Each s As String In Line.Split(" "c)
             If KeyWords.Contains(s.TrimStart("'"c)) Then Return s
         Next
