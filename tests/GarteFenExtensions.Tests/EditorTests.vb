@@ -228,4 +228,17 @@ Public Class EditorTests
                End Sub)
     End Sub
 
+    ' X3: sorting keeps a comment that names a keyword in its routine, and a comment before the
+    ' closing line there.
+    <Fact>
+    Public Sub SortKeepsCommentsInPlace()
+        UI.Run(Sub()
+                   Dim Ed = VBEditor("module m" & vbLf & "sub b()" & vbLf & "' reads the Enum" & vbLf & "end sub" & vbLf & "sub a()" & vbLf & "end sub" & vbLf & "' last" & vbLf & "end module")
+                   Ed.SortScript()
+                   Dim Text As String = Ed.rText.Text
+                   Assert.True(Text.IndexOf("Sub a()") < Text.IndexOf("Sub b()") And Text.IndexOf("Sub b()") < Text.IndexOf("' reads the Enum"))
+                   Assert.True(Text.IndexOf("' reads the Enum") < Text.IndexOf("' last") And Text.IndexOf("' last") < Text.IndexOf("End Module"))
+               End Sub)
+    End Sub
+
 End Class
