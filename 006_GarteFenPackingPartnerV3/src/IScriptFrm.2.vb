@@ -445,8 +445,7 @@ Partial Class IScriptFrm
             If ShowCentre(Dialog) = DialogResult.OK Then
                 Ini.Write("Script", "Export Folder", FileMod.FolderPart(Dialog.FileName, True))
 
-                SaveMainScript(Dialog.FileName)
-                Return True
+                Return SaveMainScript(Dialog.FileName)
             End If
         End Using
     End Function

@@ -497,7 +497,7 @@ Partial Friend Class IScriptFrm
 
   End Sub
 
-  Friend Sub SaveMainScript(Optional Path As String = "")
+  Friend Function SaveMainScript(Optional Path As String = "") As Boolean
 
     Dim Watches As New List(Of String)
 
@@ -511,10 +511,10 @@ Partial Friend Class IScriptFrm
     Script.Code = MainEdit.SourceCode(True)
     Script.Breaks = MainEdit.Edit.Breaks
 
-    WriteScript(Path, Script)
+    SaveMainScript = WriteScript(Path, Script)
     ResetAutoSave()
 
-  End Sub
+  End Function
 
 #Region "Form"
 
