@@ -26,7 +26,7 @@ Partial Friend Class Options2Dlg
     Private Sub btDown_Click(sender As Object, e As EventArgs) Handles btDown.Click
         Dim iName As String
 
-        If Collect_Priority.SelectedIndex >= Collect_Priority.Items.Count - 1 Then Exit Sub
+        If Collect_Priority.SelectedIndex < 0 OrElse Collect_Priority.SelectedIndex >= Collect_Priority.Items.Count - 1 Then Exit Sub
 
         iName = CType(Collect_Priority.SelectedItem, String)
         Dim iPos As Integer = Collect_Priority.SelectedIndex

@@ -78,7 +78,7 @@ Partial Friend Class OptionsDlg
 
     Private Sub btDown_Click(sender As Object, e As EventArgs) Handles btDown.Click
         ' The last item cannot move down.
-        If Collect_Priority.SelectedIndex < Collect_Priority.Items.Count - 1 Then
+        If Collect_Priority.SelectedIndex >= 0 AndAlso Collect_Priority.SelectedIndex < Collect_Priority.Items.Count - 1 Then
             Dim s As String = Collect_Priority.SelectedItem
             Dim i As Integer = Collect_Priority.SelectedIndex
             Collect_Priority.Items.Remove(s)
