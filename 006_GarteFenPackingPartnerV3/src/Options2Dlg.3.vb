@@ -276,7 +276,7 @@ Partial Friend Class Options2Dlg
         CollectBtn.PerformClick()
         ' Scrolling to the maximum is what brings the VAT list into view.
         tpCollect.VerticalScroll.Value = tpCollect.VerticalScroll.Maximum
-        If LstVATNos.SelectedIndex = -1 Then
+        If LstVATNos.SelectedIndex = -1 AndAlso LstVATNos.Items.Count > 0 Then
             LstVATNos.SelectedIndex = 0
         End If
         TxtVATNo.Focus()
