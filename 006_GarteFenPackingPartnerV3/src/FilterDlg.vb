@@ -37,7 +37,7 @@ Public Class FilterDlg
         RuleText &= $"IF {cbField1.Text} {cbTest1.Text.ToUpper()} '{txText1.Text}'"
       End If
       ' Index 0 is NONE in cbMode, so the second test is written only for AND or OR.
-      If cbMode.SelectedIndex > 0 Then
+      If cbField1.Text > "" AndAlso cbMode.SelectedIndex > 0 Then
         RuleText &= $" {cbMode.Text} {cbField2.Text} {cbTest2.Text.ToUpper()} '{txText2.Text}'"
       End If
       If RadMenu.Checked Then

@@ -44,7 +44,7 @@ Friend Class FilterRuleDlg
                     Matching.RepAndOr(txText1.Text) & "'"
             End If
             'Extended rule
-            If cbMode.SelectedIndex > 0 Then
+            If cbField1.Text > "" AndAlso cbMode.SelectedIndex > 0 Then
                 newRule &= $" {cbMode.Text} {cbField2.Text} {cbTest2.Text.ToUpper} '" &
                     Matching.RepAndOr(txText2.Text) & "'"
             End If

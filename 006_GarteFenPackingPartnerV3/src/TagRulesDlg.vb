@@ -210,7 +210,7 @@ Friend Class TagRulesDlg
             Rule &= "IF " & cbField1.Text & " " & cbTest1.Text.ToUpper & " '" & Matching.RepAndOr(txText1.Text) & "'"
         End If
         'mode field2 test2 "val2"
-        If cbMode.SelectedIndex > 0 Then
+        If cbField1.Text > "" AndAlso cbMode.SelectedIndex > 0 Then
             Rule &= " " & cbMode.Text & " " & cbField2.Text & " " & cbTest2.Text.ToUpper & " '" & Matching.RepAndOr(txText2.Text) & "'"
         End If
         'add the assignment text
