@@ -35,6 +35,10 @@ Public Class TSInputBox
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            If disposing AndAlso Path IsNot Nothing Then
+                Path.Dispose()
+                Path = Nothing
+            End If
         Finally
             ' Mono's ToolStripControlHost throws when it is disposed from the finalizer, which ends
             ' the process; the base is disposed by Dispose only.
@@ -186,6 +190,7 @@ Public Class TSInputBox
     Private Sub TSInputBox_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = Keys.Return Then
+            Typing.Stop()
             RaiseEvent TypingStopped()
             ' Keeps the Return out of the text.
             e.SuppressKeyPress = True
