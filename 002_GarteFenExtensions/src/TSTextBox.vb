@@ -74,6 +74,7 @@ Public Class TSTextBox
 
     Private Sub TSTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If Focused AndAlso e.KeyCode = Keys.Enter Then
+            Typing.Stop()
             ' The event has no argument, so listeners cannot tell Enter from a pause.
             RaiseEvent TypingStopped()
             e.SuppressKeyPress = True
