@@ -294,9 +294,11 @@ Public Class WalmartAPI
       API.CloseBrace()
       API.CloseBrace()
       response = Sender.PostData($"{EndPoint}/v3/orders/{Sender.Update.SaleID}/shipping", API.ToString)
-      ' INVALID_REQUEST_CONTENT is confirmed like a success. Only responses starting with "Error"
-      ' are marked failed.
-      If response.Contains("INVALID_REQUEST_CONTENT") Then
+      ' INVALID_REQUEST_CONTENT is confirmed like a success. An empty response or one starting
+      ' with "Error" is marked failed.
+      If String.IsNullOrEmpty(response) Then
+        Sender.NavState = FXManual.StateEnum.Failed
+      ElseIf response.Contains("INVALID_REQUEST_CONTENT") Then
         Sender.NavState = FXManual.StateEnum.Confirmed
       ElseIf response.StartsWith("Error") Then
         Sender.NavState = FXManual.StateEnum.Failed
