@@ -234,7 +234,8 @@ Err_:
         JsonString &= JsonPair("shippingProvider", Sender.Update.Carrier.Name, True)
         JsonString &= JsonPair("trackingLink", Sender.Update.Carrier.TrackUrl, False)
         JsonString &= "}}}"
-        Dim Res = Sender.PostData($"https://www.wixapis.com/ecom/v1/fulfillments/orders/{ID}/create-fulfillment", JsonString)
+        Dim Res As String = ""
+        Res = Sender.PostData($"https://www.wixapis.com/ecom/v1/fulfillments/orders/{ID}/create-fulfillment", JsonString)
         ' This error code is treated as confirmed, the same as a normal reply. Any other reply
         ' marks the update Failed.
         If Res.Contains("orderWithFulfillments") Or Res.Contains("QUANTITY_THRESHOLD_VIOLATION") Then
