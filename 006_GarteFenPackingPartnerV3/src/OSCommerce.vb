@@ -161,7 +161,7 @@ Friend Class OSCommerce : Implements FXChannel
     Friend Sub CollectStart(Collect As CollectCls) Implements FXChannel.CollectStart
 
         ' Read at the start of each collect run, default False.
-        UseTaxRate = Ini("OSCommerce Collect", "UseTaxRate", False)
+        UseTaxRate = Ini(ENCOLLECT, "UseTaxRate", False)
 
     End Sub
 
@@ -541,7 +541,7 @@ Friend Class OSCommerce2 : Implements FXChannel
 
     Friend Sub CollectStart(Collect As CollectCls) Implements FXChannel.CollectStart
 
-        UseTaxRate = Ini("OSCommerce Collect", "UseTaxRate", False)
+        UseTaxRate = Ini(ENCOLLECT, "UseTaxRate", False)
 
     End Sub
 
