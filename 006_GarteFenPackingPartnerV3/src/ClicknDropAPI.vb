@@ -350,6 +350,7 @@ ErrorHandler:
             End Using
         Catch ex As Exception
             WriteCatch(ex, "")
+            Label = ex.Message
         End Try
     End Function
 

@@ -306,6 +306,7 @@ L0:
             Return True
         Catch ex As Exception
             WriteCatch(ex, "")
+            Label = ex.Message
         End Try
     End Function
 

@@ -150,6 +150,7 @@ ErrorHandler:
             Return Page > 1
         Catch Ex As Exception
             WriteCatch(Ex)
+            Label = Ex.Message
         End Try
 
     End Function

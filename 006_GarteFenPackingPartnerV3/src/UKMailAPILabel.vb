@@ -174,6 +174,7 @@ Failed:
             Return True
         Catch ex As Exception
             WriteCatch(ex, "")
+            Label = ex.Message
         End Try
 
         Return False

@@ -79,6 +79,7 @@ Module WayfairLabel
         Catch Ex As Exception
 
             WriteCatch(Ex)
+            Label = Ex.Message
 
         End Try
 

@@ -288,6 +288,7 @@ Friend Module WorldOptionsAPI
 
         Catch ex As Exception
             WriteCatch(ex, "")
+            Label = ex.Message
         End Try
 
     End Function

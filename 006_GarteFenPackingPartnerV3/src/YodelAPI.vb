@@ -221,6 +221,7 @@ Failed:
             End Using
         Catch ex As Exception
             WriteCatch(ex, "")
+            Label = ex.Message
         End Try
     End Function
     Public Sub StartYodelLabel()
