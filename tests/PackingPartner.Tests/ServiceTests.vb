@@ -552,27 +552,12 @@ Public Class ServiceTests
       Assert.StartsWith($"Showing 1 files for {Dlg.BoxDay.Text}", Dlg.LblMessage.Text)
       ' The tick of the row's box, as the list's page reports it.
       GetType(RecoverBackupDlg).GetMethod("TblFiles_CheckClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Dlg, {0, 0, True})
+      ' A ticked file is restored to its own place after another day is picked.
+      Dlg.BoxDay.SelectedIndex = (Dlg.BoxDay.SelectedIndex + 1) Mod 7
       Dlg.BtnRestore.PerformClick()
       Assert.Contains("All files successfully restored with no errors", Reply.Messages)
     End Using
     Assert.Equal("from backup", File.ReadAllText(Path.Combine(DataFolder, "Layouts", "restored.txt")))
-  End Sub
-
-  ' A file ticked under one day is restored to its own place after another day is picked.
-  <Fact>
-  Public Sub BackupFileTickedBeforeTheDayChangesIsRestoredInPlace()
-    Dim Day = Path.Combine(Work, "switch", Today.ToString("ddd"), "Layouts")
-    Directory.CreateDirectory(Day)
-    File.WriteAllText(Path.Combine(Day, "switched.txt"), "from backup")
-    Saved("Backup", "Folder") = Path.Combine(Work, "switch")
-    Using Reply As New Answers, Dlg As New RecoverBackupDlg
-      Dlg.Show()
-      Application.DoEvents()
-      GetType(RecoverBackupDlg).GetMethod("TblFiles_CheckClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Dlg, {0, 0, True})
-      Dlg.BoxDay.SelectedIndex = (Dlg.BoxDay.SelectedIndex + 1) Mod 7
-      Dlg.BtnRestore.PerformClick()
-    End Using
-    Assert.Equal("from backup", File.ReadAllText(Path.Combine(DataFolder, "Layouts", "switched.txt")))
   End Sub
 
   ' Recovery of the current records (a repair task of the settings): the sync folder's files of
