@@ -539,7 +539,7 @@ Partial Public Class ILayoutFrm
         ' Every child of Paper is removed except the last, which clears the previous grid. New
         ' cells are inserted before Label, so Label stays last if it was last, and the next redraw
         ' stops at it.
-        For Each Div In CType(CType(Paper, HTMLDivElement).children, IEnumerable).Cast(Of IHTMLElement).ToList
+        For Each Div In CType(Paper, IHTMLElement).ChildElements.ToList
             If Div Is CType(Paper, HTMLDivElement).lastChild Then Exit For
             CType(Paper, HTMLDivElement).removeChild(Div)
         Next

@@ -210,8 +210,8 @@ Module LayoutMod
     Private Function ExtractFields(Fields As HTMLDivElement, Images() As Image) As String
         Dim I As Integer = 0
         Dim Stamp As Long = Now.ToFileTime
-        Dim Removed As New List(Of IHTMLElement)
-        For Each Elem As IHTMLElement In Fields.children
+        ' Elements are removed from a copy of the list, so each of the others is still visited.
+        For Each Elem As IHTMLElement In Fields.ChildElements.ToList
             If "BRIMGDIV".Contains(Elem.tagName) Then
                 If Elem.tagName = "IMG" AndAlso Elem.getAttribute("src", 0).StartsWith("file") Then
                     Dim Src As String = $"{Stamp}_{I}"
@@ -225,11 +225,8 @@ Module LayoutMod
                     WriteImage(Images, Elem.getAttribute("image", 0), I)
                 End If
             Else
-                Removed.Add(Elem)
+                RemoveNode(Elem, True)
             End If
-        Next
-        For Each Elem As IHTMLElement In Removed
-            RemoveNode(Elem, True)
         Next
         Return Fields.innerHTML
     End Function

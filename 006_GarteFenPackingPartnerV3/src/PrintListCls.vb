@@ -585,7 +585,7 @@ Public Class PrintListCls
         Dim PageBody As New StringBuilder 'content for next page
         Dim RowsReplaced As Boolean = False
 
-        For Each Section As HTMLTableSection In CType(Table.children, IEnumerable).Cast(Of Object)().ToList()
+        For Each Section As HTMLTableSection In CType(Table, IHTMLElement).ChildElements.ToList
             'remove previously printed rows
             If Section.style.display = "" Then
                 Section.removeNode(True)

@@ -338,15 +338,11 @@ Public Module PrintMod
         Dim pageFields As String = ""
         ' Each element with id "pagefield" is copied out and removed, so it ends up only in the
         ' pagefields div added below.
-        Dim PageNodes As New System.Collections.Generic.List(Of IHTMLElement)
-        For Each e As IHTMLElement In Doc.getElementById("fields").children
+        For Each e As IHTMLElement In Doc.getElementById("fields").ChildElements.ToList
             If e.id = "pagefield" Then
                 pageFields &= e.outerHTML
-                PageNodes.Add(e)
+                RemoveNode(e, True)
             End If
-        Next
-        For Each e As IHTMLElement In PageNodes
-            RemoveNode(e, True)
         Next
         Dim Field As IHTMLElement = Doc.getElementById("label")
         ' The new div takes the #label element's top and left style strings as they stand, so page
