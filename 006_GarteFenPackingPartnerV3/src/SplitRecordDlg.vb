@@ -57,17 +57,21 @@ Friend Class SplitRecordDlg
                 'next
                 ndxItem += 1
             Next
-            'portion charges
-            Dim dPorPortion As Decimal = .Invoice.SubTotal / Record.Invoice.SubTotal
-            ' Charges are shared by value: a 50 subtotal out of 200 gives 0.25, so a 20 discount
-            ' becomes 5.
-            .Invoice.Discount = Record.Invoice.Discount * dPorPortion
-            .Invoice.Charge = Record.Invoice.Charge * dPorPortion
-            .Invoice.Carriage = Record.Invoice.Carriage * dPorPortion
-            .Invoice.Total = Record.Invoice.Total * dPorPortion
+            PortionCharges(.Invoice)
 
             'reload split items
             ShowSplitItems()
+        End With
+    End Sub
+    Private Sub PortionCharges(ByRef Invoice As RecordMod.InvoiceStruct)
+        With Invoice
+            Dim dPorPortion As Decimal = .SubTotal / Record.Invoice.SubTotal
+            ' Charges are shared by value: a 50 subtotal out of 200 gives 0.25, so a 20 discount
+            ' becomes 5.
+            .Discount = Record.Invoice.Discount * dPorPortion
+            .Charge = Record.Invoice.Charge * dPorPortion
+            .Carriage = Record.Invoice.Carriage * dPorPortion
+            .Total = Record.Invoice.Total * dPorPortion
         End With
     End Sub
     Private Sub HTBody_Click(sender As Object, e As HtmlElementEventArgs) Handles HTBody.Click
@@ -104,12 +108,7 @@ Friend Class SplitRecordDlg
             ' A nonzero count is treated as True.
             If .Items.Count Then
                 .Items.SetIndex()
-                'portion charges
-                Dim dPorPortion As Decimal = .SubTotal / Record.Invoice.SubTotal
-                .Discount = Record.Invoice.Discount * dPorPortion
-                .Charge = Record.Invoice.Charge * dPorPortion
-                .Carriage = Record.Invoice.Carriage * dPorPortion
-                .Total = Record.Invoice.Total * dPorPortion
+                PortionCharges(Splits(ndxSplit).Invoice)
             Else
                 'remove whole split if no remaining items
                 Splits.Remove(ndxSplit)
