@@ -43,12 +43,9 @@ Friend Class SyntaxEditDlg
                     Case ExtMsgBox.MsgResult.Yes
                         DialogResult = DialogResult.OK
                         Exit Sub
-                    Case ExtMsgBox.MsgResult.No
-                        Exit Sub
                     Case Else
                         Exit Sub
                 End Select
-                e.Cancel = True
             End If
         End If
     End Sub
