@@ -34,7 +34,7 @@ Class XMLHTTPRequest
         On Error Resume Next
         DomWindow.execScript("PP_XR.open('POST','" & Url & "',false)","JScript")
         SetHeaders(Headers)
-        DomWindow.execScript("PP_XR.send('" & (Data & "").Replace("\","\\").Replace("'","\'").Replace(vbCr,"\r").Replace(vbLf,"\n").Replace(ChrW(&H2028),"\u2028").Replace(ChrW(&H2029),"\u2029") & "')","JScript")
+        DomWindow.execScript("PP_XR.send('" & XMLReqCls.JsText(Data) & "')","JScript")
         DomWindow.execScript("name=PP_XR.responseText","JScript")
         Return DomWindow.name
     End Function

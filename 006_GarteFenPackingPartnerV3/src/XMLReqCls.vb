@@ -17,7 +17,7 @@ Friend Class XMLReqCls
   Private Function Evaluate(ByVal Script As String) As String
     Return GeckoMod.ExecScript(Browser.Window, Script)
   End Function
-  Private Shared Function JsText(ByVal Value As String) As String
+  Friend Shared Function JsText(ByVal Value As String) As String
     If (Value Is Nothing) Then Return ""
     Dim sb As New System.Text.StringBuilder(Value.Length)
     For Each c As Char In Value
