@@ -140,7 +140,7 @@ Partial Friend Class AccountCEF
                 Dim Target As Uri = Nothing
                 ' The href is resolved against the current page URL. Only absolute http, https or
                 ' mailto targets are passed to the shell.
-                If Url > "" AndAlso Uri.TryCreate(CEFView.Url, CStr(Url), Target) AndAlso IsExternalLink(Target) Then Process.Start(Target.AbsoluteUri)
+                If Url > "" AndAlso Uri.TryCreate(CEFView.Url, Url, Target) AndAlso IsExternalLink(Target) Then Process.Start(Target.AbsoluteUri)
 
             Case "help"
                 Process.Start("https://software.example/info/pricing.html")

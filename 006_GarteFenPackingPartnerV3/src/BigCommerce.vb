@@ -89,7 +89,7 @@ Friend Class BigCommerce : Implements DVChannel
             Dim ShipAddrId As String = ""
             ' The shipping addresses and products are separate resources with their own url, and
             ' each costs one more request.
-            GetShippingAddress(Sender, CType(Data("shipping_addresses"), Object)("url"), ShipAddrId)
+            GetShippingAddress(Sender, Data("shipping_addresses")("url"), ShipAddrId)
             .BuyerID = Fmt.FormatName(.Customer.Name)
             .SaleDate = Date.Parse(Data("date_created"))
             .SaleID = Data("id")
@@ -99,7 +99,7 @@ Friend Class BigCommerce : Implements DVChannel
             ' and closing the items array, because it appends one entry with a trailing comma per
             ' item and TrimList then drops the last comma.
             .APIData = JSONMod.JsonPair("order_address_id", ShipAddrId, True) + """items"":["
-            GetProducts(Sender, CType(Data("products"), Object)("url"))
+            GetProducts(Sender, Data("products")("url"))
             .APIData = TrimList(.APIData) + "]"
             With .Invoice
                 .Currency = Data("currency_code")

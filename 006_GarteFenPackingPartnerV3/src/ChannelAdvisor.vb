@@ -309,7 +309,7 @@ Class ChannelAdvisor : Implements DVChannel
     Public Sub GetLastPage(Collect As CollectCls, Web As DVBrowser) Implements DVChannel.GetLastPage
         ' The last page is reached when the Next button has a non-empty disabled attribute. The
         ' text match includes the leading space.
-        Collect.LastPage = CBool(CType(Web.document.QueryXPath("//button[text()=' Next']"), DVElement).getAttribute("disabled") > "")
+        Collect.LastPage = CType(Web.document.QueryXPath("//button[text()=' Next']"), DVElement).getAttribute("disabled") > ""
     End Sub
 
     Public Sub GetSales(Sales As SaleDataCls, Web As DVBrowser) Implements DVChannel.GetSales

@@ -176,7 +176,7 @@ EH:
     Private Sub fpControls_Resize(sender As Object, e As EventArgs) Handles fpControls.Resize
         ' Height is the table, plus any non-client border, plus twice the button bar. With no
         ' border, a 100 px table and a 46 px bar give 192.
-        Me.Height = CInt(Me.fpControls.Height + (Me.Height - Me.ClientSize.Height) + Me.pButtons.Height * 2)
+        Me.Height = Me.fpControls.Height + (Me.Height - Me.ClientSize.Height) + Me.pButtons.Height * 2
     End Sub
 
     Public Function GetControl(ByVal Col As Integer, ByVal Row As Integer) As Control

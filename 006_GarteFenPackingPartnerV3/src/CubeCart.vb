@@ -151,7 +151,7 @@ Friend Class CubeCart
                 .PayType = FieldValue(Sender.Document, "Gateway")
                 .Carriage = TotalValue(Sender.Document, "Shipping").ToCur
                 .Discount = TotalValue(Sender.Document, "Total Discount").ToCur
-                CType(Sender.Document.QueryXPath("//strong[text()='Total:']/span").textContent, String).GetTotal(.Total, .Currency)
+                Sender.Document.QueryXPath("//strong[text()='Total:']/span").textContent.GetTotal(.Total, .Currency)
             End With
         End With
     End Sub
@@ -161,9 +161,9 @@ Friend Class CubeCart
             Dim Index = Sales.Items.Extend
             With Sales.Items(Index)
                 .Element = Box
-                Box = CType(Box.QueryXPath("ancestor::tr"), DVHTMLElement)
+                Box = Box.QueryXPath("ancestor::tr")
                 ' Fixed column positions: the order link is in column 2 and the date in column 6.
-                .Record.SaleID = CType(CType(Box.QueryXPath("td[2]/a"), DVElement).textContent, String)
+                .Record.SaleID = CType(Box.QueryXPath("td[2]/a"), DVElement).textContent
                 .Record.SaleURL = CType(Box.QueryXPath("td[2]/a"), DVElement).DVAnchor.href
                 .Record.SaleDate = CType(Box.QueryXPath("td[6]"), DVElement).textContent.ToDate("en-GB")
             End With
@@ -203,7 +203,7 @@ Friend Class CubeCart
     End Sub
 
     Private Function TotalValue(Doc As DVDocument, Name As String) As String
-        Return CType(Doc.QueryXPath($"//div[starts-with(text(),'{Name}')]/span").textContent, String)
+        Return Doc.QueryXPath($"//div[starts-with(text(),'{Name}')]/span").textContent
     End Function
 
     Public Sub UpdateEnd(Despatch As DespatchCls) Implements DVChannel.UpdateEnd

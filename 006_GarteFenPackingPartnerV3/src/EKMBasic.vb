@@ -210,7 +210,7 @@ Warn:
 	Sub UpdateRecord(Sender As DespatcherCls) Implements DVChannel.UpdateRecord
 		' Only the text before the first "/" of SaleID is sent. SendEmail is already "true" or
 		' "false", so it lands as a JSON boolean.
-		Dim Data = $"{{""OrderID"":[{CStr(Sender.Update.SaleID.Split("/"c).First)}],""NewStatus"":""{ChangeTo}"",""sendEmail"":{SendEmail}}}"
+		Dim Data = $"{{""OrderID"":[{Sender.Update.SaleID.Split("/"c).First}],""NewStatus"":""{ChangeTo}"",""sendEmail"":{SendEmail}}}"
 		Dim Response = Sender.PostData($"{APIRoot}UpdateOrderStatus", Data)
 		' Only a response containing "Status":0 counts as success. Any other reply, including
 		' error text, marks the record Failed.

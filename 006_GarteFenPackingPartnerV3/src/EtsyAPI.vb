@@ -228,7 +228,7 @@ L0:
 	End Function
 	Sub GetSales(Sales As SaleDataCls, Web As DVBrowser) Implements DVChannel.GetSales
 		' The UK locale changes the order of the date parts passed to ToDate.
-		Dim UK = CBool(Web.document.QueryXPath("//a[@id='locale-picker-trigger']").innerHTML.Contains("(UK)"))
+		Dim UK = Web.document.QueryXPath("//a[@id='locale-picker-trigger']").innerHTML.Contains("(UK)")
 		Dim Links As DVAnchor
 
 		For Each Row In Web.document.querySelectorAll(".panel-body-row")

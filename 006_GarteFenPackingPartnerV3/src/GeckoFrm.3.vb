@@ -47,7 +47,7 @@ Partial Public Class GeckoFrm
         ' Navigated also fires for frames; only the top-level page (Uri equal to FXWeb.Url)
         ' updates the window. Zoom is stored as a percent, so 125 gives 1.25.
         If e.Uri = FXWeb.Url Then
-            SetZoom(CInt(Ini.Int("Browser", "Zoom", 100)) / 100)
+            SetZoom(Ini.Int("Browser", "Zoom", 100) / 100)
             If e.Uri.ToString() <> "file:///" Then
                 AddressChanged(e.Uri.ToString)
             End If

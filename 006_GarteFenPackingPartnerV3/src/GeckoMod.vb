@@ -449,7 +449,7 @@ Public Module GeckoMod
     End Sub
     Friend Function Source(Document As GeckoDocument) As String
         On Error Resume Next
-        If DirectCast(Document, GeckoDomDocument).Doctype Is Nothing Then Return DirectCast(Document.DocumentElement, GeckoHtmlElement).OuterHtml
+        If DirectCast(Document, GeckoDomDocument).Doctype Is Nothing Then Return Document.DocumentElement.OuterHtml
         Dim Result As String = $"<!doctype {DirectCast(Document, GeckoDomDocument).Doctype.Name}>" & vbLf
         Dim Child As GeckoNode = DirectCast(Document, GeckoDomDocument).Doctype.NextSibling
         ' Comments between the doctype and the html element are copied, so the rebuilt source

@@ -78,7 +78,7 @@ Partial Public Class ILayoutFrm
                 ' The new frame is appended to the end of dEdit, which makes it LastChild for the
                 ' selection below.
                 Dim s = $"<div id=replace replace=""{Form.Rules}"" style='position:absolute;overflow:hidden'>"
-                CType(dEdit, HTMLDivElement).insertAdjacentHTML("beforeend", s & "{Replace}</div>")
+                dEdit.insertAdjacentHTML("beforeend", s & "{Replace}</div>")
                 ' This runs while the old frame is still the active one, before Delete removes it.
                 ' Insert, delete and select share one undo unit, so a single undo restores the old
                 ' frame.
@@ -140,7 +140,7 @@ Partial Public Class ILayoutFrm
                 If Not elm.outerHTML.ToLower.EndsWith(sTest) Then
                     ' The element is reached through document.all by its sourceIndex, and the
                     ' closing tag is appended to its outerHTML there.
-                    CType(CType(MSDoc, mshtml.HTMLDocument).all, IHTMLElementCollection).Cast(Of Object)()(elm.sourceIndex).outerHtml += sTest
+                    MSDoc.all.Cast(Of Object)()(elm.sourceIndex).outerHtml += sTest
                 End If
             Next
         Next
@@ -166,7 +166,7 @@ Partial Public Class ILayoutFrm
             If ActiveFrame.tagName = "IMG" Then
                 ' The image is loaded from the file named by the frame's src, in addition to the
                 ' markup.
-                d.SetImage(Image.FromFile(CStr(ActiveFrame.src).ToPath))
+                d.SetImage(Image.FromFile(ActiveFrame.src.ToPath))
             End If
             Clipboard.SetDataObject(d)
         Else
@@ -446,7 +446,7 @@ Partial Public Class ILayoutFrm
         BeginUndo("Replace Invoice")
         ' This follows the same order as the replaceable frame: insert, take metrics from the
         ' active frame, then delete it, all within one undo step.
-        CType(dEdit, HTMLDivElement).insertAdjacentHTML("beforeEnd", Field)
+        dEdit.insertAdjacentHTML("beforeEnd", Field)
         UpdateMetrics(ActiveFrame.style)
         Delete()
         SetInvoiceStyle()
@@ -485,7 +485,7 @@ Partial Public Class ILayoutFrm
     End Sub
 
     Private Function Frames() As IHTMLElementCollection
-        Return CType(dEdit, HTMLDivElement).children
+        Return dEdit.children
     End Function
 
     Private Sub InitializeFrames()
@@ -540,8 +540,8 @@ Partial Public Class ILayoutFrm
         ' cells are inserted before Label, so Label stays last if it was last, and the next redraw
         ' stops at it.
         For Each Div In CType(Paper, IHTMLElement).ChildElements.ToList
-            If Div Is CType(Paper, HTMLDivElement).lastChild Then Exit For
-            CType(Paper, HTMLDivElement).removeChild(Div)
+            If Div Is Paper.lastChild Then Exit For
+            Paper.removeChild(Div)
         Next
         Dim X = MarginLeft
         Dim y = MarginTop
@@ -549,8 +549,8 @@ Partial Public Class ILayoutFrm
         Dim h = LabelHeight + GapDown
         For row = 0 To CountDown - 1
             For col = 0 To CountAcross - 1
-                Div = CType(Paper, HTMLDivElement).insertBefore(
-                    CType(Label, HTMLDivElement).cloneNode(False), Label)
+                Div = Paper.insertBefore(
+                    Label.cloneNode(False), Label)
                 Div.id = "repeat"
                 ' Positions are in mm, and the gap is added to each step. For example, margin 5,
                 ' width 60 and gap 3 put column 2 at 5 + 63 * 2 = 131mm.
@@ -571,7 +571,7 @@ Partial Public Class ILayoutFrm
             Return CType(GetDec(Paper, "countacross"), Integer)
         End Get
         Set(value As Integer)
-            CType(Paper, HTMLDivElement).setAttribute("countacross", value)
+            Paper.setAttribute("countacross", value)
             DrawLabelRepeat()
         End Set
     End Property
@@ -581,7 +581,7 @@ Partial Public Class ILayoutFrm
             Return CType(GetDec(Paper, "countdown"), Integer)
         End Get
         Set(value As Integer)
-            CType(Paper, HTMLDivElement).setAttribute("countdown", value)
+            Paper.setAttribute("countdown", value)
             DrawLabelRepeat()
         End Set
     End Property
@@ -591,7 +591,7 @@ Partial Public Class ILayoutFrm
             Return CType(GetDec(Paper, "gapacross"), Single)
         End Get
         Set(value As Single)
-            CType(Paper, HTMLDivElement).setAttribute("gapacross", value)
+            Paper.setAttribute("gapacross", value)
             DrawLabelRepeat()
         End Set
     End Property
@@ -601,13 +601,13 @@ Partial Public Class ILayoutFrm
             Return CType(GetDec(Paper, "gapdown"), Single)
         End Get
         Set(value As Single)
-            CType(Paper, HTMLDivElement).setAttribute("gapdown", value)
+            Paper.setAttribute("gapdown", value)
             DrawLabelRepeat()
         End Set
     End Property
 
     Private Function ControlRng() As IHTMLControlRange
-        Return CType(CType(CType(MSDoc, mshtml.HTMLDocument).body, IHTMLBodyElement).createControlRange, IHTMLControlRange)
+        Return CType(CType(MSDoc.body, IHTMLBodyElement).createControlRange, IHTMLControlRange)
     End Function
 
     Private Property FrameAutoFit As Boolean

@@ -288,7 +288,7 @@ Partial Public Class ILayoutFrm
 
         ' A frame selection, or no active frame, pastes a frame or an image. Otherwise clipboard
         ' text is pasted into the selected text.
-        If CType(MSDoc.selection, IHTMLSelectionObject).type = "Control" Or ActiveFrame() Is Nothing Then
+        If MSDoc.selection.type = "Control" Or ActiveFrame() Is Nothing Then
             'Paste frame
             If Clipboard.ContainsData("PPV3 Layout") Then
                 'Paste a frame
@@ -304,7 +304,7 @@ Partial Public Class ILayoutFrm
             End If
         Else
             'Paste text
-            CType(SelectRng(), IHTMLTxtRange).text = Clipboard.GetText
+            SelectRng().text = Clipboard.GetText
         End If
 
         EndUndo()
@@ -536,7 +536,7 @@ Partial Public Class ILayoutFrm
         BeginUndo("Set Style")
 
         Dim TxtRng As IHTMLTxtRange = SelectRng()
-        If CType(MSDoc.selection, IHTMLSelectionObject).type = "Control" Then
+        If MSDoc.selection.type = "Control" Then
             'Frame selected
             For Each Elem As IHTMLElement In SelectedFrames
                 ' For autofit frames, a font size becomes the "minfont" attribute rather than a
@@ -555,7 +555,7 @@ Partial Public Class ILayoutFrm
                     InsertStyle(Elem.style, Selector, Value)
                 End If
             Next
-        ElseIf CType(MSDoc.selection, IHTMLSelectionObject).type = "Text" Then
+        ElseIf MSDoc.selection.type = "Text" Then
             'Text selected
             If TxtRng.parentElement.innerText <> TxtRng.text Then
                 'If only part of a DisplayText is selected, then will set the
@@ -596,11 +596,11 @@ Partial Public Class ILayoutFrm
 
             ' Under a control selection every item in Range is returned. Otherwise a
             ' single-element array holding ActiveFrame is returned, which may be Nothing.
-            If CType(MSDoc.selection, IHTMLSelectionObject).type = "Control" Then
+            If MSDoc.selection.type = "Control" Then
                 'Multiple frames selected
                 ReDim Frames(Range.length - 1)
                 For Index As Integer = 0 To Range.length - 1
-                    Frames(Index) = CType(Range, IHTMLControlRange).item(Index)
+                    Frames(Index) = Range.item(Index)
                 Next
             Else
                 'Single frame selected
@@ -625,7 +625,7 @@ Partial Public Class ILayoutFrm
             CObj(MSDoc.body).scrollTop = Frame.offsetTop
         End If
 
-        With CType(ControlRng(), IHTMLControlRange)
+        With ControlRng()
             .add(Frame)
             .select()
         End With

@@ -32,7 +32,7 @@ Partial Public Class LayoutFrm
                 ' frame.
                 NewHv = Range.item(Range.length - 1)
             ElseIf dEdit.contains(MSDoc.activeElement) Then
-                NewHv = CType(MSDoc.activeElement, mshtml.IHTMLElement)
+                NewHv = MSDoc.activeElement
             Else
                 ' If focus is outside the editor, there is no active frame, and the old highlight
                 ' is cleared.

@@ -49,7 +49,7 @@ Partial Public Class LayoutFrm : Inherits TabForm
       Data.SetText(txt, TextDataFormat.Text)
       ' Only the active frame is checked for an image, even when several controls are selected.
       If ActiveFrame.tagName = "IMG" Then
-        Data.SetImage(System.Drawing.Image.FromFile(CStr(ActiveFrame.src).ToPath))
+        Data.SetImage(System.Drawing.Image.FromFile(ActiveFrame.src.ToPath))
       End If
       Clipboard.SetDataObject(Data)
     Else

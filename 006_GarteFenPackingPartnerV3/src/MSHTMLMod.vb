@@ -579,7 +579,7 @@ Public Module MSHTMLMod
 			If Elems.Count Then
 				' Only the first rule of the first style element gets the application font.
 				Dim Elem As mshtml.IHTMLStyleElement = DirectCast(Elems(0).DomElement, mshtml.IHTMLStyleElement)
-				DirectCast(Elem.styleSheet.rules, mshtml.IHTMLStyleSheetRulesCollection).
+				Elem.styleSheet.rules.
 				 item(0).style.font = Visual.HTMLFont
 			End If
 		End If

@@ -34,7 +34,7 @@ Friend NotInheritable Class MessageDlg
 
     Private Sub LblCaption_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LblCaption.LinkClicked, LblInfo.LinkClicked
         ' The link's Name holds the text to copy; Clipboard.SetText throws if it is null or empty.
-        Clipboard.SetText(DirectCast(e.Link.Name, String))
+        Clipboard.SetText(e.Link.Name)
         Me.LblTop.Text = "Copied"
         Me.TmrHide.Start()
     End Sub

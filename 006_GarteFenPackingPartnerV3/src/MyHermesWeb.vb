@@ -19,7 +19,7 @@ Friend Class MyHermesWeb
 
 	Public Function Click(Web As FXBrowser, e As DomMouseEventArgs) As Boolean Implements CarrierMod.ICarrier.Click
 		If Web.Document.ActiveElement IsNot Nothing Then
-			With CType(Web.Document.ActiveElement, GeckoHtmlElement)
+			With Web.Document.ActiveElement
 				If .GetAttribute("name") = "csvFile" And .Id = "file-upload" Then Return True
 				If .GetAttribute("accept") = ".csv" Then Return True
 			End With

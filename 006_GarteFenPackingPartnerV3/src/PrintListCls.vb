@@ -228,7 +228,7 @@ Public Class PrintListCls
                     Table.AppendFormat("SubTotal:{0}  ", Rec.Invoice.SubTotal.fCur2)
                     If Rec.Invoice.Charge Then Table.AppendFormat("Charges:{0}  ", Rec.Invoice.Charge.fCur2)
                     If Rec.Invoice.Discount Then Table.AppendFormat(" Discount:{0}  ", Rec.Invoice.Discount.fCur2)
-                    If Rec.Invoice.Carriage Then Table.AppendFormat("<span style='color:{0}'> Carriage: {1}  </span>", CStr(If(Rec.Carrier.NoShipTax, "red", "auto")), Rec.Invoice.Carriage.fCur2)
+                    If Rec.Invoice.Carriage Then Table.AppendFormat("<span style='color:{0}'> Carriage: {1}  </span>", If(Rec.Carrier.NoShipTax, "red", "auto"), Rec.Invoice.Carriage.fCur2)
                     Table.AppendFormat("Tax({0}%):{1}  Total:{2} {3}</td></tr>",
                                        Rec.Invoice.TaxRate, Rec.Invoice.TaxTotal.fCur2, Rec.Invoice.Total.fCur2, Rec.Invoice.Currency)
                 End If
@@ -325,7 +325,7 @@ Public Class PrintListCls
                         Case "SKU"
                             Matched = (Items(i).SKU = Item.SKU)
                         Case "Script"
-                            Matched = CBool(Print_GroupPickingItem(Items(i), Item))
+                            Matched = Print_GroupPickingItem(Items(i), Item)
                     End Select
                     If Matched Then
                         If MeasuresCol Then

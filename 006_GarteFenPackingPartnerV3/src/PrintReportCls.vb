@@ -39,7 +39,7 @@ Public Class PrintReportCls
         FontDef = Ini.Str("Fonts", "ReportPrint", "8pt Arial")
         ' This font text is replaced wherever it appears in the sheet, so every rule using it
         ' switches to the configured font.
-        Font12 = CType(CType(StyleSheet.rules, IHTMLStyleSheetRulesCollection).item(0), IHTMLStyleSheetRule).style.font
+        Font12 = StyleSheet.rules.item(0).style.font
         StyleSheet.cssText = StyleSheet.cssText.Replace(Font12, FontDef)
 
         CType(Printer.Document, DispHTMLDocument).getElementById("title").style.display = ""

@@ -166,9 +166,9 @@ Friend Class RecViewCtl
 
   Private Function IsSelected(Rec As RecordStruct) As Boolean
     If Checked Then
-      Return CBool(Rec.Selected Xor Inverted)
+      Return Rec.Selected Xor Inverted
     Else
-      Return CBool(RecViewMod.FilterRecord(Rec, Filters) Xor Inverted)
+      Return RecViewMod.FilterRecord(Rec, Filters) Xor Inverted
     End If
   End Function
 

@@ -25,7 +25,7 @@ Partial Public Class RecordFrm
 
             Case "A"
                 cmCopy.Text = $"Copy {Title}"
-                If CBool(ActiveElm.href.startswith("mailto:")) Then
+                If ActiveElm.href.startswith("mailto:") Then
                     cmCopyEmail.Visible = True
                 ElseIf ActiveElm.target = "json" Then
                     cmCopyShortcut.Enabled = False

@@ -401,7 +401,7 @@ Private Sub ExtendSelected()
     SelectRecord(Index, Status)
 
     ' Each single click moves the count by exactly one.
-    CheckCount += CInt(If(Status, 1, -1))
+    CheckCount += If(Status, 1, -1)
 
   End If
 
@@ -709,7 +709,7 @@ End Sub
 Private Sub HTBody_MouseDown(sender As Object, e As HtmlElementEventArgs) Handles HTBody.MouseDown
   '========
 
-  ActiveElm = DirectCast(MSDoc, HTMLDocument).parentWindow.event.srcElement
+  ActiveElm = MSDoc.parentWindow.event.srcElement
 
   ' Highlight marks are unwrapped so that the click counts on the element that holds the text.
   If ActiveElm.tagName = "MARK" Then ActiveElm = ActiveElm.parentElement

@@ -240,7 +240,7 @@ Partial Public Class RecordFrm
     ''' Any source not ending in ".png" is treated as a product image.
     ''' </summary>
     Private Function IsProductImage() As Boolean
-        Return Not CBool(ActiveElm.src.ToString.EndsWith(".png"))
+        Return Not ActiveElm.src.ToString.EndsWith(".png")
     End Function
 
     Private Function IsRecordCheckbox() As Boolean

@@ -332,7 +332,7 @@ L0:
     Private Sub SetCarrierFields(Carrier As CarrierStruct, Row As IHTMLTableRow)
         ' Depends on the carrier spans sitting in Child(Row, 4) with these ids, and on the weight
         ' input being the first input in Child(Row, 5).
-        For Each Span As HTMLSpanElement In CType(Child(Row, 4), HTMLTableCell).getElementsByTagName("span")
+        For Each Span As HTMLSpanElement In Child(Row, 4).getElementsByTagName("span")
             Select Case Span.id
                 Case "carrier"
                     Span.innerText = Carrier.Name
@@ -352,7 +352,7 @@ L0:
                     Span.innerText = Carrier.FormatCode
             End Select
         Next
-        CType(Child(Row, 5), HTMLTableCell).getElementsByTagName("input").Cast(Of Object)().ElementAtOrDefault(0).value = fKgs(Carrier.Weight, "0.000")
+        Child(Row, 5).getElementsByTagName("input").Cast(Of Object)().ElementAtOrDefault(0).value = fKgs(Carrier.Weight, "0.000")
     End Sub
 
     ''' <summary>

@@ -78,6 +78,6 @@ Module ScintillaMod
 
 		' The low 16 bits hold x and the high 16 bits hold y, so &H00C80064 gives (100, 200).
 		Dim Pt As New Point(BitConverter.ToInt16(BitConverter.GetBytes(CUShort(lParam And UInt16.MaxValue)), 0), BitConverter.ToInt16(BitConverter.GetBytes(CUShort((lParam >> 16) And UInt16.MaxValue)), 0))
-		Return CType(Pt, Point)
+		Return Pt
 	End Function
 End Module

@@ -708,7 +708,7 @@ Partial Class ScriptFrm
 		btLive.Checked = Ini("Script", "TestMode", False)
 		btPause.Checked = Ini("Script", "Paused", False)
 		BtnConsole.PerformClick()
-		ChangeFont(New Font(Ini.Str("Script", "FontName", "Source Code Pro"), CStr(Ini.Str("Script", "FontSize", 10))))
+		ChangeFont(New Font(Ini.Str("Script", "FontName", "Source Code Pro"), Ini.Str("Script", "FontSize", 10)))
 		AutoList.BGLoadTypes()
 		LoadFormPos(Me, True)
 		LoadSplitterSize()

@@ -76,8 +76,8 @@ Partial Class SettingsDlg
                 ' "Channel - Account" form the list shows.
                 If cbExCreds.Text = String.Format("{0} - {1}", Channel, Account) Then
                     Dim ExStatus = New ExpressAccountStruct
-                    ExStatus.Channel = CStr(Channel)
-                    ExStatus.Account = CStr(Account)
+                    ExStatus.Channel = Channel
+                    ExStatus.Account = Account
                     ExStatus.Enabled = True
                     ExStatus.Download = True
                     ExpressAccounts.Add(ExStatus)

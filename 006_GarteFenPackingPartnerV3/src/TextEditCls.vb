@@ -108,10 +108,10 @@ Friend Class TextEditCls
     End If
   End Sub
   Friend Sub GetInputWord(Elem As Gecko.DOM.GeckoInputElement)
-    GetCaretWord(Elem.Value, CInt(Elem.SelectionStart))
+    GetCaretWord(Elem.Value, Elem.SelectionStart)
   End Sub
   Friend Sub GetTextWord(Elem As Gecko.DOM.GeckoTextAreaElement)
-    GetCaretWord(Elem.Value, CInt(Elem.SelectionStart))
+    GetCaretWord(Elem.Value, Elem.SelectionStart)
   End Sub
   Friend Sub Init(ByVal NewBrowser As FXBrowser, ByVal ContextMenu As ContextMenuStrip)
     TextWeb = NewBrowser

@@ -169,7 +169,7 @@ Module TransGlobalAPILabel
             ' are skipped.
             Dim Jd As Dictionary(Of String, Object) = Response.FromJson
 
-            For Each Jo In CType(Jd("Labels"), Object)
+            For Each Jo In Jd("Labels")
 
                 If Jo("LabelSize") = "Normal" Then
 

@@ -13,7 +13,6 @@ Partial Friend Class ViewStrip
   Public Property CheckedItem() As ToolStripItem
     Get
             For Each itm In Items.OfType(Of ToolStripButton)
-                itm = CType(itm, ToolStripButton)
                 If itm.Checked Then Return itm
             Next
             Return Nothing
@@ -30,8 +29,7 @@ Partial Friend Class ViewStrip
   Private Sub SelectItem(Value As ToolStripButton)
         SuspendLayout()
         For Each itm In Items.OfType(Of ToolStripButton)
-            itm = CType(itm, ToolStripButton)
-            itm.Checked = CBool(itm Is Value)
+            itm.Checked = itm Is Value
         Next
 
         ' ViewChanged fires even when Value was already the checked button.
@@ -42,7 +40,6 @@ Partial Friend Class ViewStrip
     Friend Sub SetCollapse()
         If CollapseState Then
             For Each itm In Items.OfType(Of ToolStripButton)
-                itm = CType(itm, ToolStripButton)
                 If itm Is mnCollapse Then
                     itm.Text = "Expand"
                     itm.Image = My.Resources.expand
@@ -54,7 +51,6 @@ Partial Friend Class ViewStrip
             Width = 60
         Else
             For Each itm In Items.OfType(Of ToolStripButton)
-                itm = CType(itm, ToolStripButton)
                 If itm Is mnCollapse Then
                     itm.Text = "Collapse"
                     itm.Image = My.Resources.collapse
@@ -69,7 +65,6 @@ Partial Friend Class ViewStrip
         End If
 
         For Each sep In Items.OfType(Of ToolStripSeparator)
-            sep = CType(sep, ToolStripSeparator)
             ' Separators follow the strip width, 60 collapsed or 160 expanded.
             sep.Width = Width
         Next
@@ -87,7 +82,6 @@ Partial Friend Class ViewStrip
         End If
 
         For Each itm In Items.OfType(Of ToolStripItem)
-            itm = CType(itm, ToolStripItem)
 
             Select Case ImageScalingSize.Height
                 Case 16

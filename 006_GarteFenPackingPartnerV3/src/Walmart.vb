@@ -260,7 +260,7 @@ Warn:       WriteError("")
             For Each Item As String In Sender.Update.APIData.Split
                 Dim Pair As String() = APIPair(Item)
                 Data.OpenBrace(Nothing)
-                Data.AddPair("lineNumber", CStr(Pair.First))
+                Data.AddPair("lineNumber", Pair.First)
                 Data.OpenBrace("orderLineStatuses")
                 Data.OpenArray("orderLineStatus")
                 Data.OpenBrace(Nothing)

@@ -232,7 +232,7 @@ Failed:
             UserId = Ini.Str("YodelAPI_1", "UserId", "")
             Cutoff = Ini.Str("YodelAPI_1", "Cutoff", "")
             Pass = Ini.Enc("YodelAPI_1", "Pass", "")
-            Test = CBool(Ini("YodelAPI_1", "Test", False))
+            Test = Ini("YodelAPI_1", "Test", False)
         End If
     End Sub
     ''' <summary>
