@@ -9,7 +9,7 @@ Friend Class AboutDlg
         Get
             Dim retVal As CreateParams = MyBase.CreateParams
             ' Adds a drop-shadow class style, since the form has no border of its own.
-            retVal.ClassStyle += &H20000
+            retVal.ClassStyle += CS_DROPSHADOW
             Return retVal
         End Get
     End Property

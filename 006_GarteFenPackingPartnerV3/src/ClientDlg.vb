@@ -7,7 +7,7 @@ Public Class ClientDlg
     Protected Overrides ReadOnly Property CreateParams() As System.Windows.Forms.CreateParams
         Get
             Dim cp As System.Windows.Forms.CreateParams = MyBase.CreateParams
-            cp.ClassStyle += 131072
+            cp.ClassStyle += CS_DROPSHADOW
             Return cp
         End Get
     End Property
@@ -168,7 +168,7 @@ EH:
     End Sub
     Protected Overrides Sub DefWndProc(ByRef m As Message)
         If Extensions.NumberPad IsNot Nothing AndAlso _
-           m.Msg = 528 _
+           m.Msg = WM_PARENTNOTIFY _
         Then Extensions.NumberPad.Hide()
         MyBase.DefWndProc(m)
     End Sub
