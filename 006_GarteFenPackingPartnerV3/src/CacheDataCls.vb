@@ -14,7 +14,7 @@ Public Class CacheDataCls
         For Each Item As DataCache In Cache
             If Item.Url = Name Then
                 ' Fields are joined with tabs, so a value containing a tab comes back split.
-                Data = Item.Data.Split(Convert.ToChar(&H9))
+                Data = Item.Data.Split(vbTab)
                 Return True
             End If
         Next
@@ -51,6 +51,6 @@ Public Class CacheDataCls
 
         Pos = Cache.Extend(1)
         Cache(Pos).Url = Name
-        Cache(Pos).Data = Join(Data, Convert.ToChar(&H9))
+        Cache(Pos).Data = Join(Data, vbTab)
     End Sub
 End Class
