@@ -261,15 +261,15 @@ L1:
         ' Active is compacted in place. This works because ta never runs ahead of the element
         ' being visited, so each write lands on a slot already read. Others starts at Active's
         ' size so it can hold every record.
-        For Each Jam In Active
-            If IsActiveZone(Jam.SaleUrl) Then
+        For Each Up In Active
+            If IsActiveZone(Up.SaleUrl) Then
                 ta += 1
-                Jam.Index = ta
-                Active(ta) = Jam
+                Up.Index = ta
+                Active(ta) = Up
             Else
                 [to] += 1
-                Jam.Index = [to]
-                Others([to]) = Jam
+                Up.Index = [to]
+                Others([to]) = Up
             End If
         Next
         Active.Resize(ta, False)
