@@ -56,7 +56,6 @@ Friend Class Amazon
 
     Public Function CheckCredentials(Section As String, Check As Boolean) As Boolean Implements DVChannel.CheckCredentials
         Dim zAccount = Ini.Str(Section, "Account", "")
-        Dim zSellerID = Ini.Str(Section, "SellerID", "")
         ' Only the first whitespace-separated token of MarketID is used.
         Dim zMarketID = Ini.Str(Section, "MarketID", "").Split.First
 

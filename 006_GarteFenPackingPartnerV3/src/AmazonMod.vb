@@ -42,7 +42,6 @@ Module AmazonMod
   End Function
 
   Public Function AmazonAPIRequest(API As String, Optional Data As String = "", Optional UseRDT As Boolean = False) As String
-    Dim TimeStamp = UTC.ToString("yyyyMMdd")
     Dim Host = HostName(EndPoint)
     ' UseRDT picks the restricted data token filled by GetRestrictedToken. Otherwise the access
     ' token from the last token call is used.
