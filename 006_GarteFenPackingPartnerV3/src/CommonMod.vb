@@ -255,11 +255,11 @@ L0:
 
   Friend ReadOnly Property Caption(Col As Integer) As String
     Get
-      ' WM_SETTINGCHANGE is 26 here, so it is used as the alphabet size to turn a zero-based
+      ' 26 is the alphabet size, used to turn a zero-based
       ' column into spreadsheet-style letters. Col 0 gives "1 (A)", Col 25 gives "26 (Z)", Col 27
       ' gives High 1 and Low 1, so "28 (AB)".
-      Dim Low As Integer = Col Mod WM_SETTINGCHANGE
-      Dim High As Integer = Col \ WM_SETTINGCHANGE
+      Dim Low As Integer = Col Mod 26
+      Dim High As Integer = Col \ 26
 
       If High Then
         Return String.Format("{0} ({1}{2})", Col + 1, Chr(High + 64), Chr(Low + 65))
