@@ -274,12 +274,12 @@ L0:
 
   Friend Function CloneObject(Of T)(Obj As Object) As T
     Using S As New IO.MemoryStream
-      Dim XML As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+      Dim Formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
 
       ' The object graph must be serialisable by BinaryFormatter, and the copy is deep.
-      XML.Serialize(S, Obj)
+      Formatter.Serialize(S, Obj)
       S.Seek(0, IO.SeekOrigin.Begin)
-      Return CType(XML.Deserialize(S), T)
+      Return CType(Formatter.Deserialize(S), T)
     End Using
   End Function
 
@@ -769,8 +769,8 @@ L0:
   End Sub
 
   Friend Sub ShowAbout()
-    Using Tst As New AboutDlg
-      Tst.ShowDialog(MainFrm)
+    Using Dlg As New AboutDlg
+      Dlg.ShowDialog(MainFrm)
     End Using
   End Sub
 
