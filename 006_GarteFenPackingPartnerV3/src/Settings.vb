@@ -304,7 +304,7 @@ Friend Class Settings
         For I = 0 To ez.Count - 1
             If ez(I).Split("="c)(0) = S Then
                 ez.RemoveAt(I)
-                Do While I < ez.Count AndAlso ez(I).StartsWith(Chr(9))
+                Do While I < ez.Count AndAlso ez(I).StartsWith(vbTab)
                     ez.RemoveAt(I)
                 Loop : Exit For
             End If

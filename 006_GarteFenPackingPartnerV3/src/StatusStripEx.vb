@@ -5,7 +5,7 @@ Public Class StatusStripEx
       MyBase.WndProc(m)
       ' For WM_MOUSEACTIVATE, 2 (activate and eat) is swapped for 1 (activate), so a click on an
       ' inactive window still reaches the items.
-      If m.Msg = &H21 And m.Result = New IntPtr(2) Then
+      If m.Msg = WM_MOUSEACTIVATE And m.Result = New IntPtr(2) Then
          m.Result = New IntPtr(1)
       End If
    End Sub
@@ -27,7 +27,7 @@ Public Class ToolStripEx
    Protected Overrides Sub WndProc(ByRef m As Message)
       MyBase.WndProc(m)
       ' Same as in StatusStripEx.
-      If m.Msg = &H21 And m.Result = New IntPtr(2) Then
+      If m.Msg = WM_MOUSEACTIVATE And m.Result = New IntPtr(2) Then
          m.Result = New IntPtr(1)
       End If
    End Sub
