@@ -340,13 +340,13 @@ Friend Class ScintillaEdit
                 ' two halves.
                 InsertClosing("""""")
             Case 39
-                If Me.Lexer = 4 Then
+                If Me.Lexer = ScintillaNET.Lexer.Html Then
                     InsertClosing("''")
                 End If
             Case 40
                 InsertClosing("()")
             Case 62
-                If Me.Lexer = 4 Then
+                If Me.Lexer = ScintillaNET.Lexer.Html Then
                     CloseHTMLTag()
                 Else
                 End If
@@ -449,12 +449,12 @@ Friend Class ScintillaEdit
                     Case Keys.Up
                         ' In the VB console, Up and Down cycle through earlier commands instead of
                         ' moving the caret.
-                        If Me.Lexer = 8 And IsConsole Then
+                        If Me.Lexer = ScintillaNET.Lexer.Vb And IsConsole Then
                             VBShowHistory(-1)
                             e.Handled = True
                         End If
                     Case Keys.Down
-                        If Me.Lexer = 8 And IsConsole Then
+                        If Me.Lexer = ScintillaNET.Lexer.Vb And IsConsole Then
                             VBShowHistory(1)
                             e.Handled = True
                         End If
@@ -519,13 +519,13 @@ Friend Class ScintillaEdit
         Static Line As Integer = -1
         GetVisibleRange()
         Select Case Me.Lexer
-            Case 12
+            Case ScintillaNET.Lexer.Batch
                 StyleBatch()
-            Case 4
+            Case ScintillaNET.Lexer.Html
                 StyleHTML()
-            Case 8
+            Case ScintillaNET.Lexer.Vb
                 StyleVB()
-            Case 56
+            Case ScintillaNET.Lexer.Verilog
                 StyleVerilog()
         End Select
 
@@ -535,7 +535,7 @@ Friend Class ScintillaEdit
                 AddCaretHistory()
 
                 Select Case Me.Lexer
-                    Case 8
+                    Case ScintillaNET.Lexer.Vb
                         ' Runs before Line is updated, so the line just left is formatted, not the
                         ' new one.
                         VBAfterLineChange(Line)
@@ -549,7 +549,7 @@ Friend Class ScintillaEdit
         ' Divider and break marks cover only visible lines, so they are rebuilt after edits and
         ' vertical scrolls.
         If (e.Change And (UpdateChange.Content Or UpdateChange.VScroll)) <> 0 Then
-            If Lexer = 8 Then
+            If Lexer = ScintillaNET.Lexer.Vb Then
                 SetDividerMarkers()
                 SetBreakIndicators()
             End If
@@ -611,9 +611,9 @@ Friend Class ScintillaEdit
                     If Value.Contains("<?xml") Then
                         Me.Lexer = ScintillaNET.Lexer.Xml
                     ElseIf CompareMod.[Like](Value, "[[]##:##:##:###[]]*") Then
-                        Me.Lexer = 56
+                        Me.Lexer = ScintillaNET.Lexer.Verilog
                     ElseIf CompareMod.[Like](Value, "[[]*[]]*") Then
-                        Me.Lexer = 9
+                        Me.Lexer = ScintillaNET.Lexer.Properties
                     ElseIf CompareMod.[Like](Value, "<*>*</*>*") Then
                         Me.Lexer = ScintillaNET.Lexer.Html
                     ElseIf CompareMod.[Like](Value, "*function*{*}*") Then
@@ -655,9 +655,9 @@ Friend Class ScintillaEdit
             MyBase.Text = Value
             MyBase.[ReadOnly] = Locked
             Select Case Lexer
-                Case 2
+                Case ScintillaNET.Lexer.Python
                     ColourEntities()
-                Case 8
+                Case ScintillaNET.Lexer.Vb
                     If Not IsConsole Then
                         ' Indents through the last line, so the whole document is indented, not
                         ' just the visible block.
@@ -1157,11 +1157,11 @@ Friend Class ScintillaEdit
 
         Dim Text As String = Me.Text
         Select Case Me.Lexer
-            Case 4, 5
+            Case ScintillaNET.Lexer.Html, ScintillaNET.Lexer.Xml
                 Text = Formatting.IndentHTML(Me.Text, WrapAttributes)
-            Case 38
+            Case ScintillaNET.Lexer.Css
                 Text = Formatting.IndentCSS(Me.Text)
-            Case 120
+            Case ScintillaNET.Lexer.Json
                 Text = Formatting.IndentJSON(Me.Text)
         End Select
 
@@ -1430,11 +1430,11 @@ Friend Class ScintillaEdit
 
     Private Sub InsertAfterNewline()
         Select Case Me.Lexer
-            Case 8
+            Case ScintillaNET.Lexer.Vb
                 If Not IsConsole Then
                     VBInsertCompletion()
                 End If
-            Case 4
+            Case ScintillaNET.Lexer.Html
                 HTAutoIndentLine()
             Case Else
                 Dim Indent As Integer = Me.Lines(Me.CurrentLine - 1).Indent
@@ -1660,7 +1660,7 @@ Friend Class ScintillaEdit
     ''' <param name="MoveTo">Remove this text from the pasted text and move to its position, or a form feed to move past the pasted text.</param>
     Public Sub PasteText(Text As String, Optional ByVal MoveTo As String = "")
         Me.ReplaceSelection(Text)
-        If Me.Lexer = 8 And Not Me.IsConsole Then
+        If Me.Lexer = ScintillaNET.Lexer.Vb And Not Me.IsConsole Then
             VBIndentLines(Me.CurrentLine)
         End If
         If MoveTo = vbFormFeed Then
@@ -1906,7 +1906,7 @@ Friend Class ScintillaEdit
         Me.ClearMargins()
 
         Select Case Me.Lexer
-            Case 12
+            Case ScintillaNET.Lexer.Batch
                 Me.ViewType = "Field"
                 Styles.Item(7).ForeColor = Me.KEYWORD
                 Styles.Item(6).ForeColor = Me.STRINGS
@@ -1917,7 +1917,7 @@ Friend Class ScintillaEdit
                     Me.AutoWords = Me.Keywords.Split()
                     Array.Sort(Me.AutoWords)
                 End If
-            Case 8
+            Case ScintillaNET.Lexer.Vb
                 Me.ViewType = "VB"
                 Styles.Item(3).ForeColor = Me.KEYWORD
                 Styles.Item(10).ForeColor = Me.NUMBER
@@ -1931,7 +1931,7 @@ Friend Class ScintillaEdit
                 Me.SetKeywords(0, Me.VBWords)
                 Me.SetKeywords(1, Me.VBConst)
                 Me.SetMarginVB()
-            Case 3
+            Case ScintillaNET.Lexer.Cpp
                 Me.ViewType = "Javascript"
                 Styles.Item(16).ForeColor = Me.KEYWORD
                 Styles.Item(6).ForeColor = Me.STRINGS
@@ -1940,7 +1940,7 @@ Friend Class ScintillaEdit
                 Styles.Item(1).ForeColor = Me.COMMENT
 
                 Me.SetKeywords(1, JSWords)
-            Case 38
+            Case ScintillaNET.Lexer.Css
                 Me.ViewType = "CSS"
                 Styles.Item(2).ForeColor = Me.ENTITY
                 Styles.Item(3).ForeColor = Me.ENTITY
@@ -1951,7 +1951,7 @@ Friend Class ScintillaEdit
                 Styles.Item(13).ForeColor = Me.STRINGS
                 Styles.Item(14).ForeColor = Me.STRINGS
                 Styles.Item(9).ForeColor = Me.COMMENT
-            Case 120
+            Case ScintillaNET.Lexer.Json
                 Me.ViewType = "JSON"
                 Styles.Item(4).ForeColor = Me.KEYWORD
                 Styles.Item(11).ForeColor = Me.ENTITY
@@ -1960,7 +1960,7 @@ Friend Class ScintillaEdit
                 Styles.Item(1).ForeColor = Me.NUMBER
 
                 Me.SetKeywords(0, "false true null")
-            Case 5
+            Case ScintillaNET.Lexer.Xml
                 Me.ViewType = "XML"
                 Styles.Item(1).ForeColor = Me.KEYWORD
                 Styles.Item(11).ForeColor = Me.KEYWORD
@@ -1970,7 +1970,7 @@ Friend Class ScintillaEdit
                 Styles.Item(10).ForeColor = Me.ENTITY
                 Styles.Item(3).ForeColor = Me.ENTITY
                 Styles.Item(9).ForeColor = Me.COMMENT
-            Case 4
+            Case ScintillaNET.Lexer.Html
                 Me.ViewType = "HTML"
                 Styles.Item(1).ForeColor = Me.KEYWORD
                 Styles.Item(11).ForeColor = Me.KEYWORD
@@ -1991,18 +1991,18 @@ Friend Class ScintillaEdit
                 Styles.Item(JS_COMMENTLINE).ForeColor = Me.COMMENT
 
                 Me.SetKeywords(1, JSWords)
-            Case 9
+            Case ScintillaNET.Lexer.Properties
                 Me.ViewType = "INI"
                 Styles.Item(2).ForeColor = Me.ENTITY
                 Styles.Item(0).ForeColor = Me.STRINGS
                 Styles.Item(5).ForeColor = Me.KEYWORD
-            Case 56
+            Case ScintillaNET.Lexer.Verilog
                 Me.ViewType = "LOG"
                 Styles.Item(5).ForeColor = Me.NUMBER
                 Styles.Item(11).ForeColor = Me.STRINGS
                 Styles.Item(2).ForeColor = Me.KEYWORD
                 Me.SetKeywords(0, "State Fail Catch Enter Leave Error GET PUT POST")
-            Case 2
+            Case ScintillaNET.Lexer.Python
                 Me.ViewType = "OBJECT"
                 Styles.Item(0).ForeColor = Me.KEYWORD
                 Styles.Item(11).ForeColor = Me.KEYWORD
@@ -2379,7 +2379,7 @@ Friend Class ScintillaEdit
     End Sub
 
     Public Sub SortCode()
-        If Me.Lexer = 8 Then
+        If Me.Lexer = ScintillaNET.Lexer.Vb Then
             Dim Position As Integer = Me.SelectionStart
 
             Me.TargetStart = 0
@@ -2395,11 +2395,11 @@ Friend Class ScintillaEdit
         GetSelectionInfo()
 
         Select Case Me.Lexer
-            Case 4
+            Case ScintillaNET.Lexer.Html
                 If ShowHTMLComplete() Then Exit Sub
-            Case 12
+            Case ScintillaNET.Lexer.Batch
                 If ShowBatchComplete() Then Exit Sub
-            Case 8
+            Case ScintillaNET.Lexer.Vb
                 ' Scope and With target are set first, because parameter tips and name casing
                 ' depend on them.
                 Me.GetVBScope(Me.CurrentLine)
