@@ -1677,8 +1677,7 @@ Friend Class ScintillaEdit
 
     Private ReadOnly Property PointFromPosition(Position As Integer) As Point
         Get
-            Dim Pos As Point = New Point(Me.PointXFromPosition(Position), Me.PointYFromPosition(Position))
-            Return Pos
+            Return New Point(Me.PointXFromPosition(Position), Me.PointYFromPosition(Position))
         End Get
     End Property
     ''' <summary> Redoes last buffer change. </summary>

@@ -38,7 +38,6 @@ Friend Module Summary
         Cursor.Current = Cursors.WaitCursor
 
         'Get records
-        Dim Files() As String = {}
         ' The same flag goes to ArchiveFiles and to IsInDate, so file selection and the record
         ' date test agree.
         Dim Collect As Boolean = Ini("Sales Summary", "UseCollectDate", False)

@@ -65,9 +65,7 @@ Friend Class UILogCls
         LogEntry(Path.Trim(CChar(">")))
     End Sub
     Private Sub LogEntry(ByVal Entry As String)
-        Dim Title = FormTitle
-
-        LogWriter.AddLogItem($"{Title} - {Entry}")
+        LogWriter.AddLogItem($"{FormTitle} - {Entry}")
     End Sub
     Private Sub LogMouseAction(ByVal m As Message)
         Dim IsClick = (m.Msg = &H201)

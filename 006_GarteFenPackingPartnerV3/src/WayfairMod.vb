@@ -31,8 +31,7 @@ Module WayfairMod
     Function WayfairGetLabel(Url As String) As Byte()
         WayfairSetHeaders()
         Try
-            Dim FileData() As Byte = DemandReq.DownloadData(Url)
-            Return FileData
+            Return DemandReq.DownloadData(Url)
         Catch ex As Exception
             Return {}
         End Try
