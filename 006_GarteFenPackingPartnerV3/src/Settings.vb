@@ -8,7 +8,7 @@ Friend Class Settings
     Public ShowAccount As Boolean = False
     Friend Event RowChanged(ByVal Row As HtmlElement)
     Private _Border As Boolean = False
-    Private ez As New List(Of String)
+    Private SettingLines As New List(Of String)
     Private Removed As New List(Of String)
     Private High As New HighlightCls
     Private LoadedValues As String
@@ -86,13 +86,13 @@ Friend Class Settings
 
     Friend Sub AddSettings(ByVal NewSettings As List(Of String))
         On Error Resume Next
-        ez.InsertRange(0, NewSettings)
+        SettingLines.InsertRange(0, NewSettings)
         ' ShowSettings rebuilds every row from the INI store and resets LoadedValues, so unsaved
         ' edits in the table are discarded.
         ShowSettings()
-        ' ez(0) is the first inserted line. Its text before "=" is the section id used for the
-        ' header row.
-        HighlightSection(ez(0).Split("="c)(0))
+        ' SettingLines(0) is the first inserted line. Its text before "=" is the section id used for
+        ' the header row.
+        HighlightSection(SettingLines(0).Split("="c)(0))
     End Sub
 
     Public Property Border As Boolean
@@ -266,7 +266,7 @@ Friend Class Settings
     End Property
 
     Friend Sub LoadSettings(ByVal List As String(), ByVal Width As Integer)
-        ez.Clear() : ez.AddRange(List)
+        SettingLines.Clear() : SettingLines.AddRange(List)
         LoadBrowser(wbView, My.Resources.settings_html)
         ShowSettings()
 
@@ -301,11 +301,11 @@ Friend Class Settings
 
         ' Removes the line whose name before "=" is the section id, plus the tab-indented setting
         ' lines after it, so a later ShowSettings does not rebuild the section.
-        For I = 0 To ez.Count - 1
-            If ez(I).Split("="c)(0) = S Then
-                ez.RemoveAt(I)
-                Do While I < ez.Count AndAlso ez(I).StartsWith(vbTab)
-                    ez.RemoveAt(I)
+        For I = 0 To SettingLines.Count - 1
+            If SettingLines(I).Split("="c)(0) = S Then
+                SettingLines.RemoveAt(I)
+                Do While I < SettingLines.Count AndAlso SettingLines(I).StartsWith(vbTab)
+                    SettingLines.RemoveAt(I)
                 Loop : Exit For
             End If
         Next
@@ -412,7 +412,7 @@ Friend Class Settings
         Dim A As String(), ID As String = "", V As String = "", T As String = "", VL As String = "", F As String = "", H As String = "", R As String = ""
         Dim Str As New Text.StringBuilder
         Str.Append("<table style='width:100%;{0}'><thead id=header><th width=70% id='Name'><th width=30% id='Value'></thead><tbody id=rows>")
-        For Each L In ez
+        For Each L In SettingLines
             A = SplitStr(L, "=", 3, CompareMethod.Binary)
             If L.StartsWith(vbTab) Then
                 If L(1) <> "'" Then

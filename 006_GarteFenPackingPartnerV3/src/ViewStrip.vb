@@ -113,14 +113,14 @@ Partial Friend Class ViewStrip
         End If
 
     End Sub
-    Private co As Integer
+    Private LastHeight As Integer
 
     Private Sub ViewStrip_SizeChanged(sender As Object, e As System.EventArgs) Handles Me.SizeChanged
-        ' co holds the last height handled. Width-only changes, such as collapsing, skip the icon
-        ' resize.
-        If Height <> co Then
+        ' LastHeight holds the last height handled. Width-only changes, such as collapsing, skip the
+        ' icon resize.
+        If Height <> LastHeight Then
             SetImageSize()
-            co = Height
+            LastHeight = Height
         End If
     End Sub
 End Class
