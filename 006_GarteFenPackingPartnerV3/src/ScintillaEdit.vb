@@ -2908,12 +2908,12 @@ Friend Class ScintillaEdit
         End If
 
         Dim Src As String = Code.TrimEnd(CChar(vbLf))
-        Dim Sub1 As String = Text.ToString
-        If Me.IsVBLineChanged(Src, Sub1) Then
+        Dim Formatted As String = Text.ToString
+        If Me.IsVBLineChanged(Src, Formatted) Then
             ' Only the text after the indentation is replaced, so the indentation stays untouched.
             Dim Pos As Integer = Line.Position + Line.Indent
             Me.SetTargetRange(Pos, Pos + Src.Length)
-            Me.ReplaceTarget(Sub1)
+            Me.ReplaceTarget(Formatted)
         End If
         Line = Nothing
     End Sub

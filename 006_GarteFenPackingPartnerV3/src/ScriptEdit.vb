@@ -59,11 +59,11 @@ Friend Class ScriptEdit
     Private Sub AddToJumpList(Ret As List(Of JumpList))
         ' Each call sorts only the entries gathered since the previous call and then empties Ret,
         ' so sorting never crosses a module, class or region header.
-        For Each tj In Ret.OrderBy(Function(x) x.Name)
+        For Each Jump In Ret.OrderBy(Function(x) x.Name)
             ' The &HA0 prefix on routine names only affects the sort above; it becomes a plain
             ' space before display, so routines look indented like the other entries.
-            tj.Name = tj.Name.Replace(ChrW(&HA0), " ")
-            cbJump.Items.Add(tj)
+            Jump.Name = Jump.Name.Replace(ChrW(&HA0), " ")
+            cbJump.Items.Add(Jump)
         Next
         Ret.Clear()
 
@@ -286,11 +286,11 @@ Friend Class ScriptEdit
 
     Private Sub UpdateJumpList()
         ' Edit.Line is reduced by one to match the zero-based Start and Finish.
-        Dim tjl As New JumpList, lnNumber As Integer = Edit.Line - 1
+        Dim Jump As New JumpList, lnNumber As Integer = Edit.Line - 1
         GetJumpList() 'get entries
         For Each j As Object In cbJump.Items
-            tjl = CType(j, JumpList)
-            If lnNumber >= tjl.Start And lnNumber <= tjl.Finish Then
+            Jump = CType(j, JumpList)
+            If lnNumber >= Jump.Start And lnNumber <= Jump.Finish Then
                 cbJump.SelectedItem = j
                 Return
             End If

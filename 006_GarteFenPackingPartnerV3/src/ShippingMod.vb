@@ -556,7 +556,7 @@ L3:
 			WriteText(fn, Join(r, vbCrLf))
 		End If
 
-		Dim rr As New StringBuilder
+		Dim Expanded As New StringBuilder
 
 		For Each z In r
 			p = Split(z, "=", 2)
@@ -570,15 +570,15 @@ L3:
 					p = Split(t, "-")
 
 					For i As Integer = p(1) To p(2)
-						rr.AppendLine(p(0) & i & "=" & f)
+						Expanded.AppendLine(p(0) & i & "=" & f)
 					Next
 				Else
-					rr.AppendLine(t & "=" & f)
+					Expanded.AppendLine(t & "=" & f)
 				End If
 			Next
 		Next
 
-		Return Split(rr.ToString.TrimCR, vbCrLf)
+		Return Split(Expanded.ToString.TrimCR, vbCrLf)
 	End Function
 
 	Private Function PacketSort10() As String()

@@ -127,8 +127,8 @@ Public Class XMLBuilder
         Ins = Text.Length - 1
         For Each item In Attributes
             ' Items take the form name=value, with First as the name and Last as the value.
-            Dim aa As String() = item.Split({"="c}, 2)
-            AddAttribute(aa.First, aa.Last)
+            Dim Pair As String() = item.Split({"="c}, 2)
+            AddAttribute(Pair.First, Pair.Last)
         Next
         Ind += 1
         Sect.Add(Name)
