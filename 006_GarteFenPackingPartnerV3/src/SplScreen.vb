@@ -9,7 +9,7 @@ Friend Class SplScreen
             Dim cp As CreateParams = MyBase.CreateParams
             ' CS_DROPSHADOW; class styles take effect only when the window is created, hence set
             ' here.
-            cp.ClassStyle = cp.ClassStyle + &H20000 ' Add drop shadow
+            cp.ClassStyle = cp.ClassStyle + CS_DROPSHADOW ' Add drop shadow
             Return cp
         End Get
     End Property
