@@ -32,23 +32,23 @@ Class ScrollPanel
         e.Graphics.FillRectangle(Brushes.Silver, ThumbRect)
       End If
     End If
-    For Each Issue As Integer In Occurs
-      e.Graphics.FillRectangle(Brushes.DodgerBlue, 6, Constrain(Issue, 2), 5, 3)
+    For Each LineNo As Integer In Occurs
+      e.Graphics.FillRectangle(Brushes.DodgerBlue, 6, Constrain(LineNo, 2), 5, 3)
     Next
-    For Each Issue As Integer In Errors
-      e.Graphics.FillRectangle(Brushes.Red, 0, Constrain(Issue, 2), 5, 3)
+    For Each LineNo As Integer In Errors
+      e.Graphics.FillRectangle(Brushes.Red, 0, Constrain(LineNo, 2), 5, 3)
     Next
-    For Each Issue As Integer In Warnings
-      e.Graphics.FillRectangle(Brushes.DarkOrange, 0, Constrain(Issue, 2), 5, 3)
+    For Each LineNo As Integer In Warnings
+      e.Graphics.FillRectangle(Brushes.DarkOrange, 0, Constrain(LineNo, 2), 5, 3)
     Next
-    For Each Issue As Integer In Breaks
-      e.Graphics.FillRectangle(Brushes.DarkRed, 3, Constrain(Issue, 2), 5, 3)
+    For Each LineNo As Integer In Breaks
+      e.Graphics.FillRectangle(Brushes.DarkRed, 3, Constrain(LineNo, 2), 5, 3)
     Next
-    For Each Issue As Integer In Minus
-      e.Graphics.FillRectangle(Brushes.Pink, 2, Constrain(Issue, 2), 7, 3)
+    For Each LineNo As Integer In Minus
+      e.Graphics.FillRectangle(Brushes.Pink, 2, Constrain(LineNo, 2), 7, 3)
     Next
-    For Each Issue As Integer In Plus
-      e.Graphics.FillRectangle(Brushes.LightGreen, 2, Constrain(Issue, 2), 7, 3)
+    For Each LineNo As Integer In Plus
+      e.Graphics.FillRectangle(Brushes.LightGreen, 2, Constrain(LineNo, 2), 7, 3)
     Next
     Try
       ' The current-line bar is drawn last so it sits on top of the other marks.
