@@ -195,10 +195,10 @@ Handler:
 
     Item = MainFrm.LstInfo.GetItem(Name)
 
-    Bits = Item.Html.Split(Chr(9))
+    Bits = Item.Html.Split(ControlChars.Tab)
     Bits(1) = Content
 
-    Item.Html = Join(Bits, Chr(9))
+    Item.Html = Join(Bits, ControlChars.Tab)
 
     MainFrm.LstInfo.UpdateItem(Item)
     MainFrm.LstInfo.Refresh()

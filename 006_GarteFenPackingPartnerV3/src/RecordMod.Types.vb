@@ -179,7 +179,7 @@ Partial Public Module RecordMod
         Public ReadOnly Property AddLines As String()
             Get
                 If String.IsNullOrEmpty(Address) Then Return {}
-                Return Address.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(ChrW(10))
+                Return Address.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(ControlChars.Lf)
             End Get
         End Property
 
