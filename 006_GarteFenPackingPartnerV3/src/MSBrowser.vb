@@ -230,18 +230,18 @@ Friend Class MSBrowser
     Protected Overrides Sub WndProc(ByRef m As Message)
         On Error Resume Next
 
-        ' &H210 is WM_PARENTNOTIFY. The low word of WParam is the child's message. &H020B is
+        ' For WM_PARENTNOTIFY the low word of WParam is the child's message. &H020B is
         ' WM_XBUTTONDOWN, and its high word picks the button: 1 gives XButton1, 2 gives XButton2.
-        ' A value of 2 is WM_DESTROY from the child window, and it posts WM_CLOSE (&H10) to the
-        ' parent. MyBase.WndProc still runs for every message.
-        If m.Msg = &H210 Then
+        ' WM_DESTROY from the child window posts WM_CLOSE to the parent. MyBase.WndProc still runs
+        ' for every message.
+        If m.Msg = WM_PARENTNOTIFY Then
             Select Case m.WParam
                 Case New IntPtr(&H1020B)
                     RaiseEvent XClick(MouseButtons.XButton1)
                 Case New IntPtr(&H2020B)
                     RaiseEvent XClick(MouseButtons.XButton2)
-                Case New IntPtr(2)
-                    Interop.PostMessage(Parent.Handle, &H10, 0, 0)
+                Case New IntPtr(WM_DESTROY)
+                    Interop.PostMessage(Parent.Handle, WM_CLOSE, 0, 0)
             End Select
         End If
         MyBase.WndProc(m)

@@ -258,7 +258,7 @@ L0:
                 Case Keys.PageUp, Keys.PageDown,
                      Keys.End, Keys.Home, Keys.Up, Keys.Down
                     If Not vsBar.Focused Then
-                        Interop.SendMessage(vsBar.Handle, &H100, New IntPtr(CInt(e.KeyCode)), IntPtr.Zero)
+                        Interop.SendMessage(vsBar.Handle, WM_KEYDOWN, New IntPtr(CInt(e.KeyCode)), IntPtr.Zero)
                         vsBar.Focus()
                     End If
                 Case Else : CheckShortcutMenu(e)
