@@ -192,7 +192,7 @@ Partial Friend Class OptionsDlg
 
     Private Sub btExRemove_Click(sender As Object, e As EventArgs) Handles btExRemove.Click
         On Error Resume Next
-        If Msg.Show("This will stop this account being downloaded to this PC", , "OK|Cancel", ExtMsgBox.MsgButtons.OK) = 1 Then
+        If Msg.Show("This will stop this account being downloaded to this PC", , "OK|Cancel", ExtMsgBox.MsgButtons.OK) = ExtMsgBox.MsgResult.Button1 Then
             Express_Collect.Items.Remove(Express_Collect.SelectedItem)
             btExUpdate.Enabled = True
         End If
