@@ -269,7 +269,6 @@ Partial Friend Class OptionsDlg
         On Error Resume Next
         Dim s As String = ""
         If ShowImageDlg(s) Then
-            Dim FileName As String = FileTitle(s)
             pnImage.BackgroundImage.Load(s)
         End If
     End Sub

@@ -469,7 +469,6 @@ Partial Public Class RecordFrm
     ' Confirm Shipped selected
     Public Function ConfirmShipped(ByVal Records() As RecordStruct, Optional ByVal Scan As Boolean = False) As Boolean
         Using Dlg As New ConfirmDlg
-            Dim sText As New System.Text.StringBuilder
             UpdateCarrierFromExport(Records)
             ScriptEvents.Records_BeforeMarkShipped(Records)
             With Dlg
