@@ -293,18 +293,18 @@ Public Module PrintMod
         Dim MarginRight As Decimal = Ini.Dec("List", "MarginRight", 10)
         Dim MarginBottom As Decimal = Ini.Dec("List", "MarginBottom", 10)
 
-        Dim PageZT As Decimal
+        Dim BodyWidth As Decimal
         With Printer.Document.Body
             ' change size to be printed
             If Printer.Settings.DefaultPageSettings.Landscape Then
                 ' In landscape the paper height becomes the body width and the paper width becomes
                 ' its height.
-                PageZT = CDec(PageHeight(Printer.Settings))
-                .style.width = PageZT & "mm"
+                BodyWidth = CDec(PageHeight(Printer.Settings))
+                .style.width = BodyWidth & "mm"
                 .style.height = PageWidth(Printer.Settings) & "mm"
             Else
-                PageZT = CDec(PageWidth(Printer.Settings))
-                .style.width = PageZT & "mm"
+                BodyWidth = CDec(PageWidth(Printer.Settings))
+                .style.width = BodyWidth & "mm"
                 .style.height = PageHeight(Printer.Settings) & "mm"
             End If
 
@@ -314,7 +314,7 @@ Public Module PrintMod
             .style.paddingBottom = MarginBottom & "mm"
             ' The inner frame gets the width left between the side margins, e.g. 210 - 10 - 10 =
             ' 190 mm on portrait A4.
-            FirstChild(.document.body).style.width = (PageZT - MarginLeft - MarginRight) & "mm"
+            FirstChild(.document.body).style.width = (BodyWidth - MarginLeft - MarginRight) & "mm"
             Dim PagePixels As Integer = .style.pixelHeight
             'set pixels in mm
             Dim PageMM As Decimal = PagePixels / .style.posHeight
