@@ -79,7 +79,7 @@ Friend Class RecViewCtl
       Case ViewModeEnum.Ready : Return Status.TrailState = TrailStateEnum.Ready _
                                    And Status.TrailFlags.NotSet(TrailFlagsEnum.Holding)
       Case ViewModeEnum.Errors : Return Status.TrailState = TrailStateEnum.Failed
-      Case ViewModeEnum.Processing : Return Status.TrailState >= 4 And Status.TrailState < 6
+      Case ViewModeEnum.Processing : Return Status.TrailState >= TrailStateEnum.Collected And Status.TrailState < TrailStateEnum.Shipped
       Case ViewModeEnum.Shipped : Return Status.TrailState = TrailStateEnum.Shipped _
                                    And Status.TrailFlags.NotSet(TrailFlagsEnum.Updating)
       Case ViewModeEnum.Updating : Return Status.TrailState = TrailStateEnum.Shipped _

@@ -121,7 +121,7 @@ Partial Public Class RecordFrm
         Update = ViewMode = ViewModeEnum.Printed
         cmMarkShipped.Enabled = Update
 
-        Update = ViewMode > 3 And ViewMode < 9
+        Update = ViewMode > 3 And ViewMode < ViewModeEnum.Packed
         cmPacking.Visible = Update
         spPacking.Visible = Update
 
@@ -132,7 +132,7 @@ Partial Public Class RecordFrm
             cmHold.Visible = True
         Else
             cmHold.Text = "Hold Records"
-            cmHold.Visible = ViewMode < 10
+            cmHold.Visible = ViewMode < ViewModeEnum.Holding
         End If
 
         cmRelease.Visible = (ViewMode = ViewModeEnum.Holding)

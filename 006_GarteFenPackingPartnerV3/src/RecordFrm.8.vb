@@ -137,8 +137,8 @@ Partial Public Class RecordFrm
         ' ViewCount And True is ViewCount And -1, so it keeps the count: 5 And True gives 5, which
         ' is True. Any False side gives 0. The same nonzero-means-True rule applies to every If
         ' ViewCount below.
-        EnablePackMenu(ViewCount And (ViewMode < 13))
-        If ViewCount And (ViewMode < 13) Then
+        EnablePackMenu(ViewCount And (ViewMode < RecordMod.ViewModeEnum.All))
+        If ViewCount And (ViewMode < RecordMod.ViewModeEnum.All) Then
             If Gbl.Picking Or Gbl.Packing Then
                 ' Below Printed, mnPackerSend is left as it was.
                 If ViewMode = RecordMod.ViewModeEnum.Printed Then
