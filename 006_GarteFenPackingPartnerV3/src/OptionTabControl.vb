@@ -14,7 +14,7 @@ Class OptionTabControl : Inherits TabControl
     Protected Overrides Sub WndProc(ByRef m As Message)
         ' Listen for operating system messages
         MyBase.WndProc(m)
-        If Me.DesignMode = False And m.Msg = &HF Then ' WM_PAINT
+        If Me.DesignMode = False And m.Msg = WM_PAINT Then
             Using g = Me.CreateGraphics
                 g.Clear(Color.WhiteSmoke)
             End Using

@@ -145,8 +145,8 @@ Friend Class RecViewCtl
 
   Private Sub HTBody_KeyDown(sender As Object, e As HtmlElementEventArgs) Handles HTBody.KeyDown
     Select Case e.KeyPressedCode
-      Case 112 : OnHelpRequested(New HelpEventArgs(New Point(0, 0)))
-      Case 33 To 36, 38, 40 : If Not vsBar.Focused Then Interop.SendMessage(vsBar.Handle, &H100, CType(e.KeyPressedCode, IntPtr), IntPtr.Zero) : vsBar.Focus()
+      Case Keys.F1 : OnHelpRequested(New HelpEventArgs(New Point(0, 0)))
+      Case Keys.PageUp To Keys.Home, Keys.Up, Keys.Down : If Not vsBar.Focused Then Interop.SendMessage(vsBar.Handle, WM_KEYDOWN, CType(e.KeyPressedCode, IntPtr), IntPtr.Zero) : vsBar.Focus()
       Case Else : RaiseEvent KeyPreview(e)
     End Select
   End Sub

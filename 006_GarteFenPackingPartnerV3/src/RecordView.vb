@@ -142,13 +142,13 @@ Friend Class RecordView
 
    Private Sub HTBody_KeyDown(ByVal sender As Object, ByVal e As HtmlElementEventArgs) Handles HTBody.KeyDown
       Select Case CType(e.KeyPressedCode, Keys)
-         Case 112 'help
+         Case Keys.F1 'help
             Me.OnHelpRequested(New HelpEventArgs(New Point(0, 0)))
          ' These navigation keys are sent to the scroll bar as WM_KEYDOWN, and focus moves there
          ' so later keys reach it directly.
-         Case 33 To 36, 38, 40 'prior, next, end, home, up, down
+         Case Keys.PageUp To Keys.Home, Keys.Up, Keys.Down 'prior, next, end, home, up, down
             If Not vsBar.Focused Then
-               SendMessage(vsBar.Handle, &H100, CType(e.KeyPressedCode, IntPtr), IntPtr.Zero)
+               SendMessage(vsBar.Handle, WM_KEYDOWN, CType(e.KeyPressedCode, IntPtr), IntPtr.Zero)
                vsBar.Focus()
             End If
          Case Else
