@@ -481,9 +481,7 @@ Partial Public Class LayoutFrm : Inherits TabForm
   ' All Caps.
   Private Property FieldAllCaps() As CheckState
     Get
-      Dim Value As CheckState = CheckState.Indeterminate
-      Value = GetCurrentStyle.textTransform = "uppercase"
-      Return Value
+      Return GetCurrentStyle.textTransform = "uppercase"
     End Get
     Set(ByVal Value As CheckState)
       ' CBool is true for any nonzero state, so Indeterminate is treated the same as Checked.

@@ -135,9 +135,7 @@ Partial Public Class LayoutFrm
 	''' <summary>Gets or sets whether the current field is italic.</summary>
 	Private Property FieldItalic() As CheckState
 		Get
-			Dim State As CheckState = CheckState.Indeterminate
-			State = CType(CInt(GetCurrentStyle.fontStyle = "italic"), CheckState)
-			Return State
+			Return CType(CInt(GetCurrentStyle.fontStyle = "italic"), CheckState)
 		End Get
 		Set(ByVal Value As CheckState)
 			' Any state other than Unchecked, including Indeterminate, sets italic. Clearing
@@ -149,9 +147,7 @@ Partial Public Class LayoutFrm
 	''' <summary>Gets or sets whether the current field is underlined.</summary>
 	Private Property FieldUline() As CheckState
 		Get
-			Dim State As CheckState = CheckState.Indeterminate
-			State = CType(CInt(GetCurrentStyle.textDecoration = "underline"), CheckState)
-			Return State
+			Return CType(CInt(GetCurrentStyle.textDecoration = "underline"), CheckState)
 		End Get
 		Set(ByVal Value As CheckState)
 			SetCurrentStyle(FieldStyleEnum.TextDecoration, If(Value <> CheckState.Unchecked, "underline", ""))
@@ -161,9 +157,7 @@ Partial Public Class LayoutFrm
 	''' <summary>Gets or sets whether the text of the current field wraps.</summary>
 	Private Property FieldWrap() As CheckState
 		Get
-			Dim State As CheckState = CheckState.Indeterminate
-			State = CType(CInt(CObj(GetCurrentStyle).whiteSpace = "normal"), CheckState)
-			Return State
+			Return CType(CInt(CObj(GetCurrentStyle).whiteSpace = "normal"), CheckState)
 		End Get
 		Set(ByVal Value As CheckState)
 			' Unchecked writes "nowrap" rather than clearing, so switching wrapping off
