@@ -131,7 +131,6 @@ Partial Public Class ILayoutFrm
         On Error Resume Next
 
         'Add any missing closing tags to the table parts of the HTML code
-        'Quick fix for issue 52
         Const Tags = "td th tr thead tbody"
 
         For Each Tag As String In Tags.Split
