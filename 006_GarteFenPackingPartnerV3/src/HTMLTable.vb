@@ -374,48 +374,48 @@ Friend Class HTMLTable
         On Error Resume Next
         ' The Cursor functions compare against this range, so it must be taken before they run.
         MSRange = MSDoc.selection.createRange
-        If e.KeyPressedCode = 13 Then 'Enter
+        If e.KeyPressedCode = Keys.Enter Then
             If ColIndex = EvalCol Then
                 ' The formula text in EvalCol is replaced by its evaluated result when Enter is
                 ' pressed.
                 MSActive.innerText = FieldsMod.EvalVBS(MSActive.innerText).ToDec(3)
             End If
             e.ReturnValue = False
-        ElseIf e.KeyPressedCode = 116 Then 'F5
+        ElseIf e.KeyPressedCode = Keys.F5 Then
             ' Suppressed so the browser does not refresh and reload the document, which would lose
             ' the rendered rows.
             e.ReturnValue = False
         Else
             If e.CtrlKeyPressed Then
                 Select Case e.KeyPressedCode
-                    Case 35 'End
+                    Case Keys.End
                         CursorScroll(Keys.End)
                         FocusEnd()
-                    Case 36 'Home
+                    Case Keys.Home
                         CursorScroll(Keys.Home)
                         FocusHome()
                 End Select
             ElseIf Not e.ShiftKeyPressed Then
                 Select Case e.KeyPressedCode
-                    Case 38 'Up
+                    Case Keys.Up
                         If CursorUp() Then
                             e.ReturnValue = False
                         End If
-                    Case 40 'Down
+                    Case Keys.Down
                         If CursorDown() Then
                             e.ReturnValue = False
                         End If
-                    Case 37 'Left
+                    Case Keys.Left
                         If CursorLeft() Then
                             e.ReturnValue = False
                         End If
-                    Case 39 'Right
+                    Case Keys.Right
                         If CursorRight() Then
                             e.ReturnValue = False
                         End If
-                    Case 33 'PageUp
+                    Case Keys.PageUp
                         PageUp()
-                    Case 34 'PageDown
+                    Case Keys.PageDown
                         PageDown()
                 End Select
             End If
@@ -424,7 +424,7 @@ Friend Class HTMLTable
 
     Private Sub HTBody_KeyUp(ByVal sender As Object, ByVal e As HtmlElementEventArgs) Handles HTBody.KeyUp
         If "TEXTAREAINPUT".Contains(MSActive.tagName) Then
-            If (e.KeyPressedCode = 9) Then 'Captures tab event in textboxes as keypress
+            If (e.KeyPressedCode = Keys.Tab) Then 'Captures tab event in textboxes as keypress
                 SelectText(e.EventType)
             Else
                 ' Every other key release reports the text, including keys that do not change it.
