@@ -191,11 +191,11 @@ Friend Class HTMLTable
     End Function
 
     ''' <summary>
-    ''' &amp;H100 is WM_KEYDOWN. The scroll bar handles the key itself and raises Scroll, so rows
+    ''' The scroll bar handles the key itself and raises Scroll, so rows
     ''' are rebuilt through vScroll_Scroll and VScroll.Value stays in step.
     ''' </summary>
     Private Sub CursorScroll(ByVal KeyCode As Keys)
-        SendMessage(VScroll.Handle, &H100, KeyCode, 0)
+        SendMessage(VScroll.Handle, WM_KEYDOWN, KeyCode, 0)
     End Sub
 
     Private Function CursorUp() As Boolean

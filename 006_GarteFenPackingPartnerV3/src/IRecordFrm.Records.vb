@@ -727,7 +727,7 @@ Partial Public Class IRecordFrm
                 Case Keys.F6 : ShowHTMLSourceView(MSView.outerHTML)
                 Case Keys.PageUp, Keys.PageDown, Keys.End, Keys.Home, Keys.Up, Keys.Down
                     If Not vsBar.Focused Then
-                        Interop.SendMessage(vsBar.Handle, &H100, New IntPtr(CInt(e.KeyCode)), IntPtr.Zero)
+                        Interop.SendMessage(vsBar.Handle, WM_KEYDOWN, New IntPtr(CInt(e.KeyCode)), IntPtr.Zero)
                         vsBar.Focus()
                     End If
             End Select
