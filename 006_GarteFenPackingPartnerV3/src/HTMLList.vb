@@ -109,20 +109,20 @@ Friend Class HTMLList
 
   Private Sub Body_KeyDown(sender As Object, e As HtmlElementEventArgs) Handles Body.KeyDown
     Select Case e.KeyPressedCode
-      Case 38 'Up Arrow
+      Case Keys.Up
         If RowIndex > 0 Then
           SetActiveRow(RowIndex - 1)
           ' Cancels the browser's own scrolling so only EnsureActiveVisible moves the view.
           e.ReturnValue = False
         End If
-      Case 40 'Down Arrow
+      Case Keys.Down
         If RowIndex < RowCount - 1 Then
           SetActiveRow(RowIndex + 1)
           e.ReturnValue = False
         End If
-      Case 36 'Home
+      Case Keys.Home
         SetActiveRow(0)
-      Case 35 'End
+      Case Keys.End
         SetActiveRow(RowCount - 1)
     End Select
   End Sub
