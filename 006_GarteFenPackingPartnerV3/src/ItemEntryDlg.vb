@@ -12,7 +12,7 @@ Class ItemEntryDlg
             Dim CP As CreateParams = MyBase.CreateParams
             With CP
                 ' Adds the CS_DROPSHADOW class style so the borderless window casts a shadow.
-                .ClassStyle += &H20000
+                .ClassStyle += CS_DROPSHADOW
             End With
             Return CP
         End Get
