@@ -757,8 +757,7 @@ Partial Public Class GeckoFrm
         Dim h = Frm.FXWeb.Handle
         ' Without full chrome, the window is treated as a popup. It gets popup bounds and shows
         ' its toolbar only if the page asked for a menu bar.
-        If e.Flags = &HFFE Then
-            ' CHROME_ALL
+        If e.Flags = GeckoWindowFlags.All Then
             Frm.FXWeb.SetContextFlagsAttribute(2UI)
         Else
             Frm.FXWeb.SetContextFlagsAttribute(1UI)
