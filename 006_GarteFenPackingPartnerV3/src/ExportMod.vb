@@ -105,7 +105,7 @@ Public Module ExportMod
                     Case "'" : Escaped &= "&apos;"
                     Case """" : Escaped &= "&quot;"
                     ' Characters above 127 are written as numeric character references.
-                    Case Is > ChrW(127)
+                    Case Is > a7Bit
                         'Convert all non-ANSI characters...
                         Escaped &= "&#" & AscW(C) & ";"
                     Case Else : Escaped &= C
