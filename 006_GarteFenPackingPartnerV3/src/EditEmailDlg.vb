@@ -729,8 +729,7 @@ Friend Class EditEmailDlg
     Private Function QuerySize() As Integer
         Dim Query As Object = Doc.queryCommandValue("FontSize")
         If IsDBNull(Query) Then Query = Nothing
-        Dim Value As Integer = Query
-        Return Value
+        Return Query
     End Function
 
     ''' <summary>
