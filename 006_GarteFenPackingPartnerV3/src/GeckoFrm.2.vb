@@ -758,9 +758,9 @@ Partial Public Class GeckoFrm
         ' Without full chrome, the window is treated as a popup. It gets popup bounds and shows
         ' its toolbar only if the page asked for a menu bar.
         If e.Flags = GeckoWindowFlags.All Then
-            Frm.FXWeb.SetContextFlagsAttribute(2UI)
+            Frm.FXWeb.SetContextFlagsAttribute(ContextFlags.Tab)
         Else
-            Frm.FXWeb.SetContextFlagsAttribute(1UI)
+            Frm.FXWeb.SetContextFlagsAttribute(ContextFlags.Popup)
             Frm.tStrip.Visible = (e.Flags And GeckoWindowFlags.MenuBar) <> 0
             Frm.Bounds = PopupWindowRect
         End If

@@ -69,9 +69,9 @@ Partial Public Class GeckoFrm
         ' Context flag 2 sends the link to a new tab and flag 1 to a popup. Otherwise a
         ' second-engine URL is handed over and Gecko stops loading it. The flags are reset below
         ' so they only affect this navigation.
-        If (FXWeb.GetContextFlagsAttribute() And 2UL) <> 0UL Then
+        If (FXWeb.GetContextFlagsAttribute() And ContextFlags.Tab) <> 0UL Then
             BrowseTab.NavigateTab(Me, e.Uri.ToString)
-        ElseIf (FXWeb.GetContextFlagsAttribute() And 1UL) <> 0UL Then
+        ElseIf (FXWeb.GetContextFlagsAttribute() And ContextFlags.Popup) <> 0UL Then
             NavigatePopup(e.Uri.ToString)
         ElseIf IsChromeUrl(e.Uri.ToString) Then
             Navigate(e.Uri.ToString)
