@@ -84,8 +84,8 @@ Partial Public Class IRecordFrm
       Case Else
         If CanMark(RecordMod.ViewModeEnum.Printed) Then
           Select Case Msg.Show("Mark records as printed or shipped?", , "Printed|Shipped|Cancel")
-            Case 1 : Return RecordFrm.DlgAfterPrintEnum.Printed
-            Case 2 : Return RecordFrm.DlgAfterPrintEnum.Shipped
+            Case MsgResult.Button1 : Return RecordFrm.DlgAfterPrintEnum.Printed
+            Case MsgResult.Button2 : Return RecordFrm.DlgAfterPrintEnum.Shipped
           End Select
         ElseIf CanMark(RecordMod.ViewModeEnum.Shipped) Then
           Return RecordFrm.DlgAfterPrintEnum.Shipped
