@@ -605,18 +605,18 @@ Partial Public Class GeckoFrm
         For Each ElementRef In XPathAll(Body, XPath)
             If IsValidFind(ElementRef) Then
                 Sb.Clear()
-                Dim Match1 As Boolean = True
+                Dim IsText As Boolean = True
                 ' The split pieces alternate between text and tag contents. Only the text pieces
                 ' get find markup, and the tag pieces are rebuilt as "<...>", so highlights are
                 ' never inserted inside a tag.
                 For Each Elem As String In ElementRef.InnerHtml.Split(HTSPLIT)
-                    If Match1 Then
+                    If IsText Then
                         'Add find markup
                         MarkFind(Elem, Find, Comp, Sb)
                     Else
                         Sb.Append($"<{Elem}>")
                     End If
-                    Match1 = Not Match1
+                    IsText = Not IsText
                 Next
                 ElementRef.InnerHtml = Sb.ToString
             End If
