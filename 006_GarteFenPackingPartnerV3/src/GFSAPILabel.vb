@@ -266,11 +266,11 @@ L0:
             If Data?.Contains(">SUCCESS<") Then
                 ' Windows file names cannot hold colons, so the time is written with a dot, as in
                 ' 17.30.
-                Dim Date1 = $"{Now.ToString("ddd dd MMM yyyy HH.mm")}.pdf"
+                Dim PdfName = $"{Now.ToString("ddd dd MMM yyyy HH.mm")}.pdf"
                 For Each Doc As XmlElement In Result.GetElementsByTagName("CarrierDocuments")
                     If Doc.GetElementsByTagName("Status")(0).InnerText = "SUCCESS" Then
                         Dim CarrierId As String = Doc.GetElementsByTagName("Carrier")(0).InnerText
-                        Dim ManifestFile As String = $"{GFSFolder}{CarrierId} - {Date1}"
+                        Dim ManifestFile As String = $"{GFSFolder}{CarrierId} - {PdfName}"
                         WriteBase64(ManifestFile, Doc.GetElementsByTagName("Image")(0).InnerText)
                         Process.Start(ManifestFile)
                         CreateGFSManifest = True
