@@ -448,7 +448,7 @@ Repeat:
             If Cancel.Check Then Exit Sub
         Next
 
-        Dim Union2 As New StringBuilder
+        Dim RecordsXml As New StringBuilder
         InvokeScript("Export_XML", Records)
 
         For Each Rec In Records
@@ -471,13 +471,13 @@ Repeat:
                 Next
                 MyBody = MyBody.Replace("{items}", MyItems)
 
-                Union2.Append(ReplaceXML(Rec, MyBody))
+                RecordsXml.Append(ReplaceXML(Rec, MyBody))
                 Prg.IncValue()
                 If Cancel.Check Then Exit Sub
             End With
         Next
 
-        ExportText(EnsureExtension(File, ".xml"), Head.Replace("{records}", Union2.ToString), True)
+        ExportText(EnsureExtension(File, ".xml"), Head.Replace("{records}", RecordsXml.ToString), True)
     End Sub
 
     Friend Function IsSystemFolder(Folder As String) As Boolean
