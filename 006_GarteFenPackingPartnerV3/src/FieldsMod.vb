@@ -4,16 +4,16 @@ Public Module FieldsMod
 
     ' ----------------------------------------------------------------------------------- Scripting
 
-    Private hb As ScriptControl
+    Private _VBS As ScriptControl
     Private ReadOnly Property VBS() As ScriptControl
         Get
-            If hb Is Nothing Then
-                hb = New ScriptControl
-                hb.UseSafeSubset = True
-                hb.Language = "VBScript"
-                hb.AddCode(String.Format("Function IIf(e,t,f){0}If e Then IIf=t Else IIf=f{1}End Function", vbLf, vbLf))
+            If _VBS Is Nothing Then
+                _VBS = New ScriptControl
+                _VBS.UseSafeSubset = True
+                _VBS.Language = "VBScript"
+                _VBS.AddCode(String.Format("Function IIf(e,t,f){0}If e Then IIf=t Else IIf=f{1}End Function", vbLf, vbLf))
             End If
-            Return hb
+            Return _VBS
         End Get
     End Property
 
