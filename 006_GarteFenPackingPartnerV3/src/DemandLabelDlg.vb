@@ -454,7 +454,6 @@ halt: WriteError()
     Sub ShowClicknDropAverages()
         ''Show average weights for Click'n Drop export only, courier has to add weights anyway
         Dim Totals() As TotalsStruct = {}
-        Dim Service() As String = {}
         Dim Parcels As Integer
         For Each Row As HTMLTableRow In MSRows.rows
             ' Contains here is a substring test on "2D Label|Royal Mail", not a match against a

@@ -1704,7 +1704,6 @@ Err:
         If StartAction() Then
             Dim Res As String = ""
             Dim Head As String = ""
-            Dim Recs() As RecordMod.RecordStruct = {}
 
             Dim Filtered As Boolean = rView.Selected
             Dim Count As Integer

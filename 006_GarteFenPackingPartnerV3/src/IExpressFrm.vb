@@ -1822,7 +1822,6 @@ Public Class IExpressFrm
         Dim Account As String = ""
         Dim Data As String = ""
         Dim Items As Integer
-        Dim Updated() As RecordMod.RecordStruct = {}
         Dim SelectedOnly = rView.Selected <> 0
 
         If Msg.Show($"Refresh {If(SelectedOnly, "all selected sales", "all ready sales")} from the server",

@@ -735,8 +735,6 @@ Partial Public Class IRecordFrm
     ''' <param name="Records">List of records to be confirmed</param>
     Public Function ConfirmShipped(Records() As RecordStruct, Optional Scan As Boolean = False) As Boolean
 
-        Dim s As New StringBuilder
-
         Using dlg As New ConfirmDlg
 
             ' Runs before GetShippingList builds the dialog's list of records.
