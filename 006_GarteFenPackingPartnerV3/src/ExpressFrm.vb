@@ -1684,7 +1684,6 @@ Err:
                                        ByVal Flag As TrailMod.TrailFlagsEnum) As RecordMod.RecordStruct()
         Dim Records As New List(Of RecordMod.RecordStruct)
         Dim Filtered As Boolean = rView.Selected
-        Dim Count As Integer = -1
 
         For Each Rec As RecordMod.RecordStruct In ExpressRecs
             If (Rec.Status.IsStatus(State) And Rec.Status.TrailFlags = Flag) And Filtered = Rec.Selected Then

@@ -230,7 +230,6 @@ Friend Class HTMLList
   End Sub
 
   Public Function GetItem(ByVal Name As String) As ItemStruct
-    Dim Index As Integer = 0
     For Each Item As ItemStruct In Items
       If Item.Name = Name Then
         Return Item
