@@ -178,7 +178,7 @@ Err:
   End Sub
   Public Function GetChannel(Collect As CollectCls, Web As DVBrowser) As Boolean Implements DVChannel.GetChannel
     If Web.DocumentTitle.EndsWith("Orders - EKM") Then
-      Dim sellerid As String = Web.Execute("accountUsername")
+      Web.Execute("accountUsername")
       If Web.Address.Contains("/#/") Then
         Collect.SaleId = Web.Address.Split("/"c).Last
       End If

@@ -215,8 +215,8 @@ Friend Class Fruugo : Implements DVChannel
     Private Sub ConfirmOrder(Sender As CollecterCls)
         Dim Post = String.Format("orderId={0}",
                                  Sender.Record.SaleRef)
-        Dim Rtn = Sender.PostData("https://www.fruugo.com/orders/confirm",
-                                  Post)
+        Sender.PostData("https://www.fruugo.com/orders/confirm",
+                        Post)
     End Sub
 
     Public Sub DownloadCustom(Cust As CustomStruct) Implements DVChannel.DownloadCustom
