@@ -56,12 +56,9 @@ static partial class BackupMod
 		// missing backup copy.
 		try
 		{ Result = Files.First(f => string.Compare(f.Name, Name, StringComparison.Ordinal) == 0); }
-		catch (Exception ex)
+		catch (Exception)
 		{
-			ProjectData.SetProjectError(ex);
-			Exception er = ex;
 			Result = null;
-			ProjectData.ClearProjectError();
 		}
 
 		return Result;
