@@ -9,7 +9,7 @@ Imports Xunit
 
 Public Class BrowserTests
 
-    ' C1: the engine starts once with the options given; it makes its cache folder, and a second
+    ' The engine starts once with the options given; it makes its cache folder, and a second
     ' start is refused.
     <Fact>
     Public Sub EngineStartsOnceWithOptions()
@@ -20,7 +20,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C2: the browser control navigates, goes back, loads HTML, and passes find and edit commands
+    ' The browser control navigates, goes back, loads HTML, and passes find and edit commands
     ' to the page.
     <Fact>
     Public Sub BrowserNavigatesAndPassesCommands()
@@ -47,7 +47,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C3: the tab strip adds a tab with its own browser, activates a tab (the navigation bar
+    ' The tab strip adds a tab with its own browser, activates a tab (the navigation bar
     ' follows), closing the active tab activates the next one and disposes its browser, and "+"
     ' opens a new active tab.
     <Fact>
@@ -76,7 +76,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C4: the navigation bar follows the browser's history and address, and what is typed into its
+    ' The navigation bar follows the browser's history and address, and what is typed into its
     ' address box opens on Enter, plain words through the search address.
     <Fact>
     Public Sub NavigationBarFollowsHistoryAndOpensTypedText()
@@ -97,7 +97,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C5: a download shows on the download bar with its progress, and once complete it offers to
+    ' A download shows on the download bar with its progress, and once complete it offers to
     ' open the file; Close clears the finished downloads and keeps the running ones.
     <Fact>
     Public Sub DownloadShowsProgressAndCompletes()
@@ -140,7 +140,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C5: a download raised on the engine's thread reaches the bar on the window's thread, which
+    ' A download raised on the engine's thread reaches the bar on the window's thread, which
     ' shows its progress.
     <Fact>
     Public Sub DownloadFromEngineThreadShowsOnWindowThread()
@@ -162,7 +162,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C5: Cancel on a download's menu cancels it at its next update and takes it off the bar.
+    ' Cancel on a download's menu cancels it at its next update and takes it off the bar.
     <Fact>
     Public Sub CancelledDownloadStopsAtNextUpdate()
         Run(Sub()
@@ -182,7 +182,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C6: a sign-in prompt shows AuthDlg; the login typed is passed on and offered for saving in
+    ' A sign-in prompt shows AuthDlg; the login typed is passed on and offered for saving in
     ' AutoFillSaveDlg, whose Save stores it and raises AutoListChanged.
     <Fact>
     Public Sub SignInIsAnsweredAndSaved()
@@ -211,7 +211,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C6: the saved-logins screen lists the logins with their passwords hidden, shows them
+    ' The saved-logins screen lists the logins with their passwords hidden, shows them
     ' decrypted on request, filters them as the filter box changes and deletes the selected ones
     ' from AutoFillList on OK.
     <Fact>
@@ -242,7 +242,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C7: a pop-up the page asks for opens in a PopupFrm at its address, the developer tools open in
+    ' A pop-up the page asks for opens in a PopupFrm at its address, the developer tools open in
     ' a DevToolsFrm, and alert() shows an AlertDlg whose OK answers the page.
     <Fact>
     Public Sub PopupDevToolsAndAlertOpen()
@@ -274,7 +274,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C8: the DOM wrappers script the page and take its answers: an element found by id is wrapped
+    ' The DOM wrappers script the page and take its answers: an element found by id is wrapped
     ' by its tag, its value is read and written, text goes in with input events, a listened event
     ' comes back as DOMEventAsync, SetFiles reaches DevTools, and the page's messages arrive.
     <Fact>
@@ -324,7 +324,7 @@ Public Class BrowserTests
         Message = e.Message
     End Sub
 
-    ' C9: cookies are listed by domain and by address, and cleared by domain and in all.
+    ' Cookies are listed by domain and by address, and cleared by domain and in all.
     <Fact>
     Public Sub CookiesAreListedAndCleared()
         Run(Sub()
@@ -341,7 +341,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C9: the favicon cache gives a site's stored icon at the size asked for.
+    ' The favicon cache gives a site's stored icon at the size asked for.
     <Fact>
     Public Sub FaviconComesFromTheCache()
         Run(Sub()
@@ -357,7 +357,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C9: WaitEvent handles window messages while it waits, so a timer on the same thread ends the
+    ' WaitEvent handles window messages while it waits, so a timer on the same thread ends the
     ' wait; without Continue it gives up after TimeOut.
     <Fact>
     Public Sub WaitEventHandlesMessagesAndTimesOut()
@@ -374,7 +374,7 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
-    ' C9: FetchText has the page fetch the address and rewrites that request on its way out with
+    ' FetchText has the page fetch the address and rewrites that request on its way out with
     ' the method, headers and body given.
     <Fact>
     Public Sub FetchTextRewritesTheRequest()
