@@ -32,7 +32,7 @@ public class BackupTests
 		File.SetLastWriteTime(FilePath, Time);
 	}
 
-	// B1: started as 006's Backup.vb starts it, it copies the newer files, sub-folders too, into
+	// Started as 006's Backup.vb starts it, it copies the newer files, sub-folders too, into
 	// <backup folder>/<weekday>/, skips archive.records and leaves unchanged copies alone.
 	[Fact]
 	public void CopiesNewerFilesIntoWeekdayFolder()
