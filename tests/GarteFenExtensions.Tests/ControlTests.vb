@@ -3,7 +3,7 @@ Imports Xunit
 
 Public Class ControlTests
 
-    ' X10: a NumberBox in a ClientDlg opens the shared key pad under it when it gets the focus; the
+    ' A NumberBox in a ClientDlg opens the shared key pad under it when it gets the focus; the
     ' pad's keys type into the box, which keeps the focus, and Enter closes the pad.
     <Fact>
     Public Sub NumberBoxOpensKeyPad()
@@ -31,7 +31,7 @@ Public Class ControlTests
                End Sub)
     End Sub
 
-    ' X10: the metric box shows its weight in kilograms or in grams (typed grams read as kilograms,
+    ' The metric box shows its weight in kilograms or in grams (typed grams read as kilograms,
     ' empty or non-numeric text as 0); the drop box finds the first item starting with the typed
     ' text and wraps round with the arrow keys.
     <Fact>
@@ -59,7 +59,7 @@ Public Class ControlTests
                End Sub)
     End Sub
 
-    ' X11: a FlowTable styles what is added to it by type; TableEx fills its cells with type
+    ' A FlowTable styles what is added to it by type; TableEx fills its cells with type
     ' margins; TTListView folds a burst of selection changes into one event.
     <Fact>
     Public Sub LayoutAndListControls()
@@ -87,7 +87,7 @@ Public Class ControlTests
                End Sub)
     End Sub
 
-    ' X11: the tool-strip items: the progress item keeps its value when given one out of range, the
+    ' The tool-strip items: the progress item keeps its value when given one out of range, the
     ' check box toggles when clicked, the drop menu selects an item by its text, the text box reads
     ' empty while it shows its prompt.
     <Fact>
@@ -120,7 +120,7 @@ Public Class ControlTests
                End Sub)
     End Sub
 
-    ' X11: the completion list moves with the arrow keys and raises AutoItemSelected for Tab; the
+    ' The completion list moves with the arrow keys and raises AutoItemSelected for Tab; the
     ' tip windows show without taking the focus from the box being typed in, blank where the
     ' browser has no document (Mono).
     <Fact>

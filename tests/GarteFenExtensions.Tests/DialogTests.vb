@@ -3,7 +3,7 @@ Imports Xunit
 
 Public Class DialogTests
 
-    ' X4: the box shows the caption, the info after "\n" and the labels of the button set, and
+    ' The box shows the caption, the info after "\n" and the labels of the button set, and
     ' returns the button pressed.
     <Fact>
     Public Sub MessageBoxReturnsPressedButton()
@@ -17,7 +17,7 @@ Public Class DialogTests
                End Sub)
     End Sub
 
-    ' X4: with the box ticked the answer is kept, and later calls return it without showing.
+    ' With the box ticked the answer is kept, and later calls return it without showing.
     <Fact>
     Public Sub MessageBoxRemembersAnswer()
         UI.Run(Sub()
@@ -33,7 +33,7 @@ Public Class DialogTests
                End Sub)
     End Sub
 
-    ' X4, X5: the boxes that size to their contents open as wide as their rows: the input box as
+    ' The boxes that size to their contents open as wide as their rows: the input box as
     ' its title (Mono left out the rows docked at the top), the box with details within the screen
     ' (Mono widened it at each layout by its details row, anchored left and right).
     <Fact>
@@ -49,7 +49,7 @@ Public Class DialogTests
                End Sub)
     End Sub
 
-    ' X5: the input box returns True and the typed text on OK, False on Cancel; a ClientDlg built
+    ' The input box returns True and the typed text on OK, False on Cancel; a ClientDlg built
     ' from code shows its inputs and gives back their values.
     <Fact>
     Public Sub InputBoxAndClientDialog()
@@ -79,7 +79,7 @@ Public Class DialogTests
                End Sub)
     End Sub
 
-    ' X6: the font dialog starts from the given font, applies the style picked in it and a colour
+    ' The font dialog starts from the given font, applies the style picked in it and a colour
     ' swatch, and hands back both.
     <Fact>
     Public Sub FontDialogWithColourSwatch()
@@ -103,7 +103,7 @@ Public Class DialogTests
                End Sub)
     End Sub
 
-    ' X6: a font and colour set before the dialog opens are shown and come back on OK; the size
+    ' A font and colour set before the dialog opens are shown and come back on OK; the size
     ' step reads 0 while none is set.
     <Fact>
     Public Sub FontDialogKeepsWhatIsSet()

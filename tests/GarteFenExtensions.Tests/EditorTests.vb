@@ -22,7 +22,7 @@ Public Class EditorTests
         Return Col.ToArgb And &HFFFFFF
     End Function
 
-    ' X1: VB text is coloured (keywords in their list's casing, strings, comments, numbers), the
+    ' VB text is coloured (keywords in their list's casing, strings, comments, numbers), the
     ' lines are numbered and an error line is marked in the numbers.
     <Fact>
     Public Sub ColoursVBAndNumbersLines()
@@ -41,7 +41,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X1: HTML tags and template fields take the colours of known words; unknown ones do not.
+    ' HTML tags and template fields take the colours of known words; unknown ones do not.
     <Fact>
     Public Sub ColoursHtmlAndTemplateFields()
         UI.Run(Sub()
@@ -61,7 +61,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X1: typing Enter after a block opener closes the block and indents it.
+    ' Typing Enter after a block opener closes the block and indents it.
     <Fact>
     Public Sub EnterClosesAndIndentsBlock()
         UI.Run(Sub()
@@ -74,7 +74,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X1: a click in the gutter sets or clears a breakpoint, only on code lines inside a method;
+    ' A click in the gutter sets or clears a breakpoint, only on code lines inside a method;
     ' the vertical bar scrolls the text.
     <Fact>
     Public Sub GutterBreakpointsAndScrollBar()
@@ -95,7 +95,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X2: the find bar finds and replaces, undo and redo step through the change, go-to and the
+    ' The find bar finds and replaces, undo and redo step through the change, go-to and the
     ' caret history move between lines.
     <Fact>
     Public Sub FindReplaceUndoRedoGotoAndHistory()
@@ -126,7 +126,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X3: after a dot the host's TypeListNeeded fills the completion list, and Enter inserts the
+    ' After a dot the host's TypeListNeeded fills the completion list, and Enter inserts the
     ' chosen member.
     <Fact>
     Public Sub CompletionListFromHost()
@@ -150,7 +150,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X3: the host is asked for the parameters of the method being called (MethodNeeded), and for
+    ' The host is asked for the parameters of the method being called (MethodNeeded), and for
     ' the tip of the name under the mouse (HoverNeeded).
     <Fact>
     Public Sub TipsAskTheHost()
@@ -177,7 +177,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X3: comment and uncomment lines, sort the script, insert a snippet at its caret mark, copy as
+    ' Comment and uncomment lines, sort the script, insert a snippet at its caret mark, copy as
     ' plain text, RTF and HTML.
     <Fact>
     Public Sub CommentSortSnippetAndCopy()
@@ -201,7 +201,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X1: Enter after a lone "do" closes the block with Loop; two spaces before an operator become
+    ' Enter after a lone "do" closes the block with Loop; two spaces before an operator become
     ' one and the operator is spaced.
     <Fact>
     Public Sub EnterClosesDoAndSpacesOperator()
@@ -215,7 +215,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X3: sorting a script with a one-line property keeps the members and the closing line after
+    ' Sorting a script with a one-line property keeps the members and the closing line after
     ' it.
     <Fact>
     Public Sub SortKeepsOneLineProperty()
@@ -228,7 +228,7 @@ Public Class EditorTests
                End Sub)
     End Sub
 
-    ' X3: sorting keeps a comment that names a keyword in its routine, and a comment before the
+    ' Sorting keeps a comment that names a keyword in its routine, and a comment before the
     ' closing line there.
     <Fact>
     Public Sub SortKeepsCommentsInPlace()

@@ -7,7 +7,7 @@ Public Class FormatAddTests
         Return String.Join(vbCrLf, Text)
     End Function
 
-    ' X7: a UK address is cased and its postcode split off and tidied; a French one gets its
+    ' A UK address is cased and its postcode split off and tidied; a French one gets its
     ' postcode before the town; both end with the country as the ISO table names it.
     <Fact>
     Public Sub TidiesUKAndForeignAddresses()
@@ -18,7 +18,7 @@ Public Class FormatAddTests
                      Fmt.FormatAddress(Lines("marie dupont", "5 rue de la paix", "paris 75002", "France")))
     End Sub
 
-    ' X7: countries are found by name in any of the table's languages, by ISO code or by a known
+    ' Countries are found by name in any of the table's languages, by ISO code or by a known
     ' other name; unknown ones give "**" or the code itself back.
     <Fact>
     Public Sub LooksUpCountries()
@@ -32,7 +32,7 @@ Public Class FormatAddTests
         Assert.EndsWith("UNITED KINGDOM", Fmt.FormatAddress(Lines("anne", "3 church lane", "st. albans al1 1aa", "U.K.")))
     End Sub
 
-    ' X7: the postcode's letters and digits are put right and spaced, and the post town is found
+    ' The postcode's letters and digits are put right and spaced, and the post town is found
     ' from its area letters.
     <Fact>
     Public Sub PostcodeAndPostTown()
@@ -43,7 +43,7 @@ Public Class FormatAddTests
         Assert.Null(Fmt.PostTown("QQ1 1AA"))
     End Sub
 
-    ' X7: phone numbers are grouped by their prefix; a UK sender drops the +44 for a national
+    ' Phone numbers are grouped by their prefix; a UK sender drops the +44 for a national
     ' number, and CollapsePhone keeps the digits together.
     <Fact>
     Public Sub FormatsPhoneNumbers()
@@ -62,7 +62,7 @@ Public Class FormatAddTests
         Assert.Equal("07700900123", Phone("07700 900123"))
     End Sub
 
-    ' X7: carrier lines give seven slots, town and postcode split apart and empty middle lines
+    ' Carrier lines give seven slots, town and postcode split apart and empty middle lines
     ' filled from their neighbours.
     <Fact>
     Public Sub CarrierLines()
@@ -73,7 +73,7 @@ Public Class FormatAddTests
                      Fmt.CarrierLines(Lines("John Smith", "12 High Street", "London", "SW1A 1AA", "UNITED KINGDOM")))
     End Sub
 
-    ' X7: a Norwegian town line gets its postcode in front, a Canadian address in Nunavut its own
+    ' A Norwegian town line gets its postcode in front, a Canadian address in Nunavut its own
     ' province code, and collapsing drops the home country line.
     <Fact>
     Public Sub NorwayNunavutAndHomeCountry()

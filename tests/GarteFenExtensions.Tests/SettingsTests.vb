@@ -3,7 +3,7 @@ Imports Xunit
 
 Public Class SettingsTests
 
-    ' X8: values are written to and read back from a per-user section, listed by section, and
+    ' Values are written to and read back from a per-user section, listed by section, and
     ' gone after the section is deleted; SectionStruct finds a value by name in any case.
     <Fact>
     Public Sub RegistrySections()
@@ -23,7 +23,7 @@ Public Class SettingsTests
         Assert.Equal("gone", Reg.Read(Section & "\Amazon_UK", "Token", "gone"))
     End Sub
 
-    ' X9: with no scale attached the reader reports -1 on its first tick; the HID dialog lists the
+    ' With no scale attached the reader reports -1 on its first tick; the HID dialog lists the
     ' devices it finds.
     <Fact>
     Public Sub ScaleReaderWithoutScale()
