@@ -20,7 +20,7 @@ Public Class ResizeTests
         End Using
     End Function
 
-    ' R1: the program as started with "<folder> <width>" shrinks the wider images, keeps the aspect
+    ' The program as started with "<folder> <width>" shrinks the wider images, keeps the aspect
     ' ratio and the format, and leaves narrow images and other files alone.
     <Fact>
     Public Sub ShrinksWiderImagesInPlace()
