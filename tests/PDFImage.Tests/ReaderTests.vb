@@ -9,7 +9,7 @@ Public Class ReaderTests
 
     Private Shared ReadOnly PdfPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "two-pages.pdf")
 
-    ' P1: the reader is ready once its page says so; it sends the PDF as base64 and takes the page
+    ' The reader is ready once its page says so; it sends the PDF as base64 and takes the page
     ' count from "loaded", then chooses a page and reads its size in pixels and millimetres. A call
     ' the page does not answer gives up with an empty result.
     <Fact>
@@ -41,7 +41,7 @@ Public Class ReaderTests
             End Sub)
     End Sub
 
-    ' P2: text items take their box from the "items" post (the baseline less the height), the page
+    ' Text items take their box from the "items" post (the baseline less the height), the page
     ' text keeps the line ends, and a find measures the text before each match on the canvas (the
     ' page plays a font 10 px wide a character).
     <Fact>
@@ -76,7 +76,7 @@ Public Class ReaderTests
             End Sub)
     End Sub
 
-    ' P3: the page renders at the DPI set, whole or an area, and the canvas picture is saved as an
+    ' The page renders at the DPI set, whole or an area, and the canvas picture is saved as an
     ' image file.
     <Fact>
     Public Sub RendersAndSavesPage()
