@@ -56,7 +56,7 @@ Public Class CarrierTests
         Rec = CType(Args(0), RecordStruct)
     End Sub
 
-    ' L1, REST/JSON: a Click & Drop order is created and its label PDF saved as the label images
+    ' REST/JSON: a Click & Drop order is created and its label PDF saved as the label images
     ' {MatchID}_001.png …; the credit check before it refuses while the account server does.
     <Fact>
     Public Sub ClicknDropLabelIsCreatedAndSaved()
@@ -87,7 +87,7 @@ Public Class CarrierTests
     End Sub
 
 
-    ' L1, SOAP: UKMail through its generated WCF clients — login, the day's collection, then the
+    ' SOAP: UKMail through its generated WCF clients — login, the day's collection, then the
     ' consignment with one label image a parcel.
     <Fact>
     Public Sub UKMailConsignmentIsBookedThroughWcf()
@@ -141,7 +141,7 @@ Public Class CarrierTests
         End Using
     End Sub
 
-    ' L1, XML: a Yodel (NetDespatch) job is booked and its label PDF fetched from the URL the reply
+    ' XML: a Yodel (NetDespatch) job is booked and its label PDF fetched from the URL the reply
     ' gives; a Northern Ireland postcode makes it an international job with the tariff's NI code.
     <Fact>
     Public Sub YodelJobIsBookedAndItsLabelFetched()
@@ -188,7 +188,7 @@ Public Class CarrierTests
         End Using
     End Sub
 
-    ' L1, split PDF labels: a Click & Drop PDF of labels is split into the label images of the
+    ' Split PDF labels: a Click & Drop PDF of labels is split into the label images of the
     ' orders it matches; a customs page goes with the label before it, a label of no open order is
     ' left out.
     <Fact>
@@ -211,7 +211,7 @@ Public Class CarrierTests
         End Using
     End Sub
 
-    ' L2: the carrier export writes an export's CSV into the carrier folder, a row an item under the
+    ' The carrier export writes an export's CSV into the carrier folder, a row an item under the
     ' carrier's own header; it stays behind the export's feature (not enabled here).
     <Fact>
     Public Sub ClicknDropExportRowsFollowItsHeader()
@@ -238,7 +238,7 @@ Public Class CarrierTests
         Assert.Equal(Today.AddDays(1).ToString("dd/MM/yyyy HH:mm:ss"), Column("Planned despatch date"))
     End Sub
 
-    ' L2: the DPD export's row follows its header: job type 1, then the account as customer code.
+    ' The DPD export's row follows its header: job type 1, then the account as customer code.
     <Fact>
     Public Sub DPDExportPutsTheAccountUnderCustomerCode()
         Dim Rec = Parcel("6002", "DPD", "12")
@@ -253,7 +253,7 @@ Public Class CarrierTests
         Assert.Equal({"1", "ACC1", "Ann Smith", "AB1 2CD"}, {"Job Type", "Customer Code", "Name", "Postcode"}.Select(Function(Name) Row(Array.IndexOf(Head, Name))))
     End Sub
 
-    ' L2: the carrier settings dialog shows the orders' carrier ("(mixed)" where they differ), a
+    ' The carrier settings dialog shows the orders' carrier ("(mixed)" where they differ), a
     ' preset chosen fills its fields, and its presets are kept, sorted, when it closes.
     <Fact>
     Public Sub CarrierSettingsShowOrdersAndKeepPresets()
@@ -275,7 +275,7 @@ Public Class CarrierTests
         Assert.Equal("1", CarrierPresetMod.CarrierPresets(1).Carrier.Service)
     End Sub
 
-    ' L3: the parcel metrics dialog shows and hands back a parcel's weight and sizes and keeps its
+    ' The parcel metrics dialog shows and hands back a parcel's weight and sizes and keeps its
     ' presets when it closes; the metrics kept for an order's items go to the next order of the same
     ' items when its shipping is set, but not while stored metrics are off.
     <Fact>

@@ -83,7 +83,7 @@ Public Class ChannelTests
     Ini.Enc("ShopifyAPI_1", "APIToken") = Token
   End Sub
 
-  ' H1: a browser channel is found from the page; the sales are read from the page through
+  ' A browser channel is found from the page; the sales are read from the page through
   ' DOMView2, whose engine gives no answer here, so the collect ends asking to select sales. An
   ' Amazon order page is claimed only when the page shows its account switcher, so it is not.
   <Fact>
@@ -110,7 +110,7 @@ Public Class ChannelTests
     Assert.Contains(ChannelMod.CSChannels, Function(c) TypeOf c Is Etsy)
   End Sub
 
-  ' H1, H2: the Shopify channel collects the sales of its order page through the shop's API into
+  ' The Shopify channel collects the sales of its order page through the shop's API into
   ' records, and marks a shipped record fulfilled on the shop with its tracking.
   <Fact>
   Public Sub ShopifyOrdersAreCollectedAndDespatched()
@@ -155,7 +155,7 @@ Public Class ChannelTests
     Assert.Equal("fulfilled", Shop.Orders.Single()("fulfillment_status"))
   End Sub
 
-  ' H1: a sale the shop does not know fails alone: the collect's error dialog opens (its list blank
+  ' A sale the shop does not know fails alone: the collect's error dialog opens (its list blank
   ' here) and Continue goes on with the good sales.
   <Fact>
   Public Sub CollectGoesOnPastASaleTheShopDoesNotKnow()
@@ -226,7 +226,7 @@ Public Class ChannelTests
     End Try
   End Sub
 
-  ' H3: Express is refused at subscription level None; below the gate the download takes the
+  ' Express is refused at subscription level None; below the gate the download takes the
   ' account's waiting sales into Express records and confirms the batch, and a despatched record
   ' is confirmed to the service with its tracking.
   <Fact>
@@ -288,7 +288,7 @@ Public Class ChannelTests
     Next
   End Sub
 
-  ' H4: credentials entered in the credentials screen are saved to settings.ini encrypted and read
+  ' Credentials entered in the credentials screen are saved to settings.ini encrypted and read
   ' back by the channels.
   <Fact>
   Public Sub CredentialsAreSavedEncryptedAndReadBack()

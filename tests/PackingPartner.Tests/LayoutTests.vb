@@ -7,7 +7,7 @@ Imports Moq
 Imports Xunit
 
 ''' <summary>
-''' Layouts, printing and reports (jobs Y1–Y3). Mono's WebBrowser has no engine, so the layout
+''' Layouts, printing and reports. Mono's WebBrowser has no engine, so the layout
 ''' editor's document and the print pages, which are built in one, can't be had here; these tests
 ''' run what works without one: the screens and their handlers, the fields a label is filled with,
 ''' barcode images and reports built from the archive.
@@ -140,7 +140,7 @@ Public Class LayoutTests
     End Using
   End Sub
 
-  ' Y2: a label's fields are filled from the record in the order PrintLayoutCls.FillLabel fills
+  ' A label's fields are filled from the record in the order PrintLayoutCls.FillLabel fills
   ' them: record, contact, invoice, carrier and status fields first, then the expression fields,
   ' which so can work on the record's values. The sender's own country is left off the address.
   <Fact>
@@ -168,7 +168,7 @@ Public Class LayoutTests
     End Try
   End Sub
 
-  ' Y2: a CN22 names the first five items; the rest are "Other Items", valued at what is left of
+  ' A CN22 names the first five items; the rest are "Other Items", valued at what is left of
   ' the declared (discounted) item value, shipping not counted.
   <Fact>
   Public Sub CustomsOtherItemsTakeTheRestOfTheDeclaredValue()
@@ -180,7 +180,7 @@ Public Class LayoutTests
     Assert.EndsWith("<br>" & fDec2(10D), CStr(Args(6)))
   End Sub
 
-  ' Y2: a barcode frame becomes a background image of the frame's text, drawn at twice the
+  ' A barcode frame becomes a background image of the frame's text, drawn at twice the
   ' frame's size into the temp folder; a 1D code stretches over the frame with autofit, a 2D code
   ' is always shown whole.
   <Theory>
@@ -218,7 +218,7 @@ Public Class LayoutTests
     End Using
   End Sub
 
-  ' Y2: a barcode font frame over an item list sets each line's code in the font, the quantity
+  ' A barcode font frame over an item list sets each line's code in the font, the quantity
   ' before " x " left as text; a line without one is a code too (it once stopped the print).
   <Fact>
   Public Sub FontBarcodeFrameSetsEachCodeInTheFont()
@@ -237,7 +237,7 @@ Public Class LayoutTests
                  "<span style=""font-family:'3 of 9 Wide'"">!CD2!</span><br>", Frame.Object.innerHTML)
   End Sub
 
-  ' Y3: the product sales report totals each product's sales within the dates and currency
+  ' The product sales report totals each product's sales within the dates and currency
   ' asked for, from the weekly archive files.
   <Fact>
   Public Sub ProductSalesReportIsBuiltFromTheArchive()

@@ -178,7 +178,7 @@ Public Class RecordScreenTests
         End Using
     End Sub
 
-    ' O2: the carrier link of the active record amends that record alone, wherever it stands in the
+    ' The carrier link of the active record amends that record alone, wherever it stands in the
     ' list (the amended copy goes back by its index in the array the record is handed on in).
     <Fact>
     Public Sub ActiveRecordCarrierIsAmendedAlone()
@@ -347,7 +347,7 @@ Public Class RecordScreenTests
         Assert.Equal({"2", "GBP 20.00"}, CType(ReadSerial(Summary.SummaryFile), Summary.SummaryStruct()).Select(Function(r) r.Result))
     End Sub
 
-    ' Amend records (O2) over the archive: a date preset reaches an earlier sale, the script is
+    ' Amend records over the archive: a date preset reaches an earlier sale, the script is
     ' applied once, and after a script that does not compile nothing is applied.
     <Fact>
     Public Sub AmendRecordsAppliesNothingAfterACompileError()

@@ -7,7 +7,7 @@ Imports GarteFen.Shared
 Imports Xunit
 
 ''' <summary>
-''' Scripts (S1): the script editor ScriptFrm (Tools > Scripts) edits, test-compiles as typing stops,
+''' Scripts: the script editor ScriptFrm (Tools > Scripts) edits, test-compiles as typing stops,
 ''' builds (CompileCls over the BaseScript template; Mono's vbnc is stubs/vbnc, handing on to
 ''' Roslyn) and runs a script, keeps its history (ScriptHistoryDlg). Needs stubs/vbnc on PATH.
 ''' </summary>

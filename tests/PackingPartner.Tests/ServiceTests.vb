@@ -5,9 +5,9 @@ Imports GarteFen.PackingPartnerV3.RecordMod
 Imports Xunit
 
 ''' <summary>
-''' The program's other services: import and export of sales (S2), stock upload (S3), email (S4),
-''' folder sync (S5), backup and recovery (S7), currency rates (S8), notifications and custom
-''' images (S9), each through the program's own code against the stand-ins in stubs/.
+''' The program's other services: import and export of sales, stock upload, email,
+''' folder sync, backup and recovery, currency rates, notifications and custom
+''' images, each through the program's own code against the stand-ins in stubs/.
 ''' </summary>
 Public Class ServiceTests
   Implements IDisposable
@@ -41,7 +41,7 @@ Public Class ServiceTests
     Return Hosts
   End Function
 
-#Region "S2 import and export"
+#Region "Import and export"
 
   ' The record screen's import: the file is picked, its columns mapped by their titles and its
   ' rows read into sales (rows of one sale id make one sale); the usage check, which asks the
@@ -246,7 +246,7 @@ Public Class ServiceTests
 
 #End Region
 
-#Region "S3 stock"
+#Region "Stock"
 
   ' Sales passed on to the records are queued for TrueSKU when its upload is on, and the queue is
   ' uploaded with the API token of the settings: the service takes the orders and their lines, and
@@ -282,7 +282,7 @@ Public Class ServiceTests
 
 #End Region
 
-#Region "S4 email"
+#Region "Email"
 
   ''' <summary>The mail server settings (email options) for a server on 127.0.0.1.</summary>
   Private Sub MailSettings(Server As SmtpHost.SmtpServer, Password As String)
@@ -381,7 +381,7 @@ Public Class ServiceTests
 
 #End Region
 
-#Region "S5 sync"
+#Region "Sync"
 
   ''' <summary>The sync options of this PC (PC1, identifier Ident) with the shared folder Remote.</summary>
   Private Sub SyncSettings(Remote As String, Ident As String)
@@ -487,7 +487,7 @@ Public Class ServiceTests
 
 #End Region
 
-#Region "S7 backup"
+#Region "Backup"
 
   ' The backup check of the main window's quarter-hour timer starts the backup program (003) for the
   ' backup folder of the settings: it copies the data folder into the folder of the day, and the
@@ -611,7 +611,7 @@ Public Class ServiceTests
 
 #End Region
 
-#Region "S8 conversions"
+#Region "Conversions"
 
   ' Conversions (on with a translator key): the day's euro rates come from the central bank and are
   ' kept as sender-currency rates a unit; a sale prepared for the records then carries its
@@ -670,7 +670,7 @@ Public Class ServiceTests
 
 #End Region
 
-#Region "S9 updates and custom images"
+#Region "Updates and custom images"
 
   ' Updates: a release newer than this version is downloaded to the temporary folder (the installer
   ' runs once the program closes), and only once; a release that is not newer is not fetched.

@@ -4,7 +4,7 @@ Imports GarteFen.PackingPartnerV3
 Imports Xunit
 
 ''' <summary>
-''' Settings (S6): the settings dialog SettingsDlg (Tools > Settings) and the settings file IniCls.
+''' Settings: the settings dialog SettingsDlg (Tools > Settings) and the settings file IniCls.
 ''' </summary>
 Public Class SettingsTests
 
