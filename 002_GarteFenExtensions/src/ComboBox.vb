@@ -84,9 +84,9 @@ Inherits ComboBox
 Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
     MyBase.WndProc(m)
     If Not Enabled Then
-        ' &HF is WM_PAINT. The border is drawn after MyBase.WndProc so the native paint does not
+        ' The border is drawn after MyBase.WndProc so the native paint does not
         ' cover it. It is only drawn while disabled.
-        If m.Msg = &HF Then
+        If m.Msg = MESSAGES.WM_PAINT Then
             Using g As Graphics = Graphics.FromHwnd(Handle)
                 g.DrawRectangle(DisablePen, New Rectangle(0, 0, Width - 1, Height - 1))
             End Using
