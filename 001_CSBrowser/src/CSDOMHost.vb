@@ -160,7 +160,7 @@ Public Sub AddClean(Key As String)
 	If Key > "" Then DOMBase.TryBeginInvoke(Sub() DelQueue.Enqueue(Key))
 End Sub
 Public Function EvaluateAsync(Script As String) As Task(Of JavascriptResponse)
-	Return DOMBase.EvaluateAsync(Script.Replace(Chr(13) & Chr(10), "").Replace(Chr(9), ""))
+	Return DOMBase.EvaluateAsync(Script.Replace(vbCrLf, "").Replace(vbTab, ""))
 End Function
 Public Function EvaluateSync(Script As String) As String
 	Return Task1.Wait(EvaluateAsync(Script)).Result
