@@ -433,7 +433,7 @@ Partial Class SHEditor
         ' StartFragment:000000000
         ' EndFragment:000000000
         ' SourceURL:about:blank
-        Dim sHeader As String = "Version:1.0" & Chr(13) & Chr(10) & "StartHTML:{0:000000}" & Chr(13) & Chr(10) & "EndHTML:{1:000000}" & Chr(13) & Chr(10) & "StartFragment:{2:000000}" & Chr(13) & Chr(10) & "EndFragment:{3:000000}" & Chr(13) & Chr(10) & "SourceURL:about:blank" & Chr(13) & Chr(10)
+        Dim sHeader As String = "Version:1.0" & vbCrLf & "StartHTML:{0:000000}" & vbCrLf & "EndHTML:{1:000000}" & vbCrLf & "StartFragment:{2:000000}" & vbCrLf & "EndFragment:{3:000000}" & vbCrLf & "SourceURL:about:blank" & vbCrLf
         Dim sBody As String = "<html><body><!--StartFragment--><div style='border:1px solid;padding:2pt;font: 10pt Consolas, Andale Mono, Courier, Courier New, Fixed'>" & SelectedHTML() & "</div><!--EndFragment--></body></html>"
         Dim iHeader As Integer = sHeader.Length - 16
         Dim iStart As Integer = sHeader.Length + sBody.Length - 16
