@@ -259,15 +259,15 @@ Friend Class AutoFill
                 End If
             Case "keydown"
                 Select Case e.keyCode
-                    Case 13
+                    Case Keys.Enter
                         GetCurrentInput()
                         CheckStoreAuto()
-                    Case 9
+                    Case Keys.Tab
                         AutoMenu.Hide()
-                    Case 27
+                    Case Keys.Escape
                         RevertInputValues()
                         AutoMenu.Hide()
-                    Case 38, 40
+                    Case Keys.Up, Keys.Down
                         ' DOM key codes 38 and 40 equal Keys.Up and Keys.Down, so the number can
                         ' be passed straight to SelectAutoMenu.
                         SelectAutoMenu(e.keyCode)
