@@ -68,7 +68,7 @@ Public Class ExtMsgBox
 
     Private Reg As New Registry
 
-    Function Show(Caption As String, Optional Title As String = "", Optional Labels As String = "", Optional Buttons As MsgButtons = 0, Optional Icon As MsgIcons = MsgIcons.[Default],
+    Function Show(Caption As String, Optional Title As String = "", Optional Labels As String = "", Optional Buttons As MsgButtons = MsgButtons.OKOnly, Optional Icon As MsgIcons = MsgIcons.[Default],
                   Optional beep As MsgBeeps = MsgBeeps.Asterisk, Optional AutoAction As String = "", Optional Details As String = "") As MsgResult
 
         ' Any failing step is skipped rather than thrown, so the call still returns; if ShowDialog
