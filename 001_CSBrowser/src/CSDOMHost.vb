@@ -19,7 +19,7 @@ Friend Hash As Integer = GetHashCode()
 
 Friend IsDOMConnected As Boolean
 Friend DeferDOM As Boolean
-Dim Task1 As New WaitTask(Nothing)
+Dim Waiter As New WaitTask(Nothing)
 Private RefIndex As ULong = 999
 Friend Deferred As New StringBuilder
 Friend CallBack As CSWindow.RequestAnimationFrameCallBack
@@ -163,7 +163,7 @@ Public Function EvaluateAsync(Script As String) As Task(Of JavascriptResponse)
 	Return DOMBase.EvaluateAsync(Script.Replace(vbCrLf, "").Replace(vbTab, ""))
 End Function
 Public Function EvaluateSync(Script As String) As String
-	Return Task1.Wait(EvaluateAsync(Script)).Result
+	Return Waiter.Wait(EvaluateAsync(Script)).Result
 End Function
 Public Function NewElement(Script As String) As CSHTMLElement
 
