@@ -80,9 +80,9 @@ Handles Browser.IsBrowserInitializedChanged
 End Sub
 Private Sub ConnectHostToMain(Frame As IFrame)
 	Dim frameid As Long = Frame.Identifier
-	Dim windex As WindowLoadingArgs = WindowArgs(Frame)
+	Dim window As WindowLoadingArgs = WindowArgs(Frame)
 	DOMBase.AddFrame(frameid, 0)
-	DOMBase.RaiseDocumentLoadingOnMain(frameid, windex)
+	DOMBase.RaiseDocumentLoadingOnMain(frameid, window)
 	Frame.EvaluateScriptAsync(My.Resources.DOM_Main_min.
 	 Replace("[hash]", Hash).Replace("[id]", frameid), "about:blank").
 	 ContinueWith(Sub(Res As Task(Of JavascriptResponse))
@@ -98,9 +98,9 @@ End Sub
 Private Sub ConnectHostToFrame(Frame As IFrame)
 	Dim parentid As Long = Frame.Parent.Identifier
 	Dim frameid As Long = Frame.Identifier
-	Dim windex As WindowLoadingArgs = WindowArgs(Frame)
+	Dim window As WindowLoadingArgs = WindowArgs(Frame)
 	If DOMBase.AddFrame(frameid, parentid) = True Then
-		DOMBase.RaiseFrameLoadingOnMain(frameid, parentid, windex)
+		DOMBase.RaiseFrameLoadingOnMain(frameid, parentid, window)
 		Frame.EvaluateScriptAsync(My.Resources.DOM_Frame_min.
 			Replace("[hash]", Hash).Replace("[id]", CStr(frameid)), "about:blank").
 			ContinueWith(Sub(Res As Task(Of JavascriptResponse))
