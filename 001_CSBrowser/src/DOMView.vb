@@ -319,9 +319,9 @@ Public Class CSSpeechSynthesisEventTarget
     ''' <param name="Ref">The event reference.</param>
     Private Sub CSDOMEventTarget_EventAsync(ByVal Type As String, ByVal Ref As String) Handles MyBase.EventAsync
         ' create event
-        Dim Event1 = New CSSpeechSynthesisEvent(Me.DOMBase, Ref)
+        Dim SpeechEvent = New CSSpeechSynthesisEvent(Me.DOMBase, Ref)
         ' exec event
-        RaiseEvent SpeechSynthesisEventAsync(Type, Event1)
+        RaiseEvent SpeechSynthesisEventAsync(Type, SpeechEvent)
     End Sub
 End Class
 
