@@ -98,9 +98,9 @@ Public Class SHAuto
 
     Public Sub ShowAuto(Pt As Point, High As Integer)
         If lbAuto.Items.Count Then
-            Dim Iht = lbAuto.ItemHeight
-            Dim In10 = If(lbAuto.Items.Count < 10, lbAuto.Items.Count, 10)
-            lbAuto.Size = New Size(200, 5 + Iht * In10)
+            Dim RowHeight = lbAuto.ItemHeight
+            Dim Rows = If(lbAuto.Items.Count < 10, lbAuto.Items.Count, 10)
+            lbAuto.Size = New Size(200, 5 + RowHeight * Rows)
             Me.Location = Pt
             ' If the popup would run past the screen's bottom, it moves above the caret by its own
             ' height plus High.
