@@ -31,7 +31,7 @@ Public Module CommonMod
   Friend Const WM_COMMAND As Integer = &H111
   Friend Const WM_MOUSEACTIVATE As UInteger = &H21
   Friend Const MA_ACTIVATE As UInteger = 1
-  Friend Const MA_ACTIVATEANDEAT As System.Drawing.GraphicsUnit = 2
+  Friend Const MA_ACTIVATEANDEAT As UInteger = 2
   Friend Const GW_CHILD As Integer = 5
   Friend Const GWL_EXSTYLE As Integer = -20
   Friend Const WS_EX_LAYERED As Integer = &H80000

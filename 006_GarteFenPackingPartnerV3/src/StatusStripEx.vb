@@ -3,10 +3,10 @@ Public Class StatusStripEx
 
    Protected Overrides Sub WndProc(ByRef m As Message)
       MyBase.WndProc(m)
-      ' For WM_MOUSEACTIVATE, 2 (activate and eat) is swapped for 1 (activate), so a click on an
+      ' For WM_MOUSEACTIVATE, MA_ACTIVATEANDEAT is swapped for MA_ACTIVATE, so a click on an
       ' inactive window still reaches the items.
-      If m.Msg = WM_MOUSEACTIVATE And m.Result = New IntPtr(2) Then
-         m.Result = New IntPtr(1)
+      If m.Msg = WM_MOUSEACTIVATE And m.Result = New IntPtr(MA_ACTIVATEANDEAT) Then
+         m.Result = New IntPtr(MA_ACTIVATE)
       End If
    End Sub
 End Class
@@ -27,8 +27,8 @@ Public Class ToolStripEx
    Protected Overrides Sub WndProc(ByRef m As Message)
       MyBase.WndProc(m)
       ' Same as in StatusStripEx.
-      If m.Msg = WM_MOUSEACTIVATE And m.Result = New IntPtr(2) Then
-         m.Result = New IntPtr(1)
+      If m.Msg = WM_MOUSEACTIVATE And m.Result = New IntPtr(MA_ACTIVATEANDEAT) Then
+         m.Result = New IntPtr(MA_ACTIVATE)
       End If
    End Sub
 End Class
