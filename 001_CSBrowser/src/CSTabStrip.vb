@@ -47,6 +47,7 @@ Public Class CSTabStrip
         ' The add button always stays last in Items, so the loop ends when it is the only item
         ' left. It relies on disposing a tab removing that tab from Items; otherwise index 0 never
         ' changes.
+        SetActive(Nothing)
         While (Items.Count > 1)
             DisposeTab(DirectCast(Items(0), CSTabButton))
         End While

@@ -48,8 +48,8 @@ Public Class BrowserTests
     End Sub
 
     ' The tab strip adds a tab with its own browser, activates a tab (the navigation bar
-    ' follows), closing the active tab activates the next one and disposes its browser, and "+"
-    ' opens a new active tab.
+    ' follows), closing the active tab activates the next one and disposes its browser, "+"
+    ' opens a new active tab, and after closing all tabs a navigation opens a new one.
     <Fact>
     Public Sub TabsAddActivateAndClose()
         Run(Sub()
@@ -72,6 +72,10 @@ Public Class BrowserTests
                     DirectCast(Frm.Tabs.Items.OfType(Of AddButton).Single.Control, Button).PerformClick()
                     Assert.Equal(2, Frm.Tabs.TabItems.Count)
                     Assert.True(WaitFor(Function() Frm.Tabs.ActiveTab.Browser.Address = "about:blank"))
+                    Frm.Tabs.CloseAllTabs()
+                    Assert.Null(Frm.Tabs.ActiveTab)
+                    Frm.Tabs.NavigateTab("about:three")
+                    Assert.True(WaitFor(Function() Frm.Tabs.TabItems.Single.Browser.Address = "about:three"))
                 End Using
             End Sub)
     End Sub
