@@ -35,10 +35,10 @@ Public Class DropBox
             Case Keys.Down
                 ComboBox.DroppedDown = True
                 ' Down wraps from the last item to the first, and goes to index 0 when nothing is
-                ' selected.
+                ' selected; an empty list keeps no selection.
                 If ComboBox.SelectedIndex < ComboBox.Items.Count - 1 Then
                     ComboBox.SelectedIndex += 1
-                Else
+                ElseIf ComboBox.Items.Count > 0 Then
                     ComboBox.SelectedIndex = 0
                 End If
                 e.SuppressKeyPress = True

@@ -33,7 +33,7 @@ Public Class ControlTests
 
     ' The metric box shows its weight in kilograms or in grams (typed grams read as kilograms,
     ' empty or non-numeric text as 0); the drop box finds the first item starting with the typed
-    ' text and wraps round with the arrow keys.
+    ' text and wraps round with the arrow keys, and Down in an empty one selects nothing.
     <Fact>
     Public Sub MetricAndDropBoxes()
         UI.Run(Sub()
@@ -56,6 +56,10 @@ Public Class ControlTests
                    UI.Type(Drop, "b")
                    Assert.Equal("Banana", Drop.DropDownText)
                    UI.Pump(50)
+                   Dim Empty As New DropBox
+                   Frm.Controls.Add(Empty)
+                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Empty, {New KeyEventArgs(Keys.Down)})
+                   Assert.Null(Empty.DropDownText)
                End Sub)
     End Sub
 
