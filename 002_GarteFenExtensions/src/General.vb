@@ -40,8 +40,8 @@ Public Module General
     ''' <remarks>Zeichnen der Kombobox funktioniert nicht, weil die Kombobox bereits gezeichnet ist. Die Funktion verhält sich wie DrawBorder</remarks>
     Public Sub DrawCombo(ByVal Graphics As Graphics, ByVal Ctl As Control)
         On Error Resume Next
-        ' A disabled combo is hidden, but its border is still drawn.
-        Ctl.Visible = Ctl.Enabled
+        ' A hidden combo gets no border, as in DrawBorder.
+        If Not Ctl.Visible Then Exit Sub
         Dim Rct As New Rectangle(Ctl.Left - 1, Ctl.Top - 1, Ctl.Width + 1, Ctl.Height + 1)
         Graphics.DrawRectangle(ShadowLine, Rct)
     End Sub

@@ -64,7 +64,8 @@ Public Class ControlTests
     End Sub
 
     ' A FlowTable styles what is added to it by type; TableEx fills its cells with type
-    ' margins; TTListView folds a burst of selection changes into one event.
+    ' margins and its painting leaves its combo boxes shown or hidden as they are; TTListView
+    ' folds a burst of selection changes into one event.
     <Fact>
     Public Sub LayoutAndListControls()
         UI.Run(Sub()
@@ -77,6 +78,11 @@ Public Class ControlTests
                    Table.Controls.AddRange({Cell, Inner, Other})
                    Assert.Equal({7, 0, 5}, {Cell.Margin.All, Inner.Margin.All, Other.Margin.All})
                    Assert.Equal(DockStyle.Fill, Cell.Dock)
+                   Dim Shown As New ComboBox With {.Enabled = False}, Hidden As New ComboBox With {.Visible = False}
+                   Table.Controls.AddRange({Shown, Hidden})
+                   UI.Host(Table)
+                   Table.Refresh()
+                   Assert.Equal({True, False}, {Shown.Visible, Hidden.Visible})
 
                    Dim List As New TTListView
                    Dim Raised As Integer
