@@ -725,12 +725,12 @@ Public Class CSSelect
     End Get
   End Property
 
-  Public Property size() As Boolean
+  Public Property size() As Integer
 
     Get
       Return DirectCast(Me, CSScript)("size")
     End Get
-    Set(ByVal value As Boolean)
+    Set(ByVal value As Integer)
       DirectCast(Me, CSScript)("size") = value
     End Set
   End Property

@@ -328,6 +328,26 @@ Public Class BrowserTests
         Message = e.Message
     End Sub
 
+    ' A select's visible row count is read and written as a number.
+    <Fact>
+    Public Sub SelectScriptsSizeAndNamedOption()
+        Run(Sub()
+                Using Frm = BrowserForm.Open()
+                    Dim View = Frm.View
+                    Dim Page As New Page(View)
+                    Page.Answer = Function(Script)
+                                      If Script.EndsWith(".tagName") Then Return "SELECT"
+                                      If Script.EndsWith(".size") Then Return 4
+                                      Return Nothing
+                                  End Function
+                    Dim List = Utilities.CSSelect(View.document.getElementById("colour"))
+                    Assert.Equal(4, List.size)
+                    List.size = 6
+                    Assert.True(WaitFor(Function() Page.Sent($"{List.JSRef}.size=6")))
+                End Using
+            End Sub)
+    End Sub
+
     ' Cookies are listed by domain and by address, and cleared by domain and in all.
     <Fact>
     Public Sub CookiesAreListedAndCleared()
