@@ -31,9 +31,7 @@ Public Class CSOptionList
     End Property
     Public ReadOnly Property namedItem(ByVal Id As String) As CSHTMLElement
         Get
-            ' Id is placed in the script without quotes, so it is read as a script expression.
-            ' To look up by name or id, pass it already quoted.
-            Return DOMHost.NewElement(String.Format("={0}.namedItem({1})", Me.JSRef, Id))
+            Return DOMHost.NewElement(String.Format("={0}.namedItem('{1}')", Me.JSRef, Locals.EscapeS(Id)))
         End Get
     End Property
     Friend Sub New(ByVal browser As DOMBase)

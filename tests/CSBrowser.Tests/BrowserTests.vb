@@ -328,7 +328,8 @@ Public Class BrowserTests
         Message = e.Message
     End Sub
 
-    ' A select's visible row count is read and written as a number.
+    ' A select's visible row count is read and written as a number, and its options are looked
+    ' up by name as text.
     <Fact>
     Public Sub SelectScriptsSizeAndNamedOption()
         Run(Sub()
@@ -336,14 +337,17 @@ Public Class BrowserTests
                     Dim View = Frm.View
                     Dim Page As New Page(View)
                     Page.Answer = Function(Script)
-                                      If Script.EndsWith(".tagName") Then Return "SELECT"
+                                      If Script.EndsWith(".tagName") Then Return If(Script.Contains("namedItem"), "OPTION", "SELECT")
                                       If Script.EndsWith(".size") Then Return 4
+                                      If Script.EndsWith(".length") Then Return 3
                                       Return Nothing
                                   End Function
                     Dim List = Utilities.CSSelect(View.document.getElementById("colour"))
                     Assert.Equal(4, List.size)
                     List.size = 6
                     Assert.True(WaitFor(Function() Page.Sent($"{List.JSRef}.size=6")))
+                    Assert.IsType(Of CSOption)(List.options.namedItem("red"))
+                    Assert.True(Page.Sent(".namedItem('red')"))
                 End Using
             End Sub)
     End Sub
