@@ -163,6 +163,7 @@ PROC_ERR:
                         iStandardTax += VAT.Tax(.Invoice.Carriage, .Invoice.TaxRate)
                     End If
                     'Sets the UK or EC nett
+                    c = ECCountries.Contains(cc & "=")
                     If c Then
                         ' The tax is taken back out of the nett, e.g. nett 120.00 with standard
                         ' 20.00 and reduced 0 gives 100.00.

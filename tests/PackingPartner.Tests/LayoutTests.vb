@@ -263,6 +263,31 @@ Public Class LayoutTests
     Assert.Equal(2, Report.SortIndex)
   End Sub
 
+  ' The VAT on sales report puts a sale's nett within the UK under UK nett and one to another
+  ' EC country under EC nett; a Northern Ireland sender charges VAT on both.
+  <Fact>
+  Public Sub VATReportSplitsUKAndECNett()
+    Dim Saved = Gbl.SenderCountry
+    Gbl.SenderCountry = "Northern Ireland"
+    Try
+      CreateAppFolders()
+      SelectReportsTab()
+      Dim Day As New Date(2001, 4, 11)
+      Dim ToFrance = Sale("V2", Day, "GBP", Item("SKU-F", 1, 24D))
+      ToFrance.Delivery.Address = $"Jean Dupont{vbCrLf}1 Rue Neuve{vbCrLf}75001 Paris{vbCrLf}FRANCE"
+      WriteRecords(ArchiveFolder() & YearWeekName(Day) & ".records", {Sale("V1", Day, "GBP", Item("SKU-U", 1, 12D)), ToFrance})
+      Dim Report As New ReportCls With {.Name = "VAT on Sales", .Currency = "GBP", .FromDate = Day, .ToDate = Day, .Find = ""}
+      Report.GetFileList()
+      Assert.True(ReportMod.CreateVATonSales(Report))
+
+      Dim Html = Report.ReportHtml
+      Assert.Contains("<td xml=country class=tc>GB<td xml=gross class=tr>12.00<td xml=intgross class=tr>0.00<td xml=zero class=tr>0.00<td xml=uknett class=tr>10.00<td xml=ecnett class=tr>0.00", Html)
+      Assert.Contains("<td xml=country class=tc>FR<td xml=gross class=tr>24.00<td xml=intgross class=tr>0.00<td xml=zero class=tr>0.00<td xml=uknett class=tr>0.00<td xml=ecnett class=tr>20.00", Html)
+    Finally
+      Gbl.SenderCountry = Saved
+    End Try
+  End Sub
+
   ' {Ev()} and {If()} fields: the value takes the field's place, HTML entities of the layout
   ' decoded first; a failing expression shows the error and where it was found instead, also
   ' when that is at its very end (the five characters shown once ran past a short expression).
