@@ -50,7 +50,7 @@ Friend Module Summary
         If Ini.Str("Sales Summary", "StartOfWeek", "Sunday") = "Sunday" Then
             StartDayOfWeek = CInt(Today.DayOfWeek)
         Else
-            StartDayOfWeek = 6 - CInt(Today.DayOfWeek)
+            StartDayOfWeek = (CInt(Today.DayOfWeek) + 6) Mod 7
         End If
         For i As Integer = 0 To UBound(Summary)
             With Summary(i)

@@ -347,6 +347,23 @@ Public Class RecordScreenTests
         Assert.Equal({"2", "GBP 20.00"}, CType(ReadSerial(Summary.SummaryFile), Summary.SummaryStruct()).Select(Function(r) r.Result))
     End Sub
 
+    ' With the week set to start on Monday, the summary's current week runs from this week's
+    ' Monday and the previous week from the Monday before.
+    <Fact>
+    Public Sub SummaryWeeksStartOnTheSetDay()
+        Ini.Str("Sales Summary", "StartOfWeek") = "Monday"
+        Try
+            Dim Rows = {New Summary.SummaryStruct With {.Display = "Sales count", .Period = "Current 1 week", .Currency = "ALL", .FindText = ""},
+                        New Summary.SummaryStruct With {.Display = "Sales count", .Period = "Previous 1 week", .Currency = "ALL", .FindText = ""}}
+            Summary.BuildSummary(Rows)
+            Assert.Equal(DayOfWeek.Monday, Rows(0).DateStart.DayOfWeek)
+            Assert.InRange(Rows(0).DateStart, Today.AddDays(-6), Today)
+            Assert.Equal(Rows(0).DateStart.AddDays(-1), Rows(1).DateEnd)
+        Finally
+            Ini.Str("Sales Summary", "StartOfWeek") = "Sunday"
+        End Try
+    End Sub
+
     ' Amend records over the archive: a date preset reaches an earlier sale, the script is
     ' applied once, and after a script that does not compile nothing is applied.
     <Fact>
