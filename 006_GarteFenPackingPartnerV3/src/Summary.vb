@@ -80,13 +80,13 @@ Friend Module Summary
                                 .DateEnd = .DateStart.AddMonths(1).AddDays(-1)
                             Case "Previous 3 months to date"
                                 .DateStart = Today.AddDays(-(Today.Day) + 1).AddMonths(-5)
-                                .DateEnd = .DateStart.AddMonths(2).AddDays(Today.Day - 1)
+                                .DateEnd = Today.AddMonths(-3)
                             Case "Previous 2 months to date"
                                 .DateStart = Today.AddDays(-(Today.Day) + 1).AddMonths(-3)
-                                .DateEnd = .DateStart.AddMonths(1).AddDays(Today.Day - 1)
+                                .DateEnd = Today.AddMonths(-2)
                             Case "Previous 1 month to date"
                                 .DateStart = Today.AddDays(-(Today.Day) + 1).AddMonths(-1)
-                                .DateEnd = .DateStart.AddDays(Today.Day - 1)
+                                .DateEnd = Today.AddMonths(-1)
                             Case "Previous 2 weeks"
                                 .DateStart = Today.AddDays(-21 - StartDayOfWeek)
                                 .DateEnd = .DateStart.AddDays(13)
