@@ -81,16 +81,16 @@ Class ItemEntryDlg
     End Sub
 
     Private Sub CollectItem()
-        ' CDec raises an exception on empty or non-numeric text, so quantity, cost, tax rate and
-        ' total must hold numbers before saving.
-        Item.Quantity = CDec(txQty.Text)
+        ' Empty or non-numeric quantity, cost, tax rate or total is taken as 0, so the save checks
+        ' ask for the quantity or cost.
+        Item.Quantity = If(IsNumeric(txQty.Text), CDec(txQty.Text), 0)
         Item.SKU = cbSKU.Text
         Item.Location = cbLocation.Text
         Item.Code = cbCode.Text
         Item.Title = cbTitle.Text
-        Item.Cost = CDec(txCost.Text)
-        Item.TaxRate = CDec(cbTaxRate.Text)
-        Item.Total = CDec(txTotal.Text)
+        Item.Cost = If(IsNumeric(txCost.Text), CDec(txCost.Text), 0)
+        Item.TaxRate = If(IsNumeric(cbTaxRate.Text), CDec(cbTaxRate.Text), 0)
+        Item.Total = If(IsNumeric(txTotal.Text), CDec(txTotal.Text), 0)
         ' The image path is read back from the picture element's src (Mono's WebBrowser has no
         ' engine: with no document the item keeps the image it had).
         If wbImage.Document IsNot Nothing Then

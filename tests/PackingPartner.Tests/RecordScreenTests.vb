@@ -322,6 +322,23 @@ Public Class RecordScreenTests
         Assert.True(Rec.Luid > "")
     End Sub
 
+    ' An item saved with its quantity or cost box empty or not a number is asked for (the
+    ' conversion once threw before the checks were reached).
+    <Fact>
+    Public Sub ItemEntryAsksForAMissingQuantityOrCost()
+        Using Dlg As New ItemEntryDlg
+            Dlg.Show()
+            PumpUntil(Function() False, 0.5)
+            Dlg.cbTitle.Text = "Blue widget"
+            Dlg.txQty.Text = ""
+            Dlg.txCost.Text = "4.50"
+            Assert.StartsWith("Please enter the item quantity", Messages(Sub() Dlg.BtnSave.PerformClick()).Single)
+            Dlg.txQty.Text = "2"
+            Dlg.txCost.Text = "abc"
+            Assert.StartsWith("Please enter the item cost", Messages(Sub() Dlg.BtnSave.PerformClick()).Single)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SalesAreArchivedTrailedAndSummarised()
         Dim Sales = {Sale("41", TrailStateEnum.Collected, "Zed Quill"), Sale("42", TrailStateEnum.Collected, "Zed Quill")}
