@@ -216,8 +216,8 @@ Partial Public Class IStockFrm
             For Each Stock As StockStruct In StockData
                 ' Add channels, sellers, bundle and list items, skus...
                 For Each Item As ItemMapStruct In Stock.Listings
-                    If Not Dlg.cbListId.Items.Contains(Item.Channel) _
-                    Then Dlg.cbListId.Items.Add(Item.Channel)
+                    If Not Dlg.cbChannel.Items.Contains(Item.Channel) _
+                    Then Dlg.cbChannel.Items.Add(Item.Channel)
                     If Not Dlg.cbSellerId.Items.Contains(Item.SellerId) _
                     Then Dlg.cbSellerId.Items.Add(Item.SellerId)
                     If Not Dlg.cbListSKU.Items.Contains(Item.ListSKU) _
@@ -229,7 +229,7 @@ Partial Public Class IStockFrm
             Next
 
             ' Fill with current data
-            Dlg.cbListId.Text = Map.Channel
+            Dlg.cbChannel.Text = Map.Channel
             Dlg.cbSellerId.Text = Map.SellerId
             Dlg.cbListSKU.Text = Map.ListSKU
             Dlg.cbListId.Text = Map.ListId
@@ -237,7 +237,7 @@ Partial Public Class IStockFrm
             If Dlg.ShowDialog <> DialogResult.OK Then Return False
 
             ' Exit and save to database
-            Map.Channel = Dlg.cbListId.Text
+            Map.Channel = Dlg.cbChannel.Text
             Map.SellerId = Dlg.cbSellerId.Text
             Map.ListSKU = Dlg.cbListSKU.Text
             Map.ListId = Dlg.cbListId.Text

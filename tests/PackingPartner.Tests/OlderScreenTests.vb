@@ -40,4 +40,26 @@ Public Class OlderScreenTests
             Assert.True(Frm.Tabs.TabPages.SelectedTab.GeckoFrm.Visible)
         End Using
     End Sub
+
+    ' A listing added on the older stock screen keeps the channel picked apart from its list id.
+    <Fact>
+    Public Sub OlderStockScreenAddsAListingWithItsChannel()
+        Using Frm As New IStockFrm
+            Frm.Show()
+            Application.DoEvents()
+            Dim Tick As New Timer With {.Interval = 50}
+            AddHandler Tick.Tick, Sub()
+                                      Dim Dlg = Application.OpenForms.OfType(Of ItemMapDlg).FirstOrDefault(Function(f) f.Visible)
+                                      If Dlg Is Nothing Then Return
+                                      Tick.Dispose()
+                                      Dlg.cbChannel.Text = "eBay"
+                                      Dlg.cbListId.Text = "123456"
+                                      Dlg.btSelect.PerformClick()
+                                  End Sub
+            Tick.Start()
+            GetType(IStockFrm).GetMethod("BtAddListing_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                Invoke(Frm, {Nothing, EventArgs.Empty})
+            Assert.Equal({"eBay|||123456"}, Frm.lbListings.Items.Cast(Of StockMod.ItemMapStruct).Select(Function(m) m.ToMatch))
+        End Using
+    End Sub
 End Class
