@@ -224,11 +224,13 @@ Partial Public Class ILayoutFrm
         EditDlg.SciEdit.Text = CleanHtml()
         If EditDlg.ShowDialog = DialogResult.OK Then
             ' The edited markup goes in before the old frame, so it takes the old frame's place in
-            ' document order once that frame is removed.
+            ' document order once that frame is removed. The index is read while Elm is still in
+            ' the document.
+            Dim Index = Elm.sourceIndex
             Elm.insertAdjacentHTML("beforebegin", EditDlg.SciEdit.Text)
             RemoveNode(Elm, True)
-            SetStateImage(MSDoc.all.Cast(Of Object)()(Elm.sourceIndex))
-            SelectFrame(MSDoc.all.Cast(Of Object)()(Elm.sourceIndex))
+            SetStateImage(MSDoc.all.Cast(Of Object)()(Index))
+            SelectFrame(MSDoc.all.Cast(Of Object)()(Index))
         End If
         Elm = Nothing
     End Sub
