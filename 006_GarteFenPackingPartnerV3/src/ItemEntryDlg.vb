@@ -223,6 +223,7 @@ Class ItemEntryDlg
         cbTitle.Text = Item.Title
         txCost.Text = ""
         txCost.Text = CStr(Item.Cost)
+        cbTaxRate.Text = CStr(Item.TaxRate)
         If wbImage.Document IsNot Nothing Then
             With wbImage.Document.GetElementById("img")
                 .SetAttribute("src", ImageUri(Item.Image))

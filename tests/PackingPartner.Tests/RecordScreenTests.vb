@@ -323,10 +323,12 @@ Public Class RecordScreenTests
     End Sub
 
     ' An item saved with its quantity or cost box empty or not a number is asked for (the
-    ' conversion once threw before the checks were reached).
+    ' conversion once threw before the checks were reached); saved, it keeps the tax rate it
+    ' came with.
     <Fact>
-    Public Sub ItemEntryAsksForAMissingQuantityOrCost()
+    Public Sub ItemEntryAsksForAMissingQuantityOrCostAndKeepsItsTaxRate()
         Using Dlg As New ItemEntryDlg
+            Dlg.Item.TaxRate = 5
             Dlg.Show()
             PumpUntil(Function() False, 0.5)
             Dlg.cbTitle.Text = "Blue widget"
@@ -336,6 +338,9 @@ Public Class RecordScreenTests
             Dlg.txQty.Text = "2"
             Dlg.txCost.Text = "abc"
             Assert.StartsWith("Please enter the item cost", Messages(Sub() Dlg.BtnSave.PerformClick()).Single)
+            Dlg.txCost.Text = "4.50"
+            Assert.Empty(Messages(Sub() Dlg.BtnSave.PerformClick()))
+            Assert.Equal({2D, 4.5D, 5D, 9D}, {Dlg.Item.Quantity, Dlg.Item.Cost, Dlg.Item.TaxRate, Dlg.Item.Total})
         End Using
     End Sub
 
