@@ -257,7 +257,7 @@ Module AmazonMod
     RefreshToken = Ini.Enc(Section, "RefToken", "")
     ' Any market id not listed here uses the North America endpoint.
     Select Case MarketId
-      Case "A1F83G8C2ARO7P", "A28R8C7NBKEWEA" 'UK
+      Case "A1F83G8C2ARO7P", "A28R8C7NBKEWEA", "A1PA6795UKMFR9", "A13V1IB3VIYZZH", "APJ6JRA9NG5V4", "A1RKKUPIHCS9HS", "A21TJRUUN4KGV" 'UK, Germany, France, Italy, Spain, India
         EndPoint = "https://sellingpartnerapi-eu.amazon.com"
         Region = "eu-west-1"
       Case "A39IBJ37TRP1C6", "A1VC38T7YXB528" 'AUS, Japan

@@ -155,6 +155,27 @@ Public Class ChannelTests
     Assert.Equal("fulfilled", Shop.Orders.Single()("fulfillment_status"))
   End Sub
 
+  ' Amazon: the token of a seller's German, French, Italian, Spanish or Indian market sends the
+  ' requests to the European endpoint.
+  <Fact>
+  Public Sub AmazonTokenIsTheMarketsAndTheAccountsOwn()
+    Hosts.Add("api.amazon.com", Function(r) If(r.Text.Contains("rt-1"), New HostReply("{""access_token"":""at-1""}"), New HostReply("{""error"":""invalid_grant""}", 400)))
+    Dim EndPoint = GetType(AmazonMod).GetField("EndPoint", BindingFlags.Static Or BindingFlags.NonPublic)
+    Ini.Str("AmazonMWS_1", "Account") = "leafshop"
+    Ini.Enc("AmazonMWS_1", "RefToken") = "rt-1"
+    Try
+      For Each Site In {"de", "fr", "it", "es", "in"}
+        Dim Market = AmazonMod.MarketplaceId(New Uri($"https://sellercentral.amazon.{Site}/orders-v3"))
+        Ini.Str("AmazonMWS_1", "MarketID") = Market
+        AmazonMod.AmazonClearAccessToken()
+        Assert.True(AmazonMod.AmazonGetSellerToken("leafshop", Market))
+        Assert.Equal("https://sellingpartnerapi-eu.amazon.com", EndPoint.GetValue(Nothing))
+      Next
+    Finally
+      Ini.DeleteSection("AmazonMWS_1")
+    End Try
+  End Sub
+
   ' A sale the shop does not know fails alone: the collect's error dialog opens (its list blank
   ' here) and Continue goes on with the good sales.
   <Fact>
