@@ -169,6 +169,7 @@ Module AmazonMod
 
   Public Function AmazonGetShippingToken(APIAccount As String) As Boolean
     Dim Section = "AmazonShipping"
+    AccessToken = ""
     If DemandLabel.GetAPIAccountSection(APIAccount, Section) Then
       RefreshToken = Ini.Enc(Section, "RefToken", "")
       AmazonShipping.AmazonExternal = Ini(Section, "External", False)
@@ -233,6 +234,8 @@ Module AmazonMod
   End Function
 
   Private Function GetAmazonAccessToken() As Boolean
+    ' A failed fetch leaves no token, so the last account's token is not used for this one.
+    AccessToken = ""
     Dim Json As New JSONBuilder
     Json.OpenBrace(Nothing)
     Json.AddPair("grant_type", "refresh_token")

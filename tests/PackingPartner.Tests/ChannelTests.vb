@@ -156,13 +156,15 @@ Public Class ChannelTests
   End Sub
 
   ' Amazon: the token of a seller's German, French, Italian, Spanish or Indian market sends the
-  ' requests to the European endpoint.
+  ' requests to the European endpoint; when another account's token cannot be had, none is given.
   <Fact>
   Public Sub AmazonTokenIsTheMarketsAndTheAccountsOwn()
     Hosts.Add("api.amazon.com", Function(r) If(r.Text.Contains("rt-1"), New HostReply("{""access_token"":""at-1""}"), New HostReply("{""error"":""invalid_grant""}", 400)))
     Dim EndPoint = GetType(AmazonMod).GetField("EndPoint", BindingFlags.Static Or BindingFlags.NonPublic)
     Ini.Str("AmazonMWS_1", "Account") = "leafshop"
     Ini.Enc("AmazonMWS_1", "RefToken") = "rt-1"
+    Ini.Str("AmazonMWS_2", "Account") = "teashop"
+    Ini.Enc("AmazonMWS_2", "RefToken") = "rt-2"
     Try
       For Each Site In {"de", "fr", "it", "es", "in"}
         Dim Market = AmazonMod.MarketplaceId(New Uri($"https://sellercentral.amazon.{Site}/orders-v3"))
@@ -171,8 +173,13 @@ Public Class ChannelTests
         Assert.True(AmazonMod.AmazonGetSellerToken("leafshop", Market))
         Assert.Equal("https://sellingpartnerapi-eu.amazon.com", EndPoint.GetValue(Nothing))
       Next
+      Ini.Str("AmazonMWS_2", "MarketID") = "A1PA6795UKMFR9"
+      Assert.False(AmazonMod.AmazonGetSellerToken("teashop", "A1PA6795UKMFR9"))
+      Assert.True(AmazonMod.AmazonGetSellerToken("leafshop", "A21TJRUUN4KGV"))
+      Assert.False(AmazonMod.AmazonGetShippingToken("parcels"))
     Finally
       Ini.DeleteSection("AmazonMWS_1")
+      Ini.DeleteSection("AmazonMWS_2")
     End Try
   End Sub
 
