@@ -133,7 +133,7 @@ Module ITDScurri
     DemandLabel.DemandReq.Header = "Content-Type:application/json"
     DemandLabel.DemandReq.Header = $"Authorization:Token {Token}"
 
-    Dim Result As String = DemandLabel.DemandReq.GetData($"https://api.scurri.co.uk/v1/company/{Slug}/carrierservices?package_types=true")
+    Dim Result As String = DemandLabel.DemandReq.PostData($"https://api.scurri.co.uk/v1/company/{Slug}/consignments", $"[{JSON.ToString}]")
 
     ' A response opening with an empty errors object carries the consignment id under "success".
     If Result.StartsWith("{""errors"":{}") Then

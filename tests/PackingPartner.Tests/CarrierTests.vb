@@ -171,6 +171,25 @@ Public Class CarrierTests
         End Using
     End Sub
 
+    ' ITD Global through Scurri: the label's consignment is posted to the company's consignments,
+    ' and the error the reply gives for it is the label's error.
+    <Fact>
+    Public Sub ITDScurriConsignmentIsPosted()
+        Using Hosts As New HostServer
+            Hosts.Add("api.scurri.co.uk", Function(r) New HostReply("{""errors"":{""0"":""Unknown service""},""success"":[]}"))
+            Ini.Str("ITDGlobal_1", "Slug") = "packco"
+            Ini.Enc("ITDGlobal_1", "Token") = "tok-1"
+            Dim Rec = Parcel("6001", "API Label", "DPD|NEXT")
+
+            ITDScurri.StartITDScurri()
+            ITDScurri.CreateITDScurri(Rec)
+            Dim Sent = Assert.Single(Hosts.Received)
+            Assert.Equal({"POST", "/v1/company/packco/consignments"}, {Sent.Method, Sent.Path})
+            Assert.Contains("""order_number"":""6001""", Sent.Text)
+            Assert.Equal("Unknown service", Rec.Carrier.LabelError)
+        End Using
+    End Sub
+
     ' Wayfair: the labels of a second seller's account in the same session take that account's
     ' own token.
     <Fact>
