@@ -325,11 +325,11 @@ Module Convert
     End Sub
 
     ''' <summary>
-    ''' Service calls happen only on a cache miss, and each miss appends a new entry.
+    ''' Service calls happen only on a cache miss, and each answered miss appends a new entry.
     ''' </summary>
     Private Sub TranslateTitle(ByRef Item As ItemStruct)
-        ' After an error the remaining steps still run, so an entry is cached even if detection or
-        ' translation failed.
+        ' After an error the remaining steps still run, and the entry is then dropped, so a title
+        ' whose detection or translation failed is tried again.
         On Error Resume Next
         Dim Lang As String
         Dim Index As Integer
@@ -359,6 +359,7 @@ Module Convert
             Item.Trans = .Local
             Item.Lang = .Lang
         End With
+        If Err.Number <> 0 Then Resize(TxCache, Index - 1)
 
     End Sub
 

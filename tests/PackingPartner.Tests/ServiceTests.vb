@@ -624,11 +624,12 @@ Public Class ServiceTests
       Bank.Rates("JPY") = 160D
       Bank.Rates("GBP") = 0.85D
       Hosts.Add("www.ecb.europa.eu", AddressOf Bank.Serve)
-      Dim Words As New ServiceHosts.Translator
+      Dim Words As New ServiceHosts.Translator, Down = False
       Words.Keys.Add("key-1")
       Words.Phrases.Add(New Dictionary(Of String, String) From {{"fr", "Tasse en porcelaine"}, {"en", "Porcelain cup"}})
+      Words.Phrases.Add(New Dictionary(Of String, String) From {{"fr", "Tasse bleue"}, {"en", "Blue cup"}})
       Hosts.Add("api.cognitive.microsoft.com", AddressOf Words.ServeToken)
-      Hosts.Add("api.microsofttranslator.com", AddressOf Words.ServeSoap)
+      Hosts.Add("api.microsofttranslator.com", Function(r) If(Down, New ServiceHosts.HostReply("", 503, "text/html"), Words.ServeSoap(r)))
       Saved("Convert", "ClientKey") = ""
       Ini.Enc("Convert", "ClientKey") = "key-1"
       Saved("Sender", "Country") = "United Kingdom"
@@ -640,11 +641,20 @@ Public Class ServiceTests
       Rec.Invoice.Currency = "USD"
       Rec.Invoice.Items(0).Title = "Tasse en porcelaine"
       CollectMod.PrepareRecord(Rec)
+      ' A title the service fails on is not kept: it is translated once the service is back.
+      Dim Failed = Sale("R2", "B"), Again = Sale("R3", "B")
+      Failed.Invoice.Items(0).Title = "Tasse bleue"
+      Again.Invoice.Items(0).Title = "Tasse bleue"
+      Down = True
+      CollectMod.PrepareRecord(Failed)
+      Down = False
+      CollectMod.PrepareRecord(Again)
       Convert.FinishConversions()
       Convert.ConvertEnabled = False
 
       Assert.Equal(0.772727D, Rec.Invoice.Exchange)
       Assert.Equal({"fr", "Porcelain cup"}, {Rec.Invoice.Items(0).Lang, Rec.Invoice.Items(0).Trans})
+      Assert.Equal({"fr", "Blue cup"}, {Again.Invoice.Items(0).Lang, Again.Invoice.Items(0).Trans})
       Dim Kept = CType(ReadSerial(DataFolder & "exchange.rates"), Convert.ExchangeStruct())
       Assert.Equal({"USD:0.772727", "JPY:0.005312", "EUR:0.85"}, Kept.Select(Function(r) $"{r.Name}:{r.Rate}"))
     End Using
