@@ -437,9 +437,9 @@ L0:
     End Function
 
     Private Sub SortSections(Source As SectionStruct())
-        ' Sorting is by string, and then names with "_" are numbered in order within each prefix.
-        ' For example, "Printer_10", "Printer_2", "Printer_7" become "Printer_1", "Printer_2",
-        ' "Printer_3".
+        ' Sorting is by string and, within a prefix, by the number after "_"; then names with "_"
+        ' are numbered in order within each prefix. For example, "Printer_2", "Printer_7",
+        ' "Printer_10" become "Printer_1", "Printer_2", "Printer_3".
         Array.Sort(Source)
         Dim FirstPart = ""
         Dim SectionNo = 1
@@ -552,6 +552,11 @@ L0:
         End Sub
 
         Public Function CompareTo(other As SectionStruct) As Integer Implements IComparable(Of SectionStruct).CompareTo
+            ' Names sharing a prefix before "_" sort by the number after it, so Printer_2 comes
+            ' before Printer_10.
+            Dim Parts = Name.Split("_"c), OtherParts = other.Name.Split("_"c)
+            If Parts.Length = 2 AndAlso OtherParts.Length = 2 AndAlso Parts.First = OtherParts.First AndAlso
+                IsNumeric(Parts.Last) AndAlso IsNumeric(OtherParts.Last) Then Return Val(Parts.Last).CompareTo(Val(OtherParts.Last))
             Return Name.CompareTo(other.Name)
         End Function
 

@@ -11,6 +11,11 @@ Public Class IniFileCls
 		Dim Name As String
 		Dim Values() As ValueStruct
 		Public Function CompareTo(other As SectionStruct) As Integer Implements IComparable(Of SectionStruct).CompareTo
+			' Names sharing a prefix before "_" sort by the number after it, so Box_2 comes before
+			' Box_10.
+			Dim Vals = Name.Split("_"c), OtherVals = other.Name.Split("_"c)
+			If Vals.Length = 2 AndAlso OtherVals.Length = 2 AndAlso Vals(0) = OtherVals(0) AndAlso _
+				IsNumeric(Vals(1)) AndAlso IsNumeric(OtherVals(1)) Then Return Val(Vals(1)).CompareTo(Val(OtherVals(1)))
 			Return Name.CompareTo(other.Name)
 		End Function
 	End Structure
@@ -308,8 +313,8 @@ Public Class IniFileCls
 		For SectionNum As Integer = 0 To Sections.UBound
 			With Sections(SectionNum)
 				' Sections sharing a prefix before "_" are renumbered 1, 2, 3 in sorted order, so
-				' Box_2, Box_5, Tray_3 become Box_1, Box_2, Tray_1. The sort is by text, so Box_10
-				' comes before Box_2.
+				' Box_2, Box_5, Tray_3 become Box_1, Box_2, Tray_1. The sort is by number, so Box_2
+				' comes before Box_10.
 				If .Name.Contains("_") Then
 					Vals = .Name.Split("_"c)
 					If Vals(0) <> Vol Then

@@ -112,10 +112,26 @@ Public Class SettingsTests
         Assert.Equal("1 High St" & vbCrLf & "Town", Back.Str("Sender", "Address"))
         Assert.Equal(12, Back.Int("Trail", "KeepFor"))
         Assert.True(Back("Records", "MatchSKU"))
-        Assert.Equal("Labels", Back.Str("Printer_1", "Name"))
-        Assert.Equal("Invoices", Back.Str("Printer_2", "Name"))
+        Assert.Equal("Invoices", Back.Str("Printer_1", "Name"))
+        Assert.Equal("Labels", Back.Str("Printer_2", "Name"))
         Assert.False(Back.SectionExists("Printer_10"))
         File.Delete(FileName)
+    End Sub
+
+    ' Ten numbered sections of one prefix keep their numbers, in both settings classes.
+    <Fact>
+    Public Sub TenNumberedSectionsKeepTheirNumbers()
+        Dim Text = String.Join(vbLf, Enumerable.Range(1, 10).Select(Function(N) $"[Box_{N}]{vbLf}Name={N}"))
+        Dim Settings As New IniCls
+        Settings.LoadSections(Text)
+        Assert.Equal("2", Settings.Str("Box_2", "Name"))
+        Assert.Equal("10", Settings.Str("Box_10", "Name"))
+        Dim Older As New IniFileCls
+        For N = 1 To 10
+            Older.Write($"Box_{N}", "Name", N)
+        Next
+        Assert.Contains("[Box_2]" & vbCrLf & "Name=2" & vbCrLf, Older.ToString)
+        Assert.Contains("[Box_10]" & vbCrLf & "Name=10" & vbCrLf, Older.ToString)
     End Sub
 
     ' Missing, empty and unreadable values give the caller's default; deleted ones are gone.
