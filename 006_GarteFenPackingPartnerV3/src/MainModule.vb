@@ -87,7 +87,7 @@ Module MainModule
 		Msg.Renderer = Render
 		Msg.Owner = MainForm.Handle
 		AddHandler Msg.LinkClicked, AddressOf Msg_LinkClicked
-		AddHandler Msg.HelpClicked, AddressOf Msg_LinkClicked
+		AddHandler Msg.HelpClicked, AddressOf Msg_HelpClicked
 
 	End Sub
 
