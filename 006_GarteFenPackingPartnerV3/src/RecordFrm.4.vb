@@ -896,7 +896,7 @@ Private Sub IRecordFrm_AppChanged(Type As NotifyChangeEnum) Handles Me.AppChange
 
   If (Type And NotifyChangeEnum.Features) Then
 
-    mnSearch.Enabled = True
+    mnSearch.Enabled = Features.ValidFeature("Archiving")
 
     If Not mnSearch.Enabled And ViewMode = ViewModeEnum.Search Then ChangeView(ViewModeEnum.Collected)
   End If

@@ -232,6 +232,22 @@ Public Class RecordScreenTests
         End Using
     End Sub
 
+    ' A features change without the archive search feature (no feature is chosen here) turns the
+    ' search view off and goes back to the collected view.
+    <Fact>
+    Public Sub FeaturesChangeLeavesTheSearchViewWithoutItsFeature()
+        Using Frm As New RecordFrm
+            Frm.ReloadArchive()
+            Frm.ReloadCurrent()
+            Frm.TsMenu.CheckedItem = Frm.mnSearch
+            Assert.Equal(ViewModeEnum.Search, Frm.ViewMode)
+            Dim Raise = GetType(RecordFrm).GetMethod("RaiseAppChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Raise.Invoke(Frm, {[Enum].Parse(Raise.GetParameters.First.ParameterType, "Features")})
+            Assert.False(Frm.mnSearch.Enabled)
+            Assert.Equal(ViewModeEnum.Collected, Frm.ViewMode)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TaggingRulesTagMatchingRecords()
         Matching.WriteRules("tagging", "Urgent" & vbTab & "IF [ShipMethod] CONTAINS 'express' TAG=Urgent")
