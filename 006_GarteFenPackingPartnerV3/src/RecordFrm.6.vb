@@ -443,19 +443,19 @@ Partial Public Class RecordFrm
         Next
 
         If splitList.Count Then
-            ' Button1 removes only the chosen luids; Button2 removes every record sharing a chosen
-            ' MatchID.
+            ' Split parts share the Luid, so Button1 (Yes) removes the other parts too; Button2 (No)
+            ' removes only the chosen records, by MatchID, which tells the parts apart.
             Select Case Msg.Show(String.Format("You are removing {0} split despatch{1}\nRemove other parts of the split record?",
                                                splitList.Count, Plural(splitList.Count, "es")), "Remove split records", "",
                                  MsgButtons.YesNo,
                                  beep:=MsgBeeps.Asterisk)
                 Case MsgResult.Button1
-                    'remove records by luid only
+                    'remove all parts of split records
                     CurrData.Records.RemoveByLuid(luidList.ToArray)
 
                 Case MsgResult.Button2
-                    'remove all parts of split records
-                    CurrData.Records.RemoveByMatch(splitList.ToArray)
+                    'remove the chosen records only
+                    CurrData.Records.RemoveByMatch(MatchIndex(Records).Keys.ToArray)
 
             End Select
         Else

@@ -232,6 +232,34 @@ Public Class RecordScreenTests
         End Using
     End Sub
 
+    ' Removing one part of a split despatch asks about the other parts: Yes removes them too, No
+    ' keeps them and removes the other records chosen with the part.
+    <Fact>
+    Public Sub RemovingASplitPartAsksAboutTheOtherParts()
+        For Each Answer In {1, 2}
+            ' Two parts of one sale (they share its Luid) and another sale.
+            Dim Parts = {Sale("51", TrailStateEnum.Collected, "Ivy Lane"), Sale("51", TrailStateEnum.Collected, "Ivy Lane"),
+                         Sale("52", TrailStateEnum.Collected, "Jo Park")}
+            For Part = 0 To 1
+                Parts(Part).Status.ParcelID = Part + 1
+                Parts(Part).GroupText = $"Split Despatch {Part + 1}"
+            Next
+            Settle()
+            SetIndex(Parts)
+            WriteRecords(CurrFile, Parts)
+            Using Frm As New RecordFrm, Reply As New Answers
+                Frm.ReloadArchive()
+                Frm.ReloadCurrent()
+                ' The first part and the other sale are removed (what Remove does once confirmed).
+                Reply.Button(Answer)
+                Dim Chosen = Frm.CurrentRecords.Where(Function(r) r.Status.ParcelID <> 2).ToArray
+                GetType(RecordFrm).GetMethod("RemoveRecords", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Frm, {Chosen, False, False})
+                Assert.StartsWith("You are removing 1 split despatch", Reply.Messages.Single)
+                Assert.Equal(If(Answer = 1, New String() {}, {"Split Despatch 2"}), Frm.CurrentRecords.Select(Function(r) r.GroupText))
+            End Using
+        Next
+    End Sub
+
     ' A features change without the archive search feature (no feature is chosen here) turns the
     ' search view off and goes back to the collected view.
     <Fact>
