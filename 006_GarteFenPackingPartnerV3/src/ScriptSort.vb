@@ -46,6 +46,7 @@ Friend Module ScriptSort
         Dim Defline As String = ""
         Dim Trimmed As String = ""
         Dim DefBuffer As String = ""            'Class level comments and other definitions programming outside the classes scope
+        Dim Lambdas As Integer                  'Multi-line lambdas of the same kind open in the routine
 
         Code.Length = 0
         'Get next line and wrangle it off the heap
@@ -79,12 +80,17 @@ Friend Module ScriptSort
                 'We are collecting code for generic code block
                 Current.Code &= Line & vbCrLf
                 'Lookup completion of block code
-                If Trimmed = "End " & ClosingTag Then
+                If Lambdas > 0 AndAlso Trimmed.StartsWith("End " & ClosingTag) Then
+                    'A lambda's own End line closes the lambda, not the routine
+                    Lambdas -= 1
+                ElseIf Trimmed = "End " & ClosingTag Then
                     'Seal finished block
                     List.Add(Current)
                     ' Only a line that trims to exactly "End " plus the keyword closes the block.
                     ' A trailing comment on that line keeps it open.
                     Defining = False
+                ElseIf IsLambdaStart(Trimmed, ClosingTag) Then
+                    Lambdas += 1
                 End If
 
             Else
@@ -205,6 +211,11 @@ Friend Module ScriptSort
         Else
             IsDefine = Def = "Enum" OrElse Def = "Structure" OrElse Def = "Interface"
         End If
+    End Function
+
+    '''<summary> True when Line opens a multi-line Sub or Function lambda: its parameter list, and any As clause, ends the line </summary>
+    Private Function IsLambdaStart(Line As String, Def As String) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(Line, "\b" & Def & "\s*\((?>[^()]+|\((?<n>)|\)(?<-n>))*(?(n)(?!))\)(\s+As\s+\S+)?$")
     End Function
 
     Private Function IsMethod(Line As String, Def As String, ByRef Sort As String) As Boolean

@@ -112,13 +112,17 @@ Public Class ScriptTests
     End Sub
 
     ' Sort (the editor's tool strip) orders the routines and keeps a comment that names a keyword
-    ' in its routine, and a comment before the closing line there.
+    ' in its routine, and a comment before the closing line there; a multi-line lambda's End Sub
+    ' does not end its routine.
     <Fact>
     Public Sub SortKeepsCommentsInPlace()
         Dim Text = ScriptSort.SortMethods("Module m" & vbLf & "Sub b()" & vbLf & "' reads the Enum" & vbLf & "End Sub" & vbLf &
                                           "Sub a()" & vbLf & "End Sub" & vbLf & "' last" & vbLf & "End Module")
         Assert.True(Text.IndexOf("Sub a()") < Text.IndexOf("Sub b()") And Text.IndexOf("Sub b()") < Text.IndexOf("' reads the Enum"))
         Assert.True(Text.IndexOf("' reads the Enum") < Text.IndexOf("' last") And Text.IndexOf("' last") < Text.IndexOf("End Module"))
+        Text = ScriptSort.SortMethods("Module m" & vbLf & "Sub b()" & vbLf & "Dim f = Sub()" & vbLf & "End Sub" & vbLf & "f()" & vbLf & "End Sub" & vbLf &
+                                      "Sub a()" & vbLf & "End Sub" & vbLf & "End Module")
+        Assert.True(Text.IndexOf("Sub a()") < Text.IndexOf("Sub b()") And Text.IndexOf("Sub b()") < Text.IndexOf("f()"))
     End Sub
 
     ' The older script editor, which nothing opens, constructs, shows and loads the script.
