@@ -111,7 +111,7 @@ Friend Class TemuAPI : Implements DVChannel
     End Function
 
     Public Sub GetLastPage(Collect As CollectCls, Web As DVBrowser) Implements DVChannel.GetLastPage
-        Collect.LastPage = Web.document.querySelector("li.PGT_disabled_123") Is Nothing
+        Collect.LastPage = Web.document.querySelector("li.PGT_next_123.PGT_disabled_123") IsNot Nothing
     End Sub
 
     Public Sub GetSales(Sales As SaleDataCls, Web As DVBrowser) Implements DVChannel.GetSales
