@@ -127,14 +127,14 @@ Public Class CSImg
 			Int("width") = Obj
 		End Set
 	End Property
-	ReadOnly Property x As Boolean
+	ReadOnly Property x As Integer
 		Get
-			Return Me("x")
+			Return Int("x")
 		End Get
 	End Property
-	ReadOnly Property y As Boolean
+	ReadOnly Property y As Integer
 		Get
-			Return Me("y")
+			Return Int("y")
 		End Get
 	End Property
 End Class

@@ -329,7 +329,7 @@ Public Class BrowserTests
     End Sub
 
     ' A select's visible row count is read and written as a number, and its options are looked
-    ' up by name as text.
+    ' up by name as text; an image's position is read as a number.
     <Fact>
     Public Sub SelectScriptsSizeAndNamedOption()
         Run(Sub()
@@ -348,6 +348,8 @@ Public Class BrowserTests
                     Assert.True(WaitFor(Function() Page.Sent($"{List.JSRef}.size=6")))
                     Assert.IsType(Of CSOption)(List.options.namedItem("red"))
                     Assert.True(Page.Sent(".namedItem('red')"))
+                    Page.Answer = Function(Script) If(Script.EndsWith(".tagName"), "IMG", If(Script.EndsWith(".x"), 120, Nothing))
+                    Assert.Equal(120, Utilities.CSImg(View.document.getElementById("logo")).x)
                 End Using
             End Sub)
     End Sub
