@@ -187,7 +187,7 @@ Partial Public Class SHEditor
 	End Sub
 
 	Private Function StartScope(Text As String) As Boolean
-		Return Text.StartsWith("module") Or Text.StartsWith("")
+		Return Text.StartsWith("module") Or Text.StartsWith("class")
 	End Function
 #End Region
 #Region "Functions that may call static functions"
