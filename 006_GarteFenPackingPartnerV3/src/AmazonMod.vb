@@ -9,9 +9,10 @@ Module AmazonMod
   ''' <summary>
   ''' Cache of access tokens, keyed by account name, or by "AmazonShipping" for the shipping
   ''' account. EndPoint, Region and AccessToken below are shared by all callers, so the most recent
-  ''' token call decides them.
+  ''' token call decides them. A cached seller token brings back the endpoint it was fetched for.
   ''' </summary>
   Private Tokens As New Dictionary(Of String, String)
+  Private EndPoints As New Dictionary(Of String, String)
   Private EndPoint As String
   Private Region As String
   Private RefreshToken As String
@@ -64,8 +65,8 @@ Module AmazonMod
     Dim FeedId As Object
     Dim Data As String
     ' Clearing the cache makes AmazonGetSellerToken fetch a new token, and fetching is the only
-    ' path that sets EndPoint and Region for this market. A cached token would keep the last
-    ' endpoint used.
+    ' path that sets EndPoint and Region for this market. A cached token would keep the endpoint
+    ' of the market it was fetched for.
     AmazonClearAccessToken()
     If AmazonGetSellerToken(AccountName, MarketId) Then
       Using Dlg = New OpenFileDialog
@@ -137,7 +138,7 @@ Module AmazonMod
       Case "MET"
         Temp = Date.Parse(Time)
         Temp = DatePart.Add(Temp.TimeOfDay)
-        Return (Temp.AddHours(1)).ToUKDate
+        Return (Temp.AddHours(-1)).ToUKDate
       Case Else
         Temp = Date.Parse(Time)
         Return DatePart.Add(Temp.TimeOfDay)
@@ -161,8 +162,9 @@ Module AmazonMod
   Public Function AmazonGetSellerToken(Account As String, MarketId As String) As Boolean
     If Tokens.ContainsKey(Account) Then
       AccessToken = Tokens(Account)
+      EndPoint = EndPoints(Account)
     Else
-      If GetAccountToken(Account, MarketId) Then Tokens.Add(Account, AccessToken)
+      If GetAccountToken(Account, MarketId) Then Tokens.Add(Account, AccessToken) : EndPoints(Account) = EndPoint
     End If
     Return AccessToken > ""
   End Function

@@ -97,6 +97,8 @@ Public Class ChannelTests
     Dim Tik = GetChannel(Of TikTok)()
     Assert.Equal(Today.AddHours(20.5), Tik.GetDate("Today 8:30 PM"))
     Assert.Equal(Today.AddDays(-2).AddHours(8.5), Tik.GetDate(Today.AddDays(-2).ToString("dddd") & " 8:30 AM"))
+    ' Amazon's order list gives the market's time and zone; a winter time in MET is an hour on from UK time.
+    Assert.Equal(#1/15/2026 9:00 AM#, AmazonMod.AmazonDate(#1/15/2026#, "10:00 MET"))
   End Sub
 
   ' Every channel the program has is offered to each page, the script channel last; the older
@@ -156,7 +158,8 @@ Public Class ChannelTests
   End Sub
 
   ' Amazon: the token of a seller's German, French, Italian, Spanish or Indian market sends the
-  ' requests to the European endpoint; when another account's token cannot be had, none is given.
+  ' requests to the European endpoint, also when it is used again after another account's token
+  ' for another region; when another account's token cannot be had, none is given.
   <Fact>
   Public Sub AmazonTokenIsTheMarketsAndTheAccountsOwn()
     Hosts.Add("api.amazon.com", Function(r) If(r.Text.Contains("rt-1"), New HostReply("{""access_token"":""at-1""}"), New HostReply("{""error"":""invalid_grant""}", 400)))
@@ -173,9 +176,10 @@ Public Class ChannelTests
         Assert.True(AmazonMod.AmazonGetSellerToken("leafshop", Market))
         Assert.Equal("https://sellingpartnerapi-eu.amazon.com", EndPoint.GetValue(Nothing))
       Next
-      Ini.Str("AmazonMWS_2", "MarketID") = "A1PA6795UKMFR9"
-      Assert.False(AmazonMod.AmazonGetSellerToken("teashop", "A1PA6795UKMFR9"))
+      Ini.Str("AmazonMWS_2", "MarketID") = "ATVPDKIKX0DER"
+      Assert.False(AmazonMod.AmazonGetSellerToken("teashop", "ATVPDKIKX0DER"))
       Assert.True(AmazonMod.AmazonGetSellerToken("leafshop", "A21TJRUUN4KGV"))
+      Assert.Equal("https://sellingpartnerapi-eu.amazon.com", EndPoint.GetValue(Nothing))
       Assert.False(AmazonMod.AmazonGetShippingToken("parcels"))
     Finally
       Ini.DeleteSection("AmazonMWS_1")
