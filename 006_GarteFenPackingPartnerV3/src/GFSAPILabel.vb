@@ -162,6 +162,7 @@ Module GFSAPILabel
             ' example, 2.4 over 3 items gives 0.8 each.
             Dim ParcelWeight As Decimal = Rec.Carrier.Weight / Rec.Invoice.ItemCount
             For Each Item In Rec.Invoice.Items
+                XML.OpenBranch("Commodity")
                 XML.AddTag("SKU", Item.SKU)
                 XML.AddTag("Description", Item.HSName)
                 XML.AddTag("CountryOfManufacture", Item.Origin)
@@ -173,6 +174,7 @@ Module GFSAPILabel
                 XML.AddTag("Amount", Item.Cost)
                 XML.CloseBranch()
                 XML.AddTag("Weight", ParcelWeight)
+                XML.CloseBranch()
             Next
             XML.CloseBranch()
             XML.AddTag("TermsOfSale", "DDP")

@@ -190,6 +190,24 @@ Public Class CarrierTests
         End Using
     End Sub
 
+    ' GFS: each commodity of a customs shipment is declared in an element of its own, and the
+    ' status the reply gives is the label's error.
+    <Fact>
+    Public Sub GFSShipmentDeclaresEachCommodity()
+        Using Hosts As New HostServer
+            Hosts.Add("gfs.example", Function(r) New HostReply("<Reply><StatusDescription>No contract</StatusDescription></Reply>", 200, "text/xml"))
+            Ini.Str("GFSAPI_1", "Endpoint") = "https://gfs.example/ClientShipService.asmx"
+            Dim Rec = Parcel("6101", "API Label", "GFS|24")
+            Rec.ShipExtra = "CN22"
+            Rec.Invoice.Items = {Rec.Invoice.Items(0), New ItemStruct With {.Title = "Gadget", .SKU = "G1", .Quantity = 1, .Cost = 2.5D, .Total = 2.5D}}
+            GFSAPILabel.StartGFSLabels()
+            GFSAPILabel.CreateGFSLabel(Rec)
+            Dim Sent = XDocument.Parse(Assert.Single(Hosts.Received).Text)
+            Assert.Equal({"W1", "G1"}, Sent.Descendants.Where(Function(e) e.Name.LocalName = "Commodity").Select(Function(c) c.Elements.First.Value))
+            Assert.Equal("No contract", Rec.Carrier.LabelError)
+        End Using
+    End Sub
+
     ' Wayfair: the labels of a second seller's account in the same session take that account's
     ' own token.
     <Fact>
