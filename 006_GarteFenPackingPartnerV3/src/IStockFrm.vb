@@ -276,7 +276,7 @@ Partial Public Class IStockFrm
                 txWidth.Text = fInt(.Width)
                 txDepth.Text = fInt(.Depth)
                 txWeight.Text = fWgt(.Weight, "0.000")
-                pbImage.Load(ImageUri(.Image))
+                pbImage.ImageLocation = ImageUri(.Image)
             End With
         End With
 
@@ -491,7 +491,6 @@ Partial Public Class IStockFrm
             With .Product
                 .Title = txTitle.Text
                 .SKU = txSKU.Text
-                .Code = txSaleValue.Text
                 .Location = txLocation.Text
                 .Barcode1 = txBarcode1.Text
                 .Barcode2 = txBarcode2.Text

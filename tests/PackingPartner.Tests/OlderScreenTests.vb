@@ -41,7 +41,8 @@ Public Class OlderScreenTests
         End Using
     End Sub
 
-    ' A listing added on the older stock screen keeps the channel picked apart from its list id.
+    ' A listing added on the older stock screen keeps the channel picked apart from its list id,
+    ' and a saved item keeps its product code.
     <Fact>
     Public Sub OlderStockScreenAddsAListingWithItsChannel()
         Using Frm As New IStockFrm
@@ -60,6 +61,16 @@ Public Class OlderScreenTests
             GetType(IStockFrm).GetMethod("BtAddListing_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
                 Invoke(Frm, {Nothing, EventArgs.Empty})
             Assert.Equal({"eBay|||123456"}, Frm.lbListings.Items.Cast(Of StockMod.ItemMapStruct).Select(Function(m) m.ToMatch))
+            ' An item edited and saved keeps its product code, which this screen does not show.
+            Dim Item As New StockMod.StockStruct
+            Item.Product.Code = "C-7"
+            Item.Product.SaleValue = 4.5D
+            StockMod.StockData = {Item}
+            GetType(IStockFrm).GetField("EditIndex", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Frm, 0)
+            For Each Routine In {"EditStockItem", "SaveStockItem"}
+                GetType(IStockFrm).GetMethod(Routine, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Frm, Nothing)
+            Next
+            Assert.Equal("C-7", StockMod.StockData(0).Product.Code)
         End Using
     End Sub
 End Class
