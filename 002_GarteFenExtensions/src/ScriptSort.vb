@@ -13,6 +13,7 @@ Friend Module ScriptSort
         Dim Line As String = ""
         Dim Def As String = ""
         Dim Comment As String = ""
+        Dim Lambdas As Int32                    'Multi-line lambdas of the same kind open in the method
 
         Dim Methods As List(Of MethodStruct) = New List(Of MethodStruct)
         Dim Edit As MethodStruct = Nothing
@@ -54,9 +55,14 @@ Friend Module ScriptSort
 
                 ElseIf Method Then
                     Edit.Code &= ls & vbCrLf
-                    If Line.StartsWith("End " & Block) Then
+                    If Lambdas > 0 AndAlso Line.StartsWith("End " & Block) Then
+                        ' A lambda's own End line closes the lambda, not the method.
+                        Lambdas -= 1
+                    ElseIf Line.StartsWith("End " & Block) Then
                         Methods.Add(Edit)
                         Method = False
+                    ElseIf IsLambdaStart(Line, Block) Then
+                        Lambdas += 1
                     End If
 
                 ElseIf IsMethod(ls, Def, Sort) Then
@@ -157,6 +163,10 @@ Friend Module ScriptSort
         ElseIf Def = "Enum" OrElse Def = "Structure" OrElse Def = "Interface" Then
             Return True
         End If
+    End Function
+    ''' <summary> True when Line opens a multi-line Sub or Function lambda: its parameter list, and any As clause, ends the line </summary>
+    Private Function IsLambdaStart(ByVal Line As String, ByVal Def As String) As Boolean
+        Return System.Text.RegularExpressions.Regex.IsMatch(Line, "\b" & Def & "\s*\((?>[^()]+|\((?<n>)|\)(?<-n>))*(?(n)(?!))\)(\s+As\s+\S+)?$")
     End Function
     Private Function IsMethod(ByVal Line As String, ByVal Def As String, ByRef Sort As String) As Boolean
         On Error Resume Next

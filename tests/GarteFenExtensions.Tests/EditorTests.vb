@@ -229,7 +229,7 @@ Public Class EditorTests
     End Sub
 
     ' Sorting keeps a comment that names a keyword in its routine, and a comment before the
-    ' closing line there.
+    ' closing line there; a multi-line lambda's End Sub does not end its routine.
     <Fact>
     Public Sub SortKeepsCommentsInPlace()
         UI.Run(Sub()
@@ -238,6 +238,11 @@ Public Class EditorTests
                    Dim Text As String = Ed.rText.Text
                    Assert.True(Text.IndexOf("Sub a()") < Text.IndexOf("Sub b()") And Text.IndexOf("Sub b()") < Text.IndexOf("' reads the Enum"))
                    Assert.True(Text.IndexOf("' reads the Enum") < Text.IndexOf("' last") And Text.IndexOf("' last") < Text.IndexOf("End Module"))
+                   Ed = VBEditor("module m" & vbLf & "sub b()" & vbLf & "dim f = sub()" & vbLf & "end sub" & vbLf & "f()" & vbLf & "end sub" & vbLf &
+                                 "sub a()" & vbLf & "end sub" & vbLf & "end module")
+                   Ed.SortScript()
+                   Text = Ed.rText.Text
+                   Assert.True(Text.IndexOf("Sub a()") < Text.IndexOf("Sub b()") And Text.IndexOf("Sub b()") < Text.IndexOf("f()"))
                End Sub)
     End Sub
 
